@@ -1,0 +1,45 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class CameraAimingForm
+    Inherits coRTex.SmartForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(CameraAimingForm))
+        Me.CalWiz_Aiming1 = New coRTex.CalWiz_Aiming
+        Me.SuspendLayout()
+        '
+        'CalWiz_Aiming1
+        '
+        resources.ApplyResources(Me.CalWiz_Aiming1, "CalWiz_Aiming1")
+        Me.CalWiz_Aiming1.Name = "CalWiz_Aiming1"
+        '
+        'CameraAimingForm
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.CalWiz_Aiming1)
+        Me.KeyPreview = True
+        Me.Name = "CameraAimingForm"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents CalWiz_Aiming1 As coRTex.CalWiz_Aiming
+End Class

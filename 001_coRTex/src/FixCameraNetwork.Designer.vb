@@ -1,0 +1,38 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FixCameraNetwork
+	Inherits FixDialog
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FixCameraNetwork))
+		Me.SuspendLayout()
+		'
+		'm_lblTitle
+		'
+		resources.ApplyResources(Me.m_lblTitle, "m_lblTitle")
+		'
+		'FixCameraNetwork
+		'
+		resources.ApplyResources(Me, "$this")
+		Me.Name = "FixCameraNetwork"
+		Me.Title = "Repair Camera Network"
+		Me.ResumeLayout(False)
+
+	End Sub
+
+End Class

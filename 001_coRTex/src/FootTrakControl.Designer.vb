@@ -1,0 +1,307 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FootTrakControl
+    Inherits ApplicationControlVerifyEvents
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim lblHeight As System.Windows.Forms.Label
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FootTrakControl))
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.gbSubject = New System.Windows.Forms.GroupBox()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.txtWeight = New coRTex.MyTextEdit()
+        Me.txtHeight = New coRTex.MyTextEdit()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.txtNotes = New coRTex.MyTextEdit()
+        Me.txtDOB = New coRTex.MyTextEdit()
+        Me.txtID = New coRTex.MyTextEdit()
+        Me.txtDate = New coRTex.MyTextEdit()
+        Me.txtName = New coRTex.MyTextEdit()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lblName = New System.Windows.Forms.Label()
+        Me.btnProcess = New System.Windows.Forms.Button()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.gridCaptures = New System.Windows.Forms.DataGridView()
+        Me.colCollectedTrialName = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colProcess = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.Label1 = New System.Windows.Forms.Label()
+        lblHeight = New System.Windows.Forms.Label()
+        CType(Me.m_Split, System.ComponentModel.ISupportInitialize).BeginInit
+        Me.m_Split.Panel1.SuspendLayout
+        Me.m_Split.Panel2.SuspendLayout
+        Me.m_Split.SuspendLayout
+        Me.TableLayoutPanel1.SuspendLayout
+        Me.gbSubject.SuspendLayout
+        Me.GroupBox1.SuspendLayout
+        CType(Me.gridCaptures, System.ComponentModel.ISupportInitialize).BeginInit
+        Me.SuspendLayout
+        '
+        'm_Split
+        '
+        '
+        'm_Split.Panel1
+        '
+        Me.m_Split.Panel1.Controls.Add(Me.TableLayoutPanel1)
+        resources.ApplyResources(Me.m_Split, "m_Split")
+        '
+        'lblHeight
+        '
+        resources.ApplyResources(lblHeight, "lblHeight")
+        lblHeight.Name = "lblHeight"
+        '
+        'TableLayoutPanel1
+        '
+        resources.ApplyResources(Me.TableLayoutPanel1, "TableLayoutPanel1")
+        Me.TableLayoutPanel1.Controls.Add(Me.gbSubject, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.btnProcess, 0, 3)
+        Me.TableLayoutPanel1.Controls.Add(Me.GroupBox1, 0, 2)
+        Me.TableLayoutPanel1.Controls.Add(Me.Label1, 0, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        '
+        'gbSubject
+        '
+        resources.ApplyResources(Me.gbSubject, "gbSubject")
+        Me.gbSubject.Controls.Add(Me.Label7)
+        Me.gbSubject.Controls.Add(Me.txtWeight)
+        Me.gbSubject.Controls.Add(lblHeight)
+        Me.gbSubject.Controls.Add(Me.txtHeight)
+        Me.gbSubject.Controls.Add(Me.Label5)
+        Me.gbSubject.Controls.Add(Me.Label4)
+        Me.gbSubject.Controls.Add(Me.Label3)
+        Me.gbSubject.Controls.Add(Me.txtNotes)
+        Me.gbSubject.Controls.Add(Me.txtDOB)
+        Me.gbSubject.Controls.Add(Me.txtID)
+        Me.gbSubject.Controls.Add(Me.txtDate)
+        Me.gbSubject.Controls.Add(Me.txtName)
+        Me.gbSubject.Controls.Add(Me.Label2)
+        Me.gbSubject.Controls.Add(Me.lblName)
+        Me.gbSubject.Name = "gbSubject"
+        Me.gbSubject.TabStop = false
+        '
+        'Label7
+        '
+        resources.ApplyResources(Me.Label7, "Label7")
+        Me.Label7.Name = "Label7"
+        '
+        'txtWeight
+        '
+        Me.txtWeight.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtWeight.AllowEmpty = false
+        resources.ApplyResources(Me.txtWeight, "txtWeight")
+        Me.txtWeight.BackColor = System.Drawing.SystemColors.Window
+        Me.txtWeight.BackColorOle = -2147483643
+        Me.txtWeight.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtWeight.FontSize = 8!
+        Me.txtWeight.MinDigits = 1
+        Me.txtWeight.Name = "txtWeight"
+        Me.txtWeight.Type = coRTex.MyTextEdit.DataType.Type_String
+        '
+        'txtHeight
+        '
+        Me.txtHeight.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtHeight.AllowEmpty = false
+        resources.ApplyResources(Me.txtHeight, "txtHeight")
+        Me.txtHeight.BackColor = System.Drawing.SystemColors.Window
+        Me.txtHeight.BackColorOle = -2147483643
+        Me.txtHeight.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtHeight.FontSize = 8!
+        Me.txtHeight.MinDigits = 1
+        Me.txtHeight.Name = "txtHeight"
+        Me.txtHeight.Type = coRTex.MyTextEdit.DataType.Type_String
+        '
+        'Label5
+        '
+        resources.ApplyResources(Me.Label5, "Label5")
+        Me.Label5.Name = "Label5"
+        '
+        'Label4
+        '
+        resources.ApplyResources(Me.Label4, "Label4")
+        Me.Label4.Name = "Label4"
+        '
+        'Label3
+        '
+        resources.ApplyResources(Me.Label3, "Label3")
+        Me.Label3.Name = "Label3"
+        '
+        'txtNotes
+        '
+        Me.txtNotes.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtNotes.AllowEmpty = false
+        resources.ApplyResources(Me.txtNotes, "txtNotes")
+        Me.txtNotes.BackColor = System.Drawing.SystemColors.Window
+        Me.txtNotes.BackColorOle = -2147483643
+        Me.txtNotes.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtNotes.FontSize = 8!
+        Me.txtNotes.MinDigits = 1
+        Me.txtNotes.Name = "txtNotes"
+        Me.txtNotes.Type = coRTex.MyTextEdit.DataType.Type_String
+        '
+        'txtDOB
+        '
+        Me.txtDOB.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtDOB.AllowEmpty = false
+        resources.ApplyResources(Me.txtDOB, "txtDOB")
+        Me.txtDOB.BackColor = System.Drawing.SystemColors.Window
+        Me.txtDOB.BackColorOle = -2147483643
+        Me.txtDOB.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtDOB.FontSize = 8!
+        Me.txtDOB.MinDigits = 1
+        Me.txtDOB.Name = "txtDOB"
+        Me.txtDOB.Type = coRTex.MyTextEdit.DataType.Type_Date
+        '
+        'txtID
+        '
+        Me.txtID.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtID.AllowEmpty = false
+        resources.ApplyResources(Me.txtID, "txtID")
+        Me.txtID.BackColor = System.Drawing.SystemColors.Window
+        Me.txtID.BackColorOle = -2147483643
+        Me.txtID.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtID.FontSize = 8!
+        Me.txtID.MinDigits = 1
+        Me.txtID.Name = "txtID"
+        Me.txtID.Type = coRTex.MyTextEdit.DataType.Type_String
+        '
+        'txtDate
+        '
+        Me.txtDate.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtDate.AllowEmpty = false
+        resources.ApplyResources(Me.txtDate, "txtDate")
+        Me.txtDate.BackColor = System.Drawing.SystemColors.Window
+        Me.txtDate.BackColorOle = -2147483643
+        Me.txtDate.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtDate.FontSize = 8!
+        Me.txtDate.MinDigits = 1
+        Me.txtDate.Name = "txtDate"
+        Me.txtDate.Type = coRTex.MyTextEdit.DataType.Type_Date
+        '
+        'txtName
+        '
+        Me.txtName.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtName.AllowEmpty = false
+        resources.ApplyResources(Me.txtName, "txtName")
+        Me.txtName.BackColor = System.Drawing.SystemColors.Window
+        Me.txtName.BackColorOle = -2147483643
+        Me.txtName.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtName.FontSize = 8!
+        Me.txtName.MinDigits = 1
+        Me.txtName.Name = "txtName"
+        Me.txtName.Type = coRTex.MyTextEdit.DataType.Type_String
+        '
+        'Label2
+        '
+        resources.ApplyResources(Me.Label2, "Label2")
+        Me.Label2.Name = "Label2"
+        '
+        'lblName
+        '
+        resources.ApplyResources(Me.lblName, "lblName")
+        Me.lblName.Name = "lblName"
+        '
+        'btnProcess
+        '
+        resources.ApplyResources(Me.btnProcess, "btnProcess")
+        Me.btnProcess.Name = "btnProcess"
+        Me.btnProcess.UseVisualStyleBackColor = true
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.gridCaptures)
+        resources.ApplyResources(Me.GroupBox1, "GroupBox1")
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.TabStop = false
+        '
+        'gridCaptures
+        '
+        Me.gridCaptures.AllowUserToAddRows = false
+        Me.gridCaptures.AllowUserToDeleteRows = false
+        Me.gridCaptures.AllowUserToResizeColumns = false
+        Me.gridCaptures.AllowUserToResizeRows = false
+        Me.gridCaptures.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.gridCaptures.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.gridCaptures.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colCollectedTrialName, Me.colProcess})
+        resources.ApplyResources(Me.gridCaptures, "gridCaptures")
+        Me.gridCaptures.MultiSelect = false
+        Me.gridCaptures.Name = "gridCaptures"
+        Me.gridCaptures.RowHeadersVisible = false
+        Me.gridCaptures.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        '
+        'colCollectedTrialName
+        '
+        Me.colCollectedTrialName.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        resources.ApplyResources(Me.colCollectedTrialName, "colCollectedTrialName")
+        Me.colCollectedTrialName.Name = "colCollectedTrialName"
+        Me.colCollectedTrialName.ReadOnly = true
+        Me.colCollectedTrialName.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        '
+        'colProcess
+        '
+        Me.colProcess.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
+        resources.ApplyResources(Me.colProcess, "colProcess")
+        Me.colProcess.Name = "colProcess"
+        Me.colProcess.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.colProcess.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        '
+        'Label1
+        '
+        resources.ApplyResources(Me.Label1, "Label1")
+        Me.Label1.Name = "Label1"
+        '
+        'FootTrakControl
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.Name = "FootTrakControl"
+        Me.m_Split.Panel1.ResumeLayout(false)
+        Me.m_Split.Panel2.ResumeLayout(false)
+        CType(Me.m_Split, System.ComponentModel.ISupportInitialize).EndInit
+        Me.m_Split.ResumeLayout(false)
+        Me.TableLayoutPanel1.ResumeLayout(false)
+        Me.TableLayoutPanel1.PerformLayout
+        Me.gbSubject.ResumeLayout(false)
+        Me.gbSubject.PerformLayout
+        Me.GroupBox1.ResumeLayout(false)
+        CType(Me.gridCaptures, System.ComponentModel.ISupportInitialize).EndInit
+        Me.ResumeLayout(false)
+
+End Sub
+
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents Label1 As Label
+    Private WithEvents gbSubject As GroupBox
+    Private WithEvents Label2 As Label
+    Private WithEvents lblName As Label
+    Private WithEvents btnProcess As Button
+    Private WithEvents GroupBox1 As GroupBox
+    Private WithEvents Label5 As Label
+    Private WithEvents Label4 As Label
+    Private WithEvents Label3 As Label
+    Private WithEvents gridCaptures As DataGridView
+    Private WithEvents txtName As MyTextEdit
+    Private WithEvents txtNotes As MyTextEdit
+    Private WithEvents txtDOB As MyTextEdit
+    Private WithEvents txtID As MyTextEdit
+    Private WithEvents txtDate As MyTextEdit
+    Private WithEvents Label7 As Label
+    Private WithEvents txtWeight As MyTextEdit
+    Private WithEvents txtHeight As MyTextEdit
+    Friend WithEvents colCollectedTrialName As DataGridViewTextBoxColumn
+    Friend WithEvents colProcess As DataGridViewCheckBoxColumn
+End Class

@@ -1,0 +1,63 @@
+Partial Class KiteCal_Wizard
+    Inherits SmartForm
+
+    Friend WithEvents Label1 As Label
+    Friend WithEvents NumberOfFrames_txt As Label
+    Friend WithEvents AddFrames_TextBox As TextBox
+    Friend WithEvents AddFrame_Btn As Button
+    Friend WithEvents Label2 As Label
+    Friend WithEvents AvgResidual_txt As Label
+    Friend WithEvents Finish_TextBox As TextBox
+    Friend WithEvents DeleteFrame_Btn As Button
+    Friend WithEvents ManualID_CheckBox As CheckBox
+    Friend WithEvents ManuallyID_TextBox As TextBox
+    Private WithEvents btnColor As Button
+    Private WithEvents IdealLens_CheckBox As CheckBox
+    Private WithEvents SelectFocusZoom As GroupBox
+    Private WithEvents lblFocusValue1 As Label
+    Private WithEvents lblZoomValue1 As Label
+    Private WithEvents ComboBoxEncoder As ComboBox
+    Friend WithEvents Label9 As Label
+    Private WithEvents lblNumCalibrated1 As Label
+    Private WithEvents CamTrakPOV_CheckBox As CheckBox
+    Private WithEvents GroupBox2 As GroupBox
+    Private WithEvents rbCorrectVideo As RadioButton
+    Private WithEvents rbDistortGraphics As RadioButton
+    Private WithEvents rbNoDistortion As RadioButton
+    Private WithEvents lblCurFocusZoom As Label
+    Private WithEvents lblCurFocus2ID As Label
+    Private WithEvents Prev_Btn As Button
+    Private WithEvents Next_Btn As Button
+    Private WithEvents Cancel_Btn As Button
+    Friend WithEvents Label4 As Label
+    Private WithEvents btnDeleteTable As Button
+    Private WithEvents CalGrid As CamTrackCalGrid
+    Private WithEvents cbAutoRecord As CheckBox
+    Friend WithEvents Label3 As Label
+    Private WithEvents ColorCentroidParameter_Button As Button
+    Private WithEvents lblNumCalibrated2 As Label
+    Private WithEvents pnlOptions As Panel
+    Private WithEvents SetupLFrame As System.Windows.Forms.GroupBox
+    Private WithEvents SetupOffsets As System.Windows.Forms.GroupBox
+    Private WithEvents txtTFrameM2X As coRTex.MyTextEdit
+    Private WithEvents Label21 As System.Windows.Forms.Label
+    Private WithEvents Label15 As System.Windows.Forms.Label
+    Private WithEvents Label20 As System.Windows.Forms.Label
+    Private WithEvents Label5 As System.Windows.Forms.Label
+    Private WithEvents Label19 As System.Windows.Forms.Label
+    Private WithEvents txtTFrameM1Z As coRTex.MyTextEdit
+    Private WithEvents Label18 As System.Windows.Forms.Label
+    Private WithEvents Label17 As System.Windows.Forms.Label
+    Private WithEvents txtTFrameM4X As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM2Z As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM3X As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM3Z As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM4Z As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM1X As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM1Y As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM4Y As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM2Y As coRTex.MyTextEdit
+    Private WithEvents txtTFrameM3Y As coRTex.MyTextEdit
+    Friend WithEvents Thresholds_GroupBox As System.Windows.Forms.GroupBox
+
+End Class

@@ -1,0 +1,50 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class LoadedMarkerSetsOverview
+    Inherits MyUserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(LoadedMarkerSetsOverview))
+        Me.MarkerSetsGrid = New coRTex.DefGrid()
+        Me.SuspendLayout()
+        '
+        'MarkerSetsGrid
+        '
+        resources.ApplyResources(Me.MarkerSetsGrid, "MarkerSetsGrid")
+        Me.MarkerSetsGrid.ColHeaderText1 = "Index"
+        Me.MarkerSetsGrid.ColHeaderText2 = "Name"
+        Me.MarkerSetsGrid.HandleSelectionChanged = True
+        Me.MarkerSetsGrid.IsEditable = False
+        Me.MarkerSetsGrid.Name = "MarkerSetsGrid"
+        Me.MarkerSetsGrid.UseHeaderSelection = False
+        '
+        'LoadedMarkerSetsOverview
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.MarkerSetsGrid)
+        Me.Name = "LoadedMarkerSetsOverview"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private WithEvents MarkerSetsGrid As coRTex.DefGrid
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class MainForm
+    Inherits coRTex.SmartForm
+
+    Private WithEvents ResetZoomToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents ResetGreyscaleRegionToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents CaptureListManagerToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents ResetZoomForAllToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents DumpSolverLogToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents SolverLogsOnOffToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ForcePlateConfigurationToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Video_ShowDeviceSettings As ToolStripMenuItem
+    Friend WithEvents ColorVideoCalibrationToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HiddenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuLoadCapture As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveCapture As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveCaptureAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator_MTO As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_Video_ResetZoom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPackageCapture As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents DialogFolder As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents mnuEventEditor As ToolStripMenuItem
+    Private WithEvents MarkerSetOverviewToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents mnuLoadPartialSetup As ToolStripMenuItem
+    Private WithEvents mnuLoadSystemSetup As ToolStripMenuItem
+    Private WithEvents mnuSaveSystemSetup As ToolStripMenuItem
+    Private WithEvents mnuSaveSetup As ToolStripMenuItem
+    Private WithEvents mnuSaveSetupAs As ToolStripMenuItem
+    Private WithEvents mnuCloseCapture As ToolStripMenuItem
+    Friend WithEvents mnuUserGraphs_SaveGraphImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUserGraphs_SaveGraphData As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUserGraphs_AddPage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUserGraphs_RemovePage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Tools_SoundManager As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents mnuEventDefiner As ToolStripMenuItem
+    Private WithEvents mnuLoadCaptureLive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUserGraphs_Print As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetGreyscaleRegionForAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents mnuUserGraphs_DrawCycles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTools_ReplaceLoadedAnalogSetup As ToolStripMenuItem
+    Friend WithEvents SaveAnalogDataAsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents QuickStartGuideToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents mnuMergeCaptures As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReplaceTracks As ToolStripMenuItem
+    Friend WithEvents ContextMenuStripEMGDevices As ContextMenuStrip
+    Friend WithEvents AddPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

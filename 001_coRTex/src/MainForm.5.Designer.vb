@@ -1,0 +1,54 @@
+Partial Class MainForm
+    Inherits SmartForm
+
+    Friend WithEvents RemovePageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FPGADateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShiftChannelsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_TwoD_ShowBackCalcCentroids As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowSnapshotsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TakeSnapshotsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuReportABug As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLicenses As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_TwoD_AutoExtendMasks As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ToolStripMenuItem_TwoD_AutoThreshold As ToolStripMenuItem
+    Friend WithEvents ctlLiveModeDashBoard As LiveModeDashBoard
+    Friend WithEvents m_ProgramModeSwitch As ProgramModeSwitch
+    Friend WithEvents ctlLoadCaptureHelper As LoadCaptureHelper
+    Private WithEvents PanelMain As Panel
+    Friend WithEvents ctlPostProcessDashBoard As PostProcessDashBoard
+    Friend WithEvents PPToolStrip As PostProcessToolStrip
+    Friend WithEvents ctlMainMarkerSetSelector As MainMarkerSetSelector
+    Friend WithEvents GraphicsControl As GraphicsDisplay
+    Friend WithEvents PanelMainMiddle As TableLayoutPanel
+    Friend WithEvents PanelMainRight As TableLayoutPanel
+    Friend WithEvents ctlSelectFrames As SelectFramesControl
+    Friend WithEvents ctlCaptureOutline As CaptureControl
+    Friend WithEvents PanelVertical As TableLayoutPanel
+    Private WithEvents lblTitle_LiveModeTools As Label
+    Private WithEvents lblTitle_PPTools As Label
+    Private WithEvents PPTabs_TearoffPanel As Panel
+    Private WithEvents LiveModeTabs_TearoffPanel As Panel
+    Private WithEvents LiveModeTabsHelpButton As Button
+    Private WithEvents ModelTabs_TearoffPanel As Panel
+    Private WithEvents lblTitle_SelectedMarkerSet As Label
+    Friend WithEvents ToolStripMenuItem_TwoD_ShowPixelInfo As ToolStripMenuItem
+    Friend WithEvents DumpDirectShowFIlterListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DynamicCalibrationToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EditPageToolStripMenuItem As ToolStripMenuItem
+    Private WithEvents LiveModeTabs As DevComponents.DotNetBar.TabControl
+    Private WithEvents PPTabs As DevComponents.DotNetBar.TabControl
+    Friend WithEvents LiveToolStrip As LiveModeToolStrip
+    Friend WithEvents SkinDebuggingToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SolutionsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PanelMainLeft As Panel
+    Friend WithEvents btnReturnToCortex As Button
+    Private WithEvents SplitMainLeft As DevComponents.DotNetBar.ExpandableSplitter
+    Private WithEvents SplitMainRight As DevComponents.DotNetBar.ExpandableSplitter
+    Friend WithEvents GaitToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PanelMainRightAppSwitch As Panel
+    Friend WithEvents PanelTop As Panel
+    Friend WithEvents CamTrakToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ReferenceVideoConfigurationCleanupToolStripMenuItem As ToolStripMenuItem
+End Class

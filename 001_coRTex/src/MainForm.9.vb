@@ -1,0 +1,4 @@
+Partial Friend Class MainForm
+    Inherits SmartForm
+
+End Class

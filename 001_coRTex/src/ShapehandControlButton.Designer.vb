@@ -1,0 +1,48 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ShapehandControlButton
+    Inherits MyUserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ShapehandControlButton))
+        Me.btnResetDrivers = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'btnResetDrivers
+        '
+        resources.ApplyResources(Me.btnResetDrivers, "btnResetDrivers")
+        Me.btnResetDrivers.BackColor = System.Drawing.SystemColors.Control
+        Me.btnResetDrivers.Name = "btnResetDrivers"
+        Me.btnResetDrivers.UseVisualStyleBackColor = False
+        '
+        'ShapehandControlButton
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.SystemColors.Control
+        Me.Controls.Add(Me.btnResetDrivers)
+        Me.MinimumSize = New System.Drawing.Size(0, 43)
+        Me.Name = "ShapehandControlButton"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private WithEvents btnResetDrivers As Button
+End Class

@@ -1,0 +1,62 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class VirtualMarkerSelector
+    Inherits coRTex.MarkerSetSelector
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(VirtualMarkerSelector))
+        Me.cboMarker = New DevComponents.DotNetBar.Controls.ComboBoxEx()
+        Me.SuspendLayout()
+        '
+        'btnSelect
+        '
+        resources.ApplyResources(Me.btnSelect, "btnSelect")
+        '
+        'cboXYZ
+        '
+        resources.ApplyResources(Me.cboXYZ, "cboXYZ")
+        '
+        'cboMarker
+        '
+        Me.cboMarker.DisplayMember = "Text"
+        Me.cboMarker.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
+        Me.cboMarker.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboMarker.FormattingEnabled = True
+        resources.ApplyResources(Me.cboMarker, "cboMarker")
+        Me.cboMarker.Name = "cboMarker"
+        Me.cboMarker.Style = DevComponents.DotNetBar.eDotNetBarStyle.OfficeMobile2014
+        '
+        'VirtualMarkerSelector
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.Transparent
+        Me.Controls.Add(Me.cboMarker)
+        Me.Name = "VirtualMarkerSelector"
+        Me.Controls.SetChildIndex(Me.cboMarkerSet, 0)
+        Me.Controls.SetChildIndex(Me.cboXYZ, 0)
+        Me.Controls.SetChildIndex(Me.btnSelect, 0)
+        Me.Controls.SetChildIndex(Me.cboMarker, 0)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private WithEvents cboMarker As DevComponents.DotNetBar.Controls.ComboBoxEx
+End Class
