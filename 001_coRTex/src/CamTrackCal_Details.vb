@@ -2,7 +2,7 @@ Option Explicit On
 Friend Class CamTrackCal_Details
     Inherits SmartForm
 
-    Public Sub LoadOrPopDialog(ByVal Location As Point, ByVal iIteration As Integer)
+    Public Overloads Sub LoadOrPopDialog(ByVal Location As Point, ByVal iIteration As Integer)
         Dim Zoom, Focus As Integer
         CamTrackCal_GetTableEntryEncoderValues(iIteration, Focus, Zoom)
         Text = "Calibration for Focus=" + CStr(Focus) + ", Zoom=" + CStr(Zoom)

@@ -41,7 +41,7 @@ Partial Friend Class CamTrakControl
                 ' Any hardware status other than Ok, Disabled or Timewarp is treated as a failure.
                 m_diagCameraNetwork.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, "camera " & CameraIndex + 1 & " has failed")
             Else
-                m_diagCameraNetwork.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK)
+                m_diagCameraNetwork.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK, Nothing)
             End If
         Next
     End Sub
@@ -88,7 +88,7 @@ Partial Friend Class CamTrakControl
             m_diagCalibration.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, _
                                            "WARN: 3d residuals are over " & FN(YellowThresh) & " (" & FN(Residual3d) & ")")
         Else
-            m_diagCalibration.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK)
+            m_diagCalibration.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK, Nothing)
             Return True
         End If
         Return False
@@ -168,7 +168,7 @@ Partial Friend Class CamTrakControl
             End If
         End If
         ' An object with no segments is reported OK here.
-        MSDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK)
+        MSDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK, Nothing)
     End Sub
 
     Private Sub MarkerTest(ByVal MSDiag As LiveStreamDiagnostic)
@@ -188,7 +188,7 @@ Partial Friend Class CamTrakControl
             MSDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, _
                 MarkersNotVisibleCount & " markers are not being tracked for this object")
         Else
-            MSDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK)
+            MSDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK, Nothing)
         End If
     End Sub
 
@@ -212,7 +212,7 @@ Partial Friend Class CamTrakControl
             ElseIf Not IsRecvData Then
                 Diag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, "Encoder " & PortName.ToString & " is not receiving data")
             Else
-                Diag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK)
+                Diag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK, Nothing)
             End If
         Next
     End Sub

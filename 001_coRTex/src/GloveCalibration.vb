@@ -82,7 +82,7 @@ Friend Class GloveCalibration
     End Sub
 
     'Implicit interface from the base form for launching this one
-    Public Function LoadOrPopDialog(ByVal glove As Cyberglove) As DialogResult
+    Public Overloads Function LoadOrPopDialog(ByVal glove As Cyberglove) As DialogResult
         ' The glove is bound only when the dialog is hidden, so a dialog that is already open
         ' keeps its current glove.
         If Not Visible Then

@@ -489,12 +489,6 @@ Private Function TryStartCollection(ZoomToUse As Integer, FocusToUse As Integer)
     Return True
 End Function
 
-Private Enum eOffsetSource
-    CACHED_VALUES
-    UI_VALUES
-    DEFAULT_VALUES
-End Enum
-
 ''' <summary>
 ''' Each offset is six values in the order X, Y, Z, RX, RY, RZ. Only the offsets whose flag is set
 ''' are written.

@@ -820,8 +820,6 @@ Get_Trim_FileName:
 
 #Region " Property declarations and fields declarations "
 
-    Private Const WM_KEYDOWN As Integer = &H100
-
 #End Region
 
 

@@ -8,8 +8,6 @@ Partial Friend Class MainForm
     Inherits SmartForm
 
 
-    Const WM_KEYDOWN As Integer = &H100
-
     Private Sub CaptureListManagerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CaptureListManagerToolStripMenuItem.Click
         CaptureListManager.LoadOrPop()
     End Sub

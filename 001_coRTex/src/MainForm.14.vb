@@ -48,7 +48,6 @@ Partial Friend Class MainForm
 
 #Region " Declarations "
 
-    Private Const WM_KEYDOWN As Integer = &H100
 
 #End Region
 
@@ -464,7 +463,7 @@ Partial Friend Class MainForm
     Private Sub PostJoin6DToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PostJoin6DToolStripMenuItem.Click
         Post_Join_6D(1, -1)
     End Sub
-    Private Sub mnuCreateIxdeZoRetargetSkeleton_Click(sender As Object, e As EventArgs) Handles mnuCreateIxdeZoRetargetSkeleton.Click
+    Private Sub mnuCreateIxdeZoRetargetSkeleton_Click(sender As Object, e As EventArgs) Handles mnuCreateIKendoRetargetSkeleton.Click
         RetargetPopup.LoadOrPop(Nothing)
     End Sub
 

@@ -9,7 +9,7 @@ Imports System.Text
 Imports FileDlgExtenders
 Imports EViconDLL.EVaRT_dll_Declarations
 
-Partial Public Class MainForm
+Partial Friend Class MainForm
     Inherits SmartForm
 
 #Region " Windows Form Designer generated code "
@@ -146,6 +146,7 @@ Partial Public Class MainForm
     Private Sub mnuPackageCapture_Action(Optional ByVal bForceOptionsDialogToShow As Boolean = False)
         Dim tmpFileName As New StringBuilder(260)
         Orion_GetCaptureFilename(-4, tmpFileName)
+        Dim sCaptureFile As String = tmpFileName.ToString()
         Filename_GetName(tmpFileName.ToString(), tmpFileName)
 
         ' An empty name means no capture is loaded, so there is nothing to package.
@@ -157,7 +158,7 @@ Partial Public Class MainForm
         ' Clearing DontShowThis lets the caller force the options dialog to appear.
         If bForceOptionsDialogToShow = True Then PackageCaptureDialog.DontShowThis = False
 
-        Dim rc As DialogResult = PackageCaptureDialog.LoadOrPopDialog()
+        Dim rc As DialogResult = PackageCaptureDialog.LoadOrPopDialog(sCaptureFile)
         If rc <> Windows.Forms.DialogResult.OK Then Return
 
         Dim strSaveLoc As String = ""   'If not empty, will skip the save folder dialog and put the selected file(s) directly in this location

@@ -11,7 +11,7 @@ Friend Class MarkerSlotDef
         m_iIndex = ind
     End Sub
 
-    Public Sub ChangeIndex(index As Integer)
+    Public Sub ChangeIndex(index As Integer) Implements IndexedDef.ChangeIndex
         m_iIndex = index
         GetValues()
     End Sub
@@ -54,7 +54,7 @@ Friend Class MarkerSlotDef
     ''' <summary>
     ''' One-based for display; Index stays zero-based for library calls.
     ''' </summary>
-    Public ReadOnly Property OneBasedIndex As Integer
+    Public ReadOnly Property OneBasedIndex As Integer Implements IndexedDef.OneBasedIndex
         Get
             Return Index + 1
         End Get

@@ -82,7 +82,7 @@ Partial Friend Class PackageCaptureDialog
         EVaRT_dll_Declarations.Orion_Post_Package_SetOptions(Options)
     End Sub
 
-    Public Function LoadOrPopDialog(ByVal CapFileName As String) As DialogResult
+    Public Overloads Function LoadOrPopDialog(ByVal CapFileName As String) As DialogResult
         ' When the dialog is skipped, it returns OK without refreshing from the DLL or showing the
         ' form.
         If DontShowThis Then

@@ -8,7 +8,7 @@ Friend Class ShapehandCalibration
     Private bPreviousEnabledState As Boolean = False '# if we WERE enabled
     Private iLastGloveID As Integer = -1
 
-    Public Function LoadOrPopDialog(ByVal glove As ShapehandGlove) As Windows.Forms.DialogResult
+    Public Overloads Function LoadOrPopDialog(ByVal glove As ShapehandGlove) As Windows.Forms.DialogResult
         ' notes: this is designed for a calibration interface.  current glove is locked.
         ' to load the dialog for a different glove, close the form and relaunch.
         m_DialogRet = Windows.Forms.DialogResult.Cancel

@@ -142,7 +142,7 @@ Err_DeleteShortSnippets:
         Call Action_PopupNewSubject()
 
     End Sub
-    Function HasKeyboard() As Boolean
+    Function HasKeyboard() As Boolean Implements MACTypes.IBase.HasKeyboard
         Try
             ' With no active control this throws, and the handler below turns that into False.
             Dim t As Type = ActiveControl.GetType

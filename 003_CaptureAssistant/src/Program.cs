@@ -47,6 +47,7 @@ namespace CaptureAssistant
         {
             get
             {
+                m_File.Refresh();
                 if (!m_File.Exists)
                     return "*not found* " + m_ID;
                 return m_ID;
