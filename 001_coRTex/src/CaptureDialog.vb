@@ -152,11 +152,11 @@ Class CaptureDialog
         End Set
     End Property
 
-    Public Function GetCurrentOptions() As CaptureOptions
+    Public Function GetCurrentOptions() As DataTypes.sPackageCaptureOptions
         Return CaptureOptions.GetOptions()
     End Function
 
-    Public Sub SetCurrentOptions(ByVal opts As CaptureOptions)
+    Public Sub SetCurrentOptions(ByVal opts As DataTypes.sPackageCaptureOptions)
         CaptureOptions.LoadOptions(opts)
 
         Dim p As CaptureOptionPreset
@@ -211,7 +211,7 @@ Class CaptureDialog
         writer.WriteValue("DontShowThis", DontShowThis)
     End Sub
 
-    Private Sub WriteOptions(ByVal writer As ConfigFileWriter, ByVal options As CaptureOptions)
+    Private Sub WriteOptions(ByVal writer As ConfigFileWriter, ByVal options As DataTypes.sPackageCaptureOptions)
         writer.WriteValue("Setup", options.Setup)
         writer.WriteValue("VCData", options.VCData)
         writer.WriteValue("AnalogData", options.AnalogData)
@@ -221,13 +221,9 @@ Class CaptureDialog
         writer.WriteValue("TimeCode", options.TimeCode)
         writer.WriteValue("CyberGlove", options.CyberGlove)
         writer.WriteValue("EMRData", options.EMRData)
-        writer.WriteValue("UnnamedMarkerTrbData", options.UnnamedMarkerTrbData)
-        writer.WriteValue("UnnamedMarkerTrcData", options.UnnamedMarkerTrcData)
+        writer.WriteValue("MarkerData", options.MarkerData)
         writer.WriteValue("MarkerSets", options.MarkerSets)
-        writer.WriteValue("NamedMarkerTrbData", options.NamedMarkerTrbData)
-        writer.WriteValue("NamedMarkerTrcData", options.NamedMarkerTrcData)
-        writer.WriteValue("HtrData", options.HtrData)
-        writer.WriteValue("GtrData", options.GtrData)
+        writer.WriteValue("SkeletonData", options.SkeletonData)
         writer.WriteValue("EventData", options.EventData)
     End Sub
 
@@ -263,10 +259,10 @@ Class CaptureDialog
     End Sub
 
     ''' <summary>
-    ''' ByRef is required: CaptureOptions is a structure, and ByVal would fill a copy and drop every
+    ''' ByRef is required: the options are a structure, and ByVal would fill a copy and drop every
     ''' value read.
     ''' </summary>
-    Private Sub ReadOptions(ByVal reader As ConfigFileReader, ByRef options As CaptureOptions)
+    Private Sub ReadOptions(ByVal reader As ConfigFileReader, ByRef options As DataTypes.sPackageCaptureOptions)
         options.Setup = reader.ReadValue("Setup", False)
         options.VCData = reader.ReadValue("VCData", False)
         options.AnalogData = reader.ReadValue("AnalogData", False)
@@ -276,16 +272,9 @@ Class CaptureDialog
         options.TimeCode = reader.ReadValue("TimeCode", False)
         options.CyberGlove = reader.ReadValue("CyberGlove", False)
         options.EMRData = reader.ReadValue("EMRData", False)
-        options.UnnamedMarkerTrbData = reader.ReadValue("UnnamedMarkerTrbData", False)
-        options.UnnamedMarkerTrcData = reader.ReadValue("UnnamedMarkerTrcData", False)
+        options.MarkerData = reader.ReadValue("MarkerData", False)
         options.MarkerSets = reader.ReadValue("MarkerSets", False)
-        options.NamedMarkerTrbData = reader.ReadValue("NamedMarkerTrbData", False)
-        options.NamedMarkerTrcData = reader.ReadValue("NamedMarkerTrcData", False)
-        ' HtrData falls back to the SkeletonData key when HtrData is absent. The order matters,
-        ' because the second read defaults to the first.
-        options.HtrData = reader.ReadValue("SkeletonData", False)
-        options.HtrData = reader.ReadValue("HtrData", options.HtrData)
-        options.GtrData = reader.ReadValue("GtrData", False)
+        options.SkeletonData = reader.ReadValue("SkeletonData", False)
         options.EventData = reader.ReadValue("EventData", False)
     End Sub
 
@@ -301,7 +290,7 @@ Class CaptureOptionPreset
 
     Public Name As String = ""
     Public IsCustom As Boolean = False
-    Public Options As CaptureOptions
+    Public Options As DataTypes.sPackageCaptureOptions
     Public Button As RadioButton
 
     Public Sub New(ByVal nameIn As String, ByVal buttonLabel As String, ByVal isCustomIn As Boolean)

@@ -615,7 +615,7 @@ Friend Class CaptureListManager
         For i As Integer = 0 To nMarkerSets - 1
             '
             reader.EnterGroup("MarkerSet", "id", i)
-            Dim currMarkerSetFilePath As String = reader.ReadValue("FilePath", Nothing)
+            Dim currMarkerSetFilePath As String = reader.ReadValue("FilePath", CType(Nothing, String))
             reader.ExitGroup()
 
             ' Check marker set file

@@ -230,7 +230,7 @@ Public Class CortexToolStrip
         ' placed.
         Dim strArray(hotkeysGroupCount - 1) As String
         For i = 0 To hotkeysGroupCount - 1
-            strArray(i) = CFR.ReadValue("CustomButton", "", "id", i + 1)
+            strArray(i) = CFR.ReadValue("CustomButton", "", "id", CStr(i + 1))
         Next
         CFR.ExitGroup()
 

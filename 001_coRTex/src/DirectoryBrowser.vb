@@ -72,7 +72,7 @@ Friend Class DirectoryBrowser
         ' Indexes are 1-based, matching WriteSettings.
         For i As Integer = 1 To NumberOfFolders
             Dim dirName As String
-            dirName = Reader.ReadValue("Folder", "", "Index", i)
+            dirName = Reader.ReadValue("Folder", "", "Index", CStr(i))
             ' Empty entries are skipped.
             If StrLen(dirName) > 0 Then
                 DirectoryBrowser.AddToMyFolders(dirName)

@@ -191,11 +191,11 @@ Friend Class GloveDofDef
     ''' </summary>
     Public Overrides ReadOnly Property TypeId() As Integer
         Get
-            Return coRTexDefs.DefTypeIdEnum.kGloveDof
+            Return EditorTypes.kGloveDof
         End Get
     End Property
     Public Overrides Function IsType(ByVal iType As Integer) As Boolean
-        Return (iType = coRTexDefs.DefTypeIdEnum.kGloveDof)
+        Return (iType = EditorTypes.kGloveDof)
     End Function
 #End Region
 End Class

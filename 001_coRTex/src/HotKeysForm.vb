@@ -209,12 +209,12 @@ Friend Class HotKeysForm
                             ' tagged value read next overrides it when present.
                             If Not bCtrl And Not bShift And Not bAlt Then
                                 ' Check for important backwards compatibility!
-                                pszTask = reader.ReadValue("task", Nothing)
+                                pszTask = reader.ReadValue("task", CType(Nothing, String))
                                 If Not pszTask Is Nothing Then
                                     HK.SetTaskName(bCtrl, bShift, bAlt, pszTask)
                                 End If
                             End If
-                            pszTask = reader.ReadValue("task", Nothing, "Ctrl", bCtrl, "Shift", bShift, "Alt", bAlt)
+                            pszTask = reader.ReadValue("task", CType(Nothing, String), "Ctrl", CStr(bCtrl), "Shift", CStr(bShift), "Alt", CStr(bAlt))
                             If Not pszTask Is Nothing Then
                                 HK.SetTaskName(bCtrl, bShift, bAlt, pszTask)
                             End If

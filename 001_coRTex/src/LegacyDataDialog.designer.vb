@@ -21,7 +21,7 @@ Partial Class LegacyDataDialog
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(GetType(LegacyDataDialog))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(LegacyDataDialog))
         Me.m_DirHistory = New coRTex.DirHistoryList()
         Me.m_lbQuickPrj = New System.Windows.Forms.ListBox()
         Me.m_lbQuickTrx = New System.Windows.Forms.ListBox()

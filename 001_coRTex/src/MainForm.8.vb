@@ -301,7 +301,7 @@ Partial Friend Class MainForm
         coRTex.Events.RaiseOnMainMarkerSetChanged()
 
         bDisplayedDataInvalid = True ' make sure next time data is shown trajectories are also displayed
-        RedrawGraphics()
+        RedrawGraphics(0)
         RefreshCaption()
 
         Return True
@@ -611,7 +611,7 @@ Partial Friend Class MainForm
 
     Private bInDoEvents As Boolean = False
 
-    Private DirHistory(0 To 15) As String
+    Public DirHistory(0 To 15) As String
 
     Private m_LastLoadedCapture As String = ""
 

@@ -1107,13 +1107,14 @@ Partial Class MainForm
         '
         Me.PanelMainMiddle.ColumnCount = 1
         Me.PanelMainMiddle.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.PanelMainMiddle.Controls.Add(Me.LiveToolStrip)
-        Me.PanelMainMiddle.Controls.Add(Me.PPToolStrip)
-        Me.PanelMainMiddle.Controls.Add(Me.ctlMainMarkerSetSelector)
-        Me.PanelMainMiddle.Controls.Add(Me.GraphicsControl)
+        Me.PanelMainMiddle.Controls.Add(Me.LiveToolStrip, 0, 1)
+        Me.PanelMainMiddle.Controls.Add(Me.PPToolStrip, 0, 2)
+        Me.PanelMainMiddle.Controls.Add(Me.ctlMainMarkerSetSelector, 0, 3)
+        Me.PanelMainMiddle.Controls.Add(Me.GraphicsControl, 0, 4)
         Me.PanelMainMiddle.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PanelMainMiddle.Name = "PanelMainMiddle"
-        Me.PanelMainMiddle.RowCount = 4
+        Me.PanelMainMiddle.RowCount = 5
+        Me.PanelMainMiddle.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.PanelMainMiddle.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.PanelMainMiddle.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.PanelMainMiddle.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))

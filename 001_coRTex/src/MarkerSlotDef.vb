@@ -41,7 +41,7 @@ Friend Class MarkerSlotDef
 
     Public Overloads Overrides ReadOnly Property TypeId() As Integer
         Get
-            Return Def.eObjectType.objMarker
+            Return EditorTypes.objMarker
         End Get
     End Property
 

@@ -201,7 +201,7 @@ Friend Class MassModelEditor
         Dim buffer As String
         Try
             With MassModelGrid.Rows.Item(iSegment).Cells
-                .Item(0).Value = Sz2Str(objSegment.name)
+                .Item(0).Value = Sz2Str(New String(objSegment.name))
 
                 For i = 0 To 6
                     .Item(i + 1).Value = CType(objSegment.Values(i), String)

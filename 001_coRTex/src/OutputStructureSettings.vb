@@ -143,7 +143,7 @@ Friend Class OutputStructureSettings
         m_ENCFolderInput.Tag = FolderPaths.ENC
         m_Inputs(13) = m_ADDFolderInput
         m_ADDFolderInput.Tag = FolderPaths.ADD
-        For Each input In m_Inputs
+        For Each input As LabeledInput In m_Inputs
             If input Is Nothing Then
                 'nothing to do
             Else

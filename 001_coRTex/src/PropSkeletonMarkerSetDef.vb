@@ -32,7 +32,7 @@ Friend Class PropSkeletonMarkerSetDef
 
     Public Overrides ReadOnly Property TypeId() As Integer
         Get
-            Return coRTexDefs.DefTypeIdEnum.kPropSkeletonMarkerSet
+            Return EditorTypes.kPropSkeletonMarkerSet
         End Get
     End Property
 

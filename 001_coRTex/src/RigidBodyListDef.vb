@@ -7,7 +7,7 @@ Friend Class RigidBodyListDef
     End Sub
     Public Overrides ReadOnly Property TypeId() As Integer
         Get
-            Return coRTexDefs.DefTypeIdEnum.kRigidBodyList
+            Return EditorTypes.kRigidBodyList
         End Get
     End Property
     Public Overrides Sub GetValues()

@@ -145,7 +145,7 @@ Friend Class SegmentAttachmentDef
     CategoryAttributeLocalizer(SegmentAttachmentDefResourceStrings.SegmentAttachmentCategory)>
     Public Property Weight() As Double
         Get
-            Dim currAtt As SegmentAttachment = m_Parent.GetAttachment(Index)
+            Dim currAtt As DataTypes.SolverAttachment = m_Parent.GetAttachment(Index)
             Dim iWeight As Double = currAtt.Weight
             Return iWeight
         End Get
@@ -163,7 +163,7 @@ Friend Class SegmentAttachmentDef
     CategoryAttributeLocalizer(SegmentAttachmentDefResourceStrings.SegmentAttachmentCategory)>
     Public ReadOnly Property ReadOnly_Weight() As Double
         Get
-            Dim currAtt As SegmentAttachment = m_Parent.GetAttachment(Index)
+            Dim currAtt As DataTypes.SolverAttachment = m_Parent.GetAttachment(Index)
             Return currAtt.Weight
         End Get
     End Property

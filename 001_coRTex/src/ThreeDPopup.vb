@@ -661,7 +661,7 @@ Partial Friend Class ThreeDPopup
     Protected Overrides Sub ReadExtras(reader As ConfigFileReader)
         MyBase.ReadExtras(reader)
         ' When the key is missing, the kinetics panel starts expanded.
-        ExpandableSplitter1.Expanded = reader.ReadValue(Of Boolean)("KinToolsRTSettingsVisible", True)
+        ExpandableSplitter1.Expanded = reader.ReadValue("KinToolsRTSettingsVisible", True)
     End Sub
 
     Protected Overrides Sub WriteExtras(writer As ConfigFileWriter)

@@ -4,31 +4,6 @@ Option Explicit On
 Partial Public Class FP
     Private f As Integer
 
-#Region "偏向電流DA倍率 7ch"
-
-    ''' <summary>
-    ''' Gain is kept per output mode and output channel, so voltage and current output each have
-    ''' their own value for the same channel.
-    ''' </summary>
-    Public Property FPDACGain(ByVal deviceIndex As Integer, ByVal ch As CH_OUT, ByVal mode As OUT_MODE) As Integer
-        Get
-            Return CInt(DirectCast(devices(deviceIndex), Device).DACGain(mode, ch))
-        End Get
-        Set(ByVal value As Integer)
-            ' The stored gain is compared first, so assigning the value it already holds never
-            ' calls SetFPDACGain.
-            If CInt(DirectCast(devices(deviceIndex), Device).DACGain(mode, ch)) = value Then
-                Return
-            End If
-            Try
-                SetFPDACGain(DirectCast(devices(deviceIndex), Device), mode, ch, value)
-            Catch ex As Exception
-                AddSystemError(FP.ERR.INDEX_ERROR)
-            End Try
-        End Set
-    End Property
-#End Region
-
 
 #Region "偏向電流DAゼロ 7ch"
 

@@ -750,7 +750,7 @@ Partial Public Class FP
             If GetFPNpu(fpDevice) = False Then Return False
 
             ' Optional settings are read only when the plate's flags allow them.
-            If get_Is8x8Available(fpDevice) Then
+            If Is8x8Available(fpDevice) Then
                 If GetFP8x8Enable(fpDevice) = False Then Return False
             End If
 

@@ -2,13 +2,6 @@ Imports FT
 
 Partial Public Class FP
 
-    ''' <summary>
-    ''' Both timeouts are in milliseconds and are compared against
-    ''' Stopwatch.ElapsedMilliseconds.
-    ''' </summary>
-    Private Const WAKE_TIMEOUT As Integer = 20000
-    Private Const IDLE_TIMEOUT As Integer = 10000
-
     Private Const In12chAvailableVersion As String = "3.2.0"
 
     ''' <summary>
@@ -100,7 +93,7 @@ Partial Public Class FP
                 appBase.DoEvents()
                 System.Threading.Thread.Sleep(0)
                 If GetRmtStatus(False) Then
-                    If SystemStatus = SYSTEM_STATUS.IDLE Then
+                    If rmtStatus = SYSTEM_STATUS.IDLE Then
                         Return True
                     Else
                         AddSystemError(ERR.IDLE_ERROR)
@@ -276,7 +269,7 @@ Partial Public Class FP
             Else
                 If Me.Count > 0 Then
                     For i As Integer = 0 To Count - 1
-                        If Not Is120_240HzAvailable(i) Then
+                        If Not get_Is120_240HzAvailable(i) Then
                             Return False
                         End If
                     Next
@@ -814,6 +807,50 @@ Partial Public Class FP
         End If
     End Function
 
+
+    ''' <summary>
+    ''' Reads the amplifier gains of every range, one double-read query per range (sent 1-based).
+    ''' The reply holds 24 comma-separated fields: the 12 first-stage gains, then the 12
+    ''' second-stage gains, channels in CH_IN order.
+    ''' </summary>
+    Private Function GetFPGain(ByVal dv As Device) As Boolean
+        Dim reply As String
+        Dim repeatReply As String
+        For rg As RNG = RNG.RANGE_1 To RNG.RANGE_3
+            Dim cmd As String = "FP_" & dv.Serial.ToString("0000") & "_GET_IA_GAIN_" & (rg + 1).ToString
+            Dim head As String = "IA_GAIN_" & (rg + 1).ToString & "_"
+            reply = ""
+            repeatReply = ""
+            Do
+                If Not GetCommandReply(cmd, reply, False) Then
+                    Return False
+                Else
+                    If Not GetCommandReply(cmd, repeatReply, False) Then
+                        Return False
+                    End If
+                End If
+            Loop Until (reply = repeatReply)
+
+            If Left(reply, head.Length) <> head OrElse reply.Substring(head.Length).Split(","c).Length <> 24 Then
+                Trace.WriteLine(cmd & ":" & reply)
+                AddSystemError(ERR.REPLY_ERROR)
+                Return False
+            End If
+            Dim gains() As String = reply.Substring(head.Length).Split(","c)
+            Dim index As Integer = 0
+            For stage As AMP_STAGE = AMP_STAGE.STAGE1 To AMP_STAGE.STAGE2
+                For ch As CH_IN = CH_IN.X12 To CH_IN.X3
+                    If Not Integer.TryParse(gains(index), dv(rg, stage, ch)) Then
+                        Trace.WriteLine(cmd & ":" & reply)
+                        AddSystemError(ERR.REPLY_ERROR)
+                        Return False
+                    End If
+                    index += 1
+                Next
+            Next
+        Next
+        Return True
+    End Function
 
     ''' <summary>
     ''' The amplifier stage picks the 1ST or 2ND command and its matching OK reply. The channel

@@ -54,7 +54,7 @@ Partial Public Class FP
         ' values. Stepping from VOLTAGE up to nSMod relies on OUT_MODE_CURRENT following
         ' OUT_MODE_VOLTAGE.
         For mode = OUT_MODE.OUT_MODE_VOLTAGE To nSMod
-            For ch = CH_OUT.Fx To CH_OUT.Fx5
+            For ch = CH_OUT.Fx To CH_OUT.Mz
                 'ゲイン
                 If Int32.TryParse(sw(n), dv.DACGain(mode, ch)) = False Then
                     'エラー
@@ -144,7 +144,7 @@ Partial Public Class FP
             nSMod = OUT_MODE.OUT_MODE_VOLTAGE
         End If
         For mode = OUT_MODE.OUT_MODE_VOLTAGE To nSMod
-            For ch = CH_OUT.Fx To CH_OUT.Fx5
+            For ch = CH_OUT.Fx To CH_OUT.Mz
                 If Int32.TryParse(sw(n), dv.DACZero(mode, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETZERO:" & s1)
@@ -338,7 +338,7 @@ Partial Public Class FP
         End If
         'データ分解
         s3 = s1.Substring(5).Split(","c)
-        ' Exactly six trigger levels are expected, one per output channel from Fx to Fx5.
+        ' Exactly six trigger levels are expected, one per output channel from Fx to Mz.
         If s3.Length <> 6 Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETTRIG:" & s1)
@@ -347,7 +347,7 @@ Partial Public Class FP
         End If
         '== Trigger Levels ==
         i = 0
-        For ch = CH_OUT.Fx To CH_OUT.Fx5
+        For ch = CH_OUT.Fx To CH_OUT.Mz
             If Single.TryParse(s3(i), dv.TrigLevel(ch)) = False Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETTRIG:" & s1)
@@ -420,7 +420,7 @@ Partial Public Class FP
         End If
         i = 0
         For range = RNG.RANGE_1 To RNG.RANGE_3
-            For ch = CH_OUT.Fx To CH_OUT.Fx5
+            For ch = CH_OUT.Fx To CH_OUT.Mz
                 If Single.TryParse(s3(i), dv.FullScale(range, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETFS:" & s1)
@@ -504,7 +504,7 @@ Partial Public Class FP
             ' The field index restarts for each range, because every range comes in its own reply.
             i = 0
             '==== Prf full force for 12ch input shield ====
-            For ch = CH_IN.X12 To CH_IN.X12_11
+            For ch = CH_IN.X12 To CH_IN.X3
                 'レンジ１
                 If Single.TryParse(s3(i), dv.Prf(RNG.RANGE_1, ch)) = False Then
                     'エラー
@@ -537,7 +537,7 @@ Partial Public Class FP
             End If
             i = 0
             '==== Prf mini force for 12ch input shield ====
-            For ch = CH_IN.X12 To CH_IN.X12_11
+            For ch = CH_IN.X12 To CH_IN.X3
                 'レンジ２
                 If Single.TryParse(s3(i), dv.Prf(RNG.RANGE_2, ch)) = False Then
                     'エラー
@@ -570,7 +570,7 @@ Partial Public Class FP
             End If
             i = 0
             '==== Prf micro force for 12ch input shield ====
-            For ch = CH_IN.X12 To CH_IN.X12_11
+            For ch = CH_IN.X12 To CH_IN.X3
                 'レンジ３
                 If Single.TryParse(s3(i), dv.Prf(RNG.RANGE_3, ch)) = False Then
                     'エラー
@@ -599,18 +599,18 @@ Partial Public Class FP
             End If
             'データ分解
             s3 = s1.Substring(4).Split(","c)
-            ' 24 = 3 ranges × 8 channels (X12 to X12_7), ordered range first.
+            ' 24 = 3 ranges × 8 channels (X12 to Z4), ordered range first.
             If s3.Length <> 24 Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
                 Return False
             End If
-            ' Channels X12_8 to X12_11 are not touched on 8-channel shields, so they keep whatever
+            ' Channels X1 to X3 are not touched on 8-channel shields, so they keep whatever
             ' dv already held.
             i = 0
             For range = RNG.RANGE_1 To RNG.RANGE_3
-                For ch = CH_IN.X12 To CH_IN.X12_7
+                For ch = CH_IN.X12 To CH_IN.Z4
                     'プルフォース値
                     If Single.TryParse(s3(i), dv.Prf(range, ch)) = False Then
                         'エラー

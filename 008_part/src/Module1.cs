@@ -395,7 +395,7 @@ internal class Module1 {
 		return GetTarget(*(GcRootFP**)wrapper).RemoteSerial;
 	}
 	internal static unsafe int GetFPSerial(dalriZoAPIWrapper* wrapper, int iDeviceIdx) {
-		return GetTarget(*(GcRootFP**)wrapper).get_FPSerial(iDeviceIdx);
+		return GetTarget(*(GcRootFP**)wrapper)[iDeviceIdx];
 	}
 	internal static unsafe void GetRemoteVersion(dalriZoAPIWrapper* wrapper, sbyte* value, int maxStringLength) {
 		sbyte* source;

@@ -1,0 +1,134 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports MACTypes
+
+''' <summary>
+''' Drives a started coRTex.exe from inside. The tests copy this assembly into the program's
+''' Plugins folder; the program makes this panel while it starts, and when COR_START_RESULT names a
+''' file, the panel waits for the main window, does the steps COR_START_STEPS lists, writes what it
+''' saw to that file (one "key=value" a line) and closes the program through File, Exit.
+''' </summary>
+Public Class StartDriverPanel
+    Inherits cPanel
+    Implements IPanel
+
+    Private WithEvents m_Timer As Timer
+    Private m_Lines As New List(Of String)
+
+    Public Sub New()
+        If Environment.GetEnvironmentVariable("COR_START_RESULT") Is Nothing Then Return
+        m_Lines.Add("SplashShown=" & (coRTex.My.MyProject.Application.SplashScreen IsNot Nothing AndAlso coRTex.My.MyProject.Application.SplashScreen.Visible))
+        m_Timer = New Timer With {.Interval = 500}
+        m_Timer.Start()
+    End Sub
+
+    Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
+        Dim main As coRTex.MainForm = Application.OpenForms.OfType(Of coRTex.MainForm)().FirstOrDefault()
+        If main Is Nothing OrElse Not main.Visible OrElse Not coRTex.GlobalScope.g_bInit Then Return
+        m_Timer.Stop()
+        Try
+            m_Lines.Add("MainShown=True")
+            m_Lines.Add("StartMode=" & coRTex.GlobalScope.g_ProgramMode)
+            For Each steps As String In Environment.GetEnvironmentVariable("COR_START_STEPS").Split(","c)
+                Select Case steps
+                    Case "Post", "Live"
+                        ClickModeSwitch(main, "btn" & steps & "Mode")
+                        m_Lines.Add(steps & "Mode=" & coRTex.GlobalScope.g_ProgramMode & "," & main.ctlLiveModeDashBoard.Visible & "," & main.ctlPostProcessDashBoard.Visible & "," & main.ctlSelectFrames.Visible)
+                    Case "Retarget"
+                        main.mnuCreateIKendoRetargetSkeleton.PerformClick()
+                        Dim popup As Form = Application.OpenForms.OfType(Of coRTex.RetargetPopup)().FirstOrDefault()
+                        m_Lines.Add("Retarget=" & (popup IsNot Nothing AndAlso popup.Visible))
+                        If popup IsNot Nothing Then popup.Close()
+                End Select
+            Next
+        Catch ex As Exception
+            m_Lines.Add("Error=" & ex.ToString().Replace(vbLf, " "))
+        End Try
+        File.WriteAllLines(Environment.GetEnvironmentVariable("COR_START_RESULT"), m_Lines)
+        main.ToolStripMenuItem_File_Exit.PerformClick()
+    End Sub
+
+    ' Clicks one of the two buttons of the Live/Post switch, as the user does.
+    Private Shared Sub ClickModeSwitch(main As coRTex.MainForm, buttonName As String)
+        Dim button As Control = main.m_ProgramModeSwitch.Controls.Find(buttonName, True)(0)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+End Class
+
+''' <summary>
+''' Starts coRTex.exe as the README says, with StartDriverPanel in its Plugins folder, and reads
+''' back what the panel saw and the settings file the program keeps.
+''' </summary>
+Public Class StartTests
+
+    Private Shared ReadOnly ExeDir As String = Path.GetDirectoryName(GetType(coRTex.MainForm).Assembly.Location)
+    Private Shared ReadOnly SystemDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "FenvoLin/Cortex9/UserFiles/System")
+    Private Shared ReadOnly SettingsFile As String = Path.Combine(SystemDir, "Cortex.xml")
+    Private Shared ReadOnly BackupFile As String = SettingsFile & ".bak"
+
+    ' Runs the program once with the driver doing steps; returns what the driver wrote.
+    Private Shared Function Start(ByVal steps As String) As Dictionary(Of String, String)
+        Dim plugins As String = Path.Combine(ExeDir, "Plugins")
+        Directory.CreateDirectory(plugins)
+        File.Copy(GetType(StartDriverPanel).Assembly.Location, Path.Combine(plugins, "StartDriver.dll"), True)
+        Directory.CreateDirectory(Path.Combine(SystemDir, "../Temp"))
+        Dim result As String = Path.GetTempFileName()
+        File.Delete(result)
+        Try
+            Dim info As New ProcessStartInfo("mono", """" & Path.Combine(ExeDir, "coRTex.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = ExeDir}
+            info.EnvironmentVariables("MONO_IOMAP") = "all"
+            info.EnvironmentVariables("COR_START_RESULT") = result
+            info.EnvironmentVariables("COR_START_STEPS") = steps
+            Using p As Process = Process.Start(info)
+                If Not p.WaitForExit(180000) Then
+                    p.Kill()
+                    Throw New TimeoutException("coRTex.exe did not close")
+                End If
+                Assert.Equal(0, p.ExitCode)
+            End Using
+            Assert.True(File.Exists(result), "the driver panel wrote nothing")
+            Return File.ReadAllLines(result).ToDictionary(Function(l) l.Substring(0, l.IndexOf("="c)), Function(l) l.Substring(l.IndexOf("="c) + 1))
+        Finally
+            Directory.Delete(plugins, True)
+            File.Delete(result)
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub StartShowsTheMainWindowAndTheModeSwitchChangesTheLayoutBothWays()
+        Dim seen = Start("Post,Live,Retarget")
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        Assert.Equal("True", seen("SplashShown"))
+        Assert.Equal("True", seen("MainShown"))
+        ' Post mode: post dashboard and frame selection shown, live dashboard hidden; and back.
+        Assert.Equal("2,False,True,True", seen("PostMode"))
+        Assert.Equal("1,True,False,False", seen("LiveMode"))
+        Assert.Equal("True", seen("Retarget"))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsWrittenOnExitAreReadOnTheNextStart()
+        Start("Post")
+        Assert.Contains("SelectedProgramMode", File.ReadAllText(SettingsFile))
+        Assert.Equal("2", Start("")("StartMode"))
+        Start("Live")
+        Assert.Equal("1", Start("")("StartMode"))
+    End Sub
+
+    <Fact>
+    Public Sub ADamagedSettingsFileFallsBackToTheBackupThenToDefaults()
+        Start("Post")
+        ' The next start copies the good file over the backup before reading it.
+        Start("")
+        File.WriteAllText(SettingsFile, "<Cor")
+        Assert.Equal("2", Start("")("StartMode"))
+
+        File.Delete(SettingsFile)
+        File.Delete(BackupFile)
+        ' No settings at all: the program starts in live mode.
+        Assert.Equal("1", Start("")("StartMode"))
+    End Sub
+
+End Class
