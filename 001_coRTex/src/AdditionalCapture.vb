@@ -49,7 +49,7 @@ Friend Class AdditionalCapture
     Public Property Visible3d As Boolean
         Get
             'only takes action if/when type is 3D
-            If (GlobalScope.GetMajorType(MainForm.GraphicsControl.GetPaneDataType(0)) = eMajorDataTypes.TYPE_3D) Then
+            If (GlobalScope.GetMajorType(MainForm.GraphicsControl.GetPaneDataType(0)) = TYPE_3D) Then
 
                 ' Only the context of pane 0 is used, and only when that pane holds 3D data.
                 Dim iContext As Integer = MainForm.GraphicsControl.GetPaneContextByIndex(0)
@@ -62,7 +62,7 @@ Friend Class AdditionalCapture
         End Get
         Set(Value As Boolean)
             'only takes action if/when type is 3D
-            If (GlobalScope.GetMajorType(MainForm.GraphicsControl.GetPaneDataType(0)) = eMajorDataTypes.TYPE_3D) Then
+            If (GlobalScope.GetMajorType(MainForm.GraphicsControl.GetPaneDataType(0)) = TYPE_3D) Then
 
                 Dim iContext As Integer = MainForm.GraphicsControl.GetPaneContextByIndex(0)
 
@@ -285,7 +285,7 @@ Friend Class AdditionalCapture
     ''' property names exactly.
     ''' </summary>
     Private Sub SetDisplayedProperties()
-        If (g_ProgramMode = eProgramMode.PROC_CLEAN_VIEW) Then
+        If (g_ProgramMode = POSTPROCESSMODE) Then
             'Don't show trigger options because they will likely be different in CleanView.
             'Show new options for post-start and post-end triggers, since CleanView doesn't need to be live.
 

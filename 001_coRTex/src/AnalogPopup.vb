@@ -24,8 +24,8 @@ Partial Friend Class AnalogPopup
         InitializeComponent()
 
         ' Capture changes and program mode changes both lead to the same rebuild.
-        Events.CaptureChangedSubscribe(AddressOf CaptureChangedHandler) 
-        Events.ProgramModeChangedSubscribe(Sub () CaptureChangedHandler())
+        coRTex.Events.CaptureChangedSubscribe(AddressOf CaptureChangedHandler) 
+        coRTex.Events.ProgramModeChangedSubscribe(Sub () CaptureChangedHandler())
 
 
     End Sub
@@ -60,7 +60,7 @@ Partial Friend Class AnalogPopup
             End With
 
             'REPAINT PLEASE
-            MainDisplay_RequestRedrawType(MainDisplay.RedrawTypeValue.GRAPHS)
+            MainDisplay_RequestRedrawType(TYPE_ANALOG)
 
         Catch exceptionObject As System.Data.DataException
             System.Windows.Forms.MessageBox.Show("Data exception in MouseDown event for Analog Popup = " & exceptionObject.ToString)
@@ -195,7 +195,7 @@ Partial Friend Class AnalogPopup
             Dim i As Integer
             ' Force-plate rows exist only while acquiring over USB, which is why a program mode
             ' change also triggers a refresh.
-            If (g_ProgramMode = ProgramModeEnum.Acquire And g_iCollectionSource = CollectionSourceEnum.ACQ_USB) Then
+            If (g_ProgramMode = LIVEMODE And g_iCollectionSource = SOURCE_E1) Then
                 Dim max As Integer
                 'GET NUMBER OF CHANNELS FROM Cortex ITSELF incase this changed between calls to this function
                 max = AMTI_GetNumberOfChannels()
@@ -311,7 +311,7 @@ Partial Friend Class AnalogPopup
 
         End If
         ' A redraw is requested for a click on any header, not only the visibility column.
-        MainDisplay_RequestRedrawType(MainDisplay.RedrawTypeValue.GRAPHS)
+        MainDisplay_RequestRedrawType(TYPE_ANALOG)
     End Sub
 
     Public Sub CaptureChangedHandler() 

@@ -2,7 +2,6 @@ Option Compare Text
 Imports CortexTypes
 Imports System.IO
 Imports OfficeOpenXml
-Imports MarkerSetElementList = System.Collections.Generic.List(Of CortexTypes.MarkerSetElement)
 
 Friend Class BattingTrakControl
     Inherits ApplicationControlVerifyEvents
@@ -102,8 +101,8 @@ Friend Class BattingTrakControl
 
         ' Setup two bindings here
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, Nothing)
-        MainForm.GraphicsControl.BindPane(1, AxisType.Time, Nothing, "")
-        MainForm.GraphicsControl.BindPane(3, AxisType.Normalized, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
 
         UserGraphs_Load(GetApplicationFolder() & "baseballswing.graphs")
         g_GraphProperties.m_DescFilename = GetApplicationFolder() & "baseballswing.graphs"

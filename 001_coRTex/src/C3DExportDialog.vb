@@ -163,7 +163,7 @@ Friend Class C3DExportDialog
     ''' </summary>
     Public Shared Function SetMarkerSetExport(strName As String, bExport As Boolean) As Boolean
         Dim b As Boolean = False
-        For Each ms In m_Exports
+        For Each ms As sMarkerSetExport In m_Exports
             If (ms.MarkerSetName = strName) Then
                 ms.Export = bExport
                 b = True
@@ -176,7 +176,7 @@ Friend Class C3DExportDialog
     Public Shared Sub SetAllMarkerSetExports(bExport As Boolean)
         ' Refreshing first makes the flag reach sets not yet in the list.
         RefreshMarkerSetList()
-        For Each ms In m_Exports
+        For Each ms As sMarkerSetExport In m_Exports
             ms.Export = bExport
         Next
         m_Instance.msGrid.Refresh()
@@ -195,7 +195,7 @@ Friend Class C3DExportDialog
         ' Sets seen before keep their earlier Export choice by name, compared case-insensitively
         ' under Option Compare Text. New sets default to True, and sets no longer reported are
         ' dropped.
-        For Each ms In newList
+        For Each ms As sMarkerSetExport In newList
             For Each msOld In m_Exports
                 If (ms.MarkerSetName = msOld.MarkerSetName) Then
                     ms.Export = msOld.Export
@@ -275,7 +275,7 @@ Friend Class C3DExportDialog
         writer.WriteValue("ExportVirtual", VirtualOption)
 
         If (m_Exports IsNot Nothing) Then
-            For Each ms In m_Exports
+            For Each ms As sMarkerSetExport In m_Exports
                 writer.BeginGroup("MarkerSet")
                 writer.WriteValue("Name", ms.MarkerSetName)
                 writer.WriteValue("Export", ms.Export)

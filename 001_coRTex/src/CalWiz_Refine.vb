@@ -26,7 +26,7 @@ Class CalWiz_Refine
 #End Region
 
     Public Overrides Sub DoOpen(Optional ByVal iDirection As Integer = 1)
-        If (g_iCollectionSource <> RawDataSource.COLLECTFROMCAMERA) Then
+        If (g_iCollectionSource <> SOURCE_E1) Then
             Filename.Reload(CalWiz.m_Filename_CalRefine)
         End If
         Filename.RefreshMe()
@@ -70,12 +70,12 @@ Class CalWiz_Refine
 
         ' No Case Else: any other source leaves Next and the comment unchanged.
         Select Case RawData_GetSource()
-            Case RawDataSource.NOTCOLLECTING
+            Case SOURCE_NONE
                 SetNext(False)
-            Case RawDataSource.LOADEDFILE
+            Case SOURCE_RAWFILES
                 SetNext(True)
                 CommentLabel.Text = My.Resources.strPressNextToCalculateTheRefineCalibration
-            Case RawDataSource.COLLECTFROMCAMERA
+            Case SOURCE_E1
                 SetNext(True)
                 CommentLabel.Text = My.Resources.strPressNextToCollectAndCalculateTheRefineCalibration
         End Select

@@ -5,7 +5,7 @@ Friend Class CalWiz_RefineCollecting
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
-        AddHandler coRTex.Events.StoppedLive, AddressOf ProcessIt
+        AddHandler coRTex.Events.OnStoppedLive, AddressOf ProcessIt
 
     End Sub
 

@@ -17,7 +17,7 @@ Class CalWiz_Seed
 
     Public Overrides Sub DoOpen(Optional ByVal iDirection As Integer = 1)
         ' With live camera collection the remembered CalFrame filename is not reloaded.
-        If (g_iCollectionSource <> RawDataSource.COLLECTFROMCAMERA) Then
+        If (g_iCollectionSource <> SOURCE_E1) Then
             Filename.Reload(CalWiz.m_Filename_CalFrame)
         End If
         Filename.RefreshMe()
@@ -81,12 +81,12 @@ Class CalWiz_Seed
 
         ' No Case Else: other sources leave Next and the comment as they were.
         Select Case RawData_GetSource()
-            Case RawDataSource.NOTCOLLECTING
+            Case SOURCE_NONE
                 SetNext(False)
-            Case RawDataSource.LOADEDFILE
+            Case SOURCE_RAWFILES
                 SetNext(True)
                 CommentLabel.Text = My.Resources.strPressNextToCalculateTheSeedCalibration
-            Case RawDataSource.COLLECTFROMCAMERA
+            Case SOURCE_E1
                 SetNext(True)
                 CommentLabel.Text = My.Resources.strPressNextToCollectAndCalculateTheSeed
         End Select

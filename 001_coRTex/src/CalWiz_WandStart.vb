@@ -26,7 +26,7 @@ Friend Class CalWiz_WandStart
         Dim iTemp As Integer = CalWand_GetCaptureDuration()
         TB_Duration.SetText(CStr(iTemp))
 
-        If g_iCollectionSource <> eCollectionSource.kCollectExternal Then
+        If g_iCollectionSource <> SOURCE_E1 Then
             Filename.Reload(CalWiz.m_Filename_CalWand)
         End If
 
@@ -34,7 +34,7 @@ Friend Class CalWiz_WandStart
         ' Sets the comment and Next state for the reloaded filename.
         Filename_Change(Nothing, Nothing)
 
-        If CalWiz.m_MainOption = CalWiz.eMainOptions.OFFSETSWAND Then
+        If CalWiz.m_MainOption = CalWiz.eMainOption.UPDATE Then
             ' The box means "protect", so it shows the inverse of the stored flag; any nonzero
             ' flag leaves it unchecked. Setting Checked raises CheckedChanged, which writes the
             ' flag back.
@@ -98,12 +98,12 @@ L0:
             ' In LIVE mode the comment keeps its previous text. Sources not listed leave Next and
             ' the comment as they were.
             Select Case RawData_GetSource()
-                Case MyEnums.eViewMode.LIVE
+                Case SOURCE_NONE
                     SetNext(False)
-                Case MyEnums.eViewMode.IMPORTED
+                Case SOURCE_RAWFILES
                     SetNext(True)
                     CommentLabel.Text = My.Resources.strPressNextToCalculateTheWandCalibration
-                Case MyEnums.eViewMode.REFERENCE
+                Case SOURCE_E1
                     SetNext(True)
                     CommentLabel.Text = My.Resources.strPressNextToCollectAndCalculateTheWandCalibration
             End Select

@@ -47,6 +47,18 @@ Friend Class CamTrackCal_DetailsGrid
         RefreshMe_ValuesDbl(CalcValues)
     End Sub
 
+    ''' <summary>
+    ''' In live and post-processing mode the grid shows the values at the current encoder
+    ''' readings; in any other mode it shows dashes.
+    ''' </summary>
+    Public Sub RefreshMe_ProgramMode(ByVal iProgramMode As Integer)
+        If iProgramMode = LIVEMODE OrElse iProgramMode = POSTPROCESSMODE Then
+            RefreshMe_Current()
+        Else
+            RefreshMe_Clear()
+        End If
+    End Sub
+
     Private Sub RefreshMe_Clear()
         Dim vsValues(NUM_VALUES - 1) As String
 

@@ -477,7 +477,7 @@ Class CamTrackCal_Wizard
 
         ' Auto-record starts and stops only while this checkbox is both checked and visible, which
         ' requires live capture mode.
-        cbAutoRecord.Visible = (g_ProgramMode = enumProgramMode.LiveMode AndAlso g_iCollectionSource = enumCollectionSource.CAPTURE)
+        cbAutoRecord.Visible = (g_ProgramMode = LIVEMODE AndAlso g_iCollectionSource = SOURCE_E1)
 
         MainForm.ctlCameraTrackerPanel.RefreshMe()
         Show3DSettings.RefreshMe()

@@ -283,7 +283,7 @@ Friend Class CameraDownload
 #Region "Event Handling"
 
     Private Function ConnectedToCameras() As Boolean
-        ConnectedToCameras = (RawData_GetSource() = DataSource.CamerasOnUsb)
+        ConnectedToCameras = (RawData_GetSource() = SOURCE_E1)
     End Function
 
     ''' <summary>

@@ -567,7 +567,7 @@ Friend Class CameraSettings
   Private Sub R12_SubSampleMode_CheckBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles R12_SubSampleMode_CheckBox.Click
     m_R12_bUltraHighSpeedMode = R12_SubSampleMode_CheckBox.Checked
     If (0 < Cameras_SetUltraHighSpeedMode(m_R12_bUltraHighSpeedMode)) Then
-      If (g_iCollectionSource = eLiveModeVideoSource.vsCONNECTED_CAMERAS) Then
+      If (g_iCollectionSource = SOURCE_E1) Then
         MsgBox("Rebooting cameras into new mode", MsgBoxStyle.OkOnly, Nothing)
         MainForm.ctlLiveModeDashBoard.Disconnect()
       Else

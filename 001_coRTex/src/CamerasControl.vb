@@ -22,9 +22,9 @@ Friend Class CamerasControl
         Try
             ' Runs from the constructor after InitializeComponent, so RefreshMe can use the child
             ' controls when these events arrive.
-            Call Events.CaptureChangedSubscribe(AddressOf RefreshMe)
+            Call coRTex.Events.CaptureChangedSubscribe(AddressOf RefreshMe)
             '** Update the fields when the selection is changed
-            Call Events.SelectedCamerasChangedSubscribe(AddressOf RefreshMe)
+            Call coRTex.Events.SelectedCamerasChangedSubscribe(AddressOf RefreshMe)
 
             '---initialize variables----
             m_Camera.SetPropertyOrder({"Index", "Model", "SerialNumber", _

@@ -165,6 +165,15 @@ Friend Class CaptureFileOptionsPanel
         End Set
     End Property
 
+    ''' <summary>
+    ''' What the panel is used for; the capture dialog sets LOADING.
+    ''' </summary>
+    Public Enum OptionMode
+        LOADING
+    End Enum
+
+    Public Property Mode As OptionMode = OptionMode.LOADING
+
     '' ***** PRIVATE FUNCTIONS ****** '' 
     Private Sub CheckBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MarkerSetsOption.Click, MarkerDataOption.Click, SkeletonDataOption.Click, VideoOption.Click, AnalogOption.Click, VCOption.Click, TimeCodeOption.Click, EventDataOption.Click, EMROption.Click, ADDOption.Click, CyberGlovesOption.Click, AudioOption.Click, SetupOption.Click
         RefreshMe()

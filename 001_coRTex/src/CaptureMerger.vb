@@ -159,7 +159,7 @@ Friend Class CaptureMerger
 
         ' The capture-changed event and the track reload run whether the merge failed or
         ' succeeded.
-        Events.RaiseOnCaptureChanged()
+        coRTex.Events.RaiseOnCaptureChanged()
         MainForm.NewTracksLoaded()
 
     End Sub

@@ -61,34 +61,34 @@ Module ColorModule
 
     ''' <summary>
     ''' Bounds of 2 and 15 give 3 rows by 16 colours, with the second index taken from the constants
-    ''' above (0 to 15). InitColors fills only the eLIVE row; the other rows stay 0.
+    ''' above (0 to 15). InitColors fills only the LIVEMODE row; the other rows stay 0.
     ''' </summary>
     Public EVa_Colors(2, 15) As Integer
     ''' <summary>
-    ''' Always reads the eLIVE row, whatever the current mode. It returns 0 before InitColors runs,
+    ''' Always reads the LIVEMODE row, whatever the current mode. It returns 0 before InitColors runs,
     ''' and an Index outside 0 to 15 throws IndexOutOfRangeException.
     ''' </summary>
     Public Function EVaColor(ByRef Index As Short) As Integer
-        EVaColor = EVa_Colors(ProgramModeIndex.eLIVE, Index)
+        EVaColor = EVa_Colors(LIVEMODE, Index)
     End Function
     Public Sub InitColors()
         ' RGB packs red into the low byte, so RGB(0, 0, 204) = 204 * 65536 = 13369344.
-        EVa_Colors(ProgramModeIndex.eLIVE, NAVY_BLUE) = RGB(0, 0, 204)
-        EVa_Colors(ProgramModeIndex.eLIVE, FOREST_GREEN) = RGB(0, 204, 0)
-        EVa_Colors(ProgramModeIndex.eLIVE, STEEL_BLUE) = RGB(25, 25, 255)
-        EVa_Colors(ProgramModeIndex.eLIVE, INDIAN_RED) = RGB(178, 0, 0)
-        EVa_Colors(ProgramModeIndex.eLIVE, DARK_MAGENTA) = RGB(204, 0, 204)
-        EVa_Colors(ProgramModeIndex.eLIVE, BROWN) = RGB(204, 38, 38)
-        EVa_Colors(ProgramModeIndex.eLIVE, SLATE_GRAY) = RGB(153, 153, 153)
-        EVa_Colors(ProgramModeIndex.eLIVE, DARK_SLATE_GRAY) = RGB(102, 102, 102)
-        EVa_Colors(ProgramModeIndex.eLIVE, DARK_GOLDENROD) = RGB(204, 204, 0)
-        EVa_Colors(ProgramModeIndex.eLIVE, DARK_GREEN) = RGB(0, 102, 0)
-        EVa_Colors(ProgramModeIndex.eLIVE, VIOLET_RED) = RGB(204, 0, 38)
-        EVa_Colors(ProgramModeIndex.eLIVE, CHOCOLATE) = RGB(128, 28, 28)
-        EVa_Colors(ProgramModeIndex.eLIVE, PURPLE) = RGB(127, 0, 204)
-        EVa_Colors(ProgramModeIndex.eLIVE, ORCHID) = RGB(204, 112, 112)
-        EVa_Colors(ProgramModeIndex.eLIVE, RED) = RGB(255, 0, 0)
-        EVa_Colors(ProgramModeIndex.eLIVE, ROYAL_BLUE) = RGB(0, 0, 255)
+        EVa_Colors(LIVEMODE, NAVY_BLUE) = RGB(0, 0, 204)
+        EVa_Colors(LIVEMODE, FOREST_GREEN) = RGB(0, 204, 0)
+        EVa_Colors(LIVEMODE, STEEL_BLUE) = RGB(25, 25, 255)
+        EVa_Colors(LIVEMODE, INDIAN_RED) = RGB(178, 0, 0)
+        EVa_Colors(LIVEMODE, DARK_MAGENTA) = RGB(204, 0, 204)
+        EVa_Colors(LIVEMODE, BROWN) = RGB(204, 38, 38)
+        EVa_Colors(LIVEMODE, SLATE_GRAY) = RGB(153, 153, 153)
+        EVa_Colors(LIVEMODE, DARK_SLATE_GRAY) = RGB(102, 102, 102)
+        EVa_Colors(LIVEMODE, DARK_GOLDENROD) = RGB(204, 204, 0)
+        EVa_Colors(LIVEMODE, DARK_GREEN) = RGB(0, 102, 0)
+        EVa_Colors(LIVEMODE, VIOLET_RED) = RGB(204, 0, 38)
+        EVa_Colors(LIVEMODE, CHOCOLATE) = RGB(128, 28, 28)
+        EVa_Colors(LIVEMODE, PURPLE) = RGB(127, 0, 204)
+        EVa_Colors(LIVEMODE, ORCHID) = RGB(204, 112, 112)
+        EVa_Colors(LIVEMODE, RED) = RGB(255, 0, 0)
+        EVa_Colors(LIVEMODE, ROYAL_BLUE) = RGB(0, 0, 255)
 
     End Sub
 

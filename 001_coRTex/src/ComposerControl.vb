@@ -112,7 +112,7 @@ Partial Friend Class ComposerControl
     ''' other mode only BrowserPanel is shown, with SlideView1 moved into it and filling it.
     ''' </summary>
     Public Sub SetMode(ByVal iMode As Integer)
-        If iMode = ProgramMode.Browse Then
+        If iMode = CortexDataTypes.Composer_Modes.Cortex Then
             BrowserPanel.Visible = False
             SlideView1.Parent = TabThumbnails
             SlideView1.Dock = DockStyle.Fill
@@ -670,7 +670,7 @@ Partial Friend Class ComposerControl
         Dim ctr As Integer
         Dim newName As String
 
-        If g_ProgramMode <> ProgramMode.Analysis Then
+        If g_ProgramMode <> POSTPROCESSMODE Then
             MsgBox("Must be in post process mode to create slides.", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If
@@ -689,7 +689,7 @@ Partial Friend Class ComposerControl
             End If
         End If
 
-        If MainForm.GraphicsControl.GetIndexOfDataType(CortexDataType.PLOT) <> 0 Then
+        If MainForm.GraphicsControl.GetIndexOfDataType(TYPE_PRESENTATION_GRAPHS) <> 0 Then
             If UserGraphs_IsDirty() <> 0 Then
                 res = MsgBox("The Presentation Graphs setup has been edited, but not saved. It must be saved before making a slide. Do you wish to save the setup and continue?", MsgBoxStyle.OkCancel, "Save Presentation Graphs setup?")
                 If res = MsgBoxResult.Ok Then
@@ -935,14 +935,14 @@ Partial Friend Class ComposerControl
             ' Stores the mode to return to when preview ends; each call with True overwrites
             ' it.
             ProgramMode_SAVED = g_ProgramMode
-            MainForm.SetProgramMode(ProgramMode.Preview)
+            MainForm.SetProgramMode(PRESENTATIONMODE)
         Else
-            SetMode(ProgramMode.Browse)
+            SetMode(CortexDataTypes.Composer_Modes.Cortex)
             MainForm.SetProgramMode(ProgramMode_SAVED)
         End If
 
         ' True when preview is now active.
-        Return g_ProgramMode = ProgramMode.Preview
+        Return g_ProgramMode = PRESENTATIONMODE
     End Function
 
     Public Function IsSlidePrimary(ByVal iSlide As Integer) As Boolean

@@ -232,8 +232,8 @@ Module MouseHandlerTools
                     EVaRT_dll_Declarations.LoadedTracks_SetFrameNumber(iHiFrame + iStep)
                 End If
                 MainForm.ctlPostProcessDashBoard.RefreshMe(False)
-                MainForm.RedrawGraphics(Post.GraphTypeEnum.Displacement, Post.ModifierTypeEnum.All)
-                MainForm.RedrawGraphics(Post.GraphTypeEnum.Spin, Post.ModifierTypeEnum.All)
+                MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
+                MainForm.RedrawGraphics(TYPE_KINETICS_GRAPHS, 0)
             ElseIf this_x < iLeft Then
                 ' The step is negative here and \ truncates toward zero, so 20 pixels left gives
                 ' -1.
@@ -244,9 +244,9 @@ Module MouseHandlerTools
                 EVaRT_dll_Declarations.Post_SetRangeLo(iLoFrame + iStep)
                 If SystemSettings.SetCurrentFrameToSelFrame Then EVaRT_dll_Declarations.LoadedTracks_SetFrameNumber(iLoFrame + iStep)
                 MainForm.ctlPostProcessDashBoard.RefreshMe(False)
-                MainForm.RedrawGraphics(Post.GraphTypeEnum.Displacement, Post.ModifierTypeEnum.All)
-                MainForm.RedrawGraphics(Post.GraphTypeEnum.Spin, Post.ModifierTypeEnum.All)
-                MainForm.RedrawGraphics(Post.GraphTypeEnum.WorldSpl, Post.ModifierTypeEnum.All)
+                MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
+                MainForm.RedrawGraphics(TYPE_KINETICS_GRAPHS, 0)
+                MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
             Else
                 MainForm.ctlPostProcessDashBoard.ManageSelectedFrames()
             End If

@@ -60,7 +60,7 @@ Friend Class CreateTemplatePopup
         Dim type As Integer
         type = EVaRT_dll_Declarations.Model_GetSkeletonType()
 
-        If type = Enums.SkeletonType.MOCAP_TYPE_MARKERSET Then
+        If type = ModelSkeleton.SKELETON_PROP Then
             Visible = False
             MeasurePropPopup.LoadOrPop()
         End If
@@ -86,7 +86,7 @@ Friend Class CreateTemplatePopup
     Private Sub CreateTemplateButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CreateTemplateButton.Click
         ' If the pose cannot be saved, the template is not touched.
         If SavePose_CheckBox.CheckState = System.Windows.Forms.CheckState.Checked Then
-            If EVaRT_dll_Declarations.PoseID_SetModelPose() = Enums.Error.OK Then
+            If EVaRT_dll_Declarations.PoseID_SetModelPose() = OK Then
             Else
                 MsgBox("Template not updated", MsgBoxStyle.OkOnly, Nothing)
                 Return
@@ -97,7 +97,7 @@ Friend Class CreateTemplatePopup
             EVaRT_dll_Declarations.PoseID_DeleteModelPose()
         End If
 
-        If Not EVaRT_dll_Declarations.Post_CreateTemplate(SEGMENTED, m_iLo, m_iHi) = Enums.Error.OK Then
+        If Not EVaRT_dll_Declarations.Post_CreateTemplate(SEGMENTED, m_iLo, m_iHi) = OK Then
             MsgBox("Template has not been created.", MsgBoxStyle.OkOnly, Nothing)
         Else
             ShowAllLinks(CheckBoxShowLinks.Checked)
@@ -113,14 +113,14 @@ Friend Class CreateTemplatePopup
     Private Sub ExtendTemplateButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExtendTemplateButton.Click
 
         If SavePose_CheckBox.CheckState = System.Windows.Forms.CheckState.Checked Then
-            If EVaRT_dll_Declarations.PoseID_SetModelPose() = Enums.Error.OK Then
+            If EVaRT_dll_Declarations.PoseID_SetModelPose() = OK Then
             Else
                 MsgBox("Template not updated", MsgBoxStyle.OkOnly, Nothing)
                 Return
             End If
         End If
 
-        If Not EVaRT_dll_Declarations.Post_ExtendTemplate(SEGMENTED, m_iLo, m_iHi) = Enums.Error.OK Then
+        If Not EVaRT_dll_Declarations.Post_ExtendTemplate(SEGMENTED, m_iLo, m_iHi) = OK Then
             MsgBox("Body template has not been extended", MsgBoxStyle.OkOnly, Nothing)
         Else
             ShowAllLinks(CheckBoxShowLinks.Checked)

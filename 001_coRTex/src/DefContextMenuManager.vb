@@ -195,7 +195,7 @@ Friend Class DefContextMenuManager
 			Case 5, 6
 			Case 4
 				' A Simm skeleton offers only the zoom actions.
-				If EVaRT_dll_Declarations.Model_GetSkeletonType() = Enums.ModelSkeletonType.Simm Then
+				If EVaRT_dll_Declarations.Model_GetSkeletonType() = EVaRT_dll_Declarations.ModelSkeleton.SKELETON_SIMM Then
 					Return m_SimmSegItems
 				End If
 				Return m_SegItems

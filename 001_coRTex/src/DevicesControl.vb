@@ -151,8 +151,8 @@ Friend Class DevicesControl
     Public Sub RefreshVideoList()
         Cursor.Current = Cursors.WaitCursor
         ViewVideo_DiscoverCaptureDevices(DVDeviceType.VIDEO_RECORDER)
-        If RawData_GetSource() = DM_Source.SRC_DEVICE Then
-            ViewVideo_ConnectCameras(GenericDevice.ESensorType.kVideo)
+        If RawData_GetSource() = SOURCE_E1 Then
+            ViewVideo_ConnectCameras(DVDeviceType.VIDEO_RECORDER)
         End If
         RebuildMe()
         Cursor.Current = Cursors.Default
@@ -726,7 +726,7 @@ Friend Class DevicesControl
     ''' </summary>
     Private Function RefreshDeviceColor(ByRef node As TreeNode, Device As GenericDevice) As Integer
 
-        If g_iCollectionSource = DM_Source.SRC_DEVICE Then
+        If g_iCollectionSource = SOURCE_E1 Then
             If DEV_IsConnected(Device.GetHandle()) = False Then
                 node.ForeColor = Color.Red
                 Return ConnectorStates.CS_NOT_CONNECTED

@@ -107,7 +107,10 @@ Partial Module EVaRT_dll_Declarations
     ''' Values of Model_GetSkeletonType; 0 is a marker set without a skeleton.
     ''' </summary>
     Public Enum ModelSkeleton
+        SKELETON_NONE = 0
+        SKELETON_SIMM = 3
         SKELETON_PROP = 4
+        SKELETON_CORTEXMEASUREMENTS = 5
     End Enum
 
 

@@ -12,7 +12,7 @@ Partial Friend Class EventsSummary
         ' The tree is built once here and rebuilt whenever the main marker set changes.
         RefreshMe()
 
-        Events.MainMarkerSetChangedSubscribe(AddressOf RefreshMe)
+        coRTex.Events.MainMarkerSetChangedSubscribe(AddressOf RefreshMe)
 
     End Sub
 

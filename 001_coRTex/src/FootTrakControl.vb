@@ -96,8 +96,8 @@ Friend Class FootTrakControl
         End If
 
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0)
-        MainForm.GraphicsControl.BindPane(1, GraphicsDisplay.Graph.MARKERSEQUENCE, Nothing, "")
-        MainForm.GraphicsControl.BindPane(3, GraphicsDisplay.Graph.GRF, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
         UserGraphs_Load(ApplicationControl.GetApplicationFolder + "FootTrak.graphs")
         g_GraphProperties.m_DescFilename = ApplicationControl.GetApplicationFolder + "FootTrak.graphs"
         g_GraphProperties.RegisterScripts()

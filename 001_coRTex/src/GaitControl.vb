@@ -126,7 +126,7 @@ Friend Class GaitControl
 
     Public Overrides Function GetApplicationProgramMode() As Integer
 
-        Return eProgramMode.CapturePlayback
+        Return POSTPROCESSMODE
 
     End Function
     Protected Overrides Function GetData(DataName As String, ByRef DataValue As Object) As Integer

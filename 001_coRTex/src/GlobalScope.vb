@@ -1543,7 +1543,7 @@ Partial Module GlobalScope
         ' Add encoders to the combo box
         Dim iDeviceCount As Integer = ADD_GetDeviceCount(ERRFLAG)
         For i As Integer = 0 To (iDeviceCount - 1)
-            If (ADD_GetDeviceType(ERRFLAG, i) = CalScaleFrame.AnalogResourceType.Encoder) Then
+            If (ADD_GetDeviceType(ERRFLAG, i) = EVaRT_dll_Declarations.AsyncDeviceType.COMEncoder) Then
                 Dim sDeviceName As New System.Text.StringBuilder(260)
                 ADD_GetDeviceName(ERRFLAG, i, sDeviceName)
                 ComboBoxEncoder.Items.Add(sDeviceName.ToString)

@@ -62,7 +62,7 @@ Friend Class GraphInterface_XYZ
     End Function
 
     Public Function GetPaneType() As Integer Implements GraphInterface.GetPaneType
-        Return CortexPanes.PANE_XYZGraphs
+        Return TYPE_XYZ_GRAPHS
     End Function
 
     Public Function Redraw() As Integer Implements GraphInterface.Redraw
@@ -137,7 +137,7 @@ Friend Class GraphInterface_Analysis
     End Function
 
     Public Function GetPaneType() As Integer Implements GraphInterface.GetPaneType
-        Return CortexPanes.PANE_Analysis
+        Return TYPE_ANALYSIS_GRAPHS
     End Function
 
     Public Function Redraw() As Integer Implements GraphInterface.Redraw
@@ -210,7 +210,7 @@ Friend Class GraphInterface_Kin
     End Function
 
     Public Function GetPaneType() As Integer Implements GraphInterface.GetPaneType
-        Return CortexPanes.PANE_SkeletonGraphs
+        Return TYPE_KINETICS_GRAPHS
     End Function
 
     Public Function Redraw() As Integer Implements GraphInterface.Redraw
@@ -281,7 +281,7 @@ Friend Class GraphInterface_User
     End Function
 
     Public Function GetPaneType() As Integer Implements GraphInterface.GetPaneType
-        Return CortexPanes.PANE_UserGraphs
+        Return TYPE_PRESENTATION_GRAPHS
     End Function
 
     Public Function Redraw() As Integer Implements GraphInterface.Redraw
@@ -353,7 +353,7 @@ Friend Class GraphInterface_Analog
     End Function
 
     Public Function GetPaneType() As Integer Implements GraphInterface.GetPaneType
-        Return CortexPanes.PANE_AnalogGraphs
+        Return TYPE_ANALOG
     End Function
 
     Public Function Redraw() As Integer Implements GraphInterface.Redraw
@@ -423,7 +423,7 @@ Friend Class GraphInterface_ADD
     End Function
 
     Public Function GetPaneType() As Integer Implements GraphInterface.GetPaneType
-        Return CortexPanes.PANE_ADDGraphs
+        Return TYPE_ADD_GRAPHS
     End Function
 
     Public Function Redraw() As Integer Implements GraphInterface.Redraw

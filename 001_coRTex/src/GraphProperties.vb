@@ -64,7 +64,7 @@ Class GraphProperties
 
         For iPage = 0 To iCount - 1
             UserGraphs_GetGraphPageProperty(iPage, "ScriptFile", vRetVal)
-            RegisterScript(CStr(vRetVal))
+            ScriptInterop.RegisterScript(CStr(vRetVal))
         Next
     End Sub
 
@@ -78,7 +78,7 @@ Class GraphProperties
             UserGraphs_GetProperty("ScriptFile", vRetVal)
             Dim sScriptFile As String = CStr(vRetVal)
 
-            Dim bCheck As Boolean = CheckIfScriptShouldBeReCompiled(sScriptFile, sFilename)
+            Dim bCheck As Boolean = ScriptInterop.CheckIfScriptShouldBeReCompiled(sScriptFile, sFilename)
             If bCheck Then
                 CompileScript(sScriptFile)
 
@@ -93,7 +93,7 @@ Class GraphProperties
     ''' A script is compiled by registering it again.
     ''' </summary>
     Sub CompileScript(sFullFilename As String)
-        RegisterScript(sFullFilename)
+        ScriptInterop.RegisterScript(sFullFilename)
     End Sub
 
     Private Function RunScript(ByRef Script As SkyScript) As Boolean
@@ -133,7 +133,7 @@ Class GraphProperties
                 UserGraphs_RefreshAllocatedSpace(index)
 
                 Dim sScriptFile As String = vRetVal.ToString
-                Dim TheScript As SkyScript = GetScript(sScriptFile)
+                Dim TheScript As SkyScript = ScriptInterop.GetScript(sScriptFile)
                 Dim bIsRealTime As Boolean = CBool(IsRealTime())
                 'extend functionality of the UserGraphs to Orion Additional Captures
                 Dim Orion_Additional_Capture_Count As Integer = Orion_AdditionalCapture_Count(-4)

@@ -16,9 +16,9 @@ Partial Friend Class InsightFocusPopup
     InitializeComponent()
 
     ' Add any initialization after the InitializeComponent() call.
-    Events.SelectedCamerasChangedSubscribe(AddressOf CameraChangedHandler)
-    Events.CollectionSourceChangedSubscribe(Sub() CameraChangedHandler())
-    Events.DoRedrawGraphicsSubscribe(AddressOf RefreshMe)
+    coRTex.Events.SelectedCamerasChangedSubscribe(AddressOf CameraChangedHandler)
+    coRTex.Events.CollectionSourceChangedSubscribe(Sub() CameraChangedHandler())
+    coRTex.Events.DoRedrawGraphicsSubscribe(AddressOf RefreshMe)
   End Sub
 
   Private Sub CameraChangedHandler()

@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class InsightPopup
     Inherits SmartForm
 

@@ -157,7 +157,7 @@ Partial Friend Class KiteTrak
                 ButtonEnable.Text = "Enable"
             Else
                 ' disable the enable/disable button during streaming mode until solution
-                If ((g_iCollectionSource = CollectionSource.Source_Streaming) Or (g_ProgramMode <> ProgramMode.Mode_Solution)) Then
+                If ((g_iCollectionSource = SOURCE_E1) Or (g_ProgramMode <> POSTPROCESSMODE)) Then
                     If (ButtonEnable.Enabled) Then
                         ButtonEnable.Enabled = False
                     End If

@@ -741,7 +741,7 @@ Private Sub UpdateControlsForPage()
 
 
     ' Auto record is offered only in camera positioning mode with a live stream source.
-    cbAutoRecord.Visible = ((g_ProgramMode = PROGRAM_MODES.POSITION_CAMERAS_MODE) AndAlso (g_iCollectionSource = DATA_SOURCE.LIVE_STREAM))
+    cbAutoRecord.Visible = ((g_ProgramMode = LIVEMODE) AndAlso (g_iCollectionSource = SOURCE_E1))
 
     ' The default offset group is shown only for Initial. Every other choice, including none,
     ' shows the base offset group.

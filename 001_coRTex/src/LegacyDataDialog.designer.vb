@@ -54,7 +54,7 @@ Partial Class LegacyDataDialog
         Me.m_lblImport = New System.Windows.Forms.Label()
         Me.PrjOpenFileDialog = New System.Windows.Forms.OpenFileDialog()
         Me.TrxOpenFileDialog = New System.Windows.Forms.OpenFileDialog()
-        Me.txtPrefix = New MWUtilities.LabeledInput()
+        Me.txtPrefix = New LabeledInput()
         Me.cbMerged = New System.Windows.Forms.CheckBox()
         Me.m_ImportTabs.SuspendLayout()
         Me.m_tpQuickLoader.SuspendLayout()
@@ -304,7 +304,7 @@ Partial Class LegacyDataDialog
         'txtPrefix
         '
         Me.txtPrefix.Input = "Import_"
-        Me.txtPrefix.InputType = MWUtilities.MyTextEdit.DataType.Type_String
+        Me.txtPrefix.InputType = MyTextEdit.DataType.Type_String
         Me.txtPrefix.LabelMargin = 80
         Me.txtPrefix.LabelText = "Import Prefix"
         resources.ApplyResources(Me.txtPrefix, "txtPrefix")

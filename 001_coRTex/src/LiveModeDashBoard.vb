@@ -222,7 +222,7 @@ Friend Class LiveModeDashBoard
         RaiseOnRunStateChanged(0)
 
         If Not CalWiz.Visible Then
-            If DebugLoopingEnabled Then                                ' if set to repeat forever
+            If PlaybackSettings.DebugLoopingEnabled Then                                ' if set to repeat forever
                 If g_iCollectionSource = 1 Then
                     If Not m_bStoppedByUser Then
                         ' Auto-restart happens only for raw-file playback, outside the calibration

@@ -5,7 +5,7 @@ Public Class LiveModeToolStrip
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        InitToolStrip(Me.ButtonToolStrip, "LiveToolStripSettings", CortexMode.MODE_LIVE, AddressOf ShowSettings, False)
+        InitToolStrip(Me.ButtonToolStrip, "LiveToolStripSettings", LIVEMODE, AddressOf ShowSettings, False)
 
     End Sub
 

@@ -23,11 +23,11 @@ Friend Class LoadCaptureHelper
         InitializeComponent()
 
         '// next is temporary code, until this object is embedded in wall panel with channel data-list...
-        Events.CaptureChangedSubscribe(New Events.OnCaptureChangedEventHandler(AddressOf RefreshMe))
-        Events.RunStateChangedSubscribe(New Events.OnRunStateChangedEventHandler(AddressOf RefreshEnabledFlags))
-        Events.ProgramModeChangedSubscribe(New Events.OnProgramModeChangedEventHandler(AddressOf RefreshEnabledFlags))
+        coRTex.Events.CaptureChangedSubscribe(New Events.OnCaptureChangedEventHandler(AddressOf RefreshMe))
+        coRTex.Events.RunStateChangedSubscribe(New Events.OnRunStateChangedEventHandler(AddressOf RefreshEnabledFlags))
+        coRTex.Events.ProgramModeChangedSubscribe(New Events.OnProgramModeChangedEventHandler(AddressOf RefreshEnabledFlags))
         ' The lambda drops the event's arguments because RefreshMe takes none.
-        Events.CollectionSourceChangedSubscribe(New Events.OnCollectionSourceChangedEventHandler(Sub() RefreshMe()))
+        coRTex.Events.CollectionSourceChangedSubscribe(New Events.OnCollectionSourceChangedEventHandler(Sub() RefreshMe()))
 
         ' Replaces the designer's literal label with the resource string.
         DirHistoryList1.Label = My.Resources.strCurrentDirectory

@@ -80,12 +80,12 @@ Partial Class MainForm
             RefreshStatusBar()
 
             ' Analog graphs are redrawn only when analog data is on screen.
-            If (GraphicsControl.DataTypeIsDisplayed(DataType.Analog)) Then
+            If (GraphicsControl.DataTypeIsDisplayed(TYPE_ANALOG)) Then
                 AnalogGraphs_Redraw()
             End If
 
             ' The live dashboard is disconnected whenever raw data does not come from the devices.
-            If (RawData_GetSource() <> DataSource.Devices) Then
+            If (RawData_GetSource() <> SOURCE_E1) Then
                 ctlLiveModeDashBoard.Disconnect()
             End If
 

@@ -753,19 +753,19 @@ Get_Trim_FileName:
     ''' </summary>
     Private Sub ToolStripMenuItemShowCameraField_Of_View_Click(sender As Object, e As EventArgs)
         ThreeDPopup_ShowFieldOfView.Checked = Not ThreeDPopup_ShowFieldOfView.Checked
-        m_LayoutManager.SetFlagValue(CortexLayoutPages.Page_Kinematics3D, "ShowCameraFieldOfView", ThreeDPopup_ShowFieldOfView.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowCameraFieldOfView", ThreeDPopup_ShowFieldOfView.Checked, "UI")
     End Sub
 
 
     Private Sub ToolStripMenuItemShowCameras_Click(sender As Object, e As EventArgs)
         ThreeDPopup_ShowCameras.Checked = Not ThreeDPopup_ShowCameras.Checked
-        m_LayoutManager.SetFlagValue(CortexLayoutPages.Page_Kinematics3D, "ShowCameras", ThreeDPopup_ShowCameras.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowCameras", ThreeDPopup_ShowCameras.Checked, "UI")
     End Sub
 
 
     Private Sub ToolStripMenuItemShowMarker_Click(sender As Object, e As EventArgs)
         ThreeDPopup_Identified.Checked = Not ThreeDPopup_Identified.Checked
-        m_LayoutManager.SetFlagValue(CortexLayoutPages.Page_Kinematics3D, "ShowMarkers", ThreeDPopup_Identified.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowMarkers", ThreeDPopup_Identified.Checked, "UI")
     End Sub
 #End Region
 

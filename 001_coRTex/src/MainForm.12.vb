@@ -17,7 +17,7 @@ Partial Class MainForm
     Private Sub ContextMenuStrip_TwoD_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip_TwoD.Opening
         ' Cursor.Position is in screen coordinates, so it is converted to the video pane's client
         ' coordinates before the hit test.
-        Dim pt As Point = GraphicsControl.GetPaneByDataType(DataTypes.DATA_TYPE_VIDEO).PointToClient(Cursor.Position)
+        Dim pt As Point = GraphicsControl.GetPaneByDataType(TYPE_2D).PointToClient(Cursor.Position)
         Dim iCamera As Integer
         iCamera = EVaRT_dll_Declarations.TwoDDisplay_GetClickedCamera(pt.X, pt.Y)
 
@@ -62,7 +62,7 @@ Partial Class MainForm
             ' Only a checked greyscale option is re-sent to the layout manager after leaving
             ' single-pane mode. An unchecked one is left as it is.
             If ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked Then
-                m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowGreyscaleImage", ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked, "UI")
+                m_LayoutManager.SetFlagValue(TYPE_2D, "ShowGreyscaleImage", ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked, "UI")
             End If
         End If
     End Sub
@@ -90,7 +90,7 @@ Partial Class MainForm
         Call CalibSettings.RefreshMe()
         Call TrackingSettings.RefreshMe()
         ' The live dashboard is disconnected unless the raw data source is Eagle.
-        If Not EVaRT_dll_Declarations.RawData_GetSource() = VideoSource.Eagle Then
+        If Not EVaRT_dll_Declarations.RawData_GetSource() = SOURCE_E1 Then
             Call ctlLiveModeDashBoard.Disconnect()
         End If
         Call EventDefPopup.AutoCompileScripts(True)
@@ -98,8 +98,8 @@ Partial Class MainForm
         Call EVaRT_dll_Declarations.Camera_SetAsSelected(0)
         Call RefreshStatusBar()
         ' Analog and ADD graphs are redrawn only when their data type is on screen.
-        If GraphicsControl.DataTypeIsDisplayed(DataTypes.DATA_TYPE_ANALOG) Then EVaRT_dll_Declarations.AnalogGraphs_Redraw()
-        If GraphicsControl.DataTypeIsDisplayed(DataTypes.DATA_TYPE_ADD) Then EVaRT_dll_Declarations.ADDGraphs_Redraw()
+        If GraphicsControl.DataTypeIsDisplayed(TYPE_ANALOG) Then EVaRT_dll_Declarations.AnalogGraphs_Redraw()
+        If GraphicsControl.DataTypeIsDisplayed(TYPE_ADD_GRAPHS) Then EVaRT_dll_Declarations.ADDGraphs_Redraw()
     End Sub
 
     ''' <summary>
@@ -119,8 +119,8 @@ Partial Class MainForm
         Call EventDefPopup.AutoCompileScripts(True)
         Call EVaRT_dll_Declarations.Camera_SetAsSelected(0)
         Call RefreshStatusBar()
-        If GraphicsControl.DataTypeIsDisplayed(DataTypes.DATA_TYPE_ANALOG) Then EVaRT_dll_Declarations.AnalogGraphs_Redraw()
-        If GraphicsControl.DataTypeIsDisplayed(DataTypes.DATA_TYPE_ADD) Then EVaRT_dll_Declarations.ADDGraphs_Redraw()
+        If GraphicsControl.DataTypeIsDisplayed(TYPE_ANALOG) Then EVaRT_dll_Declarations.AnalogGraphs_Redraw()
+        If GraphicsControl.DataTypeIsDisplayed(TYPE_ADD_GRAPHS) Then EVaRT_dll_Declarations.ADDGraphs_Redraw()
     End Sub
 
 
@@ -156,11 +156,11 @@ Partial Class MainForm
     End Sub
 
     Private Sub ToolStripMenuItem_TwoD_ShowRawData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowRawData.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowRawData", ToolStripMenuItem_TwoD_ShowRawData.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowRawData", ToolStripMenuItem_TwoD_ShowRawData.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_TwoD_ShowRawCentroids_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowRawCentroids.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowRawCentroids", ToolStripMenuItem_TwoD_ShowRawCentroids.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowRawCentroids", ToolStripMenuItem_TwoD_ShowRawCentroids.Checked, "UI")
     End Sub
 
     ''' <summary>
@@ -168,7 +168,7 @@ Partial Class MainForm
     ''' use the same key.
     ''' </summary>
     Private Sub ToolStripMenuItem_TwoD_ShowCorrectedCentroids_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowCorrectedCentroids.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowCentroids", ToolStripMenuItem_TwoD_ShowCorrectedCentroids.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowCentroids", ToolStripMenuItem_TwoD_ShowCorrectedCentroids.Checked, "UI")
     End Sub
 
     ''' <summary>
@@ -176,27 +176,27 @@ Partial Class MainForm
     ''' code does not reach the layout manager.
     ''' </summary>
     Private Sub ToolStripMenuItem_TwoD_ShowBackCalcCentroids_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowBackCalcCentroids.Click
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowBackCalcCentroids", ToolStripMenuItem_TwoD_ShowBackCalcCentroids.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowBackCalcCentroids", ToolStripMenuItem_TwoD_ShowBackCalcCentroids.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_TwoD_ShowNames_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowNames.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowNames", ToolStripMenuItem_TwoD_ShowNames.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowNames", ToolStripMenuItem_TwoD_ShowNames.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_TwoD_ShowNumbers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowNumbers.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowNumbers", ToolStripMenuItem_TwoD_ShowNumbers.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowNumbers", ToolStripMenuItem_TwoD_ShowNumbers.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_TwoD_ShowVolumeFloor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowVolumeFloor.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowVolumeFloor", ToolStripMenuItem_TwoD_ShowVolumeFloor.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowVolumeFloor", ToolStripMenuItem_TwoD_ShowVolumeFloor.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_TwoD_ShowPixelInfo_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_TwoD_ShowPixelInfo.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowPixelInfo", ToolStripMenuItem_TwoD_ShowPixelInfo.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowPixelInfo", ToolStripMenuItem_TwoD_ShowPixelInfo.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_TwoD_ShowGreyscaleImage_CheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_TwoD_ShowGreyscaleImage.CheckedChanged
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_VIDEO, "ShowGreyscaleImage", ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowGreyscaleImage", ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_XYZ_ZoomFramesIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_XYZ_ZoomFramesIn.Click
@@ -213,10 +213,10 @@ Partial Class MainForm
         SetStatusBarText("UnZoomAmplitude", True)
         ' The cursor is converted to the 3D pane's client coordinates before the zoom call, then
         ' the 3D graphs are redrawn.
-        Dim p As Point = GraphicsControl.GetPaneByDataType(DataTypes.DATA_TYPE_3D).PointToClient(Cursor.Position)
+        Dim p As Point = GraphicsControl.GetPaneByDataType(TYPE_XYZ_GRAPHS).PointToClient(Cursor.Position)
         Call EVaRT_dll_Declarations.XYZGraphs_Zoom(0, p.X, p.Y)
 
-        RedrawGraphics(DataTypes.DATA_TYPE_3D, 0)
+        RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
     End Sub
 
     ''' <summary>
@@ -226,19 +226,19 @@ Partial Class MainForm
     Private Sub ToolStripMenuItem_XYZ_AutoScale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_XYZ_AutoScale.Click
         SetStatusBarText("AutoScale", True)
         ToolStripMenuItem_XYZ_AutoScale.Checked = Not ToolStripMenuItem_XYZ_AutoScale.Checked
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_3D, "AutoScale", ToolStripMenuItem_XYZ_AutoScale.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_XYZ_GRAPHS, "AutoScale", ToolStripMenuItem_XYZ_AutoScale.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_XYZ_UniformScale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_XYZ_UniformScale.Click
         SetStatusBarText("Uniform Scale", True)
         ToolStripMenuItem_XYZ_UniformScale.Checked = Not ToolStripMenuItem_XYZ_UniformScale.Checked
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_3D, "UniformScale", ToolStripMenuItem_XYZ_UniformScale.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_XYZ_GRAPHS, "UniformScale", ToolStripMenuItem_XYZ_UniformScale.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_XYZ_ShowValues_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_XYZ_ShowValues.Click
         SetStatusBarText("Show Values", True)
         ToolStripMenuItem_XYZ_ShowValues.Checked = Not ToolStripMenuItem_XYZ_ShowValues.Checked
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_3D, "ShowValues", ToolStripMenuItem_XYZ_ShowValues.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_XYZ_GRAPHS, "ShowValues", ToolStripMenuItem_XYZ_ShowValues.Checked, "UI")
     End Sub
 
     Public Sub ToolStripMenuItem_XYZ_SelectAll_Named_Data_Click(sender As Object, e As EventArgs)
@@ -249,7 +249,7 @@ Partial Class MainForm
         SetStatusBarText("Show Residuals", True)
         ToolStripMenuItem_XYZ_ShowResiduals.Checked = Not ToolStripMenuItem_XYZ_ShowResiduals.Checked
         ' The flag key for residuals is "ResidualsCameras".
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_3D, "ResidualsCameras", ToolStripMenuItem_XYZ_ShowResiduals.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_XYZ_GRAPHS, "ResidualsCameras", ToolStripMenuItem_XYZ_ShowResiduals.Checked, "UI")
     End Sub
 
     Private Sub ToolStripMenuItem_XYZ_QuickID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_PostEdit_QuickID.Click
@@ -367,12 +367,12 @@ Partial Class MainForm
 
     Private Sub mnuSkeletonGraphs_UniformScale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSkeletonGraphs_UniformScale.Click
         mnuSkeletonGraphs_UniformScale.Checked = Not mnuSkeletonGraphs_UniformScale.Checked
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_HTR, "UniformScale", mnuSkeletonGraphs_UniformScale.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_KINETICS_GRAPHS, "UniformScale", mnuSkeletonGraphs_UniformScale.Checked, "UI")
     End Sub
 
     Private Sub mnuSkeletonGraphs_ShowValues_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSkeletonGraphs_ShowValues.Click
         mnuSkeletonGraphs_ShowValues.Checked = Not mnuSkeletonGraphs_ShowValues.Checked
-        m_LayoutManager.SetFlagValue(DataTypes.DATA_TYPE_HTR, "ShowValues", mnuSkeletonGraphs_ShowValues.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_KINETICS_GRAPHS, "ShowValues", mnuSkeletonGraphs_ShowValues.Checked, "UI")
     End Sub
 
     ''' <summary>

@@ -128,7 +128,7 @@ Partial Friend Class MainForm
     Private Sub CreateSkeletonFromSkinToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSkeletonFromSkinToolStripMenuItem.Click
 
         If Skeleton_CreateFromSkin() <> 0 Then
-            MsgBox("Creating the skeleton failed." + g_NewLine + "See status log for more information.", MsgBoxStyle.OkOnly, Nothing)
+            MsgBox("Creating the skeleton failed." + ControlChars.NewLine + "See status log for more information.", MsgBoxStyle.OkOnly, Nothing)
         End If
 
     End Sub
@@ -145,7 +145,7 @@ Partial Friend Class MainForm
 
     Public Function GetProgramModeTabs() As DevComponents.DotNetBar.TabControl
         ' Every mode except LiveMode, including ComposeMode, uses the post-process tabs.
-        If g_ProgramMode = ProgramModes.LiveMode Then
+        If g_ProgramMode = LIVEMODE Then
             Return Me.LiveModeTabs
         Else
             Return Me.PPTabs
@@ -153,7 +153,7 @@ Partial Friend Class MainForm
     End Function
 
     Public Function GetSelectedPanel() As Control
-        If g_ProgramMode = ProgramModes.LiveMode Then
+        If g_ProgramMode = LIVEMODE Then
             Return Me.LiveModeTabs.SelectedTab.AttachedControl
         Else
             Return Me.PPTabs.SelectedTab.AttachedControl
@@ -171,7 +171,7 @@ Partial Friend Class MainForm
 
         ' In ComposeMode, the composer is switched back first. The program mode saved by the
         ' composer is then restored.
-        If g_ProgramMode = ProgramModes.ComposeMode Then
+        If g_ProgramMode = PRESENTATIONMODE Then
             ctlMotionComposer.SetMode(Composer_Modes.Cortex)
             SetProgramMode(ctlMotionComposer.ProgramMode_SAVED)
         End If
@@ -543,7 +543,7 @@ Partial Friend Class MainForm
                 End If
                 LoadedTracks_SetHighFrame(High + i)
                 Post_SetRangeHi(High + i)
-                If SetCurrentFrameToSelFrame Then
+                If SystemSettings.SetCurrentFrameToSelFrame Then
                     LoadedTracks_SetFrameNumber((High + i))
                 End If
                 ctlPostProcessDashBoard.RefreshMe(False)
@@ -557,7 +557,7 @@ Partial Friend Class MainForm
                 End If
                 LoadedTracks_SetLowFrame(Low + i)
                 Post_SetRangeLo(Low + i)
-                If SetCurrentFrameToSelFrame Then
+                If SystemSettings.SetCurrentFrameToSelFrame Then
                     LoadedTracks_SetFrameNumber((Low + i))
                 End If
                 ctlPostProcessDashBoard.RefreshMe(False)
@@ -627,7 +627,7 @@ L0:
             End If
 
             ' In PostMode, Shift-click goes to IdentifyPopup even when that popup is hidden.
-            If g_ProgramMode = ProgramModes.PostMode Then
+            If g_ProgramMode = POSTPROCESSMODE Then
                 If (Control.ModifierKeys And Keys.Shift) = Keys.Shift Then
                     IdentifyPopup.Image_MouseDown(e)
                     Return

@@ -44,7 +44,7 @@ Partial Friend Class MainForm
             If e.Left Then
                 ' The gizmo gets left drags first. When it consumes one, nothing else in the
                 ' viewport reacts.
-                If EVart_dll_Declarations.GizmoManager_MouseMove(e.GetFlagsForDLL(), e.X, e.Y) = micResult.Ok Then
+                If EVart_dll_Declarations.GizmoManager_MouseMove(e.GetFlagsForDLL(), e.X, e.Y) = OK Then
                     'Gizmo took care of scaling and translating this model.
                     m_bDoing3dMouseMoveAction = True
                     Return
@@ -100,7 +100,7 @@ Partial Friend Class MainForm
 
             ' Once the gizmo consumes a left-up, the method returns before Backdrop_FinishRect.
             If e.Left Then 'Pass event to GizmoManaager, and bail out of caller if consumed
-                If EVart_dll_Declarations.GizmoManager_MouseUp(e.GetFlagsForDLL(), e.X, e.Y) = micResult.Ok Then
+                If EVart_dll_Declarations.GizmoManager_MouseUp(e.GetFlagsForDLL(), e.X, e.Y) = OK Then
                     Return
                 End If
             End If
@@ -121,7 +121,7 @@ Partial Friend Class MainForm
                 Temp = EVart_dll_Declarations.SelectRect_3D_Finish(ctlCaptureOutline.GetTypeToClick(), CInt(e.Shift))
                 ' Ok means the rectangle hit a camera. The click is then fully handled, so marker
                 ' picking is skipped.
-                If (Temp = micResult.Ok) Then
+                If (Temp = OK) Then
 
                     SelectionChanged()
 
@@ -190,7 +190,7 @@ Partial Friend Class MainForm
 
     Friend Sub ViewVideo_MouseDown(e As MouseEventInfo)
 
-        If False = GraphicsControl.DataTypeIsDisplayed(DataTypeSimple.kVideo) Then
+        If False = GraphicsControl.DataTypeIsDisplayed(TYPE_AVI) Then
             Return
         End If
 
@@ -220,7 +220,7 @@ Partial Friend Class MainForm
         End If
     End Sub
     Friend Sub ViewVideo_MouseMove(e As MouseEventInfo)
-        If False = GraphicsControl.DataTypeIsDisplayed(DataTypeSimple.kVideo) Then
+        If False = GraphicsControl.DataTypeIsDisplayed(TYPE_AVI) Then
             Return
         End If
 
@@ -232,7 +232,7 @@ Partial Friend Class MainForm
         End Select
     End Sub
     Friend Sub ViewVideo_MouseUp(e As MouseEventInfo)
-        If False = GraphicsControl.DataTypeIsDisplayed(DataTypeSimple.kVideo) Then
+        If False = GraphicsControl.DataTypeIsDisplayed(TYPE_AVI) Then
             Return
         End If
 
@@ -252,7 +252,7 @@ Partial Friend Class MainForm
 
 
     Friend Sub TwoDDisplay_MouseDown(e As MouseEventInfo)
-        If False = GraphicsControl.DataTypeIsDisplayed(DataTypeSimple.k2D) Then
+        If False = GraphicsControl.DataTypeIsDisplayed(TYPE_2D) Then
             Return
         End If
 
@@ -269,72 +269,72 @@ Partial Friend Class MainForm
         If SelectedCamera <> SelectedCamera2 Then
             ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
             ctlCamerasPanel.RefreshMe()
-            RedrawGraphics(DataTypeSimple.k2D, 0)
+            RedrawGraphics(TYPE_2D, 0)
         End If
 
         ' This returns early, so Shift+Left never also starts a rectangle or pan.
         If (Not e.Alt) And e.Shift And e.Left Then  'move grayscale region to centroid
             Dim iRetCode As Integer = EVart_dll_Declarations.TwoDDisplay_SetGreyscaleAroundCentroid(e.X, e.Y)
-            If (iRetCode <> micResult.Ok) Then RedrawGraphics(DataTypeSimple.k2D, 0)
+            If (iRetCode <> OK) Then RedrawGraphics(TYPE_2D, 0)
             Return
         End If
 
         If e.Alt And e.Left Then 'Zoom Rect
-            If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = micResult.Ok Then
+            If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = OK Then
                 m_i2dAction = 2
             End If
 
         ElseIf (e.Alt And e.Middle) Or (e.Alt And e.Shift And e.Left) Then 'Pan 2D Video
-            If EVart_dll_Declarations.TwoDDisplay_PanStart(e.X, e.Y) = micResult.Ok Then
+            If EVart_dll_Declarations.TwoDDisplay_PanStart(e.X, e.Y) = OK Then
                 m_i2dAction = 3
             End If
 
         ElseIf ((Not e.Alt) And e.Middle) Then 'Select grayscale region
-            If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = micResult.Ok Then
+            If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = OK Then
                 m_i2dAction = 1
             End If
         End If
     End Sub
     Friend Sub TwoDDisplay_MouseMove(e As MouseEventInfo)
-        If False = GraphicsControl.DataTypeIsDisplayed(DataTypeSimple.k2D) Then
+        If False = GraphicsControl.DataTypeIsDisplayed(TYPE_2D) Then
             Return
         End If
 
         Select Case m_i2dAction
             Case 1, 2
                 EVart_dll_Declarations.TwoDDisplay_StretchNewRectangle(e.X, e.Y)
-                RedrawGraphics(DataTypeSimple.k2D, 0)
+                RedrawGraphics(TYPE_2D, 0)
             Case 3
                 EVart_dll_Declarations.TwoDDisplay_Pan(e.X, e.Y)
-                RedrawGraphics(DataTypeSimple.k2D, 0)
+                RedrawGraphics(TYPE_2D, 0)
         End Select
 
         ' The info pixel is updated on every move, whether or not a drag is active.
         EVart_dll_Declarations.TwoDDisplay_SetInfoPixel(e.X, e.Y)
     End Sub
     Friend Sub TwoDDisplay_MouseUp(e As MouseEventInfo)
-        If False = GraphicsControl.DataTypeIsDisplayed(DataTypeSimple.k2D) Then
+        If False = GraphicsControl.DataTypeIsDisplayed(TYPE_2D) Then
             Return
         End If
 
         Select Case m_i2dAction
             Case 1, 2
-                GraphicsControl.GetPaneByDataType(DataTypeSimple.k2D).Cursor = Cursors.Arrow
+                GraphicsControl.GetPaneByDataType(TYPE_2D).Cursor = Cursors.Arrow
                 ' The action code tells the DLL whether the finished rectangle is a greyscale
                 ' region (1) or a zoom (2).
                 EVart_dll_Declarations.TwoDDisplay_FinishNewRectangle(e.X, e.Y, m_i2dAction)
-                RedrawGraphics(DataTypeSimple.k2D, 0)
+                RedrawGraphics(TYPE_2D, 0)
 
             Case 3
                 EVart_dll_Declarations.TwoDDisplay_PanEnd(e.X, e.Y)
-                RedrawGraphics(DataTypeSimple.k2D, 0)
+                RedrawGraphics(TYPE_2D, 0)
         End Select
 
         m_i2dAction = 0
 
     End Sub
     Friend Sub TwoDDisplay_MouseDoubleClick(e As KeyModifierInfo)
-        If False = GraphicsControl.DataTypeIsDisplayed(DataTypeSimple.k2D) Then
+        If False = GraphicsControl.DataTypeIsDisplayed(TYPE_2D) Then
             Return
         End If
 
@@ -419,20 +419,20 @@ Partial Friend Class MainForm
                 ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
                 ctlCamerasPanel.RefreshMe()
 
-                RedrawGraphics(DataTypeSimple.k2D, 0)
+                RedrawGraphics(TYPE_2D, 0)
 
                 'Otherwise, act like a simple mouse click is selecting the closest camera
             Else
 
                 Dim iCameraBefore As Integer = EVart_dll_Declarations.GetSelectedCamera()
-                ' GetSelectedCamera returns micResult.Fail when no camera is selected. In that
+                ' GetSelectedCamera returns ERRFLAG when no camera is selected. In that
                 ' case the selection is left untouched.
-                If iCameraBefore <> micResult.Fail Then
+                If iCameraBefore <> ERRFLAG Then
 
                     EVart_dll_Declarations.Camera_SetAsSelected(iCameraBefore)
                     ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
                     ctlCamerasPanel.RefreshMe()
-                    RedrawGraphics(DataTypeSimple.k2D, 0)
+                    RedrawGraphics(TYPE_2D, 0)
 
                 End If
 
@@ -443,7 +443,7 @@ Partial Friend Class MainForm
 
         End If
 
-        RedrawGraphics(DataTypeSimple.k2D, 0)
+        RedrawGraphics(TYPE_2D, 0)
         CameraSettings.RefreshMe()
     End Sub
 
@@ -469,7 +469,7 @@ Partial Friend Class MainForm
             '  alt-left pan
             Graph.Pan(1, e.X, e.Y)
 
-        ElseIf (g_ProgramMode = ProgramMode.k_LiveMode) Then
+        ElseIf (g_ProgramMode = LIVEMODE) Then
 
             'In Live mode, disable forward/back single-frame arrow increments (LTracks locking)
             If System.Windows.Forms.MouseButtons.Left = e.Button Then
@@ -510,7 +510,7 @@ Partial Friend Class MainForm
 
                 bUserIsAdjustingSelectedFrameRange = True
 
-                If Control.ModifierKeys = Keys.Shift And (EVart_dll_Declarations.Post_NoSelectedFrames = micResult.Ok) Then
+                If Control.ModifierKeys = Keys.Shift And (EVart_dll_Declarations.Post_NoSelectedFrames = OK) Then
                     ' Shift+middle with no frames selected moves whichever end of the existing
                     ' range is nearer the clicked frame. The other end becomes the drag anchor.
                     ' Example: range 100..300, click at 150 (below the midpoint 200): Lo becomes
@@ -627,7 +627,7 @@ Partial Friend Class MainForm
                     ' PixelToFrame returns -1 off the graph; that case is pinned to frame 0.
                     If (iTargetFrame < 0) Then iTargetFrame = 0
 
-                    If (g_ProgramMode = ProgramMode.k_LiveMode) Then
+                    If (g_ProgramMode = LIVEMODE) Then
                         'In Live mode, disable forward/back single-frame arrow increments (LTracks locking)
                         If e.Button = Windows.Forms.MouseButtons.Left Then
                             ' In live mode the frame is clamped to the last calculated skeleton

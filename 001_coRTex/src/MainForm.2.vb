@@ -438,8 +438,9 @@ Partial Friend Class MainForm
     ' ============================================================================================
     Public ReadOnly Property DefaultDataDirectory() As String
         Get
-            ' Always returns this fixed path; no setting is read.
-            Return "C:\Data"
+            ' The Data folder at the root of the current drive (C:\Data on Windows, /Data under Mono);
+            ' no setting is read.
+            Return System.IO.Path.GetFullPath("\Data")
         End Get
     End Property
 
@@ -490,7 +491,7 @@ Partial Friend Class MainForm
             End If
 
             ' Check the update request for application control
-            If (ApplicationControl.GetCurrentApplication() <> ApplicationControl.Applications.None) Then
+            If (ApplicationControl.GetCurrentApplication() <> ApplicationControl.Applications.Cortex) Then
                 ' ApplicationControl sees the message first, but handling continues below as well.
                 ApplicationControl.HandleWndProc(m)
             End If

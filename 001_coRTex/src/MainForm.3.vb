@@ -54,23 +54,23 @@ Partial Friend Class MainForm
 			iFrameSet = MainDisplay_GetFrameNumber()
 			Call SetDisplayedFrame(iFrameSet)
 			'2D Video Updates - Refreshes background image for 2d views
-			If iDataType = DataType.Video Then
+			If iDataType = TYPE_AVI Then
 				' Each single-type branch returns early when no pane shows that type, so nothing
 				' else is redrawn and plugins are not told.
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.Video) Then Exit Sub
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_AVI) Then Exit Sub
 				Call ViewVideo_DrawFrame(iFrameSet)
 				
-			ElseIf iDataType = DataType.TwoD Then
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.TwoD) Then Exit Sub
+			ElseIf iDataType = TYPE_2D Then
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_2D) Then Exit Sub
 				Call TwoDDisplay_DrawFrame(iFrame, 1)
 				'3D Updates
-			ElseIf (iDataType = DataType.Three) Or (GetMajorType(iDataType) = DataType.Three) Then
+			ElseIf (iDataType = TYPE_3D) Or (GetMajorType(iDataType) = TYPE_3D) Then
 				Call MainDisplay_AnimateFrame3D()
 				' Panes are numbered 1 to 4. Every visible 3D pane is drawn, but the 3D frame is
 				' animated only once before the loop.
 				For iPane = 1 To 4
                     iPaneDataType = GraphicsControl.GetPaneDataType(iPane)
-                    If (iPaneDataType = DataType.Three) Or (GetMajorType(iPaneDataType) = DataType.Three) Then
+                    If (iPaneDataType = TYPE_3D) Or (GetMajorType(iPaneDataType) = TYPE_3D) Then
                         ' The pane context is selected first and then drawn; keep these two calls
                         ' together and in this order.
                         MainDisplay_SetPane(GraphicsControl.GetPaneContextByIndex(iPane))
@@ -79,37 +79,37 @@ Partial Friend Class MainForm
 				Next iPane
 			
 			'XYZGraphs Updates
-			ElseIf iDataType = DataType.XYZ Then
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.XYZ) Then Exit Sub
+			ElseIf iDataType = TYPE_XYZ_GRAPHS Then
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_XYZ_GRAPHS) Then Exit Sub
 				Call XYZGraphs_Redraw()
 				'AnalysisGraphs Updates
-			ElseIf iDataType = DataType.Analyze Then 
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.Analyze) Then Exit Sub
+			ElseIf iDataType = TYPE_ANALYSIS_GRAPHS Then 
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_ANALYSIS_GRAPHS) Then Exit Sub
 				Call AnalysisGraphs_Redraw()
 				'Analog Updates
-			ElseIf iDataType = DataType.Analog Then 
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.Analog) Then Exit Sub
+			ElseIf iDataType = TYPE_ANALOG Then 
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_ANALOG) Then Exit Sub
 				Call AnalogGraphs_Redraw()
 				
-			ElseIf iDataType = DataType.ADDGraph Then
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.ADDGraph) Then Exit Sub
+			ElseIf iDataType = TYPE_ADD_GRAPHS Then
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_ADD_GRAPHS) Then Exit Sub
 				Call ADDGraphs_Redraw()
-			ElseIf iDataType = DataType.Forces Then 
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.Forces) Then Exit Sub
+			ElseIf iDataType = TYPE_KINETICS_GRAPHS Then 
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_KINETICS_GRAPHS) Then Exit Sub
 				'KinGraphs can only show one markerset but more than one pane
 				'so call the redraw routine once for each kingraph pane showing
 				'kinimation
 				For i = 1 To 4
-                    If GraphicsControl.GetPaneDataType(i) = DataType.Forces Then
+                    If GraphicsControl.GetPaneDataType(i) = TYPE_KINETICS_GRAPHS Then
                         If Reason = 0 Then DoKinGraphsRedraw()
                         Exit For
                     End If
                 Next i
-            ElseIf iDataType = DataType.UserGraph Then 
-				If Not GraphicsControl.DataTypeIsDisplayed(DataType.UserGraph) Then Exit Sub
+            ElseIf iDataType = TYPE_PRESENTATION_GRAPHS Then 
+				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_PRESENTATION_GRAPHS) Then Exit Sub
 				
 				For i = 1 To 4
-                    If GraphicsControl.GetPaneDataType(i) = DataType.UserGraph Then
+                    If GraphicsControl.GetPaneDataType(i) = TYPE_PRESENTATION_GRAPHS Then
                         ' Reason 0 (unknown) is treated like 2 (tracks changed), because the
                         ' tracks may have changed.
                         If Reason = 0 Or Reason = 2 Then
@@ -125,9 +125,8 @@ Partial Friend Class MainForm
                     End If
                 Next i
                 
-                '11 = program mode
-                '12 = timeline
-            ElseIf (iDataType = DataType.Programmode) Or (iDataType = DataType.TIMELINE) Or (iDataType = DataType.QTMSetup) Then
+                ' Documents, web pages and solver statistics have nothing to redraw here.
+            ElseIf (iDataType = TYPE_DOC) Or (iDataType = TYPE_WEB) Or (iDataType = TYPE_SOLVERSTATS_GRAPHS) Then
             ElseIf iDataType = 0 Then
                 
                 ' Type 0 is a full refresh: open popups are updated first, then every visible pane
@@ -165,7 +164,7 @@ Partial Friend Class MainForm
                 'Post Processing Rendering Update
                 
                 'Draw all panes in Post Mode... currently Edit/Review/Post use same drawing order
-                If (g_ProgramMode = ProgramMode.PostMode) Or (g_ProgramMode = ProgramMode.EditMode) Then
+                If (g_ProgramMode = POSTPROCESSMODE) Then
                     Dim bMainMarkerSetDrawn As Boolean
                     Dim bTwoDDisplayDrawn As Boolean
                     
@@ -179,14 +178,14 @@ Partial Friend Class MainForm
                         If GraphicsControl.GetPaneByIndex(iPane).Visible Then
                             
                             Select Case GetMajorType(GraphicsControl.GetPaneDataType(iPane))
-                                Case DataType.Video
+                                Case TYPE_AVI
                                     If Not bTwoDDisplayDrawn Then
                                         Call ViewVideo_DrawFrame(iFrameSet)
                                         bTwoDDisplayDrawn = True
                                     End If
-                                Case DataType.TwoD
+                                Case TYPE_2D
                                     Call TwoDDisplay_DrawFrame(iFrameSet, 0)
-                                Case DataType.Three
+                                Case TYPE_3D
                                     If Not bMainMarkerSetDrawn Then
                                         Call MainDisplay_AnimateFrame3D()
                                         bMainMarkerSetDrawn = True
@@ -197,22 +196,22 @@ Partial Friend Class MainForm
                                     End If
                                     MainDisplay_SetPane(GraphicsControl.GetPaneContextByIndex(iPane))
                                     MainDisplay_DrawFrame3D(GraphicsControl.GetPaneContextByIndex(iPane))
-                                Case DataType.XYZ
+                                Case TYPE_XYZ_GRAPHS
                                     Call XYZGraphs_Redraw()
-                                Case DataType.Analyze
+                                Case TYPE_ANALYSIS_GRAPHS
                                     Call AnalysisGraphs_Redraw()
-                                Case DataType.Analog
+                                Case TYPE_ANALOG
                                     Call AnalogGraphs_Redraw()
-                                Case DataType.Forces
+                                Case TYPE_KINETICS_GRAPHS
                                     Call DoKinGraphsRedraw()
-                                Case DataType.UserGraph
+                                Case TYPE_PRESENTATION_GRAPHS
                                     ' The data script reruns only after NewTracksLoaded has set
                                     ' bDisplayedDataInvalid or when the reason is unknown.
                                     If bDisplayedDataInvalid Or Reason = 0 Then
                                         Call g_GraphProperties.RunDataScript_Post()
                                     End If
                                     Call UserGraphs_Redraw()
-                                Case DataType.ADDGraph
+                                Case TYPE_ADD_GRAPHS
                                     Call ADDGraphs_Redraw()
                             End Select
                         End If
@@ -242,14 +241,14 @@ Partial Friend Class MainForm
                             iPaneDataType = GraphicsControl.GetPaneDataType(iPane)
                             
                             Select Case GetMajorType(iPaneDataType)
-                                Case DataType.Video
+                                Case TYPE_AVI
                                     If Not bTwoDDisplayDrawn Then
                                         Call ViewVideo_DrawFrame(iFrameSet)
                                         bTwoDDisplayDrawn = True
                                     End If
-                                Case DataType.TwoD
+                                Case TYPE_2D
                                     Call TwoDDisplay_DrawFrame(iFrameSet, 0)
-                                Case DataType.Three
+                                Case TYPE_3D
                                     If Not bMainMarkerSetDrawn Then
                                         Call MainDisplay_AnimateFrame3D()
                                         bMainMarkerSetDrawn = True
@@ -260,17 +259,17 @@ Partial Friend Class MainForm
                                     End If
                                     MainDisplay_SetPane(GraphicsControl.GetPaneContextByIndex(iPane))
                                     MainDisplay_DrawFrame3D(GraphicsControl.GetPaneContextByIndex(iPane))
-                                Case DataType.XYZ
+                                Case TYPE_XYZ_GRAPHS
                                     Call XYZGraphs_Redraw()
-                                Case DataType.Analyze
+                                Case TYPE_ANALYSIS_GRAPHS
                                     Call AnalysisGraphs_Redraw()
-                                Case DataType.Analog
+                                Case TYPE_ANALOG
                                     Call AnalogGraphs_Redraw()
-                                Case DataType.Forces
+                                Case TYPE_KINETICS_GRAPHS
                                     Call DoKinGraphsRedraw()
-                                Case DataType.UserGraph
+                                Case TYPE_PRESENTATION_GRAPHS
                                     Call UserGraphs_Redraw()
-                                Case DataType.ADDGraph
+                                Case TYPE_ADD_GRAPHS
                                     Call ADDGraphs_Redraw()
                                     
                             End Select
@@ -382,11 +381,9 @@ Partial Friend Class MainForm
 
             ' Makes the next Post or Edit redraw rerun the user graph data script.
             bDisplayedDataInvalid = True
-            ' Edit mode is kept. Any other mode except Post is switched to Post mode.
-            If g_ProgramMode <> ProgramMode.EditMode Then
-                If g_ProgramMode <> ProgramMode.PostMode Then
-                    SetProgramMode(ProgramMode.PostMode)
-                End If
+            ' Any other mode is switched to post-processing mode.
+            If g_ProgramMode <> POSTPROCESSMODE Then
+                SetProgramMode(POSTPROCESSMODE)
             End If
 
             RefreshCaption()
@@ -418,11 +415,11 @@ Partial Friend Class MainForm
 
             ' Only these types are redrawn here; Video, TwoD, Analog and user graph panes wait for
             ' a later redraw.
-            RedrawGraphics(DataType.XYZ)
-            RedrawGraphics(DataType.Three)
-            RedrawGraphics(DataType.Forces)
-            RedrawGraphics(DataType.Analyze)
-            RedrawGraphics(DataType.ADDGraph)
+            RedrawGraphics(TYPE_XYZ_GRAPHS)
+            RedrawGraphics(TYPE_3D)
+            RedrawGraphics(TYPE_KINETICS_GRAPHS)
+            RedrawGraphics(TYPE_ANALYSIS_GRAPHS)
+            RedrawGraphics(TYPE_ADD_GRAPHS)
 
         Catch ex As Exception
 
@@ -654,14 +651,14 @@ Partial Friend Class MainForm
 
         If strFilename <> "" Then
             ctlLiveModeDashBoard.SendFilename()
-            If g_ProgramMode <> ProgramMode.LiveMode Then
-                SetProgramMode(ProgramMode.LiveMode)
+            If g_ProgramMode <> LIVEMODE Then
+                SetProgramMode(LIVEMODE)
             End If
 
             SetStatusBarText("Using raw files: " & strFilename, True)
         End If
 
-        If GraphicsControl.DataTypeIsDisplayed(DataType.Analog) Then
+        If GraphicsControl.DataTypeIsDisplayed(TYPE_ANALOG) Then
             If AnalogPopup.Visible = True Then
                 AnalogPopup.RefreshMe()
             End If

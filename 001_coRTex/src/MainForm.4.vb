@@ -28,7 +28,7 @@ Partial Friend Class MainForm
             Dim eResponse As DialogResult
             ' Each save prompt can cancel the close. They all run before UninitializeEverything,
             ' so a cancelled close leaves the application fully working.
-            If ApplicationControl.GetCurrentApplication() <> GlobalScope.ApplicationType.None Then
+            If ApplicationControl.GetCurrentApplication() <> ApplicationControl.Applications.Cortex Then
                 eResponse = ApplicationControl.CortexClosing()
                 If eResponse = DialogResult.Cancel Then
                     e.Cancel = True

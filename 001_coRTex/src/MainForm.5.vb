@@ -96,10 +96,11 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub RegisterSplitters()
-        ExpandableSplitterManager.AddSplitter("LiveSplit", SplitMainLeft, ExpandableSplitterManager.SplitterType.Left)
-        ' LiveSplit and PostSplit both use SplitMainLeft, one registered as Left and one as Right.
-        ExpandableSplitterManager.AddSplitter("PostSplit", SplitMainLeft, ExpandableSplitterManager.SplitterType.Right)
-        ExpandableSplitterManager.AddSplitter("ModelSplit", SplitMainRight, ExpandableSplitterManager.SplitterType.None)
+        ExpandableSplitterManager.AddSplitter("LiveSplit", SplitMainLeft, LIVEMODE)
+        ' LiveSplit and PostSplit both use SplitMainLeft, one kept for live mode and one for post;
+        ' ModelSplit is kept for every mode (-1).
+        ExpandableSplitterManager.AddSplitter("PostSplit", SplitMainLeft, POSTPROCESSMODE)
+        ExpandableSplitterManager.AddSplitter("ModelSplit", SplitMainRight, -1)
     End Sub
 
     Private Sub RegisterSmartForms()

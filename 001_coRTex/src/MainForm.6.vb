@@ -206,10 +206,10 @@ Partial Friend Class MainForm
 
             settingsFile.WriteValue("SelectedLivePanelIndex", m_iSelectedControl(0))
             settingsFile.WriteValue("SelectedPostPanelIndex", m_iSelectedControl(1))
-            ' Replay mode is stored as post-processing, so the saved file never selects Replay as
-            ' the program mode.
-            If (g_ProgramMode = EProgramMode.eReplay) Then
-                settingsFile.WriteValue("SelectedProgramMode", EProgramMode.ePostProcessing)
+            ' Presentation mode is stored as post-processing, so the saved file never selects
+            ' presentation as the program mode.
+            If (g_ProgramMode = PRESENTATIONMODE) Then
+                settingsFile.WriteValue("SelectedProgramMode", POSTPROCESSMODE)
             Else
                 settingsFile.WriteValue("SelectedProgramMode", g_ProgramMode)
             End If

@@ -340,7 +340,7 @@ Partial Friend Class MainForm
             ToolStripProgressBar.Visible = False
 
             ' ..so that Hand Tool EVENT can understand when I change the Camera Selection ..
-            Events.SelectedCamerasChangedSubscribe(AddressOf Me.SelectedCamerasChanged_Handler)
+            coRTex.Events.SelectedCamerasChangedSubscribe(AddressOf Me.SelectedCamerasChanged_Handler)
 
             SetStatusBarText("Ready", True)
             g_bInit = True
@@ -359,7 +359,7 @@ Partial Friend Class MainForm
             m_LayoutManager.Start()
             ScriptInterop.Init()
 
-            Events.CaptureChangedSubscribe(AddressOf Me.RefreshCaption)
+            coRTex.Events.CaptureChangedSubscribe(AddressOf Me.RefreshCaption)
 
             'This just shows the pitchTrak title if it is found.
             If ApplicationControl.CheckAppLicensing(ApplicationControl.Applications.PitchTrak, True) Then
@@ -423,7 +423,7 @@ Partial Friend Class MainForm
                 ' least one exists.
                 If Orion_GetNumberOfMarkerSets(-3) > 0 Then
                     Orion_SetMainMarkerSet(-3, 0)
-                    Call Events.RaiseOnCaptureChanged()
+                    Call coRTex.Events.RaiseOnCaptureChanged()
                 End If
 
                 Call Camera_SetAsSelected(0)

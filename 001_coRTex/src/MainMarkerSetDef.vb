@@ -151,8 +151,8 @@ Friend Class MainMarkerSetDef
         lstProps.Add(NameOf(MainMarkerSetDef.File))
 
         lstProps.Add(NameOf(SkeletonEngine))
-        ' SkeletonOption only does something in ACTOR mode, so it is listed only there.
-        If (GlobalScope.g_ProgramMode = GlobalScope.ProgramMode.ACTOR) Then lstProps.Add(NameOf(SkeletonOption))
+        ' SkeletonOption only does something in post-processing mode, so it is listed only there.
+        If (GlobalScope.g_ProgramMode = GlobalScope.POSTPROCESSMODE) Then lstProps.Add(NameOf(SkeletonOption))
 
         lstProps.Add(NameOf(RotationOrder))
         lstProps.Add(NameOf(BoneAxis))
@@ -322,7 +322,7 @@ Friend Class MainMarkerSetDef
     Public Property SkeletonOption As Integer
         Get
 
-            If (g_ProgramMode = ProgramMode.ACTOR) Then
+            If (g_ProgramMode = POSTPROCESSMODE) Then
 
                 Return EVaRT_dll_Declarations.Post_SaveHtr_GetBasePositionOption
 
@@ -335,7 +335,7 @@ Friend Class MainMarkerSetDef
         End Get
         Set(value As Integer)
 
-            If (g_ProgramMode = ProgramMode.ACTOR) Then
+            If (g_ProgramMode = POSTPROCESSMODE) Then
 
                 Try
 

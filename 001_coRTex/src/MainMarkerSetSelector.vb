@@ -110,7 +110,7 @@ Partial Friend Class MainMarkerSetSelector
     End Sub
 
     Private Sub Player_Init()
-        If (g_ProgramMode = ProgramModes.PLAYER) Then
+        If (g_ProgramMode = PRESENTATIONMODE) Then
             Me.AddMarkerSetButton.Visible = False
             Me.NewButton.Visible = False
             Me.MarkerSetTabs.Left = Label.Right + 15
@@ -300,7 +300,7 @@ Partial Friend Class MainMarkerSetSelector
     ''' Live tracking uses the live flag. Every other mode, player included, uses the post flag.
     ''' </summary>
     Public Sub RefreshFreezeThaw()
-        If g_ProgramMode = ProgramModes.LiveTracking Then
+        If g_ProgramMode = LIVEMODE Then
             If (m_FrozenLive) Then
                 Freeze()
             Else
@@ -349,7 +349,7 @@ Partial Friend Class MainMarkerSetSelector
 
     Private Sub MarkerSetTabs_MouseDown(sender As Object, e As MouseEventArgs) Handles MarkerSetTabs.MouseDown
         Dim iIndex As Integer
-        If g_ProgramMode = ProgramModes.PLAYER Then
+        If g_ProgramMode = PRESENTATIONMODE Then
             Return
         End If
         If (e.Button = System.Windows.Forms.MouseButtons.Right) Then

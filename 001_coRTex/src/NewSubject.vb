@@ -173,7 +173,7 @@ Friend Class NewSubject
 
     Protected Overrides Sub RefreshForLoadOrPop()
         ' The model pose flag is set before RefreshMe runs.
-        m_LayoutManager.SetFlagValue(LayoutManager.FlagType.peel, "ShowModelPose", True, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowModelPose", True, "UI")
         RefreshMe()
     End Sub
 
@@ -236,8 +236,8 @@ Friend Class NewSubject
         NonToolStripMenuItem.Checked = Not (MetricViewPrefs.GetViewingUnitsMetric())
 
         ' Values are shown in the current viewing units, rounded to 2 decimals.
-        Weight_Text.SetText(MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonWeight(), MetricViewPrefs.LengthType.WEIGHT, 2))
-        Height_Text.SetText(MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonHeight(), MetricViewPrefs.LengthType.HEIGHT_SEGMENT_LENGTH, 2))
+        Weight_Text.SetText(MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonWeight(), MetricViewPrefs.CONVERT_WEIGHT, 2))
+        Height_Text.SetText(MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonHeight(), MetricViewPrefs.CONVERT_HEIGHT, 2))
 
         MarkerSet_GetPersonName(lActorName)
 

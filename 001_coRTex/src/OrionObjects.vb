@@ -58,10 +58,10 @@ Friend Class OrionObjects
     Private Sub RunStateChangedHandler(ByVal iState As Integer)
 
         Select Case iState
-            Case ProgramRunStates.Idle
+            Case STATE_STOPPED
                 Thaw()
 
-            Case ProgramRunStates.PlayingBack
+            Case STATE_RUNNING
                 Freeze()
 
         End Select
@@ -89,14 +89,14 @@ Friend Class OrionObjects
 
         ' In realtime mode any nonzero IsRealtime() freezes the panel. In post-processing mode
         ' only playback freezes it. Other modes keep the current state.
-        If (g_ProgramMode = ProgramModes.Realtime) Then
+        If (g_ProgramMode = LIVEMODE) Then
             Select Case IsRealtime()
                 Case 0
                     Thaw()
                 Case Else
                     Freeze()
             End Select
-        ElseIf (g_ProgramMode = ProgramModes.PostProcessing) Then
+        ElseIf (g_ProgramMode = POSTPROCESSMODE) Then
             If Not Post_IsPlayingBack() Then
                 Thaw()
             Else
@@ -712,7 +712,7 @@ Friend Class OrionObjects
             UpdateForItemChecked = CheckState.Unchecked
 
             bResult = True
-            If g_ProgramMode = ProgramModes.PostProcessing Then
+            If g_ProgramMode = POSTPROCESSMODE Then
                 Dim sMsg As String
                 Dim mbResult As MsgBoxResult = MsgBoxResult.Ok
                 iMarkerSet = Orion_FindMarkerSetIndexByFileName(-4, sMarkerSetPath)

@@ -165,7 +165,7 @@ Module PackageTools
     Private Function GetDataVariableDependencies(ByVal varHandle As IntPtr) As List(Of String)
         Dim Result As New List(Of String)
         If varHandle <> IntPtr.Zero Then
-            If DataVariable_GetType(varHandle) = DataTypes.VARIABLETYPE.VARIABLETYPE_CALCULATED Then
+            If DataVariable_GetType(varHandle) = DataTypes.DataVariableType.USER_DEFINED Then
 
                 Dim s As Object = Nothing
                 DataVariable_GetProperty(varHandle, "CalculationName", s)

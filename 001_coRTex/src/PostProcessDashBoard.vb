@@ -261,7 +261,7 @@ Friend Class PostProcessDashBoard
                 iFrame = EVaRT_dll_Declarations.LoadedTracks_GetHighFrame()
             End If
             For i = 0 To 4
-                MainForm.ctlSelectFrames.m_SelectFrames.Item(i).Checked = False
+                MainForm.ctlSelectFrames.m_SelectFrames(i).Checked = False
             Next
             EVaRT_dll_Declarations.Post_SetRangeHi(iFrame)
             MyTextEdit_RangeLow.BackColorOle = COLOR_SOFTBLUE
@@ -901,7 +901,7 @@ Friend Class PostProcessDashBoard
             If iFrame <> m_Old_iFrame Then
 
 
-                If MainForm.GraphicsControl.DataTypeIsDisplayed(CortexDataType.eVIDEO) Then
+                If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_AVI) Then
                     MainForm.RedrawGraphics(1, 0)
 
                 Else
@@ -944,28 +944,28 @@ Friend Class PostProcessDashBoard
                 m_Old_iFrame = iFrame
             End If
 
-            If MainForm.GraphicsControl.DataTypeIsDisplayed(CortexDataType.ePLANE_ANALOG) Then
+            If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_ANALOG) Then
                 EVaRT_dll_Declarations.AnalogGraphs_RefreshHighlight()
             End If
 
-            If MainForm.GraphicsControl.DataTypeIsDisplayed(CortexDataType.eUSR_GRAPH) Then
+            If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_KINETICS_GRAPHS) Then
                 EVaRT_dll_Declarations.KinGraphs_RedrawHighLights()
             End If
 
-            If MainForm.GraphicsControl.DataTypeIsDisplayed(CortexDataType.eUSR_GRAPH_INT) Then
+            If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_PRESENTATION_GRAPHS) Then
                 EVaRT_dll_Declarations.UserGraphs_RedrawHighLights()
             End If
 
-            If MainForm.GraphicsControl.DataTypeIsDisplayed(CortexDataType.ePLANE_XYZ) Then
+            If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_XYZ_GRAPHS) Then
                 EVaRT_dll_Declarations.XYZGraphs_RedrawHighLights()
             End If
 
-            If MainForm.GraphicsControl.DataTypeIsDisplayed(CortexDataType.eANALYSIS_GRAPH) Then
+            If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_ANALYSIS_GRAPHS) Then
                 EVaRT_dll_Declarations.AnalysisGraphs_RedrawHighLights()
             End If
 
             ' Movement Data Highlight Line!
-            If MainForm.GraphicsControl.DataTypeIsDisplayed(CortexDataType.eMOVEMENT_GRAPH) Then
+            If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_ADD_GRAPHS) Then
                 EVaRT_dll_Declarations.ADDGraphs_RedrawHighlights()
             End If
 

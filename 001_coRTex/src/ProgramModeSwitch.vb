@@ -13,7 +13,7 @@ Partial Class ProgramModeSwitch
     Public Sub RefreshMe(ByVal progMode As Integer)
 
         ' Live gets the orange border and Post gray. Any value other than Live highlights Post.
-        If progMode = ProgramMode.Live Then
+        If progMode = LIVEMODE Then
             Me.btnLiveMode.Style.BorderColor.Color = Color.FromArgb(240, 169, 34)
             Me.btnPostMode.Style.BorderColor.Color = Color.FromArgb(200, 200, 200)
         Else
@@ -40,11 +40,11 @@ Partial Class ProgramModeSwitch
         ' active button still raises the event, with old equal to new.
         Dim iOldMode As Integer = GlobalScope.g_ProgramMode
         If sender Is btnLiveMode Then
-            RefreshMe(ProgramMode.Live)
-            RaiseEvent ProgramModeChanged(iOldMode, ProgramMode.Live)
+            RefreshMe(LIVEMODE)
+            RaiseEvent ProgramModeChanged(iOldMode, LIVEMODE)
         Else
-            RefreshMe(ProgramMode.Post)
-            RaiseEvent ProgramModeChanged(iOldMode, ProgramMode.Post)
+            RefreshMe(POSTPROCESSMODE)
+            RaiseEvent ProgramModeChanged(iOldMode, POSTPROCESSMODE)
         End If
     End Sub
 

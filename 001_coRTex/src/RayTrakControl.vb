@@ -37,8 +37,8 @@ Friend Class RayTrakControl
     Protected Overrides Function DoGetTypeForSelection() As Integer
         ' Segment picking is enabled only while the refit dialog is open; otherwise nothing is
         ' selectable.
-        If m_RefitSkeletonDialog.Visible Then Return FrameGrabberDialog.SelectionTypes.Segment
-        Return FrameGrabberDialog.SelectionTypes.None
+        If m_RefitSkeletonDialog.Visible Then Return EditorTypes.Segment
+        Return EditorTypes.None
     End Function
 
     Protected Overrides Sub DoSelectionChanged()

@@ -76,7 +76,7 @@ Friend Class RayTrakRefitSkeletonDialog
         If Sender Is Nothing Then Return
 
         ' Turn on selected Gizmo
-        If Model_GetSkeletonType = ModelType.Point Then Exit Sub
+        If Model_GetSkeletonType = ModelSkeleton.SKELETON_NONE Then Exit Sub
         If m_SelectedSegment Is Nothing Then Exit Sub
         Dim nSegment As Integer = m_SelectedSegment.Index
         Dim sGizmoType As String
@@ -84,18 +84,18 @@ Friend Class RayTrakRefitSkeletonDialog
         ' Add new gizmo
         If Sender Is m_txtRotationAngle OrElse Sender Is m_txtRotationAxis Then
             sGizmoType = "ROTATION"
-            m_iGizmoIndex = GizmoManager_EnableGizmo(ModelObject.Segment, nSegment, sGizmoType)
+            m_iGizmoIndex = GizmoManager_EnableGizmo(EditorTypes.Segment, nSegment, sGizmoType)
             MainForm.TakeFocus()
         ElseIf Sender Is m_txtTranslation Then
             sGizmoType = "TRANSLATION"
-            m_iGizmoIndex = GizmoManager_EnableGizmo(ModelObject.Segment, nSegment, sGizmoType)
+            m_iGizmoIndex = GizmoManager_EnableGizmo(EditorTypes.Segment, nSegment, sGizmoType)
             MainForm.TakeFocus()
         ElseIf Sender Is m_txtLength Then
             ' Length doesn't display for roots
             If Model_GetSkeletonBoneAxis() <> -1 Then
 
                 sGizmoType = "LENGTH"
-                m_iGizmoIndex = GizmoManager_EnableGizmo(ModelObject.Segment, nSegment, sGizmoType)
+                m_iGizmoIndex = GizmoManager_EnableGizmo(EditorTypes.Segment, nSegment, sGizmoType)
                 MainForm.TakeFocus()
             End If
         End If

@@ -375,16 +375,13 @@ Friend Class RecordSettings
     Private Sub COMTriggerPort_PinChanged(ByVal sender As Object, ByVal e As SerialPinChangedEventArgs) Handles m_COMTriggerPort.PinChanged
         If e.EventType <> SerialPinChange.DsrChanged Then Exit Sub
         If m_COMTriggerPort.DsrHolding = True Then Exit Sub  'ignore increasing events
-        ' Edges are dropped while a config file loads, so enabling the trigger from ReadExtras
-        ' cannot start a recording.
-        If (g_iRunningState = RunningState.eLoadingConfigFile) Then Exit Sub
-        ' An edge during start-up is dropped, so a start cannot be turned into a stop before
-        ' recording begins.
-        If (g_iRecordingState = RecordingState.eStarting) Then Exit Sub
-        If (g_iRecordingState = RecordingState.eRecording) Then
-            SendThisMessage(UserMessage.eSTOP_RTC, 0, 0)
-        ElseIf (g_iRecordingState = RecordingState.ePreview) Then
-            SendThisMessage(UserMessage.eSTART_RTC, 0, 0)
+        ' An edge while a recording is stopping is dropped, so a stop cannot be turned into a
+        ' start before the recording has ended.
+        If (g_iRecordingState = STATE_STOPPING) Then Exit Sub
+        If (g_iRecordingState = STATE_RUNNING) Then
+            SendThisMessage(WM_STOP_RECORD - WM_USER, 0, 0)
+        ElseIf (g_iRecordingState = STATE_STOPPED) Then
+            SendThisMessage(WM_START_RECORD - WM_USER, 0, 0)
         End If
     End Sub
     ''' <summary>

@@ -23,6 +23,27 @@ Friend Class SensorFeedback
         SLIDER
     End Enum
 
+    ''' <summary>
+    ''' The glove finger a sensor is on, as the MocapDevices sensor calls number them.
+    ''' </summary>
+    Public Enum Fingers
+        THUMB
+        INDEX
+        MIDDLE
+        RING
+        PINKY
+    End Enum
+
+    ''' <summary>
+    ''' The sensor of a finger: the groups GloveCalibration toggles (SENSOR_PROX, SENSOR_MID,
+    ''' SENSOR_ABDUCT).
+    ''' </summary>
+    Public Enum GloveSensors
+        PROX
+        MIDDLE
+        ABDUCT
+    End Enum
+
     Private m_Percentage As Double = 0.0
     Private m_bSelected As Boolean = False
     Private m_unselColor As Color

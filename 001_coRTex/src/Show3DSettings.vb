@@ -121,7 +121,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Integer)
             ' Order is layout, then control, then engine. The layout key is the name saved views
             ' use, so it must match wherever layouts are read back.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "TimeWormFramesBefore", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "TimeWormFramesBefore", value, "UI")
             m_Me.TrajBeforeUpDown.SetValue(value)
             ' Both spinners are read back instead of passing value. The engine takes the before
             ' and after counts as one pair, so the unchanged side must be sent again. For example,
@@ -145,7 +145,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Integer)
             ' Same order and pairing as TrajectoryLengthBefore. Here only the after count comes
             ' from value.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "TimeWormFramesAfter", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "TimeWormFramesAfter", value, "UI")
             m_Me.TrajAfterUpDown.SetValue(value)
             ' The before count is re-sent unchanged from its spinner, so this setter never alters
             ' it.
@@ -168,7 +168,7 @@ Friend Class Show3DSettings
             Return m_Me.cbButterflyMarkers.Checked
         End Get
         Set(ByVal value As Boolean)
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "MarkerMotionTrails", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "MarkerMotionTrails", value, "UI")
             ' When this setter is called from outside, this assignment raises CheckedChanged. The
             ' handler then runs this setter once more with the same value. The nested call stops
             ' there because the box no longer changes, so layout and engine are written twice.
@@ -194,7 +194,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Integer)
             ' Unlike the trajectory setters, value goes to the engine directly, not read back from
             ' the spinner. The designer range for this spinner is 1 to 200.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "MarkerMotionTrailsInterval", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "MarkerMotionTrailsInterval", value, "UI")
             m_Me.udButterflyMarkersInterval.SetValue(value)
             EVaRT_dll_Declarations.MainDisplay_SetButterflyMarkersInterval(value)
         End Set
@@ -212,7 +212,7 @@ Friend Class Show3DSettings
             Return m_Me.cbButterflyLinks.Checked
         End Get
         Set(ByVal value As Boolean)
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "LinkMotionTrails", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "LinkMotionTrails", value, "UI")
             ' Same re-entry as ButterflyMarkers: an outside call reaches this setter a second time
             ' through the handler.
             m_Me.cbButterflyLinks.Checked = value
@@ -235,7 +235,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Integer)
             ' value is passed straight through. The spinner range of 1 to 200 limits only what the
             ' user can enter, not what callers pass.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "LinkMotionTrailsInterval", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "LinkMotionTrailsInterval", value, "UI")
             m_Me.udButterflyLinksInterval.SetValue(value)
             EVaRT_dll_Declarations.MainDisplay_SetButterflyLinksInterval(value)
         End Set
@@ -254,7 +254,7 @@ Friend Class Show3DSettings
         End Get
         Set(ByVal value As Boolean)
             ' The flag goes to the layout as Boolean but to the engine as -1 or 0.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "SegmentMotionTrails", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "SegmentMotionTrails", value, "UI")
             m_Me.cbButterflySegments.Checked = value
             EVaRT_dll_Declarations.MainDisplay_SetButterflySegments(CInt(value))
         End Set
@@ -275,7 +275,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Integer)
             ' Same pattern as the other interval setters: layout, control, then engine with the
             ' raw value.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "SegmentMotionTrailsInterval", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "SegmentMotionTrailsInterval", value, "UI")
             m_Me.udButterflySegmentsInterval.SetValue(value)
             EVaRT_dll_Declarations.MainDisplay_SetButterflySegmentsInterval(value)
         End Set
@@ -295,7 +295,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Boolean)
             ' An outside call re-enters through cbButterflyForces_CheckedChanged once with the
             ' same value.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "ForceMotionTrails", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ForceMotionTrails", value, "UI")
             m_Me.cbButterflyForces.Checked = value
             EVaRT_dll_Declarations.MainDisplay_SetButterflyForces(CInt(value))
         End Set
@@ -315,7 +315,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Integer)
             ' The engine gets value unchanged. There is no redraw request here, unlike the
             ' trajectory setters.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "ForceMotionTrailsInterval", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ForceMotionTrailsInterval", value, "UI")
             m_Me.udButterflyForcesInterval.SetValue(value)
             EVaRT_dll_Declarations.MainDisplay_SetButterflyForcesInterval(value)
         End Set
@@ -333,7 +333,7 @@ Friend Class Show3DSettings
         Set(ByVal value As Boolean)
             ' The engine entry point here is MainDisplay_ShowLatency, while RefreshMe reads
             ' MainDisplay_GetShowLatency.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "ShowLatency", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowLatency", value, "UI")
             m_Me.cbShowLatency.Checked = value
             EVaRT_dll_Declarations.MainDisplay_ShowLatency(CInt(value))
         End Set
@@ -351,7 +351,7 @@ Friend Class Show3DSettings
         End Get
         Set(ByVal value As Boolean)
             ' The layout key is ShowRigidObjectsInSkins, matching the getter RefreshMe uses.
-            m_LayoutManager.SetFlagValue(Panel3DView.VIEW3D_LAYOUT, "ShowRigidObjectsInSkins", value, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowRigidObjectsInSkins", value, "UI")
             m_Me.cbRigidObjects.Checked = value
             EVaRT_dll_Declarations.MainDisplay_ShowRigidObjectsInSkins(CInt(value))
         End Set

@@ -88,7 +88,7 @@ Friend Class SkeletonOptionsPopup
 	End Sub
 	
     Private Sub SaveHtrAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SaveHtrAs.Click
-        If g_ProgramMode = ProgramMode.Live Then
+        If g_ProgramMode = LIVEMODE Then
             MsgBox("Export only available in Post Process", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If

@@ -55,7 +55,7 @@ Friend Class Slide
         Call UpdatePackageFlags()
 
         ' Only warns; the slide is still updated, and the check repeats on every Update.
-        If GetVisibleDataViews.Contains(ViewTypeToString(ViewType.SKELTRACKING2D, Nothing)) Then
+        If GetVisibleDataViews.Contains(ViewTypeToString(TYPE_2D, Nothing)) Then
             MsgBox("Warning: 2D data files are not included when presentations are pack and go'ed.", vbOKOnly, Nothing)
         End If
 
@@ -275,13 +275,13 @@ Friend Class Slide
             'Now export calcium .mod files
             Log.LogMessage("Exporting mod files")
             Log.ChangeIndent(1)
-            Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(SOURCE_TYPES.SOURCE_TYPE_CAPTURE_GROUP)
+            Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(-4)
             For set_num As Integer = 0 To nMarkerSets - 1
                 ' Only calcium marker sets get a mod file, and SKELETON_CORTEXMEASUREMENTS sets
                 ' are excluded even when calcium.
-                If (MarkerSet_IsCalcium(set_num) <> 0 AndAlso MarkerSet_GetSkeletonType(set_num) <> skeletonType.SKELETON_CORTEXMEASUREMENTS) Then
+                If (MarkerSet_IsCalcium(set_num) <> 0 AndAlso MarkerSet_GetSkeletonType(set_num) <> ModelSkeleton.SKELETON_CORTEXMEASUREMENTS) Then
                     Dim mstrFileName As New Text.StringBuilder(260)
-                    Call Orion_GetMarkerSetFileName(SOURCE_TYPES.SOURCE_TYPE_CAPTURE_GROUP, set_num, mstrFileName)
+                    Call Orion_GetMarkerSetFileName(-4, set_num, mstrFileName)
                     ' Saved before the buffer is reused below, so the solver receives the name as
                     ' Orion_GetMarkerSetFileName returned it.
                     Dim mstrFileNameNoPath As String = mstrFileName.ToString()
@@ -328,20 +328,20 @@ Friend Class Slide
             Dim iViewType As Integer = m_Layout.GetPaneViewType(i)
             Dim majorType As Integer = GetMajorType(iViewType)
 
-            bHasCapture = bHasCapture OrElse (majorType = ViewType.MARKER_3D)
-            bHasMarkerSets = bHasMarkerSets OrElse (majorType = ViewType.MARKER_DATA) OrElse (majorType = ViewType.SKELETON_3D)
-            bHasAnalog = bHasAnalog OrElse (majorType = ViewType.ANALOG)
-            bHasEvents = bHasEvents OrElse (majorType = ViewType.EVENTS)
-            bHasVideo = bHasVideo OrElse (majorType = ViewType.VIDEO)
-            bHasADD = bHasADD OrElse (majorType = ViewType.ADDDATA)
-            bHasEMG = bHasEMG OrElse (majorType = ViewType.EMG)
+            bHasCapture = bHasCapture OrElse (majorType = TYPE_3D)
+            bHasMarkerSets = bHasMarkerSets OrElse (majorType = TYPE_XYZ_GRAPHS) OrElse (majorType = TYPE_KINETICS_GRAPHS)
+            bHasAnalog = bHasAnalog OrElse (majorType = TYPE_ANALOG)
+            bHasEvents = bHasEvents OrElse (majorType = TYPE_ANALYSIS_GRAPHS)
+            bHasVideo = bHasVideo OrElse (majorType = TYPE_AVI)
+            bHasADD = bHasADD OrElse (majorType = TYPE_ADD_GRAPHS)
+            bHasEMG = bHasEMG OrElse (majorType = TYPE_ANALOG)
 
-            If majorType = ViewType.MARKER_3D Then
-                bHasSkeletonView = bHasSkeletonView OrElse CBool(m_Layout.GetFlagForViewType("ShowSkeleton", ViewType.MARKER_3D))
-                bHasForcesView = bHasForcesView OrElse CBool(m_Layout.GetFlagForViewType("ShowForces", ViewType.MARKER_3D))
+            If majorType = TYPE_3D Then
+                bHasSkeletonView = bHasSkeletonView OrElse CBool(m_Layout.GetFlagForViewType("ShowSkeleton", TYPE_3D))
+                bHasForcesView = bHasForcesView OrElse CBool(m_Layout.GetFlagForViewType("ShowForces", TYPE_3D))
                 ' Compares the full view type, not the major type, so only a VIDEO_3D pane counts.
-                bHas3DVideoView = bHas3DVideoView OrElse (iViewType = ViewType.VIDEO_3D)
-                bHasSkinView = bHasSkinView OrElse CBool(m_Layout.GetFlagForViewType("ShowSkin", ViewType.MARKER_3D))
+                bHas3DVideoView = bHas3DVideoView OrElse (iViewType = TYPE_3D_REFCAMERA)
+                bHasSkinView = bHasSkinView OrElse CBool(m_Layout.GetFlagForViewType("ShowSkin", TYPE_3D))
             End If
 
         Next

@@ -77,7 +77,7 @@ Friend Class SlideContent
         ' check the file exists and if not then delete them
         If Not File.Exists(m_CaptureFile) Then m_CaptureFile = Nothing
         ' Store off the graph file if there are user graphs
-        If MainForm.GraphicsControl.DataTypeIsDisplayed(MainForm.GraphicsControl.DataType.UserGraphs) Then
+        If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_PRESENTATION_GRAPHS) Then
             m_GraphsFile = g_GraphProperties.m_DescFilename
             If Not File.Exists(m_GraphsFile) Then m_GraphsFile = Nothing
         End If
@@ -717,7 +717,7 @@ Friend Class SlideContent
     Private Sub LoadDataFiles()
         ' Compiled scripts are removed before the graphs load, and the scripts of the new graphs
         ' file are registered after it loads.
-        RemoveAllCompiledScripts()
+        ScriptInterop.RemoveAllCompiledScripts()
         Dim errorCodeCapture As Integer = 0
         If StrLen(m_CaptureFile) > 0 Then
             errorCodeCapture = MainForm.LoadCapture(m_CaptureFile, True, False, False)
@@ -813,7 +813,7 @@ Friend Class SlideContent
         'Render the change to the view so the markers update correctly to the 
         'changed camera view and the MVCs computed in the adjacent call to 
         'LoadDataFiles() look OK.
-        MainForm.RedrawGraphics(GraphicsControlWrapper.PaneMask.ALL_PANES, 0)
+        MainForm.RedrawGraphics(0, 0)
     End Sub
 
 #End Region

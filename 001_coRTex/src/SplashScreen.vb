@@ -12,7 +12,7 @@ Friend NotInheritable Class SplashScreen
     Public Shared m_LastStartupOption As String = ""
     Public Shared m_StartupOption As String = ""
     Public Shared m_LastDirectory As String = ""
-    Public Shared m_LastMode As Integer = MainForm.PROGRAM_MODE.LIVE_MODE
+    Public Shared m_LastMode As Integer = LIVEMODE
     Public Shared m_bIsConnected As Boolean = False
     Public Shared m_LiveModeDirectory As String = ""
     ''' <summary>
@@ -102,9 +102,9 @@ Friend NotInheritable Class SplashScreen
     Private Sub _RefreshMe()
 
         Dim sModeText As String = ""
-        If MainForm.m_StartupProgramMode = MainForm.PROGRAM_MODE.LIVE_MODE Then
+        If MainForm.m_StartupProgramMode = LIVEMODE Then
             sModeText = "Live Mode"
-        ElseIf MainForm.m_StartupProgramMode = MainForm.PROGRAM_MODE.POST_PROCESS Then
+        ElseIf MainForm.m_StartupProgramMode = POSTPROCESSMODE Then
             sModeText = "Post Process"
         End If
 
@@ -221,9 +221,9 @@ Friend NotInheritable Class SplashScreen
                             ' hidden.
                             If Not IO.Directory.Exists(m_LastDirectory) Then
                                 Label_LastMode.Visible = False
-                            ElseIf m_LastMode = MainForm.PROGRAM_MODE.POST_PROCESS Then
+                            ElseIf m_LastMode = POSTPROCESSMODE Then
                                 Label_LastMode.Text = "Post Process"
-                            ElseIf SplashScreen.m_LastMode = MainForm.PROGRAM_MODE.LIVE_MODE Then
+                            ElseIf SplashScreen.m_LastMode = LIVEMODE Then
                                 Label_LastMode.Text = "Live Mode"
                             Else
                                 Label_LastMode.Visible = False
@@ -438,11 +438,11 @@ Friend NotInheritable Class SplashScreen
     ''' matching flag.
     ''' </summary>
     Public Shared Sub SessionInfo_StoreAppInfo(ByVal Mode As Integer, ByRef AppName As String)
-        If Mode = CInt(MainForm.PROGRAM_MODE.POST_PROCESS) Then
+        If Mode = CInt(POSTPROCESSMODE) Then
             m_bPostApp = True
             m_PostAppName = AppName
 
-        ElseIf Mode = CInt(MainForm.PROGRAM_MODE.LIVE_MODE) Then
+        ElseIf Mode = CInt(LIVEMODE) Then
             m_bLiveApp = True
             m_LiveAppName = AppName
 

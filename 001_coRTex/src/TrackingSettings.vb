@@ -103,7 +103,7 @@ Friend Class TrackingSettings
         Try
             EVaRT_dll_Declarations.TrackControl_SetMinSeparation(CSng(TrackMinSeparationText.Text))
             ' Only a marker size change redraws the points layer.
-            MainForm.RedrawGraphics(GraphicsLayer.POINTS, False)
+            MainForm.RedrawGraphics(TYPE_3D, False)
         Catch
             TrackMinSeparationText.SetText(CStr(EVaRT_dll_Declarations.TrackControl_GetMinSeparation()))
         End Try

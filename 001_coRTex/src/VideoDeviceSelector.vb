@@ -188,7 +188,7 @@ Friend Class VideoDeviceSelector
             Dim CaptureManifestCurrent As New CaptureManifest
             CaptureManifestCurrent.ReadFromDLLProgModeCurrent()
             For AviFileIndex As Integer = 0 To (CaptureManifestCurrent.NumAviFileNames - 1)
-                Dim AviFileName As String = CaptureManifestCurrent.Item(AviFileIndex)
+                Dim AviFileName As String = CaptureManifestCurrent.AviFileName(AviFileIndex)
                 Dim DeviceName As New StringBuilder(260)
                 Dim DeviceAlias As New StringBuilder(260)
                 ViewVideo_GetDeviceInfoFromAviFileName(AviFileName, DeviceName, DeviceAlias)

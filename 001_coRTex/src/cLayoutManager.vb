@@ -8,6 +8,10 @@ Friend Class cLayoutManager
     ''' A VB upper bound of 1 gives two elements, 0 and 1.
     ''' </summary>
     Private m_Layouts(1) As Layout
+    Private Enum LayoutIndex
+        emocap_layout = 0
+        playback_layout = 1
+    End Enum
     Private m_bListening As Boolean
 
     Public Sub New()
@@ -73,8 +77,8 @@ Friend Class cLayoutManager
     End Sub
     Private ReadOnly Property CurrentLayout() As Integer
         Get
-            ' Any mode other than eLIVE uses the playback layout.
-            Return IIf(g_ProgramMode = ProgramMode.eLIVE, LayoutIndex.emocap_layout, LayoutIndex.playback_layout)
+            ' Any mode other than live uses the playback layout.
+            Return IIf(g_ProgramMode = LIVEMODE, LayoutIndex.emocap_layout, LayoutIndex.playback_layout)
         End Get
     End Property
     ''' <summary>

@@ -54,7 +54,7 @@ Partial Class frmQuickFiles1
         Dim DataGridViewCellStyle8 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle9 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
-        Me.DirTree = New MacDirectoryBrowser.DirectoryBrowser()
+        Me.DirTree = New DirectoryBrowser()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.FileList = New DevComponents.DotNetBar.Controls.DataGridViewX()
         Me.colName = New System.Windows.Forms.DataGridViewTextBoxColumn()

@@ -67,7 +67,7 @@ Class frmQuickFiles1
 
     Private Sub RefreshEnabledFlags(ByVal iDummy As Integer)
         ' The list is disabled while live mode is running, so no file can be loaded during a run.
-        If g_ProgramMode = ProgramModes.LiveMode And g_iRunningState <> RunStates.STOPPED Then
+        If g_ProgramMode = LIVEMODE And g_iRunningState <> STATE_STOPPED Then
             FileList.Enabled = False
         Else
             FileList.Enabled = True
@@ -114,7 +114,7 @@ Class frmQuickFiles1
                 ' A click in the status column never loads the capture, so editing the status does
                 ' not trigger a load.
                 If e.ColumnIndex <> m_iStatusColumn Then
-                    If g_ProgramMode = ProgramModes.LiveMode Then
+                    If g_ProgramMode = LIVEMODE Then
                         ' The capture is loaded only when the save query returns OK. Any other
                         ' answer keeps the current data.
                         Dim qRes = (QuerySaveLiveModeMarkerSets(True))

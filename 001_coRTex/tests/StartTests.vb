@@ -63,7 +63,7 @@ End Class
 ''' </summary>
 Public Class StartTests
 
-    Private Shared ReadOnly ExeDir As String = Path.GetDirectoryName(GetType(coRTex.MainForm).Assembly.Location)
+    Private Shared ReadOnly ExeDir As String = AppDomain.CurrentDomain.BaseDirectory
     Private Shared ReadOnly SystemDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "FenvoLin/Cortex9/UserFiles/System")
     Private Shared ReadOnly SettingsFile As String = Path.Combine(SystemDir, "Cortex.xml")
     Private Shared ReadOnly BackupFile As String = SettingsFile & ".bak"
@@ -77,16 +77,17 @@ Public Class StartTests
         Dim result As String = Path.GetTempFileName()
         File.Delete(result)
         Try
-            Dim info As New ProcessStartInfo("mono", """" & Path.Combine(ExeDir, "coRTex.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = ExeDir}
+            Dim info As New ProcessStartInfo("mono", """" & Path.Combine(ExeDir, "coRTex.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = ExeDir, .RedirectStandardError = True}
             info.EnvironmentVariables("MONO_IOMAP") = "all"
             info.EnvironmentVariables("COR_START_RESULT") = result
             info.EnvironmentVariables("COR_START_STEPS") = steps
             Using p As Process = Process.Start(info)
+                Dim errors = p.StandardError.ReadToEndAsync()
                 If Not p.WaitForExit(180000) Then
                     p.Kill()
                     Throw New TimeoutException("coRTex.exe did not close")
                 End If
-                Assert.Equal(0, p.ExitCode)
+                Assert.True(p.ExitCode = 0, errors.Result)
             End Using
             Assert.True(File.Exists(result), "the driver panel wrote nothing")
             Return File.ReadAllLines(result).ToDictionary(Function(l) l.Substring(0, l.IndexOf("="c)), Function(l) l.Substring(l.IndexOf("="c) + 1))

@@ -255,8 +255,9 @@ namespace VolumeBuilder {
             }
             String boundStr = appConfig.GetSetting("VolumeBounds");
             // Volume bounds are stored as "minX, maxX, minY, maxY, minZ, maxZ", the same order as
-            // the DLL bounds array. Any other field count leaves the current bounds untouched.
-            String[] bounds = boundStr.Split(new char[] { ',' });
+            // the DLL bounds array. No bounds, or any other field count, leaves the current bounds
+            // untouched.
+            String[] bounds = (boundStr ?? "").Split(new char[] { ',' });
             if (bounds.Length == 6) {
                 DevComponents.Editors.DoubleInput[] inputs = new DevComponents.Editors.DoubleInput[6] {
                     m_MinX,m_MaxX,m_MinY,m_MaxY,m_MinZ,m_MaxZ

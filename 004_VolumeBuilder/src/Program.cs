@@ -41,14 +41,14 @@ namespace VolumeBuilder
         public static float RoundToDecimalPlaces(float Value, int NumDecimalPlaces)
         {
             int powerOf10 = (int)Math.Pow(10, NumDecimalPlaces);
-            // Adding 0.5 before the int cast rounds halves up, e.g. 1.236 with 2 places: 123.6 +
-            // 0.5 = 124.1, cast to 124, giving 1.24.
-            return (float)(int)(0.5 + powerOf10 * Value) / powerOf10;
+            // Adding 0.5 before flooring rounds halves up, e.g. 1.236 with 2 places: 123.6 +
+            // 0.5 = 124.1, floored to 124, giving 1.24; -1.26 with 1 place gives -1.3.
+            return (float)Math.Floor(0.5 + powerOf10 * Value) / powerOf10;
         }
         public static double RoundToDecimalPlaces(double Value, int NumDecimalPlaces)
         {
             int powerOf10 = (int)Math.Pow(10, NumDecimalPlaces);
-            return (double)(int)(0.5 + powerOf10 * Value) / powerOf10;
+            return Math.Floor(0.5 + powerOf10 * Value) / powerOf10;
         }
 
         #endregion

@@ -19,8 +19,10 @@ typedef char *S; /* ANSI text: String in, StringBuilder buffer out */
 
 int IsLicensed(S szLicence) { return -1; }
 
-/* Copies the text the engine posted with a window message into the caller's buffer. */
-int ConvertToString(P pSource, S sbText) { strcpy(sbText, (const char *)pSource); return 0; }
+/* Copies the text the engine posted with a window message into the caller's buffer. This stand-in
+ * posts no messages, so no text of its own can arrive: a message the program takes for one (under
+ * Mono, WinForms itself sends 1025, WM_MOUSE_ENTER, whose lParam is no text) gives an empty text. */
+int ConvertToString(P pSource, S sbText) { if (sbText) sbText[0] = 0; return 0; }
 
 I(ADD_ExportAsyncDataFilesForCapture, (S a0))
 I(ADD_GetChannelCount, (int a0))
@@ -140,9 +142,9 @@ F(Calibration_GetFloorMarkerDistance, (void))
 F(Calibration_GetFloorMarkerSize, (void))
 D(Calibration_GetFocalLength, (int a0))
 I(Calibration_GetOffsets, (P a0))
-I(Calibration_GetSpaceBounds, (P a0))
 I(Calibration_GetUnits, (S a0))
-I(Calibration_GetUnitsFactor, (S a0))
+/* No calibration is loaded: lengths are in the engine's base unit, millimetres (factor 1). */
+int Calibration_GetUnitsFactor(S sbUnits) { if (sbUnits) strcpy(sbUnits, "mm"); return 1; }
 I(Calibration_GetUpAxis, (void))
 I(Calibration_Load, (S a0, int a1))
 I(Calibration_LoadCustomSettings, (S a0))
@@ -154,7 +156,6 @@ I(Calibration_SetFloorMarkerSize, (float a0))
 I(Calibration_SetFocalLength, (int a0, double a1))
 I(Calibration_SetForSelectedCamerasOnly, (int a0))
 I(Calibration_SetOffsets, (P a0))
-I(Calibration_SetSpaceBounds, (P a0))
 I(Calibration_SetUnits, (S a0))
 I(Calibration_SetUpAxis, (int a0))
 I(Calibration_SnapToProp, (void))
@@ -207,27 +208,16 @@ F(Camera_GetCameraConstant, (int a0))
 I(Camera_GetCapabilities, (int a0, P a1))
 I(Camera_GetCentroidAnalysis, (P a0))
 I(Camera_GetCentroidCount, (int a0))
-I(Camera_GetCurrent, (void))
 I(Camera_GetDisabledForTrackingFlag, (int a0))
 I(Camera_GetFieldOfView, (int a0, P a1, P a2))
-F(Camera_GetFocalLength, (int a0))
 I(Camera_GetHardwareStatus, (int a0))
-I(Camera_GetPosition, (int a0, P a1))
 F(Camera_GetPrincipalPtU, (void))
 F(Camera_GetPrincipalPtV, (void))
 I(Camera_GetSensorSize, (int a0, P a1, P a2))
-I(Camera_GetType, (int a0))
 D(Camera_GetX, (void))
 D(Camera_GetY, (void))
 D(Camera_GetZ, (void))
-I(Camera_IsSelected, (int a0))
-I(Camera_SetAsSelected, (int a0))
 I(Camera_SetDisabledForTrackingFlag, (int a0, int a1))
-V(Camera_SetFocalLength, (int a0, float a1))
-I(Camera_SetPosition, (int a0, P a1))
-I(Camera_SetSelected, (int a0, int a1))
-V(Camera_SetType, (int a0, int a1))
-I(Camera_ToggleSelected, (int a0))
 I(CameraCalibration_Load, (S a0, int a1))
 I(Cameras_AutoMask_Start, (int a0, int a1, int a2))
 I(Cameras_AutoMask_Stop, (void))
@@ -315,6 +305,7 @@ I(CamTrackCalTableRender_SetPointSource, (int a0))
 I(Colors_SetColor, (int a0, int a1))
 I(Colors_SetDarkTheme, (void))
 I(Colors_SetLightTheme, (void))
+I(LookupColor, (int a0))
 I(Condor_AdjustLensAperture, (int a0, int a1))
 I(Condor_AdjustLensFocus, (int a0, int a1))
 I(Condor_GetLensInfo, (int a0, P a1, P a2, P a3, P a4, P a5, P a6))
@@ -520,13 +511,11 @@ I(Filename_Exists_VC, (S a0))
 I(Filename_GetDirectory, (S a0, S a1))
 I(Filename_GetName, (S a0, S a1))
 I(Filename_GetSuffix, (S a0, S a1))
-I(Filename_InsertPathSymbols, (S a0, S a1))
 I(Filename_IsLocal, (S a0))
 I(Filename_IsSamePath, (S a0, S a1))
 I(Filename_MakeAbsolute, (S a0))
 I(Filename_MakeRelative, (S a0))
 I(Filename_MakeRelativeTo, (S a0, S a1))
-I(Filename_RemovePathSymbols, (S a0, S a1))
 I(Filename_RemoveSuffix, (S a0))
 I(Filename_ReplaceSuffix, (S a0, S a1))
 I(ForcePlates_AutozeroMultipleFrames, (float a0))
@@ -624,7 +613,6 @@ I(GetData_VMarkerIndex, (S a0))
 I(GetData_VMarkerName, (int a0, S a1))
 I(GetFlirReferenceVideo, (void))
 I(GetForegroundColor, (void))
-I(GetMaxNumberOfCameras, (void))
 I(GetMaxNumberOfMarkers, (void))
 I(GetMaxNumberOfSegments, (void))
 I(GetMySkyScriptsDir, (S a0))
@@ -642,13 +630,10 @@ I(GetSave_TRC, (void))
 I(GetSave_UseExternalTrigger, (void))
 I(GetSave_VCX, (void))
 I(GetSave_WAV, (void))
-I(GetSelectedCamera, (void))
 I(GetThreeDBackground, (void))
-I(GetUserFilesDir, (S a0))
 I(GetVideoFilename, (S a0))
 I(GizmoManager_DisableAllGizmos, (void))
 I(GizmoManager_DisableGizmo, (int a0))
-I(GizmoManager_EnableGizmo, (int a0, int a1, S a2))
 I(GizmoManager_MouseDown, (int a0, int a1, int a2))
 I(GizmoManager_MouseMove, (int a0, int a1, int a2))
 I(GizmoManager_MouseUp, (int a0, int a1, int a2))
@@ -800,14 +785,10 @@ I(MainDisplay_GetDebugSkinRenderOptions_Objects, (void))
 I(MainDisplay_GetDebugSkinRenderOptions_Skins, (void))
 I(MainDisplay_GetDebugSkinRenderOptions_Wireframe, (void))
 I(MainDisplay_GetDistortionOption, (void))
-I(MainDisplay_GetDrawingCameraCoverage, (void))
-I(MainDisplay_GetDrawingFieldOfView, (void))
-I(MainDisplay_GetDrawingFieldOfViewDepth, (void))
 F(MainDisplay_GetForceFactor, (void))
 I(MainDisplay_GetFrameNumber, (void))
 I(MainDisplay_GetKeepCentered, (void))
 I(MainDisplay_GetSelectedIndex, (void))
-I(MainDisplay_GetShowCameraCoverageMinCameras, (void))
 I(MainDisplay_GetShowLatency, (void))
 I(MainDisplay_GetShowRigidObjectsInSkins, (void))
 I(MainDisplay_GetStudioCamDrawingFieldOfViewDepth, (void))
@@ -853,12 +834,8 @@ I(MainDisplay_SetDebugSkinRenderOptions_Objects, (int a0))
 I(MainDisplay_SetDebugSkinRenderOptions_Skins, (int a0))
 I(MainDisplay_SetDebugSkinRenderOptions_Wireframe, (int a0))
 I(MainDisplay_SetDistortionOption, (int a0))
-I(MainDisplay_SetDrawingCameraCoverage, (int a0))
 I(MainDisplay_SetDrawingCameraRays, (int a0))
 I(MainDisplay_SetDrawingCameras, (int a0))
-I(MainDisplay_SetDrawingCaptureVolume, (int a0))
-I(MainDisplay_SetDrawingFieldOfView, (int a0))
-I(MainDisplay_SetDrawingFieldOfViewDepth, (int a0))
 I(MainDisplay_SetDrawingFloor, (int a0))
 I(MainDisplay_SetFocusByMouse, (float a0, float a1))
 I(MainDisplay_SetForceFactor, (float a0))
@@ -875,7 +852,6 @@ I(MainDisplay_SetUseCameraConeForCoverage, (int a0))
 I(MainDisplay_SetUsingDebugSkinRenderOptions, (int a0))
 I(MainDisplay_SetViewParams, (int a0, float a1, float a2, float a3, float a4, float a5, float a6))
 I(MainDisplay_ShowBackCalculatedTracks, (int a0))
-I(MainDisplay_ShowCameraCoverageMinCameras, (int a0))
 I(MainDisplay_ShowForceplateMoments, (int a0))
 I(MainDisplay_ShowForceplateNumbers, (int a0))
 I(MainDisplay_ShowForces, (int a0))
@@ -1152,7 +1128,9 @@ I(Orion_AdditionalCapture_SetTriggerMode, (P a0, int a1))
 I(Orion_AdditionalCapture_SetVisible3d, (P a0, int a1, int a2))
 I(Orion_AdditionalCapture_Unload, (int a0, P a1))
 I(Orion_AddMarkerSet, (int a0, S a1))
-I(Orion_CaptureManifest_Get, (int a0, P a1))
+/* No capture is known: the manifest the caller passes (CaptureManifest.vb's CaptureManifestInterop,
+ * 176820 bytes laid out as ANSI) comes back empty. */
+int Orion_CaptureManifest_Get(int a0, P a1) { memset(a1, 0, 176820); return 0; }
 I(Orion_CaptureManifest_Set, (int a0, P a1))
 I(Orion_ClearCaptureFilename, (int a0))
 I(Orion_ClearLoadedSetupFileName, (void))
@@ -1299,15 +1277,11 @@ I(PostUndo_GetActive, (void))
 I(PostUndo_GetNumberAvailable, (void))
 I(PostUndo_Reset, (void))
 I(PostUndo_SetActive, (int a0))
-I(Project_AddCamera, (void))
 I(Project_ExportedMergedFile, (S a0))
 I(Project_GetCameraEnabledFlag, (int a0))
-I(Project_GetNumberOfCameras, (void))
 I(Project_GetUnits, (S a0))
 I(Project_GetUpAxis, (void))
 I(Project_Load, (S a0))
-I(Project_RemoveAllCameras, (void))
-I(Project_RemoveCamera, (int a0))
 I(Project_Save, (S a0))
 I(Project_SetCollectionName, (S a0))
 I(Project_SetCollectionNumber, (int a0))
@@ -1355,10 +1329,8 @@ I(RtAna_DigitalOutputOff, (int a0))
 I(RtAna_DigitalOutputOff2, (S a0, int a1))
 I(RtAna_DigitalOutputOn, (int a0))
 I(RtAna_DigitalOutputOn2, (S a0, int a1))
-I(SceneControl_GetFile, (S a0))
 I(SceneControl_GetOrientation, (double a0, double a1, double a2))
 I(SceneControl_GetOrigin, (double a0, double a1, double a2))
-I(SceneControl_SetFile, (S a0))
 I(SceneControl_SetOrientation, (double a0, double a1, double a2))
 I(SceneControl_SetOrigin, (double a0, double a1, double a2))
 D(SDK2_GetCamTrakDecimalPlaces, (void))
@@ -1418,8 +1390,6 @@ I(SetSave_UseExternalTrigger, (int a0))
 I(SetSave_VCX, (int a0))
 I(SetSave_WAV, (int a0))
 I(SetSelectedAxis, (int a0))
-I(SetSelectedCamera, (int a0))
-I(SetUserFilesDir, (S a0))
 I(SetVideoFilename, (S a0))
 I(Skeleton_CreateFromSkin, (void))
 I(Skeleton_DeleteModel, (void))
@@ -1473,10 +1443,13 @@ I(System_DumpSolverLog, (void))
 I(System_GetAbsMaxNumberOfCameras, (void))
 I(System_GetAbsMinNumberOfCameras, (void))
 I(System_GetBuildDate, (S a0))
-I(System_GetMaxNumberOfCameras, (void))
-I(System_GetNumberOfMarkerSlots, (void))
-I(System_SetMaxNumberOfCameras, (int a0))
-I(System_SetNumberOfMarkerSlots, (int a0))
+/* The system limits the program sets from its settings are read back under the getters' names. */
+static int g_nMaxCameras, g_nMarkerSlots;
+int System_SetMaxNumberOfCameras(int n) { g_nMaxCameras = n; return 0; }
+int System_GetMaxNumberOfCameras(void) { return g_nMaxCameras; }
+int GetMaxNumberOfCameras(void) { return g_nMaxCameras; }
+int System_SetNumberOfMarkerSlots(int n) { g_nMarkerSlots = n; return 0; }
+int System_GetNumberOfMarkerSlots(void) { return g_nMarkerSlots; }
 I(System_ToggleSolverLogEnabled, (void))
 I(TellVersionNumber, (int a0, int a1, int a2, int a3))
 I(Template_CompleteFrames, (int a0, int a1))
@@ -1746,3 +1719,74 @@ I(XYZGraphs_SetSizeOfSpikes, (float a0))
 I(XYZGraphs_SetSizeOfSwitches, (float a0))
 I(XYZGraphs_SetWindow, (P a0))
 I(XYZGraphs_Zoom, (int a0, int a1, int a2))
+
+/* State the camera-layout editor (004_VolumeBuilder) sets and reads back: the project's cameras
+ * (type, focal length, pose, selection), the capture-volume bounds, the display switches it
+ * toggles, the user-files folder and the scene file. What a caller sets, a later get returns; the
+ * start values are the ones 004's main form shows before it reads them back. */
+#define MAX_CAMERAS 64
+#define TEXT_MAX 260
+static struct { int type; float focal; double pose[6]; int selected; } g_Cameras[MAX_CAMERAS];
+static int g_nCameras, g_iCurrentCamera = -1, g_nGizmos;
+static float g_Bounds[6] = { -5000, 5000, -5000, 5000, 0, 10000 };
+static int g_FieldOfView, g_FieldOfViewDepth = 2000, g_Coverage, g_CoverageMinCameras = 3, g_CaptureVolume;
+static char g_UserFilesDir[TEXT_MAX], g_SceneFile[TEXT_MAX];
+
+static int CameraOk(int i) { return i >= 0 && i < g_nCameras; }
+static void CopyText(S dst, const char *src) { strncpy(dst, src, TEXT_MAX - 1); dst[TEXT_MAX - 1] = 0; }
+
+int Project_AddCamera(void)
+{
+    if (g_nCameras >= MAX_CAMERAS) return -1;
+    memset(&g_Cameras[g_nCameras++], 0, sizeof g_Cameras[0]);
+    return 0;
+}
+int Project_RemoveCamera(int i)
+{
+    if (!CameraOk(i)) return -1;
+    memmove(&g_Cameras[i], &g_Cameras[i + 1], (g_nCameras - i - 1) * sizeof g_Cameras[0]);
+    g_nCameras--;
+    if (g_iCurrentCamera >= g_nCameras) g_iCurrentCamera = -1;
+    return 0;
+}
+int Project_RemoveAllCameras(void) { g_nCameras = 0; g_iCurrentCamera = -1; return 0; }
+int Project_GetNumberOfCameras(void) { return g_nCameras; }
+int Camera_GetType(int i) { return CameraOk(i) ? g_Cameras[i].type : 0; }
+void Camera_SetType(int i, int type) { if (CameraOk(i)) g_Cameras[i].type = type; }
+float Camera_GetFocalLength(int i) { return CameraOk(i) ? g_Cameras[i].focal : 0; }
+void Camera_SetFocalLength(int i, float focal) { if (CameraOk(i)) g_Cameras[i].focal = focal; }
+int Camera_GetPosition(int i, P pose) { if (!CameraOk(i)) return -1; memcpy(pose, g_Cameras[i].pose, sizeof g_Cameras[i].pose); return 0; }
+int Camera_SetPosition(int i, P pose) { if (!CameraOk(i)) return -1; memcpy(g_Cameras[i].pose, pose, sizeof g_Cameras[i].pose); return 0; }
+int Camera_IsSelected(int i) { return CameraOk(i) && g_Cameras[i].selected; }
+int Camera_SetSelected(int i, int on) { if (!CameraOk(i)) return -1; g_Cameras[i].selected = on != 0; return 0; }
+int Camera_ToggleSelected(int i) { if (!CameraOk(i)) return -1; g_Cameras[i].selected = !g_Cameras[i].selected; return 0; }
+int Camera_SetAsSelected(int i)
+{
+    int k;
+    if (!CameraOk(i)) return -1;
+    for (k = 0; k < g_nCameras; k++) g_Cameras[k].selected = k == i;
+    g_iCurrentCamera = i;
+    return 0;
+}
+int Camera_GetCurrent(void) { return g_iCurrentCamera; }
+int GetSelectedCamera(void) { return g_iCurrentCamera; }
+int SetSelectedCamera(int i) { g_iCurrentCamera = CameraOk(i) ? i : -1; return 0; }
+int Calibration_GetSpaceBounds(P bounds) { memcpy(bounds, g_Bounds, sizeof g_Bounds); return 0; }
+int Calibration_SetSpaceBounds(P bounds) { memcpy(g_Bounds, bounds, sizeof g_Bounds); return 0; }
+int MainDisplay_GetDrawingFieldOfView(void) { return g_FieldOfView; }
+int MainDisplay_SetDrawingFieldOfView(int on) { g_FieldOfView = on; return 0; }
+int MainDisplay_GetDrawingFieldOfViewDepth(void) { return g_FieldOfViewDepth; }
+int MainDisplay_SetDrawingFieldOfViewDepth(int depth) { g_FieldOfViewDepth = depth; return 0; }
+int MainDisplay_GetDrawingCameraCoverage(void) { return g_Coverage; }
+int MainDisplay_SetDrawingCameraCoverage(int on) { g_Coverage = on; return 0; }
+int MainDisplay_GetShowCameraCoverageMinCameras(void) { return g_CoverageMinCameras; }
+int MainDisplay_ShowCameraCoverageMinCameras(int n) { g_CoverageMinCameras = n; return 0; }
+int MainDisplay_SetDrawingCaptureVolume(int on) { g_CaptureVolume = on; return 0; }
+int GetUserFilesDir(S dir) { CopyText(dir, g_UserFilesDir); return 0; }
+int SetUserFilesDir(S dir) { CopyText(g_UserFilesDir, dir); return 0; }
+int SceneControl_GetFile(S file) { CopyText(file, g_SceneFile); return 0; }
+int SceneControl_SetFile(S file) { CopyText(g_SceneFile, file); return 0; }
+/* No path symbols are defined here, so a path is the same with them and without. */
+int Filename_InsertPathSymbols(S path, S symbolPath) { CopyText(symbolPath, path); return 0; }
+int Filename_RemovePathSymbols(S symbolPath, S path) { CopyText(path, symbolPath); return 0; }
+int GizmoManager_EnableGizmo(int kind, int iCamera, S mode) { return ++g_nGizmos; }

@@ -38,7 +38,6 @@ namespace DevComponents.AdvTree
     {
         public NodeConnector() { }
         public Color LineColor { get; set; } = SystemColors.ControlText;
-        public int LineWidth { get; set; } = 1;
     }
 
     /// <summary>A cell of a node; the first cell holds the node's text.</summary>
@@ -53,9 +52,6 @@ namespace DevComponents.AdvTree
             get { return Parent != null && Parent.Cells.IndexOf(this) == 0 ? Parent.Text : m_Text; }
             set { if (Parent != null && Parent.Cells.IndexOf(this) == 0) Parent.Text = value; else m_Text = value ?? ""; Parent?.Invalidate(); }
         }
-        public object Tag { get; set; }
-        public bool Editable { get; set; } = true;
-        public ElementStyle StyleNormal { get; set; }
     }
 
     public class CellCollection : Collection<Cell>
@@ -83,13 +79,10 @@ namespace DevComponents.AdvTree
         public object Tag { get; set; }
         public string Text { get { return m_Text; } set { m_Text = value ?? ""; Invalidate(); } }
         public int ImageIndex { get; set; } = -1;
-        public Image Image { get; set; }
         public bool Editable { get; set; } = true;
-        public bool Selectable { get; set; } = true;
         public bool FullRowBackground { get; set; }
         public ElementStyle Style { get; set; }
         public ElementStyle StyleExpanded { get; set; }
-        public ElementStyle StyleSelected { get; set; }
         public bool Visible { get { return m_Visible; } set { m_Visible = value; Invalidate(); } }
         public bool Expanded
         {
@@ -97,8 +90,6 @@ namespace DevComponents.AdvTree
             set { if (m_Expanded == value) return; m_Expanded = value; Invalidate(); }
         }
         public void Expand() { Expanded = true; }
-        public void Collapse() { Expanded = false; }
-        public void Toggle() { Expanded = !Expanded; }
         public void ExpandAll() { Expanded = true; foreach (Node n in Nodes) n.ExpandAll(); }
         public void CollapseAll() { Expanded = false; foreach (Node n in Nodes) n.CollapseAll(); }
         /// <summary>A control shown in the node's row, below the node's text.</summary>
@@ -115,7 +106,7 @@ namespace DevComponents.AdvTree
         }
         internal object OwnerObject;
         public Node Parent { get { return OwnerObject as Node; } }
-        public AdvTree TreeControl { get { return OwnerObject is Node ? ((Node)OwnerObject).TreeControl : OwnerObject as AdvTree; } }
+        internal AdvTree TreeControl { get { return OwnerObject is Node ? ((Node)OwnerObject).TreeControl : OwnerObject as AdvTree; } }
         public int Level { get { return Parent == null ? 0 : Parent.Level + 1; } }
         public int Index
         {
@@ -125,13 +116,7 @@ namespace DevComponents.AdvTree
                 return owner == null ? -1 : owner.IndexOf(this);
             }
         }
-        public bool IsSelected { get { var t = TreeControl; return t != null && t.SelectedNodes.Contains(this); } }
-        public bool HasChildNodes { get { return Nodes.Count > 0; } }
-        public string FullPath
-        {
-            get { var t = TreeControl; string sep = t?.PathSeparator ?? "\\"; return Parent == null ? Text : Parent.FullPath + sep + Text; }
-        }
-        public void EnsureVisible() { for (Node p = Parent; p != null; p = p.Parent) p.Expanded = true; }
+        internal void EnsureVisible() { for (Node p = Parent; p != null; p = p.Parent) p.Expanded = true; }
         public void Remove() { (Parent != null ? Parent.Nodes : TreeControl?.Nodes)?.Remove(this); }
         internal void Invalidate() { TreeControl?.RefreshLayout(); }
         public override string ToString() { return m_Text; }
@@ -212,7 +197,6 @@ namespace DevComponents.AdvTree
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
         public ElementStyleCollection Styles { get; } = new ElementStyleCollection();
         public ElementStyle NodeStyle { get; set; }
-        public ElementStyle NodeStyleSelected { get; set; }
         public NodeConnector NodesConnector { get; set; }
         public eExpandButtonType ExpandButtonType { get; set; }
         public ImageList ImageList { get; set; }
@@ -221,14 +205,9 @@ namespace DevComponents.AdvTree
         public bool MultiSelect { get; set; }
         public eMultiSelectRule MultiSelectRule { get; set; }
         public bool CellEdit { get; set; }
-        public bool DragDropEnabled { get; set; }
 
         public event AdvTreeNodeEventHandler AfterNodeSelect;
         public event AdvTreeNodeEventHandler AfterNodeDeselect;
-        public event AdvTreeNodeEventHandler NodeClick;
-        public event AdvTreeNodeEventHandler NodeDoubleClick;
-        public event AdvTreeNodeEventHandler AfterExpand;
-        public event AdvTreeNodeEventHandler AfterCollapse;
         public event CellEditEventHandler BeforeCellEdit;
         public event CellEditEventHandler AfterCellEdit;
 
@@ -407,7 +386,6 @@ namespace DevComponents.AdvTree
             }
             else if (n != null && e.Button == MouseButtons.Right && !m_Selected.Contains(n)) SelectOnly(n, eTreeAction.Mouse);
             base.OnMouseDown(e);
-            if (n != null) NodeClick?.Invoke(this, new AdvTreeNodeEventArgs(eTreeAction.Mouse, n));
         }
 
         protected override void OnMouseDoubleClick(MouseEventArgs e)
@@ -416,14 +394,9 @@ namespace DevComponents.AdvTree
             Node n = GetNodeAt(e.Location);
             if (n == null) return;
             if (n.Nodes.Count > 0) ToggleExpand(n, eTreeAction.Mouse);
-            NodeDoubleClick?.Invoke(this, new AdvTreeNodeEventArgs(eTreeAction.Mouse, n));
         }
 
-        void ToggleExpand(Node n, eTreeAction action)
-        {
-            n.Expanded = !n.Expanded;
-            (n.Expanded ? AfterExpand : AfterCollapse)?.Invoke(this, new AdvTreeNodeEventArgs(action, n));
-        }
+        void ToggleExpand(Node n, eTreeAction action) { n.Expanded = !n.Expanded; }
 
         protected override bool IsInputKey(Keys keyData)
         {
@@ -451,7 +424,7 @@ namespace DevComponents.AdvTree
         }
 
         /// <summary>Starts editing a node's text in place (BeforeCellEdit may cancel it).</summary>
-        public void BeginEdit(Node node)
+        void BeginEdit(Node node)
         {
             EndEdit(true);
             var before = new CellEditEventArgs(node.Cells[0], eTreeAction.Code, node.Text);
@@ -475,7 +448,7 @@ namespace DevComponents.AdvTree
 
         /// <summary>Ends an edit: AfterCellEdit gets the new text (IsUserCanceled on cancel); unless it
         /// cancels, the node takes the text.</summary>
-        public void EndEdit(bool cancelEdit)
+        void EndEdit(bool cancelEdit)
         {
             if (m_Editor == null) return;
             TextBox editor = m_Editor;
@@ -521,7 +494,6 @@ namespace DevComponents.DotNetBar.Controls
         public string LicenseKey { get; set; }
         public event AdvTreeNodeEventHandler SelectionChanged;
         public event EventHandler PopupOpen;
-        public event EventHandler PopupClose;
 
         public Node SelectedNode
         {
@@ -537,7 +509,7 @@ namespace DevComponents.DotNetBar.Controls
         }
 
         /// <summary>Opens the tree under the control.</summary>
-        public void ShowDropDown()
+        void ShowDropDown()
         {
             if (m_DropDown != null) return;
             m_Opening = true;
@@ -551,7 +523,6 @@ namespace DevComponents.DotNetBar.Controls
                 var dd = m_DropDown;
                 m_DropDown = null;
                 dd.Items.Clear();
-                PopupClose?.Invoke(this, EventArgs.Empty);
             };
             m_DropDown.Show(this, new Point(0, Height));
             m_Tree.Focus();

@@ -16,13 +16,11 @@ namespace DevComponents.DotNetBar
         public string Name { get; set; }
         public virtual string Text { get; set; }
         public bool Visible { get; set; } = true;
-        public bool Enabled { get; set; } = true;
-        public object Tag { get; set; }
         public bool GlobalItem { get; set; }
         public Image Image { get; set; }
         public event EventHandler Click;
         /// <summary>Raises Click as a user click on the item does.</summary>
-        public virtual void RaiseClick() { OnClick(EventArgs.Empty); }
+        internal void RaiseClick() { OnClick(EventArgs.Empty); }
         protected virtual void OnClick(EventArgs e) { Click?.Invoke(this, e); }
     }
 
@@ -117,7 +115,7 @@ namespace DevComponents.DotNetBar
         }
 
         /// <summary>Shows the visible sub-items as a menu under the button; choosing one raises its Click.</summary>
-        public void ShowDropDown()
+        void ShowDropDown()
         {
             var menu = new ContextMenuStrip();
             foreach (var item in SubItems)
@@ -125,7 +123,6 @@ namespace DevComponents.DotNetBar
                 if (!item.Visible) continue;
                 var source = item;
                 var mi = new ToolStripMenuItem(item.Text ?? item.Name, item.Image);
-                mi.Enabled = item.Enabled;
                 var bi = item as ButtonItem;
                 if (bi != null) mi.Checked = bi.Checked;
                 mi.Click += (s, a) => source.RaiseClick();
@@ -163,11 +160,10 @@ namespace DevComponents.DotNetBar
     {
         Color m_SelectedColor = Color.Empty;
         public Rectangle SelectedColorImageRectangle { get; set; } = new Rectangle(2, 2, 12, 12);
-        public event EventHandler SelectedColorChanged;
         public Color SelectedColor
         {
             get { return m_SelectedColor; }
-            set { m_SelectedColor = value; Invalidate(); SelectedColorChanged?.Invoke(this, EventArgs.Empty); }
+            set { m_SelectedColor = value; Invalidate(); }
         }
         protected override void OnClick(EventArgs e)
         {

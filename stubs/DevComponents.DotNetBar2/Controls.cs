@@ -176,8 +176,6 @@ namespace DevComponents.DotNetBar.Controls
     /// <summary>A text box with an ElementStyle border.</summary>
     public class TextBoxX : TextBox
     {
-        public ElementStyle Border { get; } = new ElementStyle();
-        public string WatermarkText { get; set; }
     }
 
     /// <summary>A text box with a custom button at its right: clicking the button raises ButtonCustomClick.</summary>
@@ -213,7 +211,6 @@ namespace DevComponents.DotNetBar.Controls
     public class ComboBoxEx : ComboBox
     {
         public eDotNetBarStyle Style { get; set; }
-        public string WatermarkText { get; set; }
         protected override void OnDrawItem(DrawItemEventArgs e)
         {
             base.OnDrawItem(e);

@@ -16,9 +16,6 @@ namespace DevComponents.Editors
         public ComboItem(string text, Color foreColor) { Text = text; ForeColor = foreColor; }
         public string Text { get; set; } = "";
         public Color ForeColor { get; set; } = Color.Empty;
-        public Image Image { get; set; }
-        public object Tag { get; set; }
-        public string Name { get; set; }
         public override string ToString() { return Text; }
     }
 
@@ -74,7 +71,6 @@ namespace DevComponents.Editors
                 DecimalPlaces = Math.Max(2, places);
             }
         }
-        public string DisplayFormat { get; set; }
         static decimal ToDecimal(double v)
         {
             if (double.IsNaN(v)) return 0m;

@@ -82,7 +82,6 @@ namespace DevComponents.DotNetBar.Controls
         public double Increment { get; set; } = 1;
         public double MinValue { get; set; } = double.MinValue;
         public double MaxValue { get; set; } = double.MaxValue;
-        public string DisplayFormat { get { return DefaultCellStyle.Format; } set { DefaultCellStyle.Format = value; } }
         public Editors.eHorizontalAlignment InputHorizontalAlignment
         {
             get { return m_Alignment; }

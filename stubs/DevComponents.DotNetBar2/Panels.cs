@@ -97,7 +97,7 @@ namespace DevComponents.DotNetBar
         public Color DisabledBackColor { get; set; } = Color.Empty;
         public bool ExpandButtonVisible { get; set; } = true;
         public bool HideControlsWhenCollapsed { get; set; }
-        public int TitleHeight { get; set; } = 26;
+        const int TitleHeight = 26;
         public event ExpandChangeEventHandler ExpandedChanged;
         public string TitleText
         {

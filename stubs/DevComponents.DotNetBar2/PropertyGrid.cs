@@ -35,11 +35,6 @@ namespace DevComponents.DotNetBar
         public PropertySettings(string propertyName) { PropertyName = propertyName; }
         public string PropertyName { get; set; }
         public PropertyValueEditor ValueEditor { get; set; }
-        public string DisplayName { get; set; }
-        public string Category { get; set; }
-        public string Description { get; set; }
-        public bool ReadOnly { get; set; }
-        public bool Visible { get; set; } = true;
     }
 
     public class PropertySettingsCollection : Collection<PropertySettings>
@@ -144,7 +139,7 @@ namespace DevComponents.DotNetBar
                 {
                     PropertySettings s = m_Grid.PropertySettings[pd.Name];
                     if (s == null) list.Add(pd);
-                    else if (s.Visible) list.Add(new SettingsProperty(m_Grid, pd, s));
+                    else list.Add(new SettingsProperty(m_Grid, pd, s));
                 }
                 return new PropertyDescriptorCollection(list.ToArray());
             }
@@ -165,11 +160,8 @@ namespace DevComponents.DotNetBar
             }
             public PropertySettings Settings { get { return m_Settings; } }
             public PropertyDescriptor Inner { get { return m_Inner; } }
-            public override string DisplayName { get { return m_Settings.DisplayName ?? m_Inner.DisplayName; } }
-            public override string Category { get { return m_Settings.Category ?? m_Inner.Category; } }
-            public override string Description { get { return m_Settings.Description ?? m_Inner.Description; } }
             public override Type ComponentType { get { return m_Inner.ComponentType; } }
-            public override bool IsReadOnly { get { return m_Settings.ValueEditor == null && (m_Settings.ReadOnly || m_Inner.IsReadOnly); } }
+            public override bool IsReadOnly { get { return m_Settings.ValueEditor == null && m_Inner.IsReadOnly; } }
             public override Type PropertyType { get { return m_Inner.PropertyType; } }
             public override bool CanResetValue(object component) { return m_Inner.CanResetValue(component); }
             public override object GetValue(object component) { return m_Inner.GetValue(component); }
@@ -196,7 +188,9 @@ namespace DevComponents.DotNetBar
                 editor.EditValueChanged += (s, e) => changed = true;
                 service.DropDownControl(control);
                 object result = changed ? editor.EditValue : value;
-                if (changed) prop.Grid.RaisePropertyValueChanged(prop.Name);
+                // A changed value is reported by the grid as it stores it; an edit that leaves the
+                // value equal is reported here.
+                if (changed && Equals(result, value)) prop.Grid.RaisePropertyValueChanged(prop.Name);
                 control.Dispose();
                 return result;
             }

@@ -25,12 +25,10 @@ namespace DevComponents.DotNetBar
         public Color BorderLeftColor { get; set; } = Color.Empty;
         public eColorSchemePart BorderColorSchemePart { get; set; }
         public int BorderLightGradientAngle { get; set; }
-        public eStyleBorderType Border { get; set; }
         public eStyleBorderType BorderTop { get; set; }
         public eStyleBorderType BorderLeft { get; set; }
         public eStyleBorderType BorderRight { get; set; }
         public eStyleBorderType BorderBottom { get; set; }
-        public int BorderWidth { get; set; }
         public int BorderTopWidth { get; set; }
         public int BorderLeftWidth { get; set; }
         public int BorderRightWidth { get; set; }
@@ -45,8 +43,6 @@ namespace DevComponents.DotNetBar
         public int PaddingLeft { get; set; }
         public int PaddingRight { get; set; }
         public int PaddingBottom { get; set; }
-        public int MarginBottom { get; set; }
-        public Font Font { get; set; }
     }
 
     /// <summary>A colour that may instead come from a part of the colour scheme.</summary>
@@ -54,7 +50,6 @@ namespace DevComponents.DotNetBar
     {
         public Color Color { get; set; } = Color.Empty;
         public eColorSchemePart ColorSchemePart { get; set; }
-        public int Alpha { get; set; } = 255;
     }
 
     /// <summary>Style of PanelEx, ExpandablePanel (and its title) and TabControlPanel.</summary>

@@ -97,8 +97,6 @@ namespace DevComponents.DotNetBar
         TabItem m_TabItem;
         public TabControlPanel() { Dock = DockStyle.Fill; }
         public ItemStyle Style { get; } = new ItemStyle();
-        public ItemStyle StyleMouseOver { get; } = new ItemStyle();
-        public ItemStyle StyleMouseDown { get; } = new ItemStyle();
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
         public Color DisabledBackColor { get; set; } = Color.Empty;
         public TabItem TabItem
@@ -163,7 +161,9 @@ namespace DevComponents.DotNetBar
         public void EndInit()
         {
             if (--m_Initializing > 0) return;
-            if (m_PendingIndex >= 0 && m_PendingIndex < Tabs.Count) Select(Tabs[m_PendingIndex], eEventSource.Code);
+            // The selection the designer code set is applied without raising SelectedTabChanged: the form's
+            // handlers run only for selections made once it is initialized.
+            if (m_PendingIndex >= 0 && m_PendingIndex < Tabs.Count) m_SelectedTab = Tabs[m_PendingIndex];
             m_PendingIndex = -1;
             SyncPanels();
         }
@@ -309,7 +309,7 @@ namespace DevComponents.DotNetBar
         }
 
         /// <summary>Raises TabItemClose; unless cancelled and when AutoCloseTabs is set, removes the tab and its control.</summary>
-        public void CloseTab(TabItem tab, eEventSource source)
+        void CloseTab(TabItem tab, eEventSource source)
         {
             if (tab == null) return;
             var args = new TabStripActionEventArgs(tab, source);

@@ -78,9 +78,12 @@ namespace TXTextControl
 
         private void ShowPosition(object sender, EventArgs e)
         {
-            int pos = m_text.SelectionStart;
-            int line = m_text.GetLineFromCharIndex(pos);
-            m_position.Text = "Line " + (line + 1) + ", Column " + (pos - m_text.GetFirstCharIndexFromLine(line) + 1);
+            // Counted from the text itself (the box's own line functions count from 1 under Mono).
+            string text = m_text.Text;
+            int pos = Math.Min(m_text.SelectionStart, text.Length);
+            int line = 0, lineStart = 0;
+            for (int i = 0; i < pos; i++) if (text[i] == '\n') { line++; lineStart = i + 1; }
+            m_position.Text = "Line " + (line + 1) + ", Column " + (pos - lineStart + 1);
         }
     }
 }

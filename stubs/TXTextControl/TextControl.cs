@@ -64,8 +64,10 @@ namespace TXTextControl
             {
                 if (Owner != null)
                 {
+                    Owner.EditedLink = this;
                     Owner.Select(Start - 1, m_text.Length);
                     Owner.SelectedText = value;
+                    Owner.EditedLink = null;
                 }
                 m_text = value;
             }
@@ -163,6 +165,8 @@ namespace TXTextControl
 
     public class TextControl : RichTextBox
     {
+        private string m_lastText = "";
+        internal HypertextLink EditedLink;
         private ButtonBar m_buttonBar;
         private RulerBar m_rulerBar;
         private StatusBar m_statusBar;
@@ -172,6 +176,25 @@ namespace TXTextControl
             Selection = new Selection(this);
             HypertextLinks = new HypertextLinkCollection(this);
             Images = new ImageCollection(this);
+        }
+
+        /// <summary>Keeps the links on their text: those after an edit move with it, those it cuts into are dropped.</summary>
+        protected override void OnTextChanged(EventArgs e)
+        {
+            string text = Text;
+            int prefix = 0, suffix = 0;
+            while (prefix < text.Length && prefix < m_lastText.Length && text[prefix] == m_lastText[prefix]) prefix++;
+            while (suffix < text.Length - prefix && suffix < m_lastText.Length - prefix
+                   && text[text.Length - 1 - suffix] == m_lastText[m_lastText.Length - 1 - suffix]) suffix++;
+            int oldEnd = m_lastText.Length - suffix, delta = text.Length - m_lastText.Length;
+            foreach (HypertextLink link in HypertextLinks.Items.ToList())
+            {
+                if (link == EditedLink || link.Start - 1 + link.Length <= prefix) continue;
+                if (link.Start - 1 >= oldEnd) link.Start += delta;
+                else HypertextLinks.Items.Remove(link);
+            }
+            m_lastText = text;
+            base.OnTextChanged(e);
         }
 
         public Selection Selection { get; }

@@ -1,6 +1,3 @@
-Option Strict On
-Option Explicit On
-
 Namespace My.Resources
 
     'The strings and images the program shows. Resources.resx holds their values.

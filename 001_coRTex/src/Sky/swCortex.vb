@@ -812,7 +812,7 @@ Partial Public Class swCortex
                                   strFilename,
                                   g_GraphProperties.m_DescFilename,
                                   bZip,
-                                  StatusBarLogger,
+                                  Logger.StatusBarLogger,
                                   My.Forms.PackageCaptureDialog.bSupportFilesSelected)
         Else : Return (-1)
         End If
@@ -5066,7 +5066,7 @@ Partial Public Class swCortex
         Dim strErr As String
         strErr = "Graphing functions are not supported in the Live Mode"
         If (g_ProgramMode = 1) Then
-            StatusBarLogger.LogMessage(strErr)
+            Logger.StatusBarLogger.LogMessage(strErr)
             frmSky.Message(strErr)
             Return (False)
         End If

@@ -1,0 +1,83 @@
+/* Stands in for the Windows system DLLs (shell32, user32) that 001_coRTex declares and that its
+ * start path reaches under Mono, where they don't exist:
+ *  - SHGetFileInfo (SystemFileIconsManager.vb): the shell icon of a file or folder, asked by the
+ *    directory tree of the Quick Files form, which the program makes while it starts. Here it
+ *    answers a plain drawn icon of the size asked (16 small, 32 large) and an icon index that tells
+ *    folders from files, the two kinds the callers ask for.
+ *  - DestroyIcon (SystemFileIconsManager.vb): frees such an icon.
+ * Under Mono an icon handle is a GDI+ bitmap of libgdiplus (what Icon.FromHandle takes), so the
+ * icons are made and freed through libgdiplus.
+ * Built by stubs/native.targets into libWin32.so; 001's App.config maps the DLL names to it. */
+#include <dlfcn.h>
+#include <string.h>
+
+#define SHGFI_SMALLICON 0x1
+#define SHGFI_ICON 0x100
+#define FILE_ATTRIBUTE_DIRECTORY 0x10
+#define PIXEL_FORMAT_32BPP_ARGB 0x26200A
+
+typedef struct {
+    void *hIcon;
+    void *iIcon;
+    unsigned int dwAttributes;
+    char szDisplayName[260];
+    char szTypeName[80];
+} SHFILEINFO;
+
+typedef int (*CreateBitmapFn)(int, int, int, int, void *, void **);
+typedef int (*SetPixelFn)(void *, int, int, unsigned int);
+typedef int (*DisposeFn)(void *);
+
+static void *gdiplus(const char *name)
+{
+    static void *lib;
+    if (!lib) lib = dlopen("libgdiplus.so.0", RTLD_LAZY);
+    return lib ? dlsym(lib, name) : 0;
+}
+
+/* A folder: a yellow body with a tab; a file: a white page with a grey border. */
+static void *make_icon(int size, int folder)
+{
+    CreateBitmapFn create = (CreateBitmapFn)gdiplus("GdipCreateBitmapFromScan0");
+    SetPixelFn set = (SetPixelFn)gdiplus("GdipBitmapSetPixel");
+    void *bitmap = 0;
+    int x, y;
+    if (!create || !set || create(size, size, 0, PIXEL_FORMAT_32BPP_ARGB, 0, &bitmap) != 0) return 0;
+    for (y = 0; y < size; y++)
+        for (x = 0; x < size; x++) {
+            unsigned int c = 0;
+            if (folder) {
+                if (y >= size / 4 && y < size - 1) c = 0xFFE8C15A;
+                else if (y >= size / 8 && y < size / 4 && x < size / 2) c = 0xFFD9A93A;
+            } else if (x >= size / 8 && x < size - size / 8 && y < size - 1) {
+                int edge = x == size / 8 || x == size - size / 8 - 1 || y == 0 || y == size - 2;
+                c = edge ? 0xFF808080 : 0xFFFFFFFF;
+            }
+            set(bitmap, x, y, c);
+        }
+    return bitmap;
+}
+
+void *SHGetFileInfo(const char *pszPath, unsigned int dwFileAttributes, SHFILEINFO *psfi,
+                    unsigned int cbFileInfo, unsigned int uFlags)
+{
+    int folder = (dwFileAttributes & FILE_ATTRIBUTE_DIRECTORY) != 0;
+    const char *name = pszPath ? strrchr(pszPath, '/') : 0;
+    if (!psfi || cbFileInfo < sizeof(SHFILEINFO)) return 0;
+    memset(psfi, 0, sizeof(SHFILEINFO));
+    psfi->iIcon = (void *)(long)(folder ? 1 : 0);
+    psfi->dwAttributes = dwFileAttributes;
+    strncpy(psfi->szDisplayName, name ? name + 1 : (pszPath ? pszPath : ""), 259);
+    strcpy(psfi->szTypeName, folder ? "File folder" : "File");
+    if (uFlags & SHGFI_ICON) {
+        psfi->hIcon = make_icon((uFlags & SHGFI_SMALLICON) ? 16 : 32, folder);
+        if (!psfi->hIcon) return 0;
+    }
+    return (void *)1;
+}
+
+int DestroyIcon(void *hIcon)
+{
+    DisposeFn dispose = (DisposeFn)gdiplus("GdipDisposeImage");
+    return hIcon && dispose && dispose(hIcon) == 0;
+}
