@@ -95,7 +95,7 @@ L0:
             CommentLabel.Text = Filename.m_Comment
             SetNext(False)
         Else
-            ' In LIVE mode the comment keeps its previous text. Sources not listed leave Next and
+            ' With no source the comment keeps its previous text. Sources not listed leave Next and
             ' the comment as they were.
             Select Case RawData_GetSource()
                 Case SOURCE_NONE

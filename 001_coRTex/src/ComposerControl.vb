@@ -108,8 +108,8 @@ Partial Friend Class ComposerControl
 
 
     ''' <summary>
-    ''' In Browse mode the authoring panel is shown, with the thumbnails on their tab. In every
-    ''' other mode only BrowserPanel is shown, with SlideView1 moved into it and filling it.
+    ''' In the Cortex mode (1) the authoring panel is shown, with the thumbnails on their tab. In
+    ''' every other mode only BrowserPanel is shown, with SlideView1 moved into it and filling it.
     ''' </summary>
     Public Sub SetMode(ByVal iMode As Integer)
         If iMode = CortexDataTypes.Composer_Modes.Cortex Then

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Converter for a property whose value is a Def: text typed or picked in the grid goes to
 ''' DoConvertFrom, which derived converters implement against their list of defs.

@@ -1,9 +1,3 @@
-Option Explicit On
-
-Imports System.Runtime.InteropServices
-Imports System.Text
-
-
 ''' <summary>
 ''' The engine's entry points in Cortex.dll, one Declare per function the program calls. Numbers
 ''' go by value unless the engine fills them in (ByRef); text the engine fills in goes in a

@@ -1,8 +1,3 @@
-Option Explicit On
-
-Imports System.Runtime.InteropServices
-
-
 Partial Module EVaRT_dll_Declarations
 
     ''' <summary>

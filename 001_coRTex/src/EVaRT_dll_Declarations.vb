@@ -151,12 +151,12 @@ Partial Module EVaRT_dll_Declarations
     Public Const CONTEXT_OTHER As Integer = -5
     Public Const GROUP_MS_OR_MODEL As Integer = 1
 
-    ' Values of g_ProgramMode (3 is the player).
+    ' Values of g_ProgramMode: the numbers of LIVEMODE and POSTPROCESSMODE.
     Public Const MODE_LIVE As Integer = 1
     Public Const MODE_POST As Integer = 2
     Public Const MODE_POSTPROCESS As Integer = 2
 
-    ' Values of g_iCollectionSource.
+    ' Values of g_iCollectionSource: the numbers of SOURCE_RAWFILES and SOURCE_E1.
     Public Const COLLECTION_SOURCE_CAPTUREFILE As Integer = 1
     Public Const COLLECTION_SOURCE_LIVE As Integer = 3
 

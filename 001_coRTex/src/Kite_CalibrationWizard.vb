@@ -740,7 +740,7 @@ Private Sub UpdateControlsForPage()
     Next
 
 
-    ' Auto record is offered only in camera positioning mode with a live stream source.
+    ' Auto record is offered only in live mode with the cameras as the source.
     cbAutoRecord.Visible = ((g_ProgramMode = LIVEMODE) AndAlso (g_iCollectionSource = SOURCE_E1))
 
     ' The default offset group is shown only for Initial. Every other choice, including none,

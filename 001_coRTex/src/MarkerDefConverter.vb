@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Picks a marker (a link end, a segment's origin or axis marker): "&lt;Not Set&gt;" (index -1),
 ''' then the markers and the virtual markers of the model, by name.

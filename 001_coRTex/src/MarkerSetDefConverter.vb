@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Picks a live marker set for a device: "NONE" first, then every loaded marker set by name.
 ''' </summary>

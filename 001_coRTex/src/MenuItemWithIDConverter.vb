@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Shows a property whose value is an ID (of type T) by the label of its menu option, and offers
 ''' the options as a drop-down list. FilloutMenuOptions fills m_MenuOptions and m_DefaultOption;

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Base of the grid objects (defs, devices, graph settings). The properties come out in the order
 ''' the last SetPropertyOrder call named them; properties it does not name follow in alphabetical

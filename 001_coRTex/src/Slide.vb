@@ -339,7 +339,8 @@ Friend Class Slide
             If majorType = TYPE_3D Then
                 bHasSkeletonView = bHasSkeletonView OrElse CBool(m_Layout.GetFlagForViewType("ShowSkeleton", TYPE_3D))
                 bHasForcesView = bHasForcesView OrElse CBool(m_Layout.GetFlagForViewType("ShowForces", TYPE_3D))
-                ' Compares the full view type, not the major type, so only a VIDEO_3D pane counts.
+                ' Compares the full view type, not the major type, so only a reference-camera 3D pane
+                ' counts.
                 bHas3DVideoView = bHas3DVideoView OrElse (iViewType = TYPE_3D_REFCAMERA)
                 bHasSkinView = bHasSkinView OrElse CBool(m_Layout.GetFlagForViewType("ShowSkin", TYPE_3D))
             End If

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' Offers the values GenerateValuesList puts in m_List as a drop-down list. The list is rebuilt
 ''' each time the grid asks for it. Text converts to the list item that shows as that text; text

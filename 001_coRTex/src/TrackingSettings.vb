@@ -102,7 +102,7 @@ Friend Class TrackingSettings
     Private Sub TrackMinSeparationText_Change(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackMinSeparationText.Change
         Try
             EVaRT_dll_Declarations.TrackControl_SetMinSeparation(CSng(TrackMinSeparationText.Text))
-            ' Only a marker size change redraws the points layer.
+            ' Only a marker size change redraws the 3D view.
             MainForm.RedrawGraphics(TYPE_3D, False)
         Catch
             TrackMinSeparationText.SetText(CStr(EVaRT_dll_Declarations.TrackControl_GetMinSeparation()))

@@ -1,6 +1,3 @@
-Imports System.Drawing
-Imports coRTex.DockingControls
-
 ''' <summary>
 ''' A side panel of the main window torn off into its own window and docked back.
 ''' </summary>
@@ -17,8 +14,8 @@ Public Class DockManagerTests
             form.Controls.Add(host)
             form.Show()
 
-            Dim manager As New DockManager(host)
-            Dim floater As Floater = manager.Attach(toolsPanel, title)
+            Dim manager As New DockingControls.DockManager(host)
+            Dim floater As DockingControls.Floater = manager.Attach(toolsPanel, title)
             Assert.Same(floater, manager.Attach(toolsPanel))
             Assert.False(floater.Floating)
 

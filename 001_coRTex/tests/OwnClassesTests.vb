@@ -1,6 +1,3 @@
-Imports System.ComponentModel
-Imports coRTex
-
 ''' <summary>
 ''' The program's own base classes and converters as the property grids use them, and the capture
 ''' manifest's marker-set files.

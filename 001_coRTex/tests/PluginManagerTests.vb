@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports System.Reflection.Emit
-Imports MACTypes
-
 ''' <summary>
 ''' A plug-in panel built on MACTypes.cPanel; the tests copy this assembly into a plug-ins folder.
 ''' </summary>
@@ -77,9 +72,9 @@ Public Class PluginManagerTests
     Public Sub AnAssemblyWithATypeThatFailsToLoadIsReported()
         Dim folder As String = PluginFolder()
         ' BrokenPanel derives from a type whose assembly is never saved, so it cannot load.
-        Dim missing = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("MissingBase"), AssemblyBuilderAccess.Save)
+        Dim missing = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("MissingBase"), Emit.AssemblyBuilderAccess.Save)
         Dim baseType As Type = missing.DefineDynamicModule("MissingBase", "MissingBase.dll").DefineType("MissingBase", TypeAttributes.Public).CreateType()
-        Dim broken = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("BrokenPlugin"), AssemblyBuilderAccess.Save, folder)
+        Dim broken = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("BrokenPlugin"), Emit.AssemblyBuilderAccess.Save, folder)
         broken.DefineDynamicModule("BrokenPlugin", "BrokenPlugin.dll").DefineType("BrokenPanel", TypeAttributes.Public, baseType).CreateType()
         broken.Save("BrokenPlugin.dll")
 

@@ -1,9 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Linq
-Imports System.Reflection
-Imports MACTypes
-
 ''' <summary>
 ''' Drives a started coRTex.exe from inside. The tests copy this assembly into the program's
 ''' Plugins folder; the program makes this panel while it starts, and when COR_START_RESULT names a
@@ -16,6 +10,7 @@ Public Class StartDriverPanel
 
     Private WithEvents m_Timer As Timer
     Private m_Lines As New List(Of String)
+    Private m_Hooked, m_Shown As Boolean
 
     Public Sub New()
         If Environment.GetEnvironmentVariable("COR_START_RESULT") Is Nothing Then Return
@@ -25,11 +20,17 @@ Public Class StartDriverPanel
     End Sub
 
     Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
+        ' The timer also ticks inside the message loops of the start (the panel is made while the
+        ' main window loads): the steps begin only once the main window has been shown.
         Dim main As coRTex.MainForm = Application.OpenForms.OfType(Of coRTex.MainForm)().FirstOrDefault()
-        If main Is Nothing OrElse Not main.Visible OrElse Not coRTex.GlobalScope.g_bInit Then Return
+        If main Is Nothing Then Return
+        If Not m_Hooked Then AddHandler main.Shown, Sub() m_Shown = True
+        m_Hooked = True
+        If Not m_Shown Then Return
         m_Timer.Stop()
         Try
             m_Lines.Add("MainShown=True")
+            m_Lines.Add("SplashClosed=" & (coRTex.My.MyProject.Application.SplashScreen Is Nothing))
             m_Lines.Add("StartMode=" & coRTex.GlobalScope.g_ProgramMode)
             For Each steps As String In Environment.GetEnvironmentVariable("COR_START_STEPS").Split(","c)
                 Select Case steps
@@ -39,7 +40,7 @@ Public Class StartDriverPanel
                     Case "Retarget"
                         main.mnuCreateIKendoRetargetSkeleton.PerformClick()
                         Dim popup As Form = Application.OpenForms.OfType(Of coRTex.RetargetPopup)().FirstOrDefault()
-                        m_Lines.Add("Retarget=" & (popup IsNot Nothing AndAlso popup.Visible))
+                        m_Lines.Add("Retarget=" & (popup IsNot Nothing AndAlso popup.Visible) & "," & popup.Controls.Find("Retarget_CreateFromMODFile_Btn", True)(0).Enabled)
                         If popup IsNot Nothing Then popup.Close()
                 End Select
             Next
@@ -73,7 +74,11 @@ Public Class StartTests
         Dim plugins As String = Path.Combine(ExeDir, "Plugins")
         Directory.CreateDirectory(plugins)
         File.Copy(GetType(StartDriverPanel).Assembly.Location, Path.Combine(plugins, "StartDriver.dll"), True)
-        Directory.CreateDirectory(Path.Combine(SystemDir, "../Temp"))
+        ' A first start announces each user folder it creates with a message box; these tests start
+        ' the program on a machine where it has made them already.
+        For Each folder As String In {"Temp", "SkyFiles/CopyPerProject", "SkyFiles/SkyDocs/SkyFunctions"}
+            Directory.CreateDirectory(Path.Combine(SystemDir, "..", folder))
+        Next
         Dim result As String = Path.GetTempFileName()
         File.Delete(result)
         Try
@@ -83,7 +88,7 @@ Public Class StartTests
             info.EnvironmentVariables("COR_START_STEPS") = steps
             Using p As Process = Process.Start(info)
                 Dim errors = p.StandardError.ReadToEndAsync()
-                If Not p.WaitForExit(180000) Then
+                If Not p.WaitForExit(120000) Then
                     p.Kill()
                     Throw New TimeoutException("coRTex.exe did not close")
                 End If
@@ -103,10 +108,12 @@ Public Class StartTests
         Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
         Assert.Equal("True", seen("SplashShown"))
         Assert.Equal("True", seen("MainShown"))
+        Assert.Equal("True", seen("SplashClosed"))
         ' Post mode: post dashboard and frame selection shown, live dashboard hidden; and back.
         Assert.Equal("2,False,True,True", seen("PostMode"))
         Assert.Equal("1,True,False,False", seen("LiveMode"))
-        Assert.Equal("True", seen("Retarget"))
+        ' The retarget item opens the retarget dialog; unlicensed, its create button stays disabled.
+        Assert.Equal("True,False", seen("Retarget"))
     End Sub
 
     <Fact>

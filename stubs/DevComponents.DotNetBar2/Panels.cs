@@ -11,11 +11,7 @@ namespace DevComponents.DotNetBar
 {
     public class ExpandedChangeEventArgs : EventArgs
     {
-        public ExpandedChangeEventArgs(eEventSource source, bool newExpandedValue) { EventSource = source; NewExpandedValue = newExpandedValue; }
-        public eEventSource EventSource { get; }
-        public bool NewExpandedValue { get; }
     }
-    public enum eEventSource { Code = 0, Mouse = 1, Keyboard = 2 }
     public delegate void ExpandChangeEventHandler(object sender, ExpandedChangeEventArgs e);
 
     static class StylePainter
@@ -115,7 +111,7 @@ namespace DevComponents.DotNetBar
                 if (!value) { m_ExpandedHeight = Height; Height = TitleHeight; }
                 else if (m_ExpandedHeight > 0) Height = m_ExpandedHeight;
                 if (HideControlsWhenCollapsed) foreach (Control c in Controls) c.Visible = value;
-                ExpandedChanged?.Invoke(this, new ExpandedChangeEventArgs(eEventSource.Code, value));
+                ExpandedChanged?.Invoke(this, new ExpandedChangeEventArgs());
             }
         }
         public override Rectangle DisplayRectangle
@@ -163,22 +159,22 @@ namespace DevComponents.DotNetBar
         public bool Expanded
         {
             get { return m_Expanded; }
-            set { SetExpanded(value, eEventSource.Code); }
+            set { SetExpanded(value); }
         }
         public event ExpandChangeEventHandler ExpandedChanged;
 
-        void SetExpanded(bool value, eEventSource source)
+        void SetExpanded(bool value)
         {
             if (m_Expanded == value) return;
             m_Expanded = value;
             if (m_ExpandableControl != null) m_ExpandableControl.Visible = value;
             Invalidate();
-            ExpandedChanged?.Invoke(this, new ExpandedChangeEventArgs(source, value));
+            ExpandedChanged?.Invoke(this, new ExpandedChangeEventArgs());
         }
         protected override void OnDoubleClick(EventArgs e)
         {
             base.OnDoubleClick(e);
-            SetExpanded(!m_Expanded, eEventSource.Mouse);
+            SetExpanded(!m_Expanded);
         }
         protected override void OnPaint(PaintEventArgs e)
         {

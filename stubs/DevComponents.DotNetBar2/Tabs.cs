@@ -11,18 +11,11 @@ namespace DevComponents.DotNetBar
 {
     public class TabStripTabChangedEventArgs : EventArgs
     {
-        public TabStripTabChangedEventArgs(TabItem oldTab, TabItem newTab, eEventSource source) { OldTab = oldTab; NewTab = newTab; EventSource = source; }
-        public TabItem OldTab { get; }
-        public TabItem NewTab { get; }
-        public eEventSource EventSource { get; }
     }
     public delegate void TabStripTabChangedEventHandler(object sender, TabStripTabChangedEventArgs e);
 
     public class TabStripActionEventArgs : EventArgs
     {
-        public TabStripActionEventArgs(TabItem tab, eEventSource source) { TabItem = tab; EventSource = source; }
-        public TabItem TabItem { get; }
-        public eEventSource EventSource { get; }
         public bool Cancel { get; set; }
     }
     public delegate void TabStripActionEventHandler(object sender, TabStripActionEventArgs e);
@@ -145,7 +138,7 @@ namespace DevComponents.DotNetBar
         public TabItem SelectedTab
         {
             get { return m_SelectedTab; }
-            set { Select(value, eEventSource.Code); }
+            set { Select(value); }
         }
         public int SelectedTabIndex
         {
@@ -153,7 +146,7 @@ namespace DevComponents.DotNetBar
             set
             {
                 if (m_Initializing > 0 || value >= Tabs.Count) { m_PendingIndex = value; return; }
-                Select(value < 0 ? null : Tabs[value], eEventSource.Code);
+                Select(value < 0 ? null : Tabs[value]);
             }
         }
 
@@ -168,15 +161,14 @@ namespace DevComponents.DotNetBar
             SyncPanels();
         }
 
-        void Select(TabItem tab, eEventSource source)
+        void Select(TabItem tab)
         {
             if (tab != null && !Tabs.Contains(tab)) return;
             if (tab == m_SelectedTab) { SyncPanels(); return; }
-            TabItem old = m_SelectedTab;
             m_SelectedTab = tab;
             SyncPanels();
             Invalidate();
-            SelectedTabChanged?.Invoke(this, new TabStripTabChangedEventArgs(old, tab, source));
+            SelectedTabChanged?.Invoke(this, new TabStripTabChangedEventArgs());
         }
 
         internal void TabsChanged()
@@ -186,7 +178,7 @@ namespace DevComponents.DotNetBar
             {
                 int i = m_PendingIndex >= 0 && m_PendingIndex < Tabs.Count ? m_PendingIndex : 0;
                 m_PendingIndex = -1;
-                Select(Tabs[i], eEventSource.Code);
+                Select(Tabs[i]);
             }
             SyncPanels();
             Invalidate();
@@ -301,25 +293,25 @@ namespace DevComponents.DotNetBar
             using (Graphics g = CreateGraphics()) LayoutTabs(g);
             if (!m_CloseRect.IsEmpty && Rectangle.Inflate(m_CloseRect, 3, 3).Contains(e.Location))
             {
-                CloseTab(m_SelectedTab, eEventSource.Mouse);
+                CloseTab(m_SelectedTab);
                 return;
             }
             for (int i = 0; i < m_TabRects.Count; i++)
-                if (m_TabRects[i].Contains(e.Location)) { Select(Tabs[i], eEventSource.Mouse); break; }
+                if (m_TabRects[i].Contains(e.Location)) { Select(Tabs[i]); break; }
         }
 
         /// <summary>Raises TabItemClose; unless cancelled and when AutoCloseTabs is set, removes the tab and its control.</summary>
-        void CloseTab(TabItem tab, eEventSource source)
+        void CloseTab(TabItem tab)
         {
             if (tab == null) return;
-            var args = new TabStripActionEventArgs(tab, source);
+            var args = new TabStripActionEventArgs();
             TabItemClose?.Invoke(this, args);
             if (args.Cancel || !AutoCloseTabs) return;
             int index = Tabs.IndexOf(tab);
             Control attached = tab.AttachedControl;
             Tabs.Remove(tab);
             if (attached != null && attached.Parent == this) Controls.Remove(attached);
-            if (m_SelectedTab == null && Tabs.Count > 0) Select(Tabs[Math.Min(index, Tabs.Count - 1)], source);
+            if (m_SelectedTab == null && Tabs.Count > 0) Select(Tabs[Math.Min(index, Tabs.Count - 1)]);
         }
     }
 }

@@ -5,11 +5,19 @@
  *    answers a plain drawn icon of the size asked (16 small, 32 large) and an icon index that tells
  *    folders from files, the two kinds the callers ask for.
  *  - DestroyIcon (SystemFileIconsManager.vb): frees such an icon.
+ *  - Sleep (kernel32, GlobalScope.vb): waits the milliseconds asked, as the wizards, the workflow
+ *    and the progress popups do between steps.
+ *  - OpenProcess and GetExitCodeProcess (kernel32, Sky/SkyHelper.vb): the Sky helper that starts a
+ *    program and waits for it; the process id serves as its handle, and the exit code reads
+ *    STILL_ACTIVE (0x103) while the process runs.
  * Under Mono an icon handle is a GDI+ bitmap of libgdiplus (what Icon.FromHandle takes), so the
  * icons are made and freed through libgdiplus.
  * Built by stubs/native.targets into libWin32.so; 001's App.config maps the DLL names to it. */
 #include <dlfcn.h>
+#include <signal.h>
 #include <string.h>
+#include <sys/wait.h>
+#include <unistd.h>
 
 #define SHGFI_SMALLICON 0x1
 #define SHGFI_ICON 0x100
@@ -80,4 +88,28 @@ int DestroyIcon(void *hIcon)
 {
     DisposeFn dispose = (DisposeFn)gdiplus("GdipDisposeImage");
     return hIcon && dispose && dispose(hIcon) == 0;
+}
+
+void Sleep(int dwMilliseconds)
+{
+    if (dwMilliseconds > 0) usleep((useconds_t)dwMilliseconds * 1000);
+}
+
+int OpenProcess(int dwDesiredAccess, int bInheritHandle, int dwProcessId)
+{
+    return dwProcessId > 0 && kill(dwProcessId, 0) == 0 ? dwProcessId : 0;
+}
+
+/* The handle is the process id. A child of this process is waited for without blocking; a process
+ * another part of the runtime already reaped, or that is gone, counts as ended with code 0. */
+int GetExitCodeProcess(int hProcess, int *lpExitCode)
+{
+    int status = 0;
+    pid_t done;
+    if (hProcess <= 0 || !lpExitCode) return 0;
+    done = waitpid(hProcess, &status, WNOHANG);
+    if (done == hProcess) *lpExitCode = WIFEXITED(status) ? WEXITSTATUS(status) : 1;
+    else if (done == 0 || kill(hProcess, 0) == 0) *lpExitCode = 0x103;
+    else *lpExitCode = 0;
+    return 1;
 }
