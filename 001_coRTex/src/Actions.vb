@@ -36,14 +36,14 @@ Module Actions
         End Try
     End Sub
     Public Sub Action_2DDataView()
-        SetCurrentPaneType(T_CAM2D, Nothing)
-        MainForm.RedrawGraphics(T_CAM2D, 0)
+        SetCurrentPaneType(TYPE_2D, Nothing)
+        MainForm.RedrawGraphics(TYPE_2D, 0)
 
         ' The layout flag is written only when the menu item is checked; unchecked leaves the
         ' stored flag as it was.
         If MainForm.ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked = True Then
             'our code to turn that property to true
-            m_LayoutManager.SetFlagValue(T_CAM2D, "ShowGreyscaleImage", MainForm.ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_2D, "ShowGreyscaleImage", MainForm.ToolStripMenuItem_TwoD_ShowGreyscaleImage.Checked, "UI")
         End If
     End Sub
 
@@ -107,7 +107,7 @@ Module Actions
 
     Public Sub Action_ADDDataView()
         Try
-            SetCurrentPaneType(T_ADTK, Nothing)
+            SetCurrentPaneType(TYPE_ADD_GRAPHS, Nothing)
             MainForm.RedrawGraphics(0, 0) 'bug 13372 &16574
         Catch ex As Exception
             MessageBox.Show("ADDGraphsToolStripMenuItem_Click exception thrown = " + ex.ToString)
@@ -116,7 +116,7 @@ Module Actions
     Public Sub Action_XYZDataView()
         Try
             bDisplayedDataInvalid = True
-            SetCurrentPaneType(T_XYZ, Nothing)
+            SetCurrentPaneType(TYPE_XYZ_GRAPHS, Nothing)
             MainForm.RedrawGraphics(0, 0)
         Catch ex As Exception
             MessageBox.Show("XYZGraphToolStripMenuItem_Click exception thrown = " + ex.ToString)
@@ -124,7 +124,7 @@ Module Actions
     End Sub
     Public Sub Action_AnalogDataView()
         Try
-            SetCurrentPaneType(T_ANALOG, Nothing)
+            SetCurrentPaneType(TYPE_ANALOG, Nothing)
             MainForm.RedrawGraphics(0, 0)
         Catch ex As Exception
             MessageBox.Show("AnalogGraphsToolStripMenuItem_Click")
@@ -140,7 +140,7 @@ Module Actions
     End Sub
     Public Sub Action_PresentationDataView()
         Try
-            SetCurrentPaneType(T_LIVEPOSTRESULTS, Nothing)
+            SetCurrentPaneType(TYPE_PRESENTATION_GRAPHS, Nothing)
             MainForm.RedrawGraphics(0, 0)
         Catch ex As Exception
             MessageBox.Show("ToolStripMenuItem_DataView_presenationGraphs_Click")
@@ -166,19 +166,19 @@ Module Actions
         End Try
     End Sub
     Public Sub Action_DocDataView()
-        SetCurrentPaneType(T_DOCVIEW, Nothing)
+        SetCurrentPaneType(TYPE_DOC, Nothing)
         MainForm.RedrawGraphics(0, 0)
     End Sub
     Public Sub Action_WebDataView()
-        SetCurrentPaneType(T_WEBBROWSER, Nothing)
+        SetCurrentPaneType(TYPE_WEB, Nothing)
         MainForm.RedrawGraphics(0, 0)
     End Sub
     Public Sub Action_EmptyDataView()
-        SetCurrentPaneType(T_NOTHING, Nothing)
+        SetCurrentPaneType(TYPE_EMPTY, Nothing)
         MainForm.RedrawGraphics(0, 0)
     End Sub
     Public Sub Action_AsyncDeviceDataView()
-        SetCurrentPaneType(T_ADTK, Nothing)
+        SetCurrentPaneType(TYPE_ADD_GRAPHS, Nothing)
         MainForm.RedrawGraphics(0, 0) 'bug 13372 &16574
     End Sub
     Public Sub Action_SkyDataView()
@@ -198,7 +198,7 @@ Module Actions
         ' Only types that are not major type 3 and are not the document, web or empty views are
         ' limited to one pane. Those other types may be shown in several panes at once and are
         ' never pulled from another pane.
-        bClearExistingTypeIfDisplayed = (GetMajorType(type) <> 3) AndAlso (type <> T_DOCVIEW) AndAlso (type <> T_WEBBROWSER) AndAlso (type <> T_NOTHING)
+        bClearExistingTypeIfDisplayed = (GetMajorType(type) <> 3) AndAlso (type <> TYPE_DOC) AndAlso (type <> TYPE_WEB) AndAlso (type <> TYPE_EMPTY)
 
         'First, unbind the specified pane
         If (MainForm.GraphicsControl.DataTypeIsDisplayed(type) = True) Then
@@ -293,7 +293,7 @@ Module Actions
     End Sub
     Public Sub Action_CenterSelection()
         EVaRT_dll_Declarations.MainDisplay_CenterSelection()
-        MainForm.RedrawGraphics(T_3DVIEW, 0)
+        MainForm.RedrawGraphics(TYPE_3D, 0)
         EVaRT_dll_Declarations.MainDisplay_RequestRedraw(-1)
     End Sub
     Public Sub Action_KeepCentered()
@@ -541,7 +541,7 @@ Module Actions
         MainForm.ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
         MainForm.ctlCamerasPanel.RefreshMe()
         SettingsPopup.RefreshMe()
-        MainForm.RedrawGraphics(T_CAM2D, 0)
+        MainForm.RedrawGraphics(TYPE_2D, 0)
     End Sub
     Public Sub Action_SetFocusingCamera()
         ' bring up "Set Focus Camera" dialog
@@ -594,19 +594,19 @@ Module Actions
     End Sub
     Public Sub Action_Unzoom()
         SetStatusBarText("HotKeys UnzoomVert", True)
-        If MainForm.GraphicsControl.DataTypeIsDisplayed(T_XYZ) = True Then
+        If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_XYZ_GRAPHS) = True Then
             MainForm.ToolStripMenuItem_XYZ_UnZoomAmplitude_Click(MainForm.ToolStripMenuItem_XYZ_UnZoomAmplitude, New EventArgs())
         End If
     End Sub
     Public Sub Action_ZoomFramesIn()
         SetStatusBarText("HotKeys Zoom_Frames_In", True)
         ' Ignored outside post mode.
-        If g_ProgramMode = MODE_POST Then MainForm.ZoomFrames_In(85)
+        If g_ProgramMode = POSTPROCESSMODE Then MainForm.ZoomFrames_In(85)
     End Sub
     Public Sub Action_ZoomFramesOut()
         SetStatusBarText("HotKeys Zoom_Frames_Out", True)
         ' Ignored outside post mode.
-        If g_ProgramMode = MODE_POST Then MainForm.ZoomFrames_Out(15)
+        If g_ProgramMode = POSTPROCESSMODE Then MainForm.ZoomFrames_Out(15)
     End Sub
     ''' <summary>
     ''' The high frame is count - 1; for example, 1000 frames gives 0 to 999. When no frames are
@@ -615,7 +615,7 @@ Module Actions
     Public Sub Action_ZoomFramesAll()
         Dim highFrame As Integer
         SetStatusBarText("Zoom_Frames_All", True)
-        If g_ProgramMode = MODE_POST Then
+        If g_ProgramMode = POSTPROCESSMODE Then
             highFrame = EVaRT_dll_Declarations.LoadedTracks_GetNumberOfFrames() - 1
             If highFrame >= 0 Then
                 EVaRT_dll_Declarations.LoadedTracks_SetLowFrame(0)
@@ -719,7 +719,7 @@ Module Actions
     ''' </summary>
     Public Sub Action_PlayForward()
         ' hit Alt+right arrow key to go forward
-        If g_ProgramMode = MODE_LIVE Then
+        If g_ProgramMode = LIVEMODE Then
             MainForm.ctlLiveModeDashBoard.Play_Hotkey()
         Else
             MainForm.ctlPostProcessDashBoard.PlayForward_HotKey()
@@ -733,7 +733,7 @@ Module Actions
     ''' previous-frame action only while it is above 0.
     ''' </summary>
     Public Sub Action_NextFrame()
-        If g_ProgramMode = MODE_LIVE Then
+        If g_ProgramMode = LIVEMODE Then
             MainForm.ctlLiveModeDashBoard.NextFrame_HotKey()
         Else
             ' only next frame if not at end yet
@@ -741,7 +741,7 @@ Module Actions
         End If
     End Sub
     Public Sub Action_PrevFrame()
-        If g_ProgramMode = MODE_LIVE Then
+        If g_ProgramMode = LIVEMODE Then
             MainForm.ctlLiveModeDashBoard.PrevFrame_HotKey()
         Else
             ' only prev frame if not at beginning yet
@@ -1423,7 +1423,7 @@ Module Actions
             'Analog Tracks will have loaded.
             MainForm.ctlAnalogPanel.RefreshMe()
 
-            MainForm.RedrawGraphics(T_ANALOG, 0)
+            MainForm.RedrawGraphics(TYPE_ANALOG, 0)
 
         Catch ex As Exception
             MessageBox.Show("LoadCapture menu item exception = " + ex.ToString)
@@ -1641,8 +1641,8 @@ Module Actions
         'Jump in POST or LIVE to this capability. This can be very long in POST
         'This can move into the Controls code. RIght now here.
         EVaRT_dll_Declarations.ForcePlates_StoreForcePlateOffsets(-1)
-        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(T_3DVIEW)
-        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(T_LIVEPOSTRESULTS)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(TYPE_3D)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS)
     End Sub
     Public Sub Action_PauseWorkflow()
 
@@ -1770,7 +1770,7 @@ Module Actions
         GraphProperties.RegisterScripts()
 
         'Calculate and display the data.
-        MainForm.RedrawGraphics(T_LIVEPOSTRESULTS, 0)
+        MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
     End Sub
 
     ''' <summary>
@@ -1846,8 +1846,8 @@ Module Actions
         End If
 
         'redraw
-        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(T_3DVIEW)
-        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(T_LIVEPOSTRESULTS)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(TYPE_3D)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS)
 
     End Sub
     ''' <summary>
@@ -2020,7 +2020,7 @@ Module Actions
     Public Sub Action_SetShowStudioCameraEnabled(bEnabled As Boolean)
         'Set the boolean
         'mlayoutmanager has to be set
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowStudioCameraFieldOfView", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowStudioCameraFieldOfView", bEnabled, "UI")
     End Sub
     <ParameterName("Depth Of Field", SystemInt32)> _
     Public Sub Action_SetStudioCameraDepthOfField(iDepth As Integer)
@@ -2109,48 +2109,48 @@ Module Actions
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetLinearVelocityEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowSegCOMLinearVel", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMLinearVel", bEnabled, "UI")
 
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetLinearAccelerationEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowSegCOMLinearAcc", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMLinearAcc", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetAngularVelocityEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowSegCOMAngularVel", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMAngularVel", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetAngularAccelerationEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowSegCOMAngularAcc", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMAngularAcc", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetGravityVectorEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowSegCOMGravityVector", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMGravityVector", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetJointForcesEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowJointForces", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowJointForces", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetJointMomentsEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowJointMoments", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowJointMoments", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetGlobalCOMEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowGlobalCOM", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowGlobalCOM", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetForcesEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowForces", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowForces", bEnabled, "UI")
     End Sub
     ''' <summary>
     ''' The scale arrives as text.
@@ -2161,7 +2161,7 @@ Module Actions
         ' InvalidCastException, which is not caught here. The same value is then stored in the
         ' layout flags and pushed to the DLL before the redraw, so both agree.
         Dim scale As Single = iScale
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ForceVectorScale", scale, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ForceVectorScale", scale, "UI")
         EVaRT_dll_Declarations.MainDisplay_SetForceFactor(scale)
         EVaRT_dll_Declarations.MainDisplay_RequestRedraw(-1)
     End Sub
@@ -2169,12 +2169,12 @@ Module Actions
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetForcePlateMomentsEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowForceplateMoments", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowForceplateMoments", bEnabled, "UI")
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetForcePlateNumbersEnabled(bEnabled As Boolean)
         'Set the boolean
-        m_LayoutManager.SetFlagValue(T_3DVIEW, "ShowForceplateNumbers", bEnabled, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ShowForceplateNumbers", bEnabled, "UI")
     End Sub
     ''' <summary>
     ''' The incoming index is 1-based and converted to 0-based. An input of 0 is left at 0, so 0 and
@@ -2864,7 +2864,7 @@ Module Actions
             GraphProperties.RegisterScripts()
 
             ' force Post mode graph redraw
-            MainForm.RedrawGraphics(T_LIVEPOSTRESULTS, 0)
+            MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
 
         Catch ex As Exception
             Console.Write(ex.ToString)
@@ -2886,7 +2886,7 @@ Module Actions
             GraphProperties.RegisterScripts()
 
             ' force Post mode graph redraw
-            MainForm.RedrawGraphics(T_LIVEPOSTRESULTS, 0)
+            MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
 
         Catch ex As Exception
             Console.Write(ex.ToString)
@@ -2907,7 +2907,7 @@ Module Actions
             GraphProperties.RegisterScripts()
 
             ' force Post mode graph redraw
-            MainForm.RedrawGraphics(T_LIVEPOSTRESULTS, 0)
+            MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
 
         Catch ex As Exception
             Console.Write(ex.ToString)

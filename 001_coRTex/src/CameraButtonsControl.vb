@@ -48,7 +48,7 @@ Friend Class CameraButtonsControl
     End Sub
 
     Private Sub CollectionSourceChanged_Handler(iSource As Integer)
-        If iSource = COLLECTION_SOURCE_LIVE Then
+        If iSource = SOURCE_E1 Then
             Button_Settings.Text = My.Resources.strCameraSettings
             RefreshButtons()
         Else
@@ -114,7 +114,7 @@ Friend Class CameraButtonsControl
 
         ' The master camera is marked with four 2x2-pixel dots in its corners, only in live mode.
         ' Tag holds the camera index.
-        If CheckBox.Tag = m_iMasterCamera And g_iCollectionSource = COLLECTION_SOURCE_LIVE Then
+        If CheckBox.Tag = m_iMasterCamera And g_iCollectionSource = SOURCE_E1 Then
             e.Graphics.DrawRectangle(Pens.Black, 5, 5, 1, 1)
             e.Graphics.DrawRectangle(Pens.Black, CheckBox.Width - 7, 5, 1, 1)
             e.Graphics.DrawRectangle(Pens.Black, 5, CheckBox.Height - 7, 1, 1)
@@ -616,7 +616,7 @@ Friend Class CameraButtonsControl
 
 		' In a capture file the numbering must stay aligned with the recorded data, so the user
 		' must confirm with OK.
-		If g_iCollectionSource = COLLECTION_SOURCE_CAPTUREFILE Then
+		If g_iCollectionSource = SOURCE_RAWFILES Then
 			If MsgBox("Deleting cameras from an existing capture will create" & vbCr & "mis-alignment between cameras and their data.", MsgBoxStyle.OkCancel, Nothing) <> MsgBoxResult.Ok Then
 				Exit Sub
 			End If
@@ -685,7 +685,7 @@ Friend Class CameraButtonsControl
     Private Sub Button_Settings_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button_Settings.Click
 
         ' Live mode opens the camera settings. Other sources open the 2D playback tab.
-        If g_iCollectionSource = COLLECTION_SOURCE_LIVE Then
+        If g_iCollectionSource = SOURCE_E1 Then
             SettingsPopup.LoadOrPop(SettingsPopup.TabID.CAMERAS, SettingsPopup.TabID.SYSTEM)
         Else
             SettingsPopup.LoadOrPop(SettingsPopup.TabID.TWOD_PLAYBACK, SettingsPopup.TabID.LAST_SHOWN)

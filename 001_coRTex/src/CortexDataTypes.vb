@@ -1,4 +1,4 @@
-' Types of the CortexDataTypes namespace that MainForm.14.vb imports.
+' Types of the CortexDataTypes namespace that MainForm imports.
 Namespace Global.CortexDataTypes
 
     ''' <summary>

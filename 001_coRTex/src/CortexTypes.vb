@@ -1,4 +1,4 @@
-' Types of the CortexTypes namespace that DevicesControl.vb and Kite_CalibrationWizard.vb import.
+' Types of the CortexTypes namespace that DevicesControl.vb and Kite_CalibrationWizard.vb use.
 Namespace Global.CortexTypes
 
     ''' <summary>

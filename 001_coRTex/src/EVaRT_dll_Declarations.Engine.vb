@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The engine's entry points in Cortex.dll, one Declare per function the program calls. Numbers
 ''' go by value unless the engine fills them in (ByRef); text the engine fills in goes in a
-''' StringBuilder the caller sized; Object values pass through VariantMarshaler.
+''' StringBuilder the caller sized; Object values go as a VARIANT (UnmanagedType.Struct).
 ''' </summary>
 Partial Module EVaRT_dll_Declarations
 
@@ -52,11 +52,11 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function AnalogGraphs_AddAnalogChannelToCurrentPage Lib "Cortex.dll" (ByVal ChanName As String) As Integer
     Public Declare Function AnalogGraphs_AddPage Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetChannelName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal str As StringBuilder) As Integer
-    Public Declare Function AnalogGraphs_GetGraphProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef str As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function AnalogGraphs_GetGraphProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef str As Object, ByVal iValue As Integer) As Integer
     Public Declare Function AnalogGraphs_GetNumberOfGraphs Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetNumberOfPages Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetPackedActiveIndex Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function AnalogGraphs_GetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef retVal As Object) As Integer
+    Public Declare Function AnalogGraphs_GetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef retVal As Object) As Integer
     Public Declare Function AnalogGraphs_GetRectangle Lib "Cortex.dll" (ByVal iGraph As Integer, ByRef left As Integer, ByRef right As Integer, ByRef top As Integer, ByRef bottom As Integer) As Integer
     Public Declare Function AnalogGraphs_GetSelectedPage Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetSelectedPageTitle Lib "Cortex.dll" (ByVal sb As StringBuilder) As Integer
@@ -78,8 +78,8 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function AnalogGraphs_RemoveCurrentPage Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_Save Lib "Cortex.dll" (ByVal AnalogGraphsFilename As String) As Integer
     Public Declare Function AnalogGraphs_SetAnalogFramePlaybackOffset Lib "Cortex.dll" (ByVal iValue As Integer, ByVal bValue As Boolean) As Integer
-    Public Declare Function AnalogGraphs_SetGraphProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vValue As Object, ByVal iValue As Integer) As Integer
-    Public Declare Function AnalogGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vValue As Object) As Integer
+    Public Declare Function AnalogGraphs_SetGraphProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function AnalogGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function AnalogGraphs_SetSelectedPage Lib "Cortex.dll" (ByVal selectedPage As Integer) As Integer
     Public Declare Function AnalogGraphs_SetSelectedPageTitle Lib "Cortex.dll" (ByVal szText As String) As Integer
     Public Declare Function AnalogGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
@@ -102,7 +102,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function AnalysisGraphs_Redraw Lib "Cortex.dll" () As Integer
     Public Declare Function AnalysisGraphs_RedrawHighLights Lib "Cortex.dll" () As Integer
     Public Declare Function AnalysisGraphs_Release Lib "Cortex.dll" () As Integer
-    Public Declare Function AnalysisGraphs_SetProperty Lib "Cortex.dll" (ByVal propname As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal propval As Object) As Integer
+    Public Declare Function AnalysisGraphs_SetProperty Lib "Cortex.dll" (ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal propval As Object) As Integer
     Public Declare Function AnalysisGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
     Public Declare Function AnalysisGraphs_Zoom Lib "Cortex.dll" (ByVal iStep As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
 
@@ -354,9 +354,9 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Corvid_NewSubject Lib "Cortex.dll" (ByVal sz As StringBuilder) As Integer
 
     Public Declare Function DataVariable_GetID Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal sbID As StringBuilder) As Integer
-    Public Declare Function DataVariable_GetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef channelName As Object) As Integer
+    Public Declare Function DataVariable_GetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef channelName As Object) As Integer
     Public Declare Function DataVariable_GetType Lib "Cortex.dll" (ByVal varHandle As IntPtr) As Integer
-    Public Declare Function DataVariable_SetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal propname As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal CameraIndex As Object) As Integer
+    Public Declare Function DataVariable_SetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal CameraIndex As Object) As Integer
 
     Public Declare Function DEV_CanDestroy Lib "Cortex.dll" (ByVal DevicePointer As IntPtr) As Integer
     Public Declare Function DEV_CreateLiveDevice Lib "Cortex.dll" (ByVal DeviceType As Integer, ByVal ParentDevice As IntPtr) As IntPtr
@@ -375,23 +375,23 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function DEV_GetPropertyIsReadonly Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal szText As String) As Integer
     Public Declare Function DEV_GetPropertyName Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal iValue As Integer, ByVal osb As StringBuilder) As Integer
     Public Declare Function DEV_GetPropertyNumberOfStandardValues Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal PropertyName As String) As Integer
-    Public Declare Function DEV_GetPropertyStandardValue Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal PropertyName As String, ByVal iValue As Integer, ByVal sb As StringBuilder, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef vValue As Object) As Integer
+    Public Declare Function DEV_GetPropertyStandardValue Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal PropertyName As String, ByVal iValue As Integer, ByVal sb As StringBuilder, <MarshalAs(UnmanagedType.Struct)> ByRef vValue As Object) As Integer
     Public Declare Function DEV_GetPropertyType Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal propName As String) As Integer
-    Public Declare Function DEV_GetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal propName As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef PortName As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function DEV_GetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal propName As String, <MarshalAs(UnmanagedType.Struct)> ByRef PortName As Object, ByVal iValue As Integer) As Integer
     Public Declare Function DEV_GetReceivingStatus Lib "Cortex.dll" (ByVal Device As IntPtr) As Integer
     Public Declare Function DEV_GetType Lib "Cortex.dll" (ByVal dev As IntPtr) As Integer
     Public Declare Function DEV_GetTypeString Lib "Cortex.dll" (ByVal mType As Integer, ByVal strName As StringBuilder) As Integer
     Public Declare Function DEV_IsConnected Lib "Cortex.dll" (ByVal hHandle As IntPtr) As Integer
     Public Declare Function DEV_RefreshStateProperties Lib "Cortex.dll" (ByVal hHandle As IntPtr) As Integer
     Public Declare Function DEV_SetEnabled Lib "Cortex.dll" (ByVal hEncoder As IntPtr, ByVal iValue As Integer) As Integer
-    Public Declare Function DEV_SetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vstrComPort As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function DEV_SetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vstrComPort As Object, ByVal iValue As Integer) As Integer
     Public Declare Function DEV_TypeIsEyeTracker Lib "Cortex.dll" (ByVal devType As Integer) As Integer
     Public Declare Function DEV_TypeIsPlate Lib "Cortex.dll" (ByVal iDeviceType As Integer) As Integer
 
     Public Declare Function Device_Add Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Device_GetProperty Lib "Cortex.dll" (ByVal szText As String, ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef strSerialNumber As Object) As Integer
+    Public Declare Function Device_GetProperty Lib "Cortex.dll" (ByVal szText As String, ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef strSerialNumber As Object) As Integer
     Public Declare Function Device_Remove Lib "Cortex.dll" (ByVal szText As String, ByVal iValue As Integer) As Integer
-    Public Declare Function Device_SetProperty Lib "Cortex.dll" (ByVal szText As String, ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vValue As Object) As Integer
+    Public Declare Function Device_SetProperty Lib "Cortex.dll" (ByVal szText As String, ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
 
     Public Declare Function DrawRuler_GetDrawCycles Lib "Cortex.dll" () As Integer
     Public Declare Function DrawRuler_GetDrawEvents Lib "Cortex.dll" () As Integer
@@ -486,12 +486,12 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Events_DestroyGroup Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Events_GetCycleInstance Lib "Cortex.dll" (ByVal iCycle As Integer, ByVal iInstance As Integer, ByRef lCycleStartFrame As Integer, ByRef lCycleStopFrame As Integer) As Integer
     Public Declare Function Events_GetCycleIntsanceSelection Lib "Cortex.dll" (ByVal ClickedCycle As Integer, ByVal ClickedCycleInstance As Integer) As Integer
-    Public Declare Function Events_GetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef pValue As Object) As Integer
+    Public Declare Function Events_GetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef pValue As Object) As Integer
     Public Declare Function Events_GetEventGaitType Lib "Cortex.dll" (ByVal iEvent As Integer) As Integer
     Public Declare Function Events_GetEventInGroup Lib "Cortex.dll" (ByVal iGroup As Integer, ByVal iEventInGroup As Integer) As Integer
     Public Declare Function Events_GetEventInstance Lib "Cortex.dll" (ByVal nEvent As Integer, ByVal nInstance As Integer) As Integer
     Public Declare Function Events_GetEventInstance_Context Lib "Cortex.dll" (ByVal iEvent As Integer, ByVal iValue As Integer) As Integer
-    Public Declare Function Events_GetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef kind As Object) As Integer
+    Public Declare Function Events_GetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef kind As Object) As Integer
     Public Declare Function Events_GetEventSelection Lib "Cortex.dll" (ByRef iEvent As Integer, ByRef iResultType As Integer) As Integer
     Public Declare Function Events_GetEventType Lib "Cortex.dll" (ByVal iEvent As Integer) As Integer
     Public Declare Function Events_GetNumberOfCycleInstances Lib "Cortex.dll" (ByVal iCycle As Integer) As Integer
@@ -509,9 +509,9 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Events_RemoveEventInstance Lib "Cortex.dll" (ByVal nEvent As Integer, ByVal nInstance As Integer) As Integer
     Public Declare Function Events_RemoveEventInstance_Context Lib "Cortex.dll" (ByVal iEvent As Integer, ByVal iValue As Integer) As Integer
     Public Declare Function Events_SetCycleIntsanceSelection Lib "Cortex.dll" (ByVal ClickedCycle As Integer, ByVal ClickedCycleInstance As Integer, ByVal bValue As Boolean) As Integer
-    Public Declare Function Events_SetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vValue As Object) As Integer
+    Public Declare Function Events_SetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function Events_SetEventInstance Lib "Cortex.dll" (ByVal nEvent As Integer, ByVal nInstance As Integer, ByVal iFrame As Integer) As Integer
-    Public Declare Function Events_SetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal newValue As Object) As Integer
+    Public Declare Function Events_SetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal newValue As Object) As Integer
     Public Declare Function Events_SetEventSelection Lib "Cortex.dll" (ByVal Index As Integer, ByVal nInstance As Integer) As Integer
     Public Declare Function Events_UnloadDefinitions Lib "Cortex.dll" () As Integer
 
@@ -698,10 +698,10 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Kinetics_ShowSegCOMLinearAcc Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Kinetics_ShowSegCOMLinearVel Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
-    Public Declare Function KineticsGraph_GetChildren Lib "Cortex.dll" (ByVal kGraph As Integer, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef vParent As Object) As Integer
+    Public Declare Function KineticsGraph_GetChildren Lib "Cortex.dll" (ByVal kGraph As Integer, <MarshalAs(UnmanagedType.Struct)> ByRef vParent As Object) As Integer
     Public Declare Function KineticsGraph_GetCurrentGraph Lib "Cortex.dll" () As Integer
-    Public Declare Function KineticsGraph_GetProperty Lib "Cortex.dll" (ByVal kGraph As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef sHeader As Object) As Integer
-    Public Declare Function KineticsGraph_GetSeriesList Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef vNames As Object) As Integer
+    Public Declare Function KineticsGraph_GetProperty Lib "Cortex.dll" (ByVal kGraph As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef sHeader As Object) As Integer
+    Public Declare Function KineticsGraph_GetSeriesList Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.Struct)> ByRef vNames As Object) As Integer
     Public Declare Function KineticsGraph_GetSeriesValue Lib "Cortex.dll" (ByVal iValue As Integer) As Double
     Public Declare Function KineticsGraph_SetVisibility Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
 
@@ -716,7 +716,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function KinGraphs_Redraw Lib "Cortex.dll" () As Integer
     Public Declare Function KinGraphs_RedrawHighLights Lib "Cortex.dll" () As Integer
     Public Declare Function KinGraphs_Release Lib "Cortex.dll" () As Integer
-    Public Declare Function KinGraphs_SetProperty Lib "Cortex.dll" (ByVal propname As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal propval As Object) As Integer
+    Public Declare Function KinGraphs_SetProperty Lib "Cortex.dll" (ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal propval As Object) As Integer
     Public Declare Function KinGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
     Public Declare Function KinGraphs_Zoom Lib "Cortex.dll" (ByVal iStep As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
 
@@ -1124,9 +1124,9 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ModelControl_SetSkinUseInverseGlobalScale Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
 
     Public Declare Function MQ16_Add Lib "Cortex.dll" () As Integer
-    Public Declare Function MQ16_GetProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef vValue As Object) As Integer
+    Public Declare Function MQ16_GetProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef vValue As Object) As Integer
     Public Declare Function MQ16_Remove Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function MQ16_SetProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vValue As Object) As Integer
+    Public Declare Function MQ16_SetProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
 
     Public Declare Function Nail_ChangeSubRegionIndex Lib "Cortex.dll" (ByVal iOld As Integer, ByVal iNew As Integer) As Integer
     Public Declare Function Nail_GetMarkerInSubRegion Lib "Cortex.dll" (ByVal iRegion As Integer, ByVal iAttachment As Integer, ByRef iMarker As Integer, ByRef fValue As Single, ByRef fValue2 As Single, ByRef z As Single, ByRef fMaxErr As Single) As Integer
@@ -1472,7 +1472,7 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function SkyInterop_GetCommandToExecute Lib "Cortex.dll" (ByVal sbCommand As StringBuilder) As Integer
     Public Declare Function SkyInterop_GetScriptToExecute Lib "Cortex.dll" (ByVal sbScript As StringBuilder) As Integer
-    Public Declare Function SkyInterop_SetCommandReturn Lib "Cortex.dll" (ByVal bReturn As Boolean, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal varReturn As Object) As Integer
+    Public Declare Function SkyInterop_SetCommandReturn Lib "Cortex.dll" (ByVal bReturn As Boolean, <MarshalAs(UnmanagedType.Struct)> ByVal varReturn As Object) As Integer
 
     Public Declare Function Solver_AttachMarker Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal iGridRow As Integer, ByVal iValue As Integer) As Integer
     Public Declare Function Solver_AttachSelectedMarkers Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal iValue As Integer) As Integer
@@ -1612,7 +1612,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserCalculation_GetHandle Lib "Cortex.dll" (ByVal calcIndex As Integer) As IntPtr
     Public Declare Function UserCalculation_GetIndex Lib "Cortex.dll" (ByVal str As String) As Integer
     Public Declare Function UserCalculation_GetLeftOperandHandle Lib "Cortex.dll" (ByVal calchandle As IntPtr) As IntPtr
-    Public Declare Function UserCalculation_GetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef psz As Object) As Integer
+    Public Declare Function UserCalculation_GetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef psz As Object) As Integer
     Public Declare Function UserCalculation_GetRightOperandHandle Lib "Cortex.dll" (ByVal calchandle As IntPtr) As IntPtr
     Public Declare Function UserCalculation_InitializeLeftOperand Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr, ByVal iValue As Integer) As Integer
     Public Declare Function UserCalculation_InitializeRightOperand Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr, ByVal iValue As Integer) As Integer
@@ -1620,7 +1620,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserCalculation_LoadLocal Lib "Cortex.dll" () As Integer
     Public Declare Function UserCalculation_MoveDown Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr) As Integer
     Public Declare Function UserCalculation_MoveUp Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr) As Integer
-    Public Declare Function UserCalculation_SetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szText As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal szText2 As Object) As Integer
+    Public Declare Function UserCalculation_SetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szText As String, <MarshalAs(UnmanagedType.Struct)> ByVal szText2 As Object) As Integer
 
     Public Declare Function UserGraphs_AddPage Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_CalculateDataVariables_Post Lib "Cortex.dll" (ByVal iFrame As Integer) As Integer
@@ -1634,18 +1634,18 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserGraphs_ExtendNormalRangeForAllSelectedPages Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetDrawCycles Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetGraphIndex Lib "Cortex.dll" () As Integer
-    Public Declare Function UserGraphs_GetGraphPageProperty Lib "Cortex.dll" (ByVal iPage As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef vRetVal As Object) As Integer
-    Public Declare Function UserGraphs_GetGraphProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef varProperty As Object) As Integer
+    Public Declare Function UserGraphs_GetGraphPageProperty Lib "Cortex.dll" (ByVal iPage As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef vRetVal As Object) As Integer
+    Public Declare Function UserGraphs_GetGraphProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varProperty As Object) As Integer
     Public Declare Function UserGraphs_GetHighFrame Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetLowFrame Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetNumberOfGraphPages Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetNumberOfGraphs Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetNumberOfSeries Lib "Cortex.dll" (ByVal iGraph As Integer) As Integer
     Public Declare Function UserGraphs_GetPageIndex Lib "Cortex.dll" () As Integer
-    Public Declare Function UserGraphs_GetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef varName As Object) As Integer
+    Public Declare Function UserGraphs_GetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varName As Object) As Integer
     Public Declare Function UserGraphs_GetRectangle Lib "Cortex.dll" (ByVal iGraph As Integer, ByRef left As Integer, ByRef right As Integer, ByRef top As Integer, ByRef bottom As Integer) As Integer
     Public Declare Function UserGraphs_GetSeriesDataVariableHandle Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeriesIndex As Integer) As IntPtr
-    Public Declare Function UserGraphs_GetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeries As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByRef varProperty As Object) As Integer
+    Public Declare Function UserGraphs_GetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeries As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varProperty As Object) As Integer
     Public Declare Function UserGraphs_GetSeriesStatistics_Maximum Lib "Cortex.dll" (ByVal iPage As Integer, ByVal iGraph As Integer, ByVal iSeries As Integer) As Single
     Public Declare Function UserGraphs_GetSeriesStatistics_Mean Lib "Cortex.dll" (ByVal iPage As Integer, ByVal iGraph As Integer, ByVal iSeries As Integer) As Single
     Public Declare Function UserGraphs_GetSeriesStatistics_Minimum Lib "Cortex.dll" (ByVal iPage As Integer, ByVal iGraph As Integer, ByVal iSeries As Integer) As Single
@@ -1675,12 +1675,12 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserGraphs_SetError Lib "Cortex.dll" (ByVal index As Integer, ByVal szText As String) As Integer
     Public Declare Function UserGraphs_SetFrame_Post Lib "Cortex.dll" (ByVal iFrame As Integer, ByVal bValue As Boolean) As Integer
     Public Declare Function UserGraphs_SetGraphIndex Lib "Cortex.dll" (ByVal iCurrentGraph As Integer) As Integer
-    Public Declare Function UserGraphs_SetGraphProperty Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vValue As Object) As Integer
+    Public Declare Function UserGraphs_SetGraphProperty Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function UserGraphs_SetNumberOfGraphs Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function UserGraphs_SetPageForGetProperty Lib "Cortex.dll" (ByVal iPage As Integer) As Integer
     Public Declare Function UserGraphs_SetPageIndex Lib "Cortex.dll" (ByVal iSelectedPage As Integer) As Integer
-    Public Declare Function UserGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal FullSpec As Object) As Integer
-    Public Declare Function UserGraphs_SetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iValue As Integer, ByVal szText As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal lValue As Object) As Integer
+    Public Declare Function UserGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal FullSpec As Object) As Integer
+    Public Declare Function UserGraphs_SetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iValue As Integer, ByVal szText As String, <MarshalAs(UnmanagedType.Struct)> ByVal lValue As Object) As Integer
     Public Declare Function UserGraphs_SetSeriesValue Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeries As Integer, ByVal dValue As Double) As Integer
     Public Declare Function UserGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
     Public Declare Function UserGraphs_XY_AddGraph Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
@@ -1792,7 +1792,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function XYZGraphs_RedrawHighLights Lib "Cortex.dll" () As Integer
     Public Declare Function XYZGraphs_Release Lib "Cortex.dll" () As Integer
     Public Declare Function XYZGraphs_SetAccelForSpikes Lib "Cortex.dll" (ByVal sngSizeOfBigAccel As Single) As Integer
-    Public Declare Function XYZGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef:=GetType(VariantMarshaler))> ByVal vValue As Object) As Integer
+    Public Declare Function XYZGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function XYZGraphs_SetSizeOfSpikes Lib "Cortex.dll" (ByVal sngSizeOfSpikes As Single) As Integer
     Public Declare Function XYZGraphs_SetSizeOfSwitches Lib "Cortex.dll" (ByVal sngSizeOfSwitches As Single) As Integer
     Public Declare Function XYZGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
@@ -1821,6 +1821,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function IsLicensed Lib "Cortex.dll" (ByVal AppLicense As String) As Integer
     Public Declare Function IsRealTime Lib "Cortex.dll" () As Integer
     Public Declare Function LoadTracksFile Lib "Cortex.dll" (ByVal fileName As String) As Integer
+    Public Declare Function LookupColor Lib "Cortex.dll" (ByVal Index As Integer) As Integer
     Public Declare Function SendThisMessage Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal iValue3 As Integer) As Integer
     Public Declare Function SetBlackBackground Lib "Cortex.dll" (ByVal DarkModeEnabled As Integer) As Integer
     Public Declare Function SetDebugLooping Lib "Cortex.dll" (ByVal iValue As Integer) As Integer

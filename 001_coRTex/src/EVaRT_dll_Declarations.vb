@@ -134,31 +134,11 @@ Partial Module EVaRT_dll_Declarations
     Public Const TYPE_RIGID_BODY_LIST As Integer = 117
     Public Const TYPE_GLOVE_DOF_TYPE As Integer = 118
 
-    ' Pane types: the same numbers as the view types TYPE_EMPTY .. TYPE_ADD_GRAPHS.
-    Public Const T_NOTHING As Integer = 0
-    Public Const T_CAM2D As Integer = 2
-    Public Const T_3DVIEW As Integer = 3
-    Public Const T_XYZ As Integer = 4
-    Public Const T_ANALOG As Integer = 5
-    Public Const T_LIVEPOSTRESULTS As Integer = 8
-    Public Const T_DOCVIEW As Integer = 11
-    Public Const T_WEBBROWSER As Integer = 12
-    Public Const T_ADTK As Integer = 15
-
     ' Contexts of the Orion_ marker-set calls: -3 is the live context and -4 the post context.
     Public Const CONTEXT_THIS As Integer = -1
     Public Const CONTEXT_NEXT As Integer = -2
     Public Const CONTEXT_OTHER As Integer = -5
     Public Const GROUP_MS_OR_MODEL As Integer = 1
-
-    ' Values of g_ProgramMode: the numbers of LIVEMODE and POSTPROCESSMODE.
-    Public Const MODE_LIVE As Integer = 1
-    Public Const MODE_POST As Integer = 2
-    Public Const MODE_POSTPROCESS As Integer = 2
-
-    ' Values of g_iCollectionSource: the numbers of SOURCE_RAWFILES and SOURCE_E1.
-    Public Const COLLECTION_SOURCE_CAPTUREFILE As Integer = 1
-    Public Const COLLECTION_SOURCE_LIVE As Integer = 3
 
     Public Const CB_ERR As Integer = -1
 

@@ -10,7 +10,7 @@ Friend Class IdentifyPopup
     Public m_iRectifyAlwaysOn As Integer = 0
     Public m_iProtectRectifyMarker As Integer = 0
 
-    Friend WithEvents QuickID As New CheckBox
+    Friend QuickID As New CheckBox
     Private WithEvents lstMarkers As New ListBox
     Private m_bSettingSelection As Boolean = False
 

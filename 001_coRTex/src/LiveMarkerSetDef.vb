@@ -5,7 +5,7 @@
 Friend Class LiveMarkerSetDef
     Inherits Def
 
-    Protected m_iIndex As Integer
+    Private m_iIndex As Integer
 
     Public Sub New(ByVal iIndex As Integer)
         m_iIndex = iIndex

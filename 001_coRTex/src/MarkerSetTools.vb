@@ -73,7 +73,7 @@ Module MarkerSetTools
 
   Public Function RemoveMarkerSet(ByVal iMarkerSet As Int32) As Boolean
     Dim bHaveIDedMarkers As MsgBoxResult = MsgBoxResult.Ok
-    If g_ProgramMode = MODE_POSTPROCESS Then
+    If g_ProgramMode = POSTPROCESSMODE Then
       If Orion_Post_HaveMarkerSetData(iMarkerSet) Then
         Dim s As String = "Okay to remove the MarkerSet?" & vbCrLf & _
                                   "All identified data for this MarkerSet will become unnamed."
@@ -354,7 +354,7 @@ Module MarkerSetTools
     Dim bIncomingInOtherMSD As Boolean = (iOtherMS <> -1)
     Dim bIncomingIsThisMainMarkerSet As Boolean = (bIncomingInThisMSD AndAlso (iThisMS = thisMainMarkerSet))
 
-    If g_ProgramMode = MODE_LIVE Then
+    If g_ProgramMode = LIVEMODE Then
       strThisMode = "Live Mode"
       strOtherMode = "Post Process Mode"
     Else

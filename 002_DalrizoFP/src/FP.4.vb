@@ -831,12 +831,12 @@ Partial Public Class FP
                 End If
             Loop Until (reply = repeatReply)
 
-            If Left(reply, head.Length) <> head OrElse reply.Substring(head.Length).Split(","c).Length <> 24 Then
+            Dim gains() As String = Mid(reply, head.Length + 1).Split(","c)
+            If Left(reply, head.Length) <> head OrElse gains.Length <> 24 Then
                 Trace.WriteLine(cmd & ":" & reply)
                 AddSystemError(ERR.REPLY_ERROR)
                 Return False
             End If
-            Dim gains() As String = reply.Substring(head.Length).Split(","c)
             Dim index As Integer = 0
             For stage As AMP_STAGE = AMP_STAGE.STAGE1 To AMP_STAGE.STAGE2
                 For ch As CH_IN = CH_IN.X12 To CH_IN.X3

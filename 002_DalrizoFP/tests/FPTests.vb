@@ -4,8 +4,6 @@
 ''' </summary>
 Public Class FPTests
 
-    Private Const PLUGGED As String = "FTD2XX_STANDIN_CONTROLLER"
-
     Private Shared Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 30000) As Boolean
         Dim sw As Stopwatch = Stopwatch.StartNew
         Do Until condition()
@@ -15,190 +13,165 @@ Public Class FPTests
         Return True
     End Function
 
+    ' Runs the job on a new FP, with the stand-in's controller plugged in or not, and ends as the
+    ' host does: the loop thread is a foreground thread.
+    Private Shared Sub Run(ByVal controllerPresent As Boolean, ByVal job As Action(Of FP))
+        Environment.SetEnvironmentVariable("FTD2XX_STANDIN_CONTROLLER", If(controllerPresent, "1", Nothing))
+        Dim driver As New FP
+        Try
+            job(driver)
+        Finally
+            driver.StopLoop()
+            driver.Disconnect()
+        End Try
+    End Sub
+
     ' Connects and waits for the search to end; the search reads everything, so IDLE means found.
     Private Shared Function Connected(ByVal driver As FP) As Boolean
-        Environment.SetEnvironmentVariable(PLUGGED, "1")
         If Not driver.Connect() Then Return False
         WaitFor(Function() driver.SystemStatus <> FP.SYSTEM_STATUS.SEARCH)
         Return driver.SystemStatus = FP.SYSTEM_STATUS.IDLE
     End Function
 
-    ' What the host does at the end: the loop thread is a foreground thread.
-    Private Shared Sub Finish(ByVal driver As FP)
-        driver.StopLoop()
-        driver.Disconnect()
-    End Sub
-
     <Fact>
     Public Sub Connect_ReadsControllerAndPlates()
-        Dim driver As New FP
-        Try
-            Assert.True(Connected(driver))
-            Assert.Equal(2, driver.Count)
-            Assert.Equal(7001, driver.RemoteSerial)
-            Assert.Equal("3.3.0", driver.RemoteVersion)
-            Assert.Equal(101, driver(0))
-            Assert.Equal(102, driver(1))
-            Assert.Equal("Ver.2.0.0", driver.FPVersion(1))
-            Assert.False(String.IsNullOrEmpty(driver.FPType(0)))
-            Assert.False(String.IsNullOrEmpty(driver.DeviceDriverVersion))
-            Assert.Equal(0, driver.SystemErrorCount)
-        Finally
-            Finish(driver)
-        End Try
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      Assert.Equal(2, driver.Count)
+                      Assert.Equal(7001, driver.RemoteSerial)
+                      Assert.Equal("3.3.0", driver.RemoteVersion)
+                      Assert.Equal(101, driver(0))
+                      Assert.Equal(102, driver(1))
+                      Assert.Equal("Ver.2.0.0", driver.FPVersion(1))
+                      Assert.False(String.IsNullOrEmpty(driver.FPType(0)))
+                      Assert.False(String.IsNullOrEmpty(driver.DeviceDriverVersion))
+                      Assert.Equal(0, driver.SystemErrorCount)
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub ModeFrequencyAndRange_AreSetOnTheController()
-        Dim driver As New FP
-        Try
-            Assert.True(Connected(driver))
-            driver.MeasureMode = FP.MEASURE_MODE.MEASURE_MODE_8CH
-            driver.Freq = FP.SPS.SPS_500
-            driver.Range = FP.RNG.RANGE_3
-            Assert.Equal(FP.MEASURE_MODE.MEASURE_MODE_8CH, driver.MeasureMode)
-            Assert.Equal(FP.SPS.SPS_500, driver.Freq)
-            Assert.Equal(FP.RNG.RANGE_3, driver.Range)
-            ' 240 Hz needs plates of firmware 4.1.0; these are 2.0.0, so the rate stays.
-            driver.Freq = FP.SPS.SPS_240
-            Assert.Equal(FP.SPS.SPS_500, driver.Freq)
-            Assert.Equal(100, driver.Matome)
-        Finally
-            Finish(driver)
-        End Try
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      driver.MeasureMode = FP.MEASURE_MODE.MEASURE_MODE_8CH
+                      driver.Freq = FP.SPS.SPS_500
+                      driver.Range = FP.RNG.RANGE_3
+                      Assert.Equal(FP.MEASURE_MODE.MEASURE_MODE_8CH, driver.MeasureMode)
+                      Assert.Equal(FP.SPS.SPS_500, driver.Freq)
+                      Assert.Equal(FP.RNG.RANGE_3, driver.Range)
+                      ' 240 Hz needs plates of firmware 4.1.0; these are 2.0.0, so the rate stays.
+                      driver.Freq = FP.SPS.SPS_240
+                      Assert.Equal(FP.SPS.SPS_500, driver.Freq)
+                      Assert.Equal(100, driver.Matome)
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub Zero_TaresAndReturnsToIdle()
-        Dim driver As New FP
-        Try
-            Assert.True(Connected(driver))
-            Assert.True(driver.Zero())
-            Assert.Equal(FP.SYSTEM_STATUS.ZERO, driver.SystemStatus)
-            Assert.True(WaitFor(Function() driver.SystemStatus = FP.SYSTEM_STATUS.IDLE))
-        Finally
-            Finish(driver)
-        End Try
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      Assert.True(driver.Zero())
+                      Assert.Equal(FP.SYSTEM_STATUS.ZERO, driver.SystemStatus)
+                      Assert.True(WaitFor(Function() driver.SystemStatus = FP.SYSTEM_STATUS.IDLE))
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub Measure_StartReadStop()
-        Dim driver As New FP
-        Try
-            Assert.True(Connected(driver))
-            driver.Freq = FP.SPS.SPS_10K
-            driver.MeasureMode = FP.MEASURE_MODE.MEASURE_MODE_INT
-            Assert.True(driver.Start())
-            Assert.True(WaitFor(Function() driver.DataCount >= 3))
-            Dim block(12 * driver.Count * driver.Matome - 1) As Byte
-            Dim before As Integer = driver.DataCount
-            Assert.True(driver.GetData(block))
-            Assert.True(driver.DataCount >= before - 1)
-            driver.StopMeasure()
-            Assert.True(WaitFor(Function() driver.SystemStatus = FP.SYSTEM_STATUS.IDLE))
-            Assert.Equal(0, driver.SystemErrorCount)
-            Do While driver.DataCount > 0
-                Assert.True(driver.GetData(block))
-            Loop
-            Assert.False(driver.GetData(block))
-            Assert.Equal(FP.ERR.NO_DATA, driver.SystemError)
-        Finally
-            Finish(driver)
-        End Try
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      driver.Freq = FP.SPS.SPS_10K
+                      driver.MeasureMode = FP.MEASURE_MODE.MEASURE_MODE_INT
+                      Assert.True(driver.Start())
+                      Assert.True(WaitFor(Function() driver.DataCount >= 3))
+                      Dim block(12 * driver.Count * driver.Matome - 1) As Byte
+                      Dim before As Integer = driver.DataCount
+                      Assert.True(driver.GetData(block))
+                      Assert.True(driver.DataCount >= before - 1)
+                      driver.StopMeasure()
+                      Assert.True(WaitFor(Function() driver.SystemStatus = FP.SYSTEM_STATUS.IDLE))
+                      Assert.Equal(0, driver.SystemErrorCount)
+                      Do While driver.DataCount > 0
+                          Assert.True(driver.GetData(block))
+                      Loop
+                      Assert.False(driver.GetData(block))
+                      Assert.Equal(FP.ERR.NO_DATA, driver.SystemError)
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub Calibration_WritesAndReadsBack()
-        Dim driver As New FP
-        Try
-            Assert.True(Connected(driver))
-            driver.FPGain(1, FP.RNG.RANGE_2, FP.AMP_STAGE.STAGE2, FP.CH_IN.Z3) = 7
-            driver.FPDACOffset(1, FP.CH_OUT.Fy) = 1234
-            driver.FPDACGain(1, FP.CH_OUT.Mx) = 40000
-            driver.FPItf(1, FP.RNG.RANGE_3, 10) = 0.25
-            driver.FPTrigLevel(1, FP.CH_OUT.Fz) = 42.5
-            driver.FPA(1) = 1.5
-            driver.FPB(1) = -2.25
-            driver.FPAz0(1) = 0.75
-            Assert.Equal(7, driver.FPGain(1, FP.RNG.RANGE_2, FP.AMP_STAGE.STAGE2, FP.CH_IN.Z3))
-            Assert.Equal(FP.RNG.RANGE_2, driver.Range)
-            Assert.Equal(1234, driver.FPDACOffset(1, FP.CH_OUT.Fy))
-            Assert.Equal(40000, driver.FPDACGain(1, FP.CH_OUT.Mx))
-            Assert.Equal(0.25F, driver.FPItf(1, FP.RNG.RANGE_3, 10))
-            Assert.Equal(42.5F, driver.FPTrigLevel(1, FP.CH_OUT.Fz))
-            Assert.Equal(1.5F, driver.FPA(1))
-            Assert.Equal(-2.25F, driver.FPB(1))
-            Assert.Equal(0.75F, driver.FPAz0(1))
-            Assert.True(driver.FPGainRec(1))
-            Assert.True(driver.FPDACRec(1))
-            Assert.True(driver.FPItfRec(1))
-            Assert.Equal(0, driver.SystemErrorCount)
-        Finally
-            Finish(driver)
-        End Try
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      driver.FPGain(1, FP.RNG.RANGE_2, FP.AMP_STAGE.STAGE2, FP.CH_IN.Z3) = 7
+                      driver.FPDACOffset(1, FP.CH_OUT.Fy) = 1234
+                      driver.FPDACGain(1, FP.CH_OUT.Mx) = 40000
+                      driver.FPItf(1, FP.RNG.RANGE_3, 10) = 0.25
+                      driver.FPTrigLevel(1, FP.CH_OUT.Fz) = 42.5
+                      driver.FPA(1) = 1.5
+                      driver.FPB(1) = -2.25
+                      driver.FPAz0(1) = 0.75
+                      Assert.Equal(7, driver.FPGain(1, FP.RNG.RANGE_2, FP.AMP_STAGE.STAGE2, FP.CH_IN.Z3))
+                      Assert.Equal(FP.RNG.RANGE_2, driver.Range)
+                      Assert.Equal(1234, driver.FPDACOffset(1, FP.CH_OUT.Fy))
+                      Assert.Equal(40000, driver.FPDACGain(1, FP.CH_OUT.Mx))
+                      Assert.Equal(0.25F, driver.FPItf(1, FP.RNG.RANGE_3, 10))
+                      Assert.Equal(42.5F, driver.FPTrigLevel(1, FP.CH_OUT.Fz))
+                      Assert.Equal(1.5F, driver.FPA(1))
+                      Assert.Equal(-2.25F, driver.FPB(1))
+                      Assert.Equal(0.75F, driver.FPAz0(1))
+                      Assert.True(driver.FPGainRec(1))
+                      Assert.True(driver.FPDACRec(1))
+                      Assert.True(driver.FPItfRec(1))
+                      Assert.Equal(0, driver.SystemErrorCount)
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub Disconnect_DropsThePlatesUntilConnectedAgain()
-        Dim driver As New FP
-        Try
-            Assert.True(Connected(driver))
-            driver.Disconnect()
-            Assert.Equal(0, driver.Count)
-            Assert.True(Connected(driver))
-            Assert.Equal(2, driver.Count)
-        Finally
-            Finish(driver)
-        End Try
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      driver.Disconnect()
+                      Assert.Equal(0, driver.Count)
+                      Assert.True(Connected(driver))
+                      Assert.Equal(2, driver.Count)
+                  End Sub)
     End Sub
 
     <Fact>
     Public Sub Connect_WithNoController_ReportsNoRemote()
-        Environment.SetEnvironmentVariable(PLUGGED, Nothing)
-        Dim driver As New FP
-        Try
-            Assert.True(driver.Connect())
-            Assert.True(WaitFor(Function() driver.SystemStatus <> FP.SYSTEM_STATUS.SEARCH))
-            Assert.Equal(FP.SYSTEM_STATUS.NO_RMT, driver.SystemStatus)
-            Assert.Equal(FP.ERR.SEARCH_ERROR, driver.SystemError)
-            Assert.Equal(0, driver.Count)
-        Finally
-            Finish(driver)
-        End Try
+        Run(False, Sub(driver)
+                       Assert.True(driver.Connect())
+                       Assert.True(WaitFor(Function() driver.SystemStatus <> FP.SYSTEM_STATUS.SEARCH))
+                       Assert.Equal(FP.SYSTEM_STATUS.NO_RMT, driver.SystemStatus)
+                       Assert.Equal(FP.ERR.SEARCH_ERROR, driver.SystemError)
+                       Assert.Equal(0, driver.Count)
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub Connect_StopsAMeasurementLeftRunning()
-        Dim first As New FP
-        Assert.True(Connected(first))
-        first.Freq = FP.SPS.SPS_10K
-        Assert.True(first.Start())
-        Assert.True(WaitFor(Function() first.DataCount > 0))
         ' The host goes away mid-measurement; the controller keeps measuring.
-        Finish(first)
-        Dim driver As New FP
-        Try
-            Assert.True(Connected(driver))
-        Finally
-            Finish(driver)
-        End Try
+        Run(True, Sub(first)
+                      Assert.True(Connected(first))
+                      first.Freq = FP.SPS.SPS_10K
+                      Assert.True(first.Start())
+                      Assert.True(WaitFor(Function() first.DataCount > 0))
+                  End Sub)
+        Run(True, Sub(driver) Assert.True(Connected(driver)))
     End Sub
 
     <Fact>
     Public Sub Requests_OutsideIdle_AreRefusedWithTheirError()
-        Environment.SetEnvironmentVariable(PLUGGED, Nothing)
-        Dim driver As New FP
-        Dim block(0) As Byte
-        Try
-            Assert.False(driver.Start())
-            Assert.Equal(FP.ERR.START_ERROR, driver.SystemError)
-            Assert.False(driver.Zero())
-            Assert.Equal(FP.ERR.ILLEGAL_OPERATION, driver.SystemError)
-            Assert.False(driver.GetData(block))
-            Assert.Equal(FP.ERR.NO_DATA, driver.SystemError)
-        Finally
-            Finish(driver)
-        End Try
+        Run(False, Sub(driver)
+                       Dim block(0) As Byte
+                       Assert.False(driver.Start())
+                       Assert.Equal(FP.ERR.START_ERROR, driver.SystemError)
+                       Assert.False(driver.Zero())
+                       Assert.Equal(FP.ERR.ILLEGAL_OPERATION, driver.SystemError)
+                       Assert.False(driver.GetData(block))
+                       Assert.Equal(FP.ERR.NO_DATA, driver.SystemError)
+                   End Sub)
     End Sub
 
 End Class

@@ -79,16 +79,20 @@ namespace VolumeBuilder {
         /// only an index, so grid row i always maps to DLL camera i after a rebuild.
         /// </summary>
         private void ResetCamerasList() {
-            m_Cameras.Clear();
+            int[] selection = GetSelectedRows();
+            m_DataSource.Clear();
             int ncams = CortexDLL.Project_GetNumberOfCameras();
             for (int icam = 0; icam < ncams; ++icam) {
                 m_Cameras.Add(new CameraProperties(icam));
             }
-            RefreshGrid();
+            RefreshGrid(selection);
         }
 
         private void RefreshGrid() {
-            int[] selection = GetSelectedRows();
+            RefreshGrid(GetSelectedRows());
+        }
+
+        private void RefreshGrid(int[] selection) {
             // Rebuilding the bindings can drop or move the grid selection, so it is captured first
             // and restored by row index afterwards.
             m_DataSource.ResetBindings(true);
@@ -236,7 +240,8 @@ namespace VolumeBuilder {
         public void OpenConfiguration(String FileName) {
             // Both the local list and the DLL are emptied before reading. A failing Read leaves
             // the project with no cameras.
-            m_Cameras.Clear();
+            int[] selection = GetSelectedRows();
+            m_DataSource.Clear();
             CortexDLL.Project_RemoveAllCameras();
             ApplicationConfiguration appConfig = new ApplicationConfiguration();
             appConfig.Read(FileName);
@@ -270,7 +275,7 @@ namespace VolumeBuilder {
                     inputs[ib].Value = result;
                 }
             };
-            RefreshGrid();
+            RefreshGrid(selection);
         }
 
         public void SaveConfiguration() {

@@ -50,9 +50,11 @@ public class MainFormTests : IDisposable
             Click("btnAdd");
     }
 
+    // As a click on the row does: it becomes the current row and the only one selected.
     private void SelectRow(int row)
     {
         Grid.ClearSelection();
+        Grid.CurrentCell = Grid.Rows[row].Cells[0];
         Grid.Rows[row].Selected = true;
         Application.DoEvents();
     }
@@ -134,6 +136,11 @@ public class MainFormTests : IDisposable
 
         Assert.Equal(new[] { "1 EAGLE", "2 EAGLE" }, Rows());
         Assert.Equal(2, CortexDLL.Project_GetNumberOfCameras());
+        // The removed row's index is selected again, now the last row; removing it leaves one.
+        Assert.True(Grid.Rows[1].Selected);
+
+        Click("btnRemove");
+        Assert.Equal(new[] { "1 EAGLE" }, Rows());
     }
 
     [Fact]

@@ -37,7 +37,7 @@ internal static class Program {
 		Module1.Destroy(w);
 		return status == eSystemStatus.emDEVICESELECT ? 0 : 1;
 	}
-	static unsafe eSystemStatus WaitWhile(dalriZoAPIWrapper* w, eSystemStatus busy) {
+	internal static unsafe eSystemStatus WaitWhile(dalriZoAPIWrapper* w, eSystemStatus busy) {
 		System.Diagnostics.Stopwatch sw = System.Diagnostics.Stopwatch.StartNew();
 		while (Module1.GetSystemStatus(w) == busy && sw.ElapsedMilliseconds < 30000) System.Threading.Thread.Sleep(10);
 		return Module1.GetSystemStatus(w);

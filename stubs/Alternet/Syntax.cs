@@ -16,13 +16,10 @@ namespace Alternet.Syntax
         public int Data;
     }
 
-    /// <summary>A replacement of Length characters at Position by Text.</summary>
+    /// <summary>A replacement of length characters at position by text, as a parser hands it back.</summary>
     public class TextUndo
     {
-        public TextUndo(int position, int length, string text) { Position = position; Length = length; Text = text; }
-        public int Position { get; }
-        public int Length { get; }
-        public string Text { get; }
+        public TextUndo(int position, int length, string text) { }
     }
 
     public interface ITextUndoList

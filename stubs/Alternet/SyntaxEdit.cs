@@ -122,7 +122,6 @@ namespace Alternet.Editor
             m_text.KeyUp += (s, e) => m_gutter.Invalidate();
             m_text.MouseWheel += (s, e) => m_gutter.Invalidate();
             m_text.Click += (s, e) => OnClick(e);
-            m_text.DragEnter += (s, e) => OnDragEnter(e);
             m_text.DragOver += (s, e) => OnDragOver(e);
             m_text.DragDrop += (s, e) => OnDragDrop(e);
             m_text.KeyDown += TextKeyDown;

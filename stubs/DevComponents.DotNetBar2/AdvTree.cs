@@ -2,7 +2,6 @@
 // events) and for DotNetBar.Controls.ComboTree: a tree drawn row by row in a scrolling panel, with
 // nodes that host controls, multi-selection and in-place text editing.
 using System;
-using System.Collections;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using System.ComponentModel;
@@ -14,52 +13,30 @@ namespace DevComponents.AdvTree
 {
     public class AdvTreeNodeEventArgs : EventArgs
     {
-        public AdvTreeNodeEventArgs(eTreeAction action, Node node) { Action = action; Node = node; }
-        public eTreeAction Action { get; }
+        internal AdvTreeNodeEventArgs(bool byMouse, Node node) { ByMouse = byMouse; Node = node; }
+        internal bool ByMouse { get; }
         public Node Node { get; }
     }
-    public enum eTreeAction { Code = 0, Mouse = 1, Keyboard = 2 }
-    public delegate void AdvTreeNodeEventHandler(object sender, AdvTreeNodeEventArgs e);
 
     public class CellEditEventArgs : EventArgs
     {
-        public CellEditEventArgs(Cell cell, eTreeAction action, string newText) { Cell = cell; Action = action; NewText = newText; }
+        internal CellEditEventArgs(Node node, string newText) { Cell = new Cell { Parent = node }; NewText = newText; }
         public Cell Cell { get; }
-        public eTreeAction Action { get; }
         public string NewText { get; set; }
         public bool Cancel { get; set; }
         public bool IsUserCanceled { get; internal set; }
     }
-    public delegate void CellEditEventHandler(object sender, CellEditEventArgs e);
 
-    /// <summary>The lines drawn between nodes.</summary>
-    [ToolboxItem(false)]
-    public class NodeConnector : Component
+    /// <summary>The colour of the node connectors (the expand triangles are drawn in it).</summary>
+    public class NodeConnector
     {
-        public NodeConnector() { }
         public Color LineColor { get; set; } = SystemColors.ControlText;
     }
 
-    /// <summary>A cell of a node; the first cell holds the node's text.</summary>
+    /// <summary>The cell of a node whose text is edited.</summary>
     public class Cell
     {
-        string m_Text = "";
-        public Cell() { }
-        public Cell(string text) { m_Text = text ?? ""; }
         public Node Parent { get; internal set; }
-        public string Text
-        {
-            get { return Parent != null && Parent.Cells.IndexOf(this) == 0 ? Parent.Text : m_Text; }
-            set { if (Parent != null && Parent.Cells.IndexOf(this) == 0) Parent.Text = value; else m_Text = value ?? ""; Parent?.Invalidate(); }
-        }
-    }
-
-    public class CellCollection : Collection<Cell>
-    {
-        readonly Node m_Owner;
-        internal CellCollection(Node owner) { m_Owner = owner; }
-        protected override void InsertItem(int index, Cell item) { item.Parent = m_Owner; base.InsertItem(index, item); m_Owner.Invalidate(); }
-        protected override void SetItem(int index, Cell item) { item.Parent = m_Owner; base.SetItem(index, item); }
     }
 
     /// <summary>A node of an AdvTree: text, image, tag, child nodes and optionally a hosted control.</summary>
@@ -70,11 +47,10 @@ namespace DevComponents.AdvTree
         bool m_Visible = true;
         Control m_HostedControl;
 
-        public Node() { Nodes = new NodeCollection(this); Cells = new CellCollection(this); Cells.Add(new Cell()); }
+        public Node() { Nodes = new NodeCollection(this); }
         public Node(string text) : this() { m_Text = text ?? ""; }
 
         public NodeCollection Nodes { get; }
-        public CellCollection Cells { get; }
         public string Name { get; set; }
         public object Tag { get; set; }
         public string Text { get { return m_Text; } set { m_Text = value ?? ""; Invalidate(); } }
@@ -90,8 +66,7 @@ namespace DevComponents.AdvTree
             set { if (m_Expanded == value) return; m_Expanded = value; Invalidate(); }
         }
         public void Expand() { Expanded = true; }
-        public void ExpandAll() { Expanded = true; foreach (Node n in Nodes) n.ExpandAll(); }
-        public void CollapseAll() { Expanded = false; foreach (Node n in Nodes) n.CollapseAll(); }
+        internal void CollapseAll() { Expanded = false; foreach (Node n in Nodes) n.CollapseAll(); }
         /// <summary>A control shown in the node's row, below the node's text.</summary>
         public Control HostedControl
         {
@@ -117,9 +92,7 @@ namespace DevComponents.AdvTree
             }
         }
         internal void EnsureVisible() { for (Node p = Parent; p != null; p = p.Parent) p.Expanded = true; }
-        public void Remove() { (Parent != null ? Parent.Nodes : TreeControl?.Nodes)?.Remove(this); }
         internal void Invalidate() { TreeControl?.RefreshLayout(); }
-        public override string ToString() { return m_Text; }
     }
 
     /// <summary>The child nodes of a tree or a node.</summary>
@@ -128,21 +101,9 @@ namespace DevComponents.AdvTree
         readonly object m_Owner;
         internal NodeCollection(object owner) { m_Owner = owner; }
         public void AddRange(Node[] nodes) { foreach (var n in nodes) Add(n); }
-        public new int Add(Node node) { base.Add(node); return Count - 1; }
-        public Node[] Find(string name, bool searchAllChildren)
-        {
-            var found = new List<Node>();
-            foreach (Node n in this)
-            {
-                if (string.Equals(n.Name, name, StringComparison.OrdinalIgnoreCase)) found.Add(n);
-                if (searchAllChildren) found.AddRange(n.Nodes.Find(name, true));
-            }
-            return found.ToArray();
-        }
         AdvTree Tree { get { return m_Owner as AdvTree ?? (m_Owner as Node)?.TreeControl; } }
         protected override void InsertItem(int index, Node item)
         {
-            if (item.OwnerObject != null && item.OwnerObject != m_Owner) item.Remove();
             item.OwnerObject = m_Owner;
             base.InsertItem(index, item);
             Tree?.NodeAdded(item);
@@ -161,11 +122,6 @@ namespace DevComponents.AdvTree
             var old = new List<Node>(this);
             base.ClearItems();
             foreach (var n in old) { tree?.NodeRemoved(n); n.OwnerObject = null; }
-        }
-        protected override void SetItem(int index, Node item)
-        {
-            RemoveItem(index);
-            InsertItem(index, item);
         }
     }
 
@@ -195,26 +151,24 @@ namespace DevComponents.AdvTree
 
         public NodeCollection Nodes { get; }
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
-        public ElementStyleCollection Styles { get; } = new ElementStyleCollection();
+        public Collection<ElementStyle> Styles { get; } = new Collection<ElementStyle>();
         public ElementStyle NodeStyle { get; set; }
         public NodeConnector NodesConnector { get; set; }
         public eExpandButtonType ExpandButtonType { get; set; }
         public ImageList ImageList { get; set; }
-        public string PathSeparator { get; set; } = "\\";
+        public string PathSeparator { get; set; }
         public string LicenseKey { get; set; }
         public bool MultiSelect { get; set; }
         public eMultiSelectRule MultiSelectRule { get; set; }
         public bool CellEdit { get; set; }
 
-        public event AdvTreeNodeEventHandler AfterNodeSelect;
-        public event AdvTreeNodeEventHandler AfterNodeDeselect;
-        public event CellEditEventHandler BeforeCellEdit;
-        public event CellEditEventHandler AfterCellEdit;
+        public event EventHandler<AdvTreeNodeEventArgs> AfterNodeSelect;
+        public event EventHandler<AdvTreeNodeEventArgs> AfterNodeDeselect;
+        public event EventHandler<CellEditEventArgs> BeforeCellEdit;
+        public event EventHandler<CellEditEventArgs> AfterCellEdit;
 
         public void BeginInit() { m_Update++; }
         public void EndInit() { if (--m_Update <= 0) { m_Update = 0; RefreshLayout(); } }
-        public void BeginUpdate() { m_Update++; }
-        public void EndUpdate() { EndInit(); }
 
         /// <summary>The selected nodes, in selection order.</summary>
         public ReadOnlyCollection<Node> SelectedNodes { get { return m_Selected.AsReadOnly(); } }
@@ -222,44 +176,41 @@ namespace DevComponents.AdvTree
         public Node SelectedNode
         {
             get { return m_Selected.Count > 0 ? m_Selected[m_Selected.Count - 1] : null; }
-            set { SelectOnly(value, eTreeAction.Code); }
+            set { SelectOnly(value, false); }
         }
 
-        void SelectOnly(Node node, eTreeAction action)
+        void SelectOnly(Node node, bool byMouse)
         {
             if (m_Selected.Count == 1 && m_Selected[0] == node) return;
             var old = new List<Node>(m_Selected);
             m_Selected.Clear();
-            foreach (var n in old) if (n != node) AfterNodeDeselect?.Invoke(this, new AdvTreeNodeEventArgs(action, n));
+            foreach (var n in old) if (n != node) AfterNodeDeselect?.Invoke(this, new AdvTreeNodeEventArgs(byMouse, n));
             if (node != null)
             {
                 m_Selected.Add(node);
                 node.EnsureVisible();
                 RefreshLayout();
-                AfterNodeSelect?.Invoke(this, new AdvTreeNodeEventArgs(action, node));
+                AfterNodeSelect?.Invoke(this, new AdvTreeNodeEventArgs(byMouse, node));
             }
             Invalidate();
         }
 
-        void ToggleSelect(Node node, eTreeAction action)
+        void ToggleSelect(Node node)
         {
-            if (m_Selected.Remove(node)) AfterNodeDeselect?.Invoke(this, new AdvTreeNodeEventArgs(action, node));
+            if (m_Selected.Remove(node)) AfterNodeDeselect?.Invoke(this, new AdvTreeNodeEventArgs(true, node));
             else
             {
-                if (MultiSelectRule == eMultiSelectRule.SameParent && m_Selected.Count > 0 && m_Selected[0].Parent != node.Parent) { SelectOnly(node, action); return; }
                 m_Selected.Add(node);
-                AfterNodeSelect?.Invoke(this, new AdvTreeNodeEventArgs(action, node));
+                AfterNodeSelect?.Invoke(this, new AdvTreeNodeEventArgs(true, node));
             }
             Invalidate();
         }
 
-        public void CollapseAll() { BeginUpdate(); foreach (Node n in Nodes) n.CollapseAll(); EndUpdate(); }
-        public void ExpandAll() { BeginUpdate(); foreach (Node n in Nodes) n.ExpandAll(); EndUpdate(); }
+        public void CollapseAll() { BeginInit(); foreach (Node n in Nodes) n.CollapseAll(); EndInit(); }
 
-        public Node GetNodeAt(Point p) { return GetNodeAt(p.X, p.Y); }
-        public Node GetNodeAt(int x, int y)
+        public Node GetNodeAt(Point p)
         {
-            int cy = y - AutoScrollPosition.Y;
+            int cy = p.Y - AutoScrollPosition.Y;
             foreach (var r in m_Rows) if (cy >= r.Y && cy < r.Y + r.Height) return r.Node;
             return null;
         }
@@ -272,7 +223,7 @@ namespace DevComponents.AdvTree
         }
         internal void NodeRemoved(Node node)
         {
-            if (m_Selected.Remove(node)) AfterNodeDeselect?.Invoke(this, new AdvTreeNodeEventArgs(eTreeAction.Code, node));
+            if (m_Selected.Remove(node)) AfterNodeDeselect?.Invoke(this, new AdvTreeNodeEventArgs(false, node));
             if (node.HostedControl != null && node.HostedControl.Parent == this) node.HostedControl.Visible = false;
             foreach (Node child in node.Nodes) NodeRemoved(child);
             RefreshLayout();
@@ -379,12 +330,12 @@ namespace DevComponents.AdvTree
             if (n != null && e.Button == MouseButtons.Left)
             {
                 int gx = n.Level * Indent + AutoScrollPosition.X;
-                if (n.Nodes.Count > 0 && e.X >= gx && e.X < gx + Indent) ToggleExpand(n, eTreeAction.Mouse);
-                else if (MultiSelect && (ModifierKeys & Keys.Control) != 0) ToggleSelect(n, eTreeAction.Mouse);
+                if (n.Nodes.Count > 0 && e.X >= gx && e.X < gx + Indent) n.Expanded = !n.Expanded;
+                else if (MultiSelect && (ModifierKeys & Keys.Control) != 0) ToggleSelect(n);
                 else if (CellEdit && n.Editable && SelectedNode == n && m_Selected.Count == 1) BeginEdit(n);
-                else SelectOnly(n, eTreeAction.Mouse);
+                else SelectOnly(n, true);
             }
-            else if (n != null && e.Button == MouseButtons.Right && !m_Selected.Contains(n)) SelectOnly(n, eTreeAction.Mouse);
+            else if (n != null && e.Button == MouseButtons.Right && !m_Selected.Contains(n)) SelectOnly(n, true);
             base.OnMouseDown(e);
         }
 
@@ -393,10 +344,9 @@ namespace DevComponents.AdvTree
             base.OnMouseDoubleClick(e);
             Node n = GetNodeAt(e.Location);
             if (n == null) return;
-            if (n.Nodes.Count > 0) ToggleExpand(n, eTreeAction.Mouse);
+            if (n.Nodes.Count > 0) n.Expanded = !n.Expanded;
         }
 
-        void ToggleExpand(Node n, eTreeAction action) { n.Expanded = !n.Expanded; }
 
         protected override bool IsInputKey(Keys keyData)
         {
@@ -412,12 +362,12 @@ namespace DevComponents.AdvTree
             for (int k = 0; k < m_Rows.Count; k++) if (m_Rows[k].Node == cur) i = k;
             switch (e.KeyCode)
             {
-                case Keys.Down: if (i + 1 < m_Rows.Count) SelectOnly(m_Rows[i + 1].Node, eTreeAction.Keyboard); break;
-                case Keys.Up: if (i > 0) SelectOnly(m_Rows[i - 1].Node, eTreeAction.Keyboard); break;
-                case Keys.Right: if (cur != null && !cur.Expanded && cur.Nodes.Count > 0) ToggleExpand(cur, eTreeAction.Keyboard); break;
+                case Keys.Down: if (i + 1 < m_Rows.Count) SelectOnly(m_Rows[i + 1].Node, false); break;
+                case Keys.Up: if (i > 0) SelectOnly(m_Rows[i - 1].Node, false); break;
+                case Keys.Right: if (cur != null && !cur.Expanded && cur.Nodes.Count > 0) cur.Expanded = true; break;
                 case Keys.Left:
-                    if (cur != null && cur.Expanded) ToggleExpand(cur, eTreeAction.Keyboard);
-                    else if (cur?.Parent != null) SelectOnly(cur.Parent, eTreeAction.Keyboard);
+                    if (cur != null && cur.Expanded) cur.Expanded = false;
+                    else if (cur?.Parent != null) SelectOnly(cur.Parent, false);
                     break;
                 case Keys.F2: if (cur != null && CellEdit && cur.Editable) BeginEdit(cur); break;
             }
@@ -427,7 +377,7 @@ namespace DevComponents.AdvTree
         void BeginEdit(Node node)
         {
             EndEdit(true);
-            var before = new CellEditEventArgs(node.Cells[0], eTreeAction.Code, node.Text);
+            var before = new CellEditEventArgs(node, node.Text);
             BeforeCellEdit?.Invoke(this, before);
             if (before.Cancel) return;
             Row row = m_Rows.Find(r => r.Node == node);
@@ -455,7 +405,7 @@ namespace DevComponents.AdvTree
             Node node = m_EditNode;
             m_Editor = null;
             m_EditNode = null;
-            var after = new CellEditEventArgs(node.Cells[0], eTreeAction.Keyboard, editor.Text) { IsUserCanceled = cancelEdit };
+            var after = new CellEditEventArgs(node, editor.Text) { IsUserCanceled = cancelEdit };
             AfterCellEdit?.Invoke(this, after);
             if (!cancelEdit && !after.Cancel) node.Text = after.NewText;
             Controls.Remove(editor);
@@ -492,7 +442,7 @@ namespace DevComponents.DotNetBar.Controls
         public int DropDownHeight { get; set; } = 200;
         public int DropDownWidth { get; set; }
         public string LicenseKey { get; set; }
-        public event AdvTreeNodeEventHandler SelectionChanged;
+        public event EventHandler<AdvTreeNodeEventArgs> SelectionChanged;
         public event EventHandler PopupOpen;
 
         public Node SelectedNode
@@ -505,7 +455,7 @@ namespace DevComponents.DotNetBar.Controls
         {
             Invalidate();
             if (!m_Opening) SelectionChanged?.Invoke(this, e);
-            if (e.Action == eTreeAction.Mouse && m_DropDown != null) m_DropDown.Close();
+            if (e.ByMouse && m_DropDown != null) m_DropDown.Close();
         }
 
         /// <summary>Opens the tree under the control.</summary>

@@ -9,10 +9,8 @@ using System.Windows.Forms;
 namespace DevComponents.DotNetBar
 {
     /// <summary>An item of a bar or of a button's drop-down.</summary>
-    [ToolboxItem(false)]
     public class BaseItem : Component
     {
-        public BaseItem() { }
         public string Name { get; set; }
         public virtual string Text { get; set; }
         public bool Visible { get; set; } = true;
@@ -27,9 +25,6 @@ namespace DevComponents.DotNetBar
     /// <summary>A button item: a checkable entry of a button's drop-down menu.</summary>
     public class ButtonItem : BaseItem
     {
-        public ButtonItem() { }
-        public ButtonItem(string name) { Name = name; }
-        public ButtonItem(string name, string text) { Name = name; Text = text; }
         public bool AutoCheckOnClick { get; set; }
         public bool Checked { get; set; }
         public eButtonStyle ButtonStyle { get; set; }
@@ -65,7 +60,7 @@ namespace DevComponents.DotNetBar
         public eDotNetBarStyle Style { get; set; }
         public bool SplitButton { get; set; }
         public bool AutoExpandOnClick { get; set; }
-        public Color SymbolColor { get; set; } = Color.Empty;
+        public Color SymbolColor { get; set; }
         public SubItemsCollection SubItems { get; } = new SubItemsCollection();
         public eImagePosition ImagePosition
         {
@@ -77,7 +72,6 @@ namespace DevComponents.DotNetBar
                 {
                     case eImagePosition.Right: TextImageRelation = TextImageRelation.TextBeforeImage; ImageAlign = ContentAlignment.MiddleRight; break;
                     case eImagePosition.Top: TextImageRelation = TextImageRelation.ImageAboveText; ImageAlign = ContentAlignment.TopCenter; break;
-                    case eImagePosition.Bottom: TextImageRelation = TextImageRelation.TextAboveImage; ImageAlign = ContentAlignment.BottomCenter; break;
                     default: TextImageRelation = TextImageRelation.ImageBeforeText; ImageAlign = ContentAlignment.MiddleLeft; break;
                 }
             }
@@ -158,7 +152,7 @@ namespace DevComponents.DotNetBar
     /// <summary>A button that shows and picks a colour (a colour dialog on click).</summary>
     public class ColorPickerButton : ButtonX
     {
-        Color m_SelectedColor = Color.Empty;
+        Color m_SelectedColor;
         public Rectangle SelectedColorImageRectangle { get; set; } = new Rectangle(2, 2, 12, 12);
         public Color SelectedColor
         {

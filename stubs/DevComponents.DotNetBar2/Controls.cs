@@ -8,7 +8,7 @@ using System.Windows.Forms;
 
 namespace DevComponents.DotNetBar
 {
-    /// <summary>A label with an ElementStyle background and string alignments.</summary>
+    /// <summary>A label with string alignments and, set Vertical, its text drawn top to bottom.</summary>
     public class LabelX : Label
     {
         StringAlignment m_TextAlignment = StringAlignment.Near;
@@ -43,7 +43,7 @@ namespace DevComponents.DotNetBar
         }
     }
 
-    /// <summary>A borderless notification window with a caption font and a gradient back.</summary>
+    /// <summary>A borderless notification window with a gradient back and a border; a click closes it.</summary>
     public class Balloon : Form
     {
         public Balloon()
@@ -53,7 +53,7 @@ namespace DevComponents.DotNetBar
             StartPosition = FormStartPosition.Manual;
             TopMost = true;
         }
-        public Color BackColor2 { get; set; } = Color.Empty;
+        public Color BackColor2 { get; set; }
         public Color BorderColor { get; set; } = SystemColors.ControlDark;
         public Font CaptionFont { get; set; }
         public eBallonStyle Style { get; set; }
@@ -68,10 +68,8 @@ namespace DevComponents.DotNetBar
     }
 
     /// <summary>Holds the application's colour style (nothing else is themed by it here).</summary>
-    [ToolboxItem(false)]
     public class StyleManager : Component
     {
-        public StyleManager() { }
         public StyleManager(IContainer container) { container?.Add(this); }
         public eStyle ManagerStyle { get; set; }
         public Metro.ColorTables.MetroColorGeneratorParameters MetroColorParameters { get; set; }
@@ -80,12 +78,10 @@ namespace DevComponents.DotNetBar
 
 namespace DevComponents.DotNetBar.Metro.ColorTables
 {
-    /// <summary>The two colours a metro colour table is generated from.</summary>
+    /// <summary>The two colours a metro colour table is generated from (nothing reads them here).</summary>
     public struct MetroColorGeneratorParameters
     {
-        public MetroColorGeneratorParameters(Color canvasColor, Color baseColor) { CanvasColor = canvasColor; BaseColor = baseColor; }
-        public Color CanvasColor { get; set; }
-        public Color BaseColor { get; set; }
+        public MetroColorGeneratorParameters(Color canvasColor, Color baseColor) { }
     }
 }
 
@@ -99,59 +95,20 @@ namespace DevComponents.DotNetBar.Controls
         public Color TextColor { get { return ForeColor; } set { ForeColor = value; } }
     }
 
-    /// <summary>A round progress indicator: Value 0..Maximum drawn as a filled arc.</summary>
-    public class CircularProgress : Control
+    /// <summary>A progress indicator (Value 0..100) over a ProgressBar; ProgressColor is its bar colour.</summary>
+    public class CircularProgress : ProgressBar
     {
-        int m_Value;
-        public CircularProgress()
-        {
-            SetStyle(ControlStyles.ResizeRedraw | ControlStyles.OptimizedDoubleBuffer | ControlStyles.AllPaintingInWmPaint | ControlStyles.UserPaint | ControlStyles.SupportsTransparentBackColor, true);
-        }
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
-        public eDotNetBarStyle Style { get; set; }
-        public bool FocusCuesEnabled { get; set; } = true;
-        public Color ProgressColor { get; set; } = Color.DarkSlateGray;
-        public int Minimum { get; set; }
-        public int Maximum { get; set; } = 100;
-        public int Value
-        {
-            get { return m_Value; }
-            set { m_Value = Math.Max(Minimum, Math.Min(Maximum, value)); Invalidate(); }
-        }
-        protected override void OnPaint(PaintEventArgs e)
-        {
-            base.OnPaint(e);
-            int d = Math.Min(Width, Height) - 4;
-            if (d <= 0) return;
-            var r = new Rectangle((Width - d) / 2, (Height - d) / 2, d, d);
-            e.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias;
-            using (var p = new Pen(Color.FromArgb(60, ProgressColor), 2)) e.Graphics.DrawEllipse(p, r);
-            float sweep = Maximum > Minimum ? 360f * (m_Value - Minimum) / (Maximum - Minimum) : 0f;
-            if (sweep > 0) using (var b = new SolidBrush(ProgressColor)) e.Graphics.FillPie(b, r, -90f, sweep);
-        }
+        public new eDotNetBarStyle Style { get; set; }
+        public bool FocusCuesEnabled { get; set; }
+        public Color ProgressColor { get { return ForeColor; } set { ForeColor = value; } }
     }
 
-    /// <summary>An image drawn with its reflection below it.</summary>
-    public class ReflectionImage : Control
+    /// <summary>An image shown fitted in a PictureBox.</summary>
+    public class ReflectionImage : PictureBox
     {
-        Image m_Image;
-        public ReflectionImage()
-        {
-            SetStyle(ControlStyles.ResizeRedraw | ControlStyles.OptimizedDoubleBuffer | ControlStyles.AllPaintingInWmPaint | ControlStyles.UserPaint | ControlStyles.SupportsTransparentBackColor, true);
-        }
+        public ReflectionImage() { SizeMode = PictureBoxSizeMode.Zoom; }
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
-        public Image Image { get { return m_Image; } set { m_Image = value; Invalidate(); } }
-        protected override void OnPaint(PaintEventArgs e)
-        {
-            base.OnPaint(e);
-            if (m_Image == null) return;
-            int h = Math.Min(m_Image.Height, Height * 2 / 3), w = Math.Min(m_Image.Width, Width);
-            e.Graphics.DrawImage(m_Image, new Rectangle((Width - w) / 2, 0, w, h));
-            var attr = new System.Drawing.Imaging.ImageAttributes();
-            attr.SetColorMatrix(new System.Drawing.Imaging.ColorMatrix { Matrix33 = 0.3f });
-            var dest = new Rectangle((Width - w) / 2, h, w, Math.Min(h / 2, Height - h));
-            e.Graphics.DrawImage(m_Image, dest, 0, m_Image.Height, m_Image.Width, -m_Image.Height / 2, GraphicsUnit.Pixel, attr);
-        }
     }
 
     /// <summary>A horizontal slider (Minimum, Maximum, Value, ValueChanged) over a TrackBar.</summary>
@@ -173,7 +130,7 @@ namespace DevComponents.DotNetBar.Controls
         }
     }
 
-    /// <summary>A text box with an ElementStyle border.</summary>
+    /// <summary>A text box.</summary>
     public class TextBoxX : TextBox
     {
     }

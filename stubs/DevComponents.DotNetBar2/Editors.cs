@@ -1,21 +1,19 @@
 // Stand-in for DevComponents.Editors: ComboItem (an item of a ComboBoxEx) and the numeric inputs
 // DoubleInput and IntegerInput (over WinForms NumericUpDown; Value typed double / int).
 using System;
-using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 
 namespace DevComponents.Editors
 {
-    /// <summary>A combo-box item: text, colour, image and a tag; shown by its text.</summary>
-    [ToolboxItem(false)]
-    public class ComboItem : Component
+    /// <summary>A combo-box item: text and colour; shown by its text.</summary>
+    public class ComboItem
     {
         public ComboItem() { }
         public ComboItem(string text) { Text = text; }
         public ComboItem(string text, Color foreColor) { Text = text; ForeColor = foreColor; }
         public string Text { get; set; } = "";
-        public Color ForeColor { get; set; } = Color.Empty;
+        public Color ForeColor { get; set; }
         public override string ToString() { return Text; }
     }
 
@@ -29,14 +27,8 @@ namespace DevComponents.Editors
         }
         public DevComponents.DotNetBar.ElementStyle BackgroundStyle { get; } = new DevComponents.DotNetBar.ElementStyle();
         public InputButtonSettings ButtonFreeText { get; } = new InputButtonSettings();
-        public InputButtonSettings ButtonCustom { get; } = new InputButtonSettings();
         public bool ShowUpDown { get; set; }
         public bool AllowEmptyState { get; set; }
-        public eHorizontalAlignment InputHorizontalAlignment
-        {
-            get { return (eHorizontalAlignment)(int)TextAlign; }
-            set { TextAlign = value == eHorizontalAlignment.Center ? HorizontalAlignment.Center : value == eHorizontalAlignment.Right ? HorizontalAlignment.Right : HorizontalAlignment.Left; }
-        }
         protected decimal Clamp(decimal v) { return Math.Max(Minimum, Math.Min(Maximum, v)); }
     }
 

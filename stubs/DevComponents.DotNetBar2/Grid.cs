@@ -1,7 +1,6 @@
 // Stand-in for the DevComponents DotNetBar grid pieces in DotNetBar.Controls: DataGridViewX and its
 // ButtonX, LabelX and DoubleInput columns, over the WinForms DataGridView and its columns.
 using System;
-using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -18,9 +17,6 @@ namespace DevComponents.DotNetBar.Controls
 
     public class BeforeCellPaintEventArgs : EventArgs
     {
-        public BeforeCellPaintEventArgs(int rowIndex, int columnIndex) { RowIndex = rowIndex; ColumnIndex = columnIndex; }
-        public int RowIndex { get; }
-        public int ColumnIndex { get; }
     }
 
     /// <summary>A column of buttons that show the column's Image (and Text when set).</summary>
@@ -76,21 +72,9 @@ namespace DevComponents.DotNetBar.Controls
     /// <summary>A column of double values, edited as text and parsed as double.</summary>
     public class DataGridViewDoubleInputColumn : DataGridViewTextBoxColumn
     {
-        Editors.eHorizontalAlignment m_Alignment;
         public DataGridViewDoubleInputColumn() { ValueType = typeof(double); }
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
         public double Increment { get; set; } = 1;
-        public double MinValue { get; set; } = double.MinValue;
-        public double MaxValue { get; set; } = double.MaxValue;
-        public Editors.eHorizontalAlignment InputHorizontalAlignment
-        {
-            get { return m_Alignment; }
-            set
-            {
-                m_Alignment = value;
-                DefaultCellStyle.Alignment = value == Editors.eHorizontalAlignment.Center ? DataGridViewContentAlignment.MiddleCenter
-                    : value == Editors.eHorizontalAlignment.Right ? DataGridViewContentAlignment.MiddleRight : DataGridViewContentAlignment.MiddleLeft;
-            }
-        }
+        public Editors.eHorizontalAlignment InputHorizontalAlignment { get; set; }
     }
 }

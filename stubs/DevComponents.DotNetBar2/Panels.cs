@@ -12,7 +12,6 @@ namespace DevComponents.DotNetBar
     public class ExpandedChangeEventArgs : EventArgs
     {
     }
-    public delegate void ExpandChangeEventHandler(object sender, ExpandedChangeEventArgs e);
 
     static class StylePainter
     {
@@ -37,10 +36,10 @@ namespace DevComponents.DotNetBar
             }
         }
 
-        internal static void Text(Graphics g, Rectangle r, string text, Font f, Color c, StringAlignment a, StringAlignment la)
+        internal static void Text(Graphics g, Rectangle r, string text, Font f, Color c, StringAlignment a)
         {
             if (string.IsNullOrEmpty(text)) return;
-            using (var sf = new StringFormat { Alignment = a, LineAlignment = la, Trimming = StringTrimming.EllipsisCharacter })
+            using (var sf = new StringFormat { Alignment = a, LineAlignment = StringAlignment.Center, Trimming = StringTrimming.EllipsisCharacter })
             using (var b = new SolidBrush(c)) g.DrawString(text, f, b, r, sf);
         }
     }
@@ -51,14 +50,13 @@ namespace DevComponents.DotNetBar
         public PanelEx()
         {
             SetStyle(ControlStyles.ResizeRedraw | ControlStyles.OptimizedDoubleBuffer | ControlStyles.AllPaintingInWmPaint, true);
-            Style.BorderSide = eBorderSide.All;
         }
         public ItemStyle Style { get; } = new ItemStyle();
         public ItemStyle StyleMouseOver { get; } = new ItemStyle();
         public ItemStyle StyleMouseDown { get; } = new ItemStyle();
         public Color CanvasColor { get; set; } = SystemColors.Control;
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
-        public Color DisabledBackColor { get; set; } = Color.Empty;
+        public Color DisabledBackColor { get; set; }
         [Browsable(true), EditorBrowsable(EditorBrowsableState.Always)]
         public override string Text { get { return base.Text; } set { base.Text = value; Invalidate(); } }
 
@@ -70,11 +68,12 @@ namespace DevComponents.DotNetBar
         protected override void OnPaint(PaintEventArgs e)
         {
             base.OnPaint(e);
-            StylePainter.Text(e.Graphics, ClientRectangle, Text, Style.Font ?? Font, StylePainter.Pick(Style.ForeColor, ForeColor), Style.Alignment, Style.LineAlignment);
+            StylePainter.Text(e.Graphics, ClientRectangle, Text, Style.Font ?? Font, StylePainter.Pick(Style.ForeColor, ForeColor), Style.Alignment);
         }
     }
 
-    /// <summary>A panel with a title bar (TitleText, TitleStyle) above its contents.</summary>
+    /// <summary>A panel with a title bar (TitleText, TitleStyle) above its contents; its expand button
+    /// collapses it to the title bar and expands it again.</summary>
     public class ExpandablePanel : Panel
     {
         string m_TitleText = "";
@@ -90,29 +89,14 @@ namespace DevComponents.DotNetBar
         public ItemStyle TitleStyle { get; } = new ItemStyle();
         public Color CanvasColor { get; set; } = SystemColors.Control;
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
-        public Color DisabledBackColor { get; set; } = Color.Empty;
+        public Color DisabledBackColor { get; set; }
         public bool ExpandButtonVisible { get; set; } = true;
         public bool HideControlsWhenCollapsed { get; set; }
         const int TitleHeight = 26;
-        public event ExpandChangeEventHandler ExpandedChanged;
         public string TitleText
         {
             get { return m_TitleText; }
             set { m_TitleText = value ?? ""; Invalidate(new Rectangle(0, 0, Width, TitleHeight)); }
-        }
-        /// <summary>Collapsed, only the title bar shows.</summary>
-        public bool Expanded
-        {
-            get { return m_Expanded; }
-            set
-            {
-                if (m_Expanded == value) return;
-                m_Expanded = value;
-                if (!value) { m_ExpandedHeight = Height; Height = TitleHeight; }
-                else if (m_ExpandedHeight > 0) Height = m_ExpandedHeight;
-                if (HideControlsWhenCollapsed) foreach (Control c in Controls) c.Visible = value;
-                ExpandedChanged?.Invoke(this, new ExpandedChangeEventArgs());
-            }
         }
         public override Rectangle DisplayRectangle
         {
@@ -127,7 +111,7 @@ namespace DevComponents.DotNetBar
         {
             base.OnPaint(e);
             var r = new Rectangle(4, 0, Width - (ExpandButtonVisible ? 24 : 8), TitleHeight);
-            StylePainter.Text(e.Graphics, r, m_TitleText, TitleStyle.Font ?? Font, StylePainter.Pick(TitleStyle.ForeColor, ForeColor), TitleStyle.Alignment, StringAlignment.Center);
+            StylePainter.Text(e.Graphics, r, m_TitleText, TitleStyle.Font ?? Font, StylePainter.Pick(TitleStyle.ForeColor, ForeColor), TitleStyle.Alignment);
             if (ExpandButtonVisible)
             {
                 int cx = Width - 12, cy = TitleHeight / 2;
@@ -139,7 +123,11 @@ namespace DevComponents.DotNetBar
         protected override void OnMouseClick(MouseEventArgs e)
         {
             base.OnMouseClick(e);
-            if (ExpandButtonVisible && e.Y < TitleHeight && e.X > Width - 24) Expanded = !Expanded;
+            if (!ExpandButtonVisible || e.Y >= TitleHeight || e.X <= Width - 24) return;
+            m_Expanded = !m_Expanded;
+            if (!m_Expanded) { m_ExpandedHeight = Height; Height = TitleHeight; }
+            else Height = m_ExpandedHeight;
+            if (HideControlsWhenCollapsed) foreach (Control c in Controls) c.Visible = m_Expanded;
         }
     }
 
@@ -150,7 +138,6 @@ namespace DevComponents.DotNetBar
         Control m_ExpandableControl;
         bool m_Expanded = true;
 
-        public ExpandableSplitter() { }
         public Control ExpandableControl
         {
             get { return m_ExpandableControl; }
@@ -159,22 +146,21 @@ namespace DevComponents.DotNetBar
         public bool Expanded
         {
             get { return m_Expanded; }
-            set { SetExpanded(value); }
+            set
+            {
+                if (m_Expanded == value) return;
+                m_Expanded = value;
+                if (m_ExpandableControl != null) m_ExpandableControl.Visible = value;
+                Invalidate();
+                ExpandedChanged?.Invoke(this, new ExpandedChangeEventArgs());
+            }
         }
-        public event ExpandChangeEventHandler ExpandedChanged;
+        public event EventHandler<ExpandedChangeEventArgs> ExpandedChanged;
 
-        void SetExpanded(bool value)
-        {
-            if (m_Expanded == value) return;
-            m_Expanded = value;
-            if (m_ExpandableControl != null) m_ExpandableControl.Visible = value;
-            Invalidate();
-            ExpandedChanged?.Invoke(this, new ExpandedChangeEventArgs());
-        }
         protected override void OnDoubleClick(EventArgs e)
         {
             base.OnDoubleClick(e);
-            SetExpanded(!m_Expanded);
+            Expanded = !m_Expanded;
         }
         protected override void OnPaint(PaintEventArgs e)
         {
@@ -196,43 +182,42 @@ namespace DevComponents.DotNetBar
         }
 
         public eSplitterStyle Style { get; set; }
-        public Color BackColor2 { get; set; } = Color.Empty;
+        public Color BackColor2 { get; set; }
         public eColorSchemePart BackColorSchemePart { get; set; }
         public eColorSchemePart BackColor2SchemePart { get; set; }
-        public Color ExpandFillColor { get; set; } = Color.Empty;
+        public Color ExpandFillColor { get; set; }
         public eColorSchemePart ExpandFillColorSchemePart { get; set; }
-        public Color ExpandLineColor { get; set; } = Color.Empty;
+        public Color ExpandLineColor { get; set; }
         public eColorSchemePart ExpandLineColorSchemePart { get; set; }
-        public Color GripDarkColor { get; set; } = Color.Empty;
+        public Color GripDarkColor { get; set; }
         public eColorSchemePart GripDarkColorSchemePart { get; set; }
-        public Color GripLightColor { get; set; } = Color.Empty;
+        public Color GripLightColor { get; set; }
         public eColorSchemePart GripLightColorSchemePart { get; set; }
-        public Color HotBackColor { get; set; } = Color.Empty;
-        public Color HotBackColor2 { get; set; } = Color.Empty;
+        public Color HotBackColor { get; set; }
+        public Color HotBackColor2 { get; set; }
         public eColorSchemePart HotBackColorSchemePart { get; set; }
         public eColorSchemePart HotBackColor2SchemePart { get; set; }
-        public Color HotExpandFillColor { get; set; } = Color.Empty;
+        public Color HotExpandFillColor { get; set; }
         public eColorSchemePart HotExpandFillColorSchemePart { get; set; }
-        public Color HotExpandLineColor { get; set; } = Color.Empty;
+        public Color HotExpandLineColor { get; set; }
         public eColorSchemePart HotExpandLineColorSchemePart { get; set; }
-        public Color HotGripDarkColor { get; set; } = Color.Empty;
+        public Color HotGripDarkColor { get; set; }
         public eColorSchemePart HotGripDarkColorSchemePart { get; set; }
-        public Color HotGripLightColor { get; set; } = Color.Empty;
+        public Color HotGripLightColor { get; set; }
         public eColorSchemePart HotGripLightColorSchemePart { get; set; }
     }
 }
 
 namespace DevComponents.DotNetBar.Controls
 {
-    /// <summary>A captioned group of controls painted with an ElementStyle.</summary>
+    /// <summary>A captioned group of controls over a GroupBox (its styles are held, not painted).</summary>
     public class GroupPanel : GroupBox
     {
-        public GroupPanel() { }
         public ElementStyle Style { get; } = new ElementStyle();
         public ElementStyle StyleMouseOver { get; } = new ElementStyle();
         public ElementStyle StyleMouseDown { get; } = new ElementStyle();
         public Color CanvasColor { get; set; } = SystemColors.Control;
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
-        public Color DisabledBackColor { get; set; } = Color.Empty;
+        public Color DisabledBackColor { get; set; }
     }
 }

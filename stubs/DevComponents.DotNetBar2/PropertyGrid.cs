@@ -31,7 +31,6 @@ namespace DevComponents.DotNetBar
     /// <summary>Settings of one property of the grid, found by its name.</summary>
     public class PropertySettings
     {
-        public PropertySettings() { }
         public PropertySettings(string propertyName) { PropertyName = propertyName; }
         public string PropertyName { get; set; }
         public PropertyValueEditor ValueEditor { get; set; }
@@ -41,7 +40,7 @@ namespace DevComponents.DotNetBar
     {
         readonly AdvPropertyGrid m_Owner;
         internal PropertySettingsCollection(AdvPropertyGrid owner) { m_Owner = owner; }
-        public PropertySettings this[string propertyName]
+        internal PropertySettings this[string propertyName]
         {
             get { foreach (var s in this) if (s.PropertyName == propertyName) return s; return null; }
         }
@@ -49,12 +48,11 @@ namespace DevComponents.DotNetBar
         protected override void RemoveItem(int index) { base.RemoveItem(index); m_Owner.RebindObjects(); }
     }
 
-    /// <summary>A property grid whose PropertySettings can hide, rename or give a value editor to
-    /// properties. SelectedObject(s) read back the objects set; PropertyValueChanged names the property.</summary>
+    /// <summary>A property grid whose PropertySettings give properties a value editor. SelectedObject(s)
+    /// read back the objects set; PropertyValueChanged names the property.</summary>
     public class AdvPropertyGrid : PropertyGrid, ISupportInitialize
     {
         object[] m_Objects = new object[0];
-        ePropertySort m_Sort = ePropertySort.Categorized;
 
         public AdvPropertyGrid()
         {
@@ -63,7 +61,7 @@ namespace DevComponents.DotNetBar
         public PropertySettingsCollection PropertySettings { get; }
         public ePropertyGridHelpType HelpType
         {
-            get { return HelpVisible ? ePropertyGridHelpType.Panel : ePropertyGridHelpType.None; }
+            get { return HelpVisible ? ePropertyGridHelpType.SuperTooltip : ePropertyGridHelpType.None; }
             set { HelpVisible = value != ePropertyGridHelpType.None; }
         }
         public bool SearchBoxVisible { get; set; }
@@ -71,13 +69,8 @@ namespace DevComponents.DotNetBar
         public Color GridLinesColor { get { return LineColor; } set { LineColor = value; } }
         public new ePropertySort PropertySort
         {
-            get { return m_Sort; }
-            set
-            {
-                m_Sort = value;
-                base.PropertySort = value == ePropertySort.Alphabetical ? System.Windows.Forms.PropertySort.Alphabetical
-                    : value == ePropertySort.Categorized ? System.Windows.Forms.PropertySort.Categorized : System.Windows.Forms.PropertySort.NoSort;
-            }
+            get { return base.PropertySort == System.Windows.Forms.PropertySort.Alphabetical ? ePropertySort.Alphabetical : ePropertySort.Categorized; }
+            set { base.PropertySort = value == ePropertySort.Alphabetical ? System.Windows.Forms.PropertySort.Alphabetical : System.Windows.Forms.PropertySort.Categorized; }
         }
 
         public new event PropertyChangedEventHandler PropertyValueChanged;

@@ -2,27 +2,23 @@
 // colours, TabColorScheme, the input-button settings): plain holders of the values the callers set,
 // read back by the stand-in controls where they paint.
 using System;
-using System.Collections.ObjectModel;
-using System.ComponentModel;
 using System.Drawing;
 
 namespace DevComponents.DotNetBar
 {
     /// <summary>Style of a control's background, border and text (BackgroundStyle, GroupPanel.Style, node styles).</summary>
-    [ToolboxItem(false)]
-    public class ElementStyle : Component
+    public class ElementStyle
     {
-        public ElementStyle() { }
         public string Name { get; set; }
         public string Class { get; set; } = "";
         public string Description { get; set; }
-        public Color BackColor { get; set; } = Color.Empty;
-        public Color BackColor2 { get; set; } = Color.Empty;
+        public Color BackColor { get; set; }
+        public Color BackColor2 { get; set; }
         public int BackColorGradientAngle { get; set; }
         public eColorSchemePart BackColorSchemePart { get; set; }
         public eColorSchemePart BackColor2SchemePart { get; set; }
-        public Color BorderColor { get; set; } = Color.Empty;
-        public Color BorderLeftColor { get; set; } = Color.Empty;
+        public Color BorderColor { get; set; }
+        public Color BorderLeftColor { get; set; }
         public eColorSchemePart BorderColorSchemePart { get; set; }
         public int BorderLightGradientAngle { get; set; }
         public eStyleBorderType BorderTop { get; set; }
@@ -35,7 +31,7 @@ namespace DevComponents.DotNetBar
         public int BorderBottomWidth { get; set; }
         public eCornerType CornerType { get; set; }
         public int CornerDiameter { get; set; }
-        public Color TextColor { get; set; } = Color.Empty;
+        public Color TextColor { get; set; }
         public eColorSchemePart TextColorSchemePart { get; set; }
         public eStyleTextAlignment TextAlignment { get; set; }
         public eStyleTextAlignment TextLineAlignment { get; set; }
@@ -48,7 +44,7 @@ namespace DevComponents.DotNetBar
     /// <summary>A colour that may instead come from a part of the colour scheme.</summary>
     public class ColorEx
     {
-        public Color Color { get; set; } = Color.Empty;
+        public Color Color { get; set; }
         public eColorSchemePart ColorSchemePart { get; set; }
     }
 
@@ -64,7 +60,6 @@ namespace DevComponents.DotNetBar
         public eBorderSide BorderSide { get; set; } = eBorderSide.All;
         public int GradientAngle { get; set; }
         public StringAlignment Alignment { get; set; }
-        public StringAlignment LineAlignment { get; set; } = StringAlignment.Center;
         public eCornerType CornerType { get; set; }
         public int CornerDiameter { get; set; }
         public int MarginBottom { get; set; }
@@ -74,33 +69,27 @@ namespace DevComponents.DotNetBar
     /// <summary>Colours of a DotNetBar TabControl's strip, tabs and panel.</summary>
     public class TabColorScheme
     {
-        public Color TabBackground { get; set; } = Color.Empty;
-        public Color TabBackground2 { get; set; } = Color.Empty;
-        public Color TabBorder { get; set; } = Color.Empty;
-        public Color TabPanelBackground { get; set; } = Color.Empty;
-        public Color TabPanelBackground2 { get; set; } = Color.Empty;
-        public Color TabPanelBorder { get; set; } = Color.Empty;
-        public Color TabItemBackground { get; set; } = Color.Empty;
-        public Color TabItemBackground2 { get; set; } = Color.Empty;
-        public Color TabItemBorder { get; set; } = Color.Empty;
-        public Color TabItemBorderDark { get; set; } = Color.Empty;
-        public Color TabItemText { get; set; } = Color.Empty;
-        public Color TabItemHotBackground { get; set; } = Color.Empty;
-        public Color TabItemHotBackground2 { get; set; } = Color.Empty;
-        public Color TabItemHotBorder { get; set; } = Color.Empty;
-        public Color TabItemHotBorderDark { get; set; } = Color.Empty;
-        public Color TabItemHotBorderLight { get; set; } = Color.Empty;
-        public Color TabItemHotText { get; set; } = Color.Empty;
-        public Color TabItemSelectedBackground { get; set; } = Color.Empty;
-        public Color TabItemSelectedBackground2 { get; set; } = Color.Empty;
-        public Color TabItemSelectedBorder { get; set; } = Color.Empty;
-        public Color TabItemSelectedText { get; set; } = Color.Empty;
-    }
-
-    /// <summary>Collection of named element styles (AdvTree.Styles).</summary>
-    public class ElementStyleCollection : Collection<ElementStyle>
-    {
-        public void AddRange(ElementStyle[] styles) { foreach (var s in styles) Add(s); }
+        public Color TabBackground { get; set; }
+        public Color TabBackground2 { get; set; }
+        public Color TabBorder { get; set; }
+        public Color TabPanelBackground { get; set; }
+        public Color TabPanelBackground2 { get; set; }
+        public Color TabPanelBorder { get; set; }
+        public Color TabItemBackground { get; set; }
+        public Color TabItemBackground2 { get; set; }
+        public Color TabItemBorder { get; set; }
+        public Color TabItemBorderDark { get; set; }
+        public Color TabItemText { get; set; }
+        public Color TabItemHotBackground { get; set; }
+        public Color TabItemHotBackground2 { get; set; }
+        public Color TabItemHotBorder { get; set; }
+        public Color TabItemHotBorderDark { get; set; }
+        public Color TabItemHotBorderLight { get; set; }
+        public Color TabItemHotText { get; set; }
+        public Color TabItemSelectedBackground { get; set; }
+        public Color TabItemSelectedBackground2 { get; set; }
+        public Color TabItemSelectedBorder { get; set; }
+        public Color TabItemSelectedText { get; set; }
     }
 }
 
@@ -113,7 +102,5 @@ namespace DevComponents.Editors
         bool m_Visible;
         public bool Visible { get { return m_Visible; } set { m_Visible = value; Changed?.Invoke(this, EventArgs.Empty); } }
         public DevComponents.DotNetBar.eShortcut Shortcut { get; set; }
-        public string Text { get; set; }
-        public Image Image { get; set; }
     }
 }

@@ -12,16 +12,13 @@ namespace DevComponents.DotNetBar
     public class TabStripTabChangedEventArgs : EventArgs
     {
     }
-    public delegate void TabStripTabChangedEventHandler(object sender, TabStripTabChangedEventArgs e);
 
     public class TabStripActionEventArgs : EventArgs
     {
         public bool Cancel { get; set; }
     }
-    public delegate void TabStripActionEventHandler(object sender, TabStripActionEventArgs e);
 
     /// <summary>One tab: its text and image, and the control shown while it is selected.</summary>
-    [ToolboxItem(false)]
     public class TabItem : BaseItem
     {
         Control m_AttachedControl;
@@ -32,10 +29,10 @@ namespace DevComponents.DotNetBar
         public TabItem(IContainer container) { container?.Add(this); }
         public override string Text { get { return m_Text; } set { m_Text = value ?? ""; Owner?.Invalidate(); } }
         public new Image Image { get { return base.Image; } set { base.Image = value; Owner?.Invalidate(); } }
-        public Color BackColor { get; set; } = Color.Empty;
-        public Color BackColor2 { get; set; } = Color.Empty;
-        public Color BorderColor { get; set; } = Color.Empty;
-        public Color TextColor { get; set; } = Color.Empty;
+        public Color BackColor { get; set; }
+        public Color BackColor2 { get; set; }
+        public Color BorderColor { get; set; }
+        public Color TextColor { get; set; }
         public Control AttachedControl
         {
             get { return m_AttachedControl; }
@@ -56,7 +53,6 @@ namespace DevComponents.DotNetBar
     {
         readonly TabControl m_Owner;
         internal TabsCollection(TabControl owner) { m_Owner = owner; }
-        public void AddRange(TabItem[] tabs) { foreach (var t in tabs) Add(t); }
         protected override void InsertItem(int index, TabItem item)
         {
             base.InsertItem(index, item);
@@ -75,13 +71,6 @@ namespace DevComponents.DotNetBar
             base.ClearItems();
             m_Owner.TabsChanged();
         }
-        protected override void SetItem(int index, TabItem item)
-        {
-            this[index].Owner = null;
-            base.SetItem(index, item);
-            item.Owner = m_Owner;
-            m_Owner.TabsChanged();
-        }
     }
 
     /// <summary>The panel a designer attaches to a tab.</summary>
@@ -91,7 +80,7 @@ namespace DevComponents.DotNetBar
         public TabControlPanel() { Dock = DockStyle.Fill; }
         public ItemStyle Style { get; } = new ItemStyle();
         public eDotNetBarStyle ColorSchemeStyle { get; set; }
-        public Color DisabledBackColor { get; set; } = Color.Empty;
+        public Color DisabledBackColor { get; set; }
         public TabItem TabItem
         {
             get { return m_TabItem; }
@@ -126,14 +115,14 @@ namespace DevComponents.DotNetBar
         public bool CanReorderTabs { get; set; }
         public bool CloseButtonOnTabsVisible { get; set; }
         public bool CloseButtonVisible { get; set; }
-        public eTabCloseButtonPosition CloseButtonPosition { get; set; } = eTabCloseButtonPosition.Right;
+        public eTabCloseButtonPosition CloseButtonPosition { get; set; }
         public Font SelectedTabFont { get; set; }
         public eTabStripStyle Style { get; set; }
         public eTabStripAlignment TabAlignment { get; set; }
         public eTabLayoutType TabLayoutType { get; set; }
 
-        public event TabStripTabChangedEventHandler SelectedTabChanged;
-        public event TabStripActionEventHandler TabItemClose;
+        public event EventHandler<TabStripTabChangedEventArgs> SelectedTabChanged;
+        public event EventHandler<TabStripActionEventArgs> TabItemClose;
 
         public TabItem SelectedTab
         {

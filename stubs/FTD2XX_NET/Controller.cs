@@ -24,8 +24,10 @@ namespace FTD2XX_NET
             { "FPEND", "2" }, { "FPMAX", "2" }, { "ND_FROM", "1" }, { "ND_TO", "2" }, { "TIMER", "1" },
         };
 
-        // Measuring: channels per sample, samples per plate and block, blocks asked for and sent.
-        int channels, samples, requested, sent;
+        // Measuring: channels per sample, blocks asked for and sent. Each block holds 100 samples
+        // per plate: the plates (firmware 2.0.0) take no 120/240 Hz rates.
+        const int Samples = 100;
+        int channels, requested, sent;
         double blockMs;
 
         public string Serial => values["SERIAL"];
@@ -40,19 +42,17 @@ namespace FTD2XX_NET
                 case "VER": return "VER_3.3.0";
                 case "FPCOUNT": return "FPCOUNT_" + plates.Count;
                 case "ERROR": return Pop(errors);
-                case "WAKE": if (state == "SLEEP") state = "IDLE"; return null;
                 case "STOP": state = "IDLE"; requested = 0; return null;
                 case "DT": requested++; return null;
-                case "START": return Begin("MEASURE", 6, false);
-                case "EXT": return Begin("EXT", 6, false);
-                case "LEVEL": return Begin("LEVEL", 6, false);
-                case "MODE8AX": return Begin("8AX", 8, false);
-                case "MODE12AX": return Begin("12AX", 12, false);
-                case "MODE_NOW": return Begin("MEASURE", 6, true);
+                case "START": return Begin("MEASURE", 6);
+                case "EXT": return Begin("EXT", 6);
+                case "LEVEL": return Begin("LEVEL", 6);
+                case "MODE8AX": return Begin("8AX", 8);
+                case "MODE12AX": return Begin("12AX", 12);
+                case "MODE_NOW": return Begin("MEASURE", 6);
                 case "ZERO":
                     foreach (Plate p in plates) p.Tare = p.Load;
                     state = "ZERO";
-                    requested = 0;
                     clock.Restart();
                     return null;
             }
@@ -71,14 +71,13 @@ namespace FTD2XX_NET
             return Unknown(errors, cmd);
         }
 
-        string Begin(string measuring, int channelCount, bool now)
+        string Begin(string measuring, int channelCount)
         {
             string sps = values["SPS"];
             double rate = sps.EndsWith("K") ? double.Parse(sps.TrimEnd('K'), CultureInfo.InvariantCulture) * 1000 : double.Parse(sps, CultureInfo.InvariantCulture);
             state = measuring;
             channels = channelCount;
-            samples = now ? 100 : rate == 240 ? 24 : rate == 120 ? 12 : 100;
-            blockMs = samples * 1000.0 / rate;
+            blockMs = Samples * 1000.0 / rate;
             requested = 1;
             sent = 0;
             clock.Restart();
@@ -92,7 +91,7 @@ namespace FTD2XX_NET
             while (requested > 0 && clock.Elapsed.TotalMilliseconds >= (sent + 1) * blockMs)
             {
                 foreach (Plate p in plates)
-                    for (int s = 0; s < samples; s++)
+                    for (int s = 0; s < Samples; s++)
                         for (int c = 0; c < channels; c++)
                         {
                             short v = p.Output(c, channels);
@@ -114,20 +113,15 @@ namespace FTD2XX_NET
             switch (cmd)
             {
                 case "VERSION": return "Ver.2.0.0";
-                case "GETREV": return "REV_" + p.Revision;
-                case "TYPE": return "TYPE_" + p.Type;
+                case "GETREV": return "REV_A";
+                case "TYPE": return "TYPE_STANDARD";
                 case "ERROR": return Pop(p.Errors);
-                case "GET_AZ0ENABLE": return p.Az0Enable ? "AZ0_ENABLE" : "AZ0_DISABLE";
-                case "SET_AZ0ENABLE_ON": case "SET_AZ0ENABLE_OFF": p.Az0Enable = cmd.EndsWith("ON"); return "SET_AZ0ENABLE_OK";
-                case "LIMIT": return p.Limit ? "LIMIT_ON" : "LIMIT_OFF";
-                case "LIMIT_ON": case "LIMIT_OFF": p.Limit = cmd.EndsWith("ON"); return cmd + "_OK";
+                case "GET_AZ0ENABLE": return "AZ0_DISABLE";
+                case "LIMIT": return "LIMIT_OFF";
                 // Storing to flash: this unit keeps its values while the process runs.
                 case "IA_GAIN_REC": return "GAIN_REC_OK";
                 case "DAC_RECDATA": case "RECCOEF": return cmd + "_OK";
             }
-            if (cmd.StartsWith("SETREV_")) { p.Revision = cmd.Substring(7); return "REV_OK"; }
-            if (cmd.StartsWith("TYPE_")) { p.Type = cmd.Substring(5); return "TYPE_OK"; }
-            if (cmd.StartsWith("SERIAL_") && int.TryParse(cmd.Substring(7), out int newSerial)) { p.Serial = newSerial; return "SERIAL_OK"; }
             // Amplifier gains: GET_IA_GAIN_r gives range r's 12 first- then 12 second-stage gains;
             // IA_GAIN_1ST_ch_v / IA_GAIN_2ND_ch_v set one channel of the current range.
             string[] a = cmd.Split('_');
@@ -163,11 +157,8 @@ namespace FTD2XX_NET
 
     class Plate
     {
-        public int Serial;
-        public readonly int Load;
+        public readonly int Serial, Load;
         public int Tare;
-        public string Revision = "A", Type = "STANDARD";
-        public bool Az0Enable, Limit;
         public readonly string[] Gain = Enumerable.Repeat("1", 3 * 24).ToArray();
         public readonly List<string> Errors = new List<string>();
         public readonly Table[] Tables =
@@ -193,8 +184,6 @@ namespace FTD2XX_NET
         {
             Serial = serial;
             Load = load;
-            // The interference matrices start as 6x6 identities.
-            for (int i = 0; i < 3 * 36; i += 7) Tables[3].Values[i] = "1";
         }
 
         // The load sits on Fz, or spread over Z1..Z4 (inputs 4 to 7) when raw inputs are sent.

@@ -28,7 +28,6 @@ namespace FTD2XX_NET
 
         bool open;
         readonly List<byte> rx = new List<byte>();
-        string line = "";
 
         FT_STATUS Status => open ? FT_STATUS.FT_OK : FT_STATUS.FT_DEVICE_NOT_OPENED;
 
@@ -54,19 +53,15 @@ namespace FTD2XX_NET
         public FT_STATUS SetLatency(byte latency) => Status;
         public FT_STATUS InTransferSize(uint inTransferSize) => Status;
 
-        // Each LF-terminated line goes to the controller; its reply, if any, comes back LF-terminated.
+        // FT writes one LF-terminated command line at a time; the controller's reply, if any,
+        // comes back LF-terminated.
         public FT_STATUS Write(string dataBuffer, int numBytesToWrite, ref uint numBytesWritten)
         {
             if (!open) return FT_STATUS.FT_DEVICE_NOT_OPENED;
             lock (controller)
             {
-                foreach (char c in dataBuffer.Substring(0, numBytesToWrite))
-                {
-                    if (c != '\n') { line += c; continue; }
-                    string reply = controller.Command(line);
-                    line = "";
-                    if (reply != null) rx.AddRange(Encoding.ASCII.GetBytes(reply + "\n"));
-                }
+                string reply = controller.Command(dataBuffer.Substring(0, numBytesToWrite).TrimEnd('\n'));
+                if (reply != null) rx.AddRange(Encoding.ASCII.GetBytes(reply + "\n"));
             }
             numBytesWritten = (uint)numBytesToWrite;
             return FT_STATUS.FT_OK;
@@ -105,15 +100,11 @@ namespace FTD2XX_NET
             return FT_STATUS.FT_OK;
         }
 
-        // purgeMask: 1 clears what is received, 2 what is half-sent.
+        // FT purges both ways (mask 3); only received bytes are ever held here.
         public FT_STATUS Purge(uint purgeMask)
         {
             if (!open) return FT_STATUS.FT_DEVICE_NOT_OPENED;
-            lock (controller)
-            {
-                if ((purgeMask & 1) != 0) rx.Clear();
-                if ((purgeMask & 2) != 0) line = "";
-            }
+            lock (controller) rx.Clear();
             return FT_STATUS.FT_OK;
         }
 

@@ -3,7 +3,6 @@
 // name box, opens its OpenFileDialog or SaveFileDialog (per FileDlgType), raises FileNameChanged for
 // each name chosen or typed, and on OK hands the chosen file back in FileDlgFileName.
 using System;
-using System.ComponentModel;
 using System.Drawing;
 using System.IO;
 using System.Windows.Forms;

@@ -39,11 +39,9 @@ namespace TXTextControl
         public string SavedFile { get; internal set; }
     }
 
-    /// <summary>An image to insert; one made without a file asks the user for it when added.</summary>
+    /// <summary>An image to insert; adding it asks the user for its file.</summary>
     public class Image
     {
-        internal string FileName;
-        public Image() { }
     }
 
     public class HypertextLink
@@ -113,20 +111,18 @@ namespace TXTextControl
 
         public bool Add(Image image, HorizontalAlignment alignment) => Add(image, alignment, -1, ImageInsertionMode.AsCharacter);
 
-        /// <summary>Inserts the image as a character at textPosition (-1: the input position).</summary>
+        /// <summary>Inserts the image file the user picks as a character at textPosition (-1: the input position).</summary>
         public bool Add(Image image, HorizontalAlignment alignment, int textPosition, ImageInsertionMode insertionMode)
         {
-            if (string.IsNullOrEmpty(image.FileName))
+            string file;
+            using (var dlg = new OpenFileDialog { Filter = "Images|*.png;*.jpg;*.jpeg;*.bmp;*.gif|All files|*.*" })
             {
-                using (var dlg = new OpenFileDialog { Filter = "Images|*.png;*.jpg;*.jpeg;*.bmp;*.gif|All files|*.*" })
-                {
-                    if (dlg.ShowDialog(m_owner) != DialogResult.OK) return false;
-                    image.FileName = dlg.FileName;
-                }
+                if (dlg.ShowDialog(m_owner) != DialogResult.OK) return false;
+                file = dlg.FileName;
             }
             byte[] png;
             Size size;
-            using (var bmp = new Bitmap(image.FileName))
+            using (var bmp = new Bitmap(file))
             using (var ms = new MemoryStream())
             {
                 bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Png);

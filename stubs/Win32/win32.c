@@ -70,13 +70,9 @@ void *SHGetFileInfo(const char *pszPath, unsigned int dwFileAttributes, SHFILEIN
                     unsigned int cbFileInfo, unsigned int uFlags)
 {
     int folder = (dwFileAttributes & FILE_ATTRIBUTE_DIRECTORY) != 0;
-    const char *name = pszPath ? strrchr(pszPath, '/') : 0;
     if (!psfi || cbFileInfo < sizeof(SHFILEINFO)) return 0;
     memset(psfi, 0, sizeof(SHFILEINFO));
     psfi->iIcon = (void *)(long)(folder ? 1 : 0);
-    psfi->dwAttributes = dwFileAttributes;
-    strncpy(psfi->szDisplayName, name ? name + 1 : (pszPath ? pszPath : ""), 259);
-    strcpy(psfi->szTypeName, folder ? "File folder" : "File");
     if (uFlags & SHGFI_ICON) {
         psfi->hIcon = make_icon((uFlags & SHGFI_SMALLICON) ? 16 : 32, folder);
         if (!psfi->hIcon) return 0;

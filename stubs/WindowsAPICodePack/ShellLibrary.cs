@@ -27,13 +27,12 @@ namespace Microsoft.WindowsAPICodePack.Shell
         public string Path { get; }
     }
 
-    public class ShellLibrary : ShellObject, IEnumerable<ShellFileSystemFolder>
+    public class ShellLibrary : IEnumerable<ShellFileSystemFolder>
     {
         private readonly List<ShellFileSystemFolder> m_folders;
 
-        private ShellLibrary(string name, List<ShellFileSystemFolder> folders)
+        private ShellLibrary(List<ShellFileSystemFolder> folders)
         {
-            Name = name;
             m_folders = folders;
         }
 
@@ -53,7 +52,7 @@ namespace Microsoft.WindowsAPICodePack.Shell
                 .Where(p => Path.IsPathRooted(p))
                 .Select(p => new ShellFileSystemFolder(p))
                 .ToList();
-            return new ShellLibrary(libraryName, folders);
+            return new ShellLibrary(folders);
         }
 
         public IEnumerator<ShellFileSystemFolder> GetEnumerator() => m_folders.GetEnumerator();

@@ -1,7 +1,6 @@
 namespace VolumeBuilder.Properties
 {
     using System.Drawing;
-    using System.Globalization;
     using System.Resources;
 
     /// <summary>
@@ -21,16 +20,14 @@ namespace VolumeBuilder.Properties
             }
         }
 
-        internal static CultureInfo Culture { get; set; }
-
         internal static Bitmap SB_New
         {
-            get { return (Bitmap)ResourceManager.GetObject("SB_New", Culture); }
+            get { return (Bitmap)ResourceManager.GetObject("SB_New"); }
         }
 
         internal static Bitmap SB_Remove
         {
-            get { return (Bitmap)ResourceManager.GetObject("SB_Remove", Culture); }
+            get { return (Bitmap)ResourceManager.GetObject("SB_Remove"); }
         }
     }
 }
