@@ -32,17 +32,8 @@ Public Class StartDriverPanel
             m_Lines.Add("MainShown=True")
             m_Lines.Add("SplashClosed=" & (coRTex.My.MyProject.Application.SplashScreen Is Nothing))
             m_Lines.Add("StartMode=" & coRTex.GlobalScope.g_ProgramMode)
-            For Each steps As String In Environment.GetEnvironmentVariable("COR_START_STEPS").Split(","c)
-                Select Case steps
-                    Case "Post", "Live"
-                        ClickModeSwitch(main, "btn" & steps & "Mode")
-                        m_Lines.Add(steps & "Mode=" & coRTex.GlobalScope.g_ProgramMode & "," & main.ctlLiveModeDashBoard.Visible & "," & main.ctlPostProcessDashBoard.Visible & "," & main.ctlSelectFrames.Visible)
-                    Case "Retarget"
-                        main.mnuCreateIKendoRetargetSkeleton.PerformClick()
-                        Dim popup As Form = Application.OpenForms.OfType(Of coRTex.RetargetPopup)().FirstOrDefault()
-                        m_Lines.Add("Retarget=" & (popup IsNot Nothing AndAlso popup.Visible) & "," & popup.Controls.Find("Retarget_CreateFromMODFile_Btn", True)(0).Enabled)
-                        If popup IsNot Nothing Then popup.Close()
-                End Select
+            For Each stepName As String In Environment.GetEnvironmentVariable("COR_START_STEPS").Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+                GetType(DriverSteps).GetMethod(stepName).Invoke(Nothing, {main, m_Lines})
             Next
         Catch ex As Exception
             m_Lines.Add("Error=" & ex.ToString().Replace(vbLf, " "))
@@ -51,11 +42,6 @@ Public Class StartDriverPanel
         main.ToolStripMenuItem_File_Exit.PerformClick()
     End Sub
 
-    ' Clicks one of the two buttons of the Live/Post switch, as the user does.
-    Private Shared Sub ClickModeSwitch(main As coRTex.MainForm, buttonName As String)
-        Dim button As Control = main.m_ProgramModeSwitch.Controls.Find(buttonName, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
-    End Sub
 End Class
 
 ''' <summary>
@@ -69,8 +55,9 @@ Public Class StartTests
     Private Shared ReadOnly SettingsFile As String = Path.Combine(SystemDir, "Cortex.xml")
     Private Shared ReadOnly BackupFile As String = SettingsFile & ".bak"
 
-    ' Runs the program once with the driver doing steps; returns what the driver wrote.
-    Private Shared Function Start(ByVal steps As String) As Dictionary(Of String, String)
+    ' Runs the program once with the driver doing steps (names of DriverSteps methods) and the
+    ' command-line arguments given; returns what the driver wrote.
+    Friend Shared Function Start(ByVal steps As String, Optional ByVal arguments As String = "") As Dictionary(Of String, String)
         Dim plugins As String = Path.Combine(ExeDir, "Plugins")
         Directory.CreateDirectory(plugins)
         File.Copy(GetType(StartDriverPanel).Assembly.Location, Path.Combine(plugins, "StartDriver.dll"), True)
@@ -82,7 +69,7 @@ Public Class StartTests
         Dim result As String = Path.GetTempFileName()
         File.Delete(result)
         Try
-            Dim info As New ProcessStartInfo("mono", """" & Path.Combine(ExeDir, "coRTex.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = ExeDir, .RedirectStandardError = True}
+            Dim info As New ProcessStartInfo("mono", """" & Path.Combine(ExeDir, "coRTex.exe") & """ " & arguments) With {.UseShellExecute = False, .WorkingDirectory = ExeDir, .RedirectStandardError = True}
             info.EnvironmentVariables("MONO_IOMAP") = "all"
             info.EnvironmentVariables("COR_START_RESULT") = result
             info.EnvironmentVariables("COR_START_STEPS") = steps
@@ -137,6 +124,66 @@ Public Class StartTests
         File.Delete(BackupFile)
         ' No settings at all: the program starts in live mode.
         Assert.Equal("1", Start("")("StartMode"))
+    End Sub
+
+End Class
+
+''' <summary>
+''' The steps the driver panel can take in the started program: each is a Public Shared Sub(main, seen)
+''' that acts as the user does and adds what it saw to seen, one "key=value" an entry. Each test file
+''' adds its own steps to this class.
+''' </summary>
+Partial Friend Class DriverSteps
+
+    Public Shared Sub Post(main As coRTex.MainForm, seen As List(Of String))
+        ClickModeSwitch(main, "btnPostMode")
+        seen.Add("PostMode=" & ModeLayout(main))
+    End Sub
+
+    Public Shared Sub Live(main As coRTex.MainForm, seen As List(Of String))
+        ClickModeSwitch(main, "btnLiveMode")
+        seen.Add("LiveMode=" & ModeLayout(main))
+    End Sub
+
+    Public Shared Sub Retarget(main As coRTex.MainForm, seen As List(Of String))
+        main.mnuCreateIKendoRetargetSkeleton.PerformClick()
+        Dim popup As Form = Application.OpenForms.OfType(Of coRTex.RetargetPopup)().FirstOrDefault()
+        seen.Add("Retarget=" & (popup IsNot Nothing AndAlso popup.Visible) & "," & popup.Controls.Find("Retarget_CreateFromMODFile_Btn", True)(0).Enabled)
+        If popup IsNot Nothing Then popup.Close()
+    End Sub
+
+    Private Shared Function ModeLayout(main As coRTex.MainForm) As String
+        Return coRTex.GlobalScope.g_ProgramMode & "," & main.ctlLiveModeDashBoard.Visible & "," & main.ctlPostProcessDashBoard.Visible & "," & main.ctlSelectFrames.Visible
+    End Function
+
+    ' Clicks one of the two buttons of the Live/Post switch, as the user does.
+    Private Shared Sub ClickModeSwitch(main As coRTex.MainForm, buttonName As String)
+        Dim button As Control = main.m_ProgramModeSwitch.Controls.Find(buttonName, True)(0)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    ' Runs act on the newest shown form that matches, as soon as it shows: for a modal dialog or a
+    ' message box that the next action opens (act must close it, or the step never returns).
+    Friend Shared Sub WhenShown(match As Func(Of Form, Boolean), act As Action(Of Form))
+        Dim poll As New Timer With {.Interval = 200}
+        AddHandler poll.Tick, Sub()
+                                  Dim shown As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso match(f))
+                                  If shown Is Nothing Then Return
+                                  poll.Stop()
+                                  poll.Dispose()
+                                  act(shown)
+                              End Sub
+        poll.Start()
+    End Sub
+
+    ' Records the text of the next message box under key (one line) and closes it with its first
+    ' button's answer (Mono's message box form keeps its text in a private field).
+    Friend Shared Sub WhenMessageShown(seen As List(Of String), key As String)
+        WhenShown(Function(f) f.GetType().Name = "MessageBoxForm",
+                  Sub(box)
+                      seen.Add(key & "=" & CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)).Replace(vbCr, " ").Replace(vbLf, " "))
+                      box.Close()
+                  End Sub)
     End Sub
 
 End Class
