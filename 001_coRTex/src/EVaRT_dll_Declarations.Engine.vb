@@ -1,11 +1,12 @@
 ''' <summary>
 ''' The engine's entry points in Cortex.dll, one Declare per function the program calls. Numbers
-''' go by value unless the engine fills them in (ByRef); text the engine fills in goes in a
-''' StringBuilder the caller sized; Object values go as a VARIANT (UnmanagedType.Struct).
+''' go by value unless the engine fills them in (ByRef); text goes in as a C string (LPStr), and
+''' text the engine fills in goes in a StringBuilder the caller sized; Object values go as a
+''' VARIANT (UnmanagedType.Struct).
 ''' </summary>
 Partial Module EVaRT_dll_Declarations
 
-    Public Declare Function ADD_ExportAsyncDataFilesForCapture Lib "Cortex.dll" (ByVal strFilename As String) As Integer
+    Public Declare Function ADD_ExportAsyncDataFilesForCapture Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String) As Integer
     Public Declare Function ADD_GetChannelCount Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function ADD_GetChannelDevice Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
     Public Declare Function ADD_GetChannelName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal strName As StringBuilder) As Integer
@@ -15,11 +16,11 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ADD_GetDeviceName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iDevice As Integer, ByVal strName As StringBuilder) As Integer
     Public Declare Function ADD_GetDeviceType Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iDevice As Integer) As Integer
 
-    Public Declare Function ADDGraphs_AddADDChannelToCurrentPage Lib "Cortex.dll" (ByVal mType As Integer, ByVal strDName As String, ByVal strCName As String) As Integer
+    Public Declare Function ADDGraphs_AddADDChannelToCurrentPage Lib "Cortex.dll" (ByVal mType As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strDName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strCName As String) As Integer
     Public Declare Function ADDGraphs_AddPage Lib "Cortex.dll" () As Integer
     Public Declare Function ADDGraphs_GetRectangle Lib "Cortex.dll" (ByVal iGraph As Integer, ByRef left As Integer, ByRef right As Integer, ByRef top As Integer, ByRef bottom As Integer) As Integer
     Public Declare Function ADDGraphs_GetValueByMouse Lib "Cortex.dll" (ByVal iX As Integer, ByVal iY As Integer, ByRef dValue As Double) As Double
-    Public Declare Function ADDGraphs_IsChannelBeingGraphedOnCurrentPage Lib "Cortex.dll" (ByVal mType As Integer, ByVal strDeviceName As String, ByVal strChanName As String) As Integer
+    Public Declare Function ADDGraphs_IsChannelBeingGraphedOnCurrentPage Lib "Cortex.dll" (ByVal mType As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strDeviceName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strChanName As String) As Integer
     Public Declare Function ADDGraphs_Pan Lib "Cortex.dll" (ByVal iState As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
     Public Declare Function ADDGraphs_PickChannel Lib "Cortex.dll" (ByVal CursorX As Integer, ByVal CursorY As Integer, ByVal iChannel As Integer, ByVal iGraph As Integer) As Integer
     Public Declare Function ADDGraphs_PixelToFrame Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
@@ -27,7 +28,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ADDGraphs_Redraw Lib "Cortex.dll" () As Integer
     Public Declare Function ADDGraphs_RedrawHighlights Lib "Cortex.dll" () As Integer
     Public Declare Function ADDGraphs_Release Lib "Cortex.dll" () As Integer
-    Public Declare Function ADDGraphs_RemoveADDChannelFromCurrentPage Lib "Cortex.dll" (ByVal mType As Integer, ByVal strDName As String, ByVal strCName As String) As Integer
+    Public Declare Function ADDGraphs_RemoveADDChannelFromCurrentPage Lib "Cortex.dll" (ByVal mType As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strDName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strCName As String) As Integer
     Public Declare Function ADDGraphs_RemoveAllADDChannelsFromCurrentPage Lib "Cortex.dll" () As Integer
     Public Declare Function ADDGraphs_RemoveCurrentPage Lib "Cortex.dll" () As Integer
     Public Declare Function ADDGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
@@ -43,27 +44,27 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Analog_GetNumberOfChannels Lib "Cortex.dll" () As Integer
     Public Declare Function Analog_GetSampleRate2 Lib "Cortex.dll" (ByRef iBitRate As Integer, ByRef iSampleRate As Integer) As Integer
     Public Declare Function Analog_GetTerminalConfig Lib "Cortex.dll" () As Integer
-    Public Declare Function Analog_SetChannelName Lib "Cortex.dll" (ByVal iChannel As Integer, ByVal szChannelName As String) As Integer
+    Public Declare Function Analog_SetChannelName Lib "Cortex.dll" (ByVal iChannel As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szChannelName As String) As Integer
     Public Declare Function Analog_SetEnabled Lib "Cortex.dll" (ByVal nChannel As Integer, ByVal bActive As Integer) As Integer
     Public Declare Function Analog_SetGain Lib "Cortex.dll" (ByVal iChannel As Integer, ByVal iGain As Integer) As Integer
     Public Declare Function Analog_SetSampleRate2 Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iMultiple As Integer) As Integer
     Public Declare Function Analog_SetTerminalConfig Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
-    Public Declare Function AnalogGraphs_AddAnalogChannelToCurrentPage Lib "Cortex.dll" (ByVal ChanName As String) As Integer
+    Public Declare Function AnalogGraphs_AddAnalogChannelToCurrentPage Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal ChanName As String) As Integer
     Public Declare Function AnalogGraphs_AddPage Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetChannelName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal str As StringBuilder) As Integer
-    Public Declare Function AnalogGraphs_GetGraphProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef str As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function AnalogGraphs_GetGraphProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef str As Object, ByVal iValue As Integer) As Integer
     Public Declare Function AnalogGraphs_GetNumberOfGraphs Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetNumberOfPages Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetPackedActiveIndex Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function AnalogGraphs_GetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef retVal As Object) As Integer
+    Public Declare Function AnalogGraphs_GetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef retVal As Object) As Integer
     Public Declare Function AnalogGraphs_GetRectangle Lib "Cortex.dll" (ByVal iGraph As Integer, ByRef left As Integer, ByRef right As Integer, ByRef top As Integer, ByRef bottom As Integer) As Integer
     Public Declare Function AnalogGraphs_GetSelectedPage Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_GetSelectedPageTitle Lib "Cortex.dll" (ByVal sb As StringBuilder) As Integer
     Public Declare Function AnalogGraphs_GetValueByMouse Lib "Cortex.dll" (ByVal iX As Integer, ByVal iY As Integer, ByRef dValue As Double) As Double
     Public Declare Function AnalogGraphs_Init Lib "Cortex.dll" (ByVal hHandle As IntPtr) As Integer
-    Public Declare Function AnalogGraphs_IsChannelBeingGraphed Lib "Cortex.dll" (ByVal sNativeDevName As String) As Integer
-    Public Declare Function AnalogGraphs_Load Lib "Cortex.dll" (ByVal sGraphFile As String) As Integer
+    Public Declare Function AnalogGraphs_IsChannelBeingGraphed Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sNativeDevName As String) As Integer
+    Public Declare Function AnalogGraphs_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sGraphFile As String) As Integer
     Public Declare Function AnalogGraphs_MouseDown Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
     Public Declare Function AnalogGraphs_Pan Lib "Cortex.dll" (ByVal iState As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
     Public Declare Function AnalogGraphs_PickChannel Lib "Cortex.dll" (ByVal CursorX As Integer, ByVal CursorY As Integer, ByVal iChannel As Integer, ByVal iGraph As Integer) As Integer
@@ -73,19 +74,19 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function AnalogGraphs_RefreshConnectionToChannels Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_RefreshHighlight Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_Release Lib "Cortex.dll" () As Integer
-    Public Declare Function AnalogGraphs_RemoveAnalogChannelFromCurrentPage Lib "Cortex.dll" (ByVal ChanName As String) As Integer
+    Public Declare Function AnalogGraphs_RemoveAnalogChannelFromCurrentPage Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal ChanName As String) As Integer
     Public Declare Function AnalogGraphs_RemoveCurrentGraph Lib "Cortex.dll" () As Integer
     Public Declare Function AnalogGraphs_RemoveCurrentPage Lib "Cortex.dll" () As Integer
-    Public Declare Function AnalogGraphs_Save Lib "Cortex.dll" (ByVal AnalogGraphsFilename As String) As Integer
+    Public Declare Function AnalogGraphs_Save Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal AnalogGraphsFilename As String) As Integer
     Public Declare Function AnalogGraphs_SetAnalogFramePlaybackOffset Lib "Cortex.dll" (ByVal iValue As Integer, ByVal bValue As Boolean) As Integer
-    Public Declare Function AnalogGraphs_SetGraphProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object, ByVal iValue As Integer) As Integer
-    Public Declare Function AnalogGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
+    Public Declare Function AnalogGraphs_SetGraphProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function AnalogGraphs_SetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function AnalogGraphs_SetSelectedPage Lib "Cortex.dll" (ByVal selectedPage As Integer) As Integer
-    Public Declare Function AnalogGraphs_SetSelectedPageTitle Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function AnalogGraphs_SetSelectedPageTitle Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function AnalogGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
     Public Declare Function AnalogGraphs_Zoom Lib "Cortex.dll" (ByVal iStep As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
 
-    Public Declare Function AnalogSetup_Load Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function AnalogSetup_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
 
     Public Declare Function AnalysisGraphs_AddAngle Lib "Cortex.dll" (ByVal iM1 As Integer, ByVal iM2 As Integer, ByVal iM3 As Integer, ByVal iM4 As Integer) As Integer
     Public Declare Function AnalysisGraphs_AddPair Lib "Cortex.dll" (ByVal iM1 As Integer, ByVal iM2 As Integer) As Integer
@@ -102,7 +103,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function AnalysisGraphs_Redraw Lib "Cortex.dll" () As Integer
     Public Declare Function AnalysisGraphs_RedrawHighLights Lib "Cortex.dll" () As Integer
     Public Declare Function AnalysisGraphs_Release Lib "Cortex.dll" () As Integer
-    Public Declare Function AnalysisGraphs_SetProperty Lib "Cortex.dll" (ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal propval As Object) As Integer
+    Public Declare Function AnalysisGraphs_SetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal propval As Object) As Integer
     Public Declare Function AnalysisGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
     Public Declare Function AnalysisGraphs_Zoom Lib "Cortex.dll" (ByVal iStep As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
 
@@ -111,28 +112,28 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function AutoFocus_Start Lib "Cortex.dll" () As Integer
 
     Public Declare Function AVI_GetNicCard Lib "Cortex.dll" (ByVal nLength As Integer) As Integer
-    Public Declare Function AVI_SetNicCard Lib "Cortex.dll" (ByVal address As String) As Integer
+    Public Declare Function AVI_SetNicCard Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal address As String) As Integer
 
     Public Declare Function Backdrop_DeleteRect Lib "Cortex.dll" () As Integer
     Public Declare Function Backdrop_FinishRect Lib "Cortex.dll" () As Integer
     Public Declare Function Backdrop_StartRect Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
     Public Declare Function Backdrop_StretchRect Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
 
-    Public Declare Function C3D_DoImport Lib "Cortex.dll" (ByVal FileName As String, ByVal szText As String, ByVal ImportDataPtr As IntPtr) As Integer
+    Public Declare Function C3D_DoImport Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal ImportDataPtr As IntPtr) As Integer
     Public Declare Function C3D_GetExcludeManufacturerGroup Lib "Cortex.dll" () As Integer
-    Public Declare Function C3D_GetInfoForImportDialog Lib "Cortex.dll" (ByVal szText As String, ByVal ptr As IntPtr) As Integer
+    Public Declare Function C3D_GetInfoForImportDialog Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal ptr As IntPtr) As Integer
     Public Declare Function C3D_SetExcludeManufacturerGroup Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
-    Public Declare Function Calcium_CreateFromHTRFile Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Calcium_UpdateFromHTRFile Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function Calcium_CreateFromHTRFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Calcium_UpdateFromHTRFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
 
-    Public Declare Function CalFloor_DoCalibration Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function CalFloor_DoCalibration Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
 
     Public Declare Function Calibration_ActiveRefinement Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Calibration_AdjustViaFloorMarkers Lib "Cortex.dll" () As Integer
-    Public Declare Function Calibration_EstablishOrigin Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function Calibration_EstablishOrigin Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Calibration_GetAlternatePositionFlag Lib "Cortex.dll" (ByVal iCameraLoop As Integer) As Integer
-    Public Declare Function Calibration_GetFilename Lib "Cortex.dll" (ByVal szText As String, ByVal buff As StringBuilder) As Integer
+    Public Declare Function Calibration_GetFilename Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal buff As StringBuilder) As Integer
     Public Declare Function Calibration_GetFloorMarkerDistance Lib "Cortex.dll" () As Single
     Public Declare Function Calibration_GetFloorMarkerSize Lib "Cortex.dll" () As Single
     Public Declare Function Calibration_GetFocalLength Lib "Cortex.dll" (ByVal iCameraLoop As Integer) As Double
@@ -141,10 +142,10 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Calibration_GetUnits Lib "Cortex.dll" (ByVal sb As StringBuilder) As Integer
     Public Declare Function Calibration_GetUnitsFactor Lib "Cortex.dll" (ByVal sbUnits As StringBuilder) As Integer
     Public Declare Function Calibration_GetUpAxis Lib "Cortex.dll" () As Integer
-    Public Declare Function Calibration_Load Lib "Cortex.dll" (ByVal szFile As String, ByVal bIsCompatible As Integer) As Integer
-    Public Declare Function Calibration_LoadCustomSettings Lib "Cortex.dll" (ByVal szCustomCalFileName As String) As Integer
+    Public Declare Function Calibration_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szFile As String, ByVal bIsCompatible As Integer) As Integer
+    Public Declare Function Calibration_LoadCustomSettings Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szCustomCalFileName As String) As Integer
     Public Declare Function Calibration_ProtectLensCorrection Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function Calibration_Save Lib "Cortex.dll" (ByVal sFileName As String) As Integer
+    Public Declare Function Calibration_Save Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sFileName As String) As Integer
     Public Declare Function Calibration_SetAlternatePositionFlag Lib "Cortex.dll" (ByVal iCameraLoop As Integer, ByVal Option_Renamed As Integer) As Integer
     Public Declare Function Calibration_SetFloorMarkerDistance Lib "Cortex.dll" (ByVal fDist As Single) As Integer
     Public Declare Function Calibration_SetFloorMarkerSize Lib "Cortex.dll" (ByVal fValue As Single) As Integer
@@ -152,17 +153,17 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Calibration_SetForSelectedCamerasOnly Lib "Cortex.dll" (ByVal bValue As Integer) As Integer
     Public Declare Function Calibration_SetOffsets Lib "Cortex.dll" (ByVal fOffsets() As Single) As Integer
     Public Declare Function Calibration_SetSpaceBounds Lib "Cortex.dll" (ByVal Bounds() As Single) As Integer
-    Public Declare Function Calibration_SetUnits Lib "Cortex.dll" (ByVal szValue As String) As Integer
+    Public Declare Function Calibration_SetUnits Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szValue As String) As Integer
     Public Declare Function Calibration_SetUpAxis Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Calibration_SnapToProp Lib "Cortex.dll" () As Integer
-    Public Declare Function Calibration_StoreFilename Lib "Cortex.dll" (ByVal szText As String, ByVal Filename_CalFrame As String) As Integer
+    Public Declare Function Calibration_StoreFilename Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, <MarshalAs(UnmanagedType.LPStr)> ByVal Filename_CalFrame As String) As Integer
     Public Declare Function Calibration_TransferFocalLengths Lib "Cortex.dll" () As Integer
 
     Public Declare Function CalRefine_IsCollecting Lib "Cortex.dll" () As Integer
-    Public Declare Function CalRefine_StartCollecting Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function CalRefine_StartCollecting Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function CalRefine_StopCollecting Lib "Cortex.dll" () As Integer
 
-    Public Declare Function CalSeed_DoCalibration Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function CalSeed_DoCalibration Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function CalSeed_GetDeviceType Lib "Cortex.dll" (ByVal sb As StringBuilder) As Integer
     Public Declare Function CalSeed_GetMeasurements Lib "Cortex.dll" (ByVal Measurements(,) As Single) As Integer
     Public Declare Function CalSeed_SetActivation Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -195,7 +196,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function CalWand_SetUnconstrainedIterations Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function CalWand_SetUpdateUpdatesLensCorrection Lib "Cortex.dll" (ByVal bValue As Integer) As Integer
     Public Declare Function CalWand_SetWandLength Lib "Cortex.dll" (ByVal fValue As Single) As Integer
-    Public Declare Function CalWand_StartCollecting Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function CalWand_StartCollecting Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function CalWand_StartProcessing Lib "Cortex.dll" () As Integer
     Public Declare Function CalWand_StopCollecting Lib "Cortex.dll" () As Integer
     Public Declare Function CalWand_StoppedCollecting Lib "Cortex.dll" () As Integer
@@ -226,7 +227,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Camera_SetSelected Lib "Cortex.dll" (ByVal iCamera As Integer, ByVal iSelected As Integer) As Integer
     Public Declare Function Camera_ToggleSelected Lib "Cortex.dll" (ByVal iCamera As Integer) As Integer
 
-    Public Declare Function CameraCalibration_Load Lib "Cortex.dll" (ByVal sCancelFile As String, ByVal iValue As Integer) As Integer
+    Public Declare Function CameraCalibration_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sCancelFile As String, ByVal iValue As Integer) As Integer
 
     Public Declare Function Cameras_AutoMask_Start Lib "Cortex.dll" (ByVal bClearMasks As Integer, ByVal bSelectedCamerasOnly As Integer, ByVal iValue As Integer) As Integer
     Public Declare Function Cameras_AutoMask_Stop Lib "Cortex.dll" () As Integer
@@ -249,7 +250,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Cameras_SortByIPAddress Lib "Cortex.dll" () As Integer
     Public Declare Function Cameras_SwapPositions Lib "Cortex.dll" (ByVal iValue As Integer, ByVal nSelectedCam As Integer) As Integer
 
-    Public Declare Function CameraSetup_Load Lib "Cortex.dll" (ByVal str As String, ByVal iValue As Integer) As Integer
+    Public Declare Function CameraSetup_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal str As String, ByVal iValue As Integer) As Integer
 
     Public Declare Function CamTrackCal_AddCalibrationFrame Lib "Cortex.dll" (ByRef iNumFrames As Integer) As Integer
     Public Declare Function CamTrackCal_AddCentroidByMouse Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
@@ -301,7 +302,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function CamTrackCal_StartKite Lib "Cortex.dll" (ByVal KiteCamera As Integer, ByVal CeilingMS As Integer) As Integer
     Public Declare Function CamTrackCal_StartStationary Lib "Cortex.dll" (ByVal iWandMS As Integer) As Integer
 
-    Public Declare Function CamTrackCalTableRender_ExportHeatMap Lib "Cortex.dll" (ByVal sHeatMap As String) As Integer
+    Public Declare Function CamTrackCalTableRender_ExportHeatMap Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sHeatMap As String) As Integer
     Public Declare Function CamTrackCalTableRender_GetHeatMapResolution Lib "Cortex.dll" () As Integer
     Public Declare Function CamTrackCalTableRender_GetHeatMapValue Lib "Cortex.dll" () As Integer
     Public Declare Function CamTrackCalTableRender_GetPointSource Lib "Cortex.dll" () As Integer
@@ -349,14 +350,14 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ContinuousCal_SetMarkersAreStable Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
     Public Declare Function ContinuousCal_UpdateSelectedCamerasOnly Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
-    Public Declare Function Corvid_BuildMarsFilename Lib "Cortex.dll" (ByVal szFilename As StringBuilder, ByVal szText As String) As Integer
+    Public Declare Function Corvid_BuildMarsFilename Lib "Cortex.dll" (ByVal szFilename As StringBuilder, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Corvid_MainMarkerSetIs Lib "Cortex.dll" () As Integer
     Public Declare Function Corvid_NewSubject Lib "Cortex.dll" (ByVal sz As StringBuilder) As Integer
 
     Public Declare Function DataVariable_GetID Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal sbID As StringBuilder) As Integer
-    Public Declare Function DataVariable_GetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef channelName As Object) As Integer
+    Public Declare Function DataVariable_GetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef channelName As Object) As Integer
     Public Declare Function DataVariable_GetType Lib "Cortex.dll" (ByVal varHandle As IntPtr) As Integer
-    Public Declare Function DataVariable_SetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal CameraIndex As Object) As Integer
+    Public Declare Function DataVariable_SetProperty Lib "Cortex.dll" (ByVal handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal CameraIndex As Object) As Integer
 
     Public Declare Function DEV_CanDestroy Lib "Cortex.dll" (ByVal DevicePointer As IntPtr) As Integer
     Public Declare Function DEV_CreateLiveDevice Lib "Cortex.dll" (ByVal DeviceType As Integer, ByVal ParentDevice As IntPtr) As IntPtr
@@ -372,26 +373,26 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function DEV_GetEnabled Lib "Cortex.dll" (ByVal Device As IntPtr) As Integer
     Public Declare Function DEV_GetName Lib "Cortex.dll" (ByVal dev As IntPtr, ByVal devName As StringBuilder) As Integer
     Public Declare Function DEV_GetPropertiesCount Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr) As Integer
-    Public Declare Function DEV_GetPropertyIsReadonly Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal szText As String) As Integer
+    Public Declare Function DEV_GetPropertyIsReadonly Lib "Cortex.dll" (ByVal Device As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function DEV_GetPropertyName Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal iValue As Integer, ByVal osb As StringBuilder) As Integer
-    Public Declare Function DEV_GetPropertyNumberOfStandardValues Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal PropertyName As String) As Integer
-    Public Declare Function DEV_GetPropertyStandardValue Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal PropertyName As String, ByVal iValue As Integer, ByVal sb As StringBuilder, <MarshalAs(UnmanagedType.Struct)> ByRef vValue As Object) As Integer
-    Public Declare Function DEV_GetPropertyType Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal propName As String) As Integer
-    Public Declare Function DEV_GetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal propName As String, <MarshalAs(UnmanagedType.Struct)> ByRef PortName As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function DEV_GetPropertyNumberOfStandardValues Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal PropertyName As String) As Integer
+    Public Declare Function DEV_GetPropertyStandardValue Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal PropertyName As String, ByVal iValue As Integer, ByVal sb As StringBuilder, <MarshalAs(UnmanagedType.Struct)> ByRef vValue As Object) As Integer
+    Public Declare Function DEV_GetPropertyType Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal propName As String) As Integer
+    Public Declare Function DEV_GetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal propName As String, <MarshalAs(UnmanagedType.Struct)> ByRef PortName As Object, ByVal iValue As Integer) As Integer
     Public Declare Function DEV_GetReceivingStatus Lib "Cortex.dll" (ByVal Device As IntPtr) As Integer
     Public Declare Function DEV_GetType Lib "Cortex.dll" (ByVal dev As IntPtr) As Integer
     Public Declare Function DEV_GetTypeString Lib "Cortex.dll" (ByVal mType As Integer, ByVal strName As StringBuilder) As Integer
     Public Declare Function DEV_IsConnected Lib "Cortex.dll" (ByVal hHandle As IntPtr) As Integer
     Public Declare Function DEV_RefreshStateProperties Lib "Cortex.dll" (ByVal hHandle As IntPtr) As Integer
     Public Declare Function DEV_SetEnabled Lib "Cortex.dll" (ByVal hEncoder As IntPtr, ByVal iValue As Integer) As Integer
-    Public Declare Function DEV_SetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vstrComPort As Object, ByVal iValue As Integer) As Integer
+    Public Declare Function DEV_SetPropertyValue Lib "Cortex.dll" (ByVal Device As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vstrComPort As Object, ByVal iValue As Integer) As Integer
     Public Declare Function DEV_TypeIsEyeTracker Lib "Cortex.dll" (ByVal devType As Integer) As Integer
     Public Declare Function DEV_TypeIsPlate Lib "Cortex.dll" (ByVal iDeviceType As Integer) As Integer
 
-    Public Declare Function Device_Add Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Device_GetProperty Lib "Cortex.dll" (ByVal szText As String, ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef strSerialNumber As Object) As Integer
-    Public Declare Function Device_Remove Lib "Cortex.dll" (ByVal szText As String, ByVal iValue As Integer) As Integer
-    Public Declare Function Device_SetProperty Lib "Cortex.dll" (ByVal szText As String, ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
+    Public Declare Function Device_Add Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Device_GetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef strSerialNumber As Object) As Integer
+    Public Declare Function Device_Remove Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal iValue As Integer) As Integer
+    Public Declare Function Device_SetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
 
     Public Declare Function DrawRuler_GetDrawCycles Lib "Cortex.dll" () As Integer
     Public Declare Function DrawRuler_GetDrawEvents Lib "Cortex.dll" () As Integer
@@ -399,7 +400,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function DrawRuler_SetDrawCycles Lib "Cortex.dll" (ByVal nSaveDrawCycles As Integer) As Integer
     Public Declare Function DrawRuler_SetDrawEvents Lib "Cortex.dll" (ByVal nSaveDrawEvents As Integer) As Integer
 
-    Public Declare Function Eagle_DownloadExecutable2 Lib "Cortex.dll" (ByVal path As String, ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
+    Public Declare Function Eagle_DownloadExecutable2 Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal path As String, ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
     Public Declare Function Eagle_GetBrightness2 Lib "Cortex.dll" (ByVal SelectedCamIndex As Integer) As Integer
     Public Declare Function Eagle_GetBuildDate Lib "Cortex.dll" (ByVal Index As Integer, ByVal sbNameSpace As StringBuilder) As Integer
     Public Declare Function Eagle_GetCameraAddress Lib "Cortex.dll" (ByVal sbNameSpace As StringBuilder) As Integer
@@ -419,13 +420,13 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Eagle_IsSafeToGoLive Lib "Cortex.dll" () As Integer
     Public Declare Function Eagle_RebootAll Lib "Cortex.dll" () As Integer
     Public Declare Function Eagle_RomToRam Lib "Cortex.dll" () As Integer
-    Public Declare Function Eagle_SendStringCommand Lib "Cortex.dll" (ByVal iCamera As Integer, ByVal szText As String) As Integer
+    Public Declare Function Eagle_SendStringCommand Lib "Cortex.dll" (ByVal iCamera As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Eagle_SetBrightness Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Eagle_SetBrightness2 Lib "Cortex.dll" (ByVal idx As Integer, ByVal iBright As Integer) As Integer
-    Public Declare Function Eagle_SetCameraAddress Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function Eagle_SetCameraAddress Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Eagle_SetFrameRate Lib "Cortex.dll" (ByVal frame_rate As Single) As Single
     Public Declare Function Eagle_SetHardwareSyncOption Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function Eagle_SetHostAddress Lib "Cortex.dll" (ByVal EagleHostIPAddress As String) As Integer
+    Public Declare Function Eagle_SetHostAddress Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal EagleHostIPAddress As String) As Integer
     Public Declare Function Eagle_SetMasterCamera Lib "Cortex.dll" () As Integer
     Public Declare Function Eagle_SetShutterSpeed Lib "Cortex.dll" (ByVal shutterSpeed As Integer) As Integer
     Public Declare Function Eagle_SetSoftwareMasksOnly Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -438,12 +439,12 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function EMG_Devices_Manage Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
     Public Declare Function Encoder_AttachToKite Lib "Cortex.dll" (ByVal dHandle As IntPtr, ByVal KiteCamIdx As Integer) As Integer
-    Public Declare Function Encoder_AttachToMarkerSet Lib "Cortex.dll" (ByVal strEncoderName As String, ByVal szMarkerSetName As String) As Integer
-    Public Declare Function Encoder_AttachToMarkerSet Lib "Cortex.dll" (ByVal hEncoder As IntPtr, ByVal szMarkerSetName As String) As Integer
+    Public Declare Function Encoder_AttachToMarkerSet Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strEncoderName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal szMarkerSetName As String) As Integer
+    Public Declare Function Encoder_AttachToMarkerSet Lib "Cortex.dll" (ByVal hEncoder As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szMarkerSetName As String) As Integer
     Public Declare Function Encoder_CreateLiveEncoderDevice Lib "Cortex.dll" () As IntPtr
     Public Declare Function Encoder_DetachFromKite Lib "Cortex.dll" (ByVal KiteCamIdx As Integer) As Integer
-    Public Declare Function Encoder_DetachFromMarkerSet Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Encoder_FindHandleByPort Lib "Cortex.dll" (ByVal szText As String, ByVal iValue As Integer) As IntPtr
+    Public Declare Function Encoder_DetachFromMarkerSet Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Encoder_FindHandleByPort Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal iValue As Integer) As IntPtr
     Public Declare Function Encoder_GetBaudRate Lib "Cortex.dll" (ByVal Handle As IntPtr) As Integer
     Public Declare Function Encoder_GetCount Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Encoder_GetEffectiveSampleRate Lib "Cortex.dll" (ByVal Handle As IntPtr) As Double
@@ -468,7 +469,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Encoder_SetFramesToAverage Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iValue As Integer) As Integer
     Public Declare Function Encoder_SetParity Lib "Cortex.dll" (ByVal iParity As Integer, ByVal Handle As IntPtr) As Integer
     Public Declare Function Encoder_SetPollBoth Lib "Cortex.dll" (ByVal iValue As Integer, ByVal Handle As IntPtr) As Integer
-    Public Declare Function Encoder_SetPortName Lib "Cortex.dll" (ByVal m_ComPort As String, ByVal m_Handle As IntPtr) As Integer
+    Public Declare Function Encoder_SetPortName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal m_ComPort As String, ByVal m_Handle As IntPtr) As Integer
     Public Declare Function Encoder_SetProtocol Lib "Cortex.dll" (ByVal iProtocol As Integer, ByVal m_Handle As IntPtr) As Integer
     Public Declare Function Encoder_SetStopBits Lib "Cortex.dll" (ByVal iStopBits As Integer, ByVal Handle As IntPtr) As Integer
     Public Declare Function Encoder_SetZoomsPerFocus Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iValue As Integer) As Integer
@@ -486,12 +487,12 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Events_DestroyGroup Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Events_GetCycleInstance Lib "Cortex.dll" (ByVal iCycle As Integer, ByVal iInstance As Integer, ByRef lCycleStartFrame As Integer, ByRef lCycleStopFrame As Integer) As Integer
     Public Declare Function Events_GetCycleIntsanceSelection Lib "Cortex.dll" (ByVal ClickedCycle As Integer, ByVal ClickedCycleInstance As Integer) As Integer
-    Public Declare Function Events_GetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef pValue As Object) As Integer
+    Public Declare Function Events_GetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef pValue As Object) As Integer
     Public Declare Function Events_GetEventGaitType Lib "Cortex.dll" (ByVal iEvent As Integer) As Integer
     Public Declare Function Events_GetEventInGroup Lib "Cortex.dll" (ByVal iGroup As Integer, ByVal iEventInGroup As Integer) As Integer
     Public Declare Function Events_GetEventInstance Lib "Cortex.dll" (ByVal nEvent As Integer, ByVal nInstance As Integer) As Integer
     Public Declare Function Events_GetEventInstance_Context Lib "Cortex.dll" (ByVal iEvent As Integer, ByVal iValue As Integer) As Integer
-    Public Declare Function Events_GetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef kind As Object) As Integer
+    Public Declare Function Events_GetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef kind As Object) As Integer
     Public Declare Function Events_GetEventSelection Lib "Cortex.dll" (ByRef iEvent As Integer, ByRef iResultType As Integer) As Integer
     Public Declare Function Events_GetEventType Lib "Cortex.dll" (ByVal iEvent As Integer) As Integer
     Public Declare Function Events_GetNumberOfCycleInstances Lib "Cortex.dll" (ByVal iCycle As Integer) As Integer
@@ -504,20 +505,20 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Events_GetThresholdEventDataVariableHandle Lib "Cortex.dll" (ByVal Index As Integer) As IntPtr
     Public Declare Function Events_GroupContainsEvent Lib "Cortex.dll" (ByVal iGroup As Integer, ByVal index As Integer) As Integer
     Public Declare Function Events_InitializeThresholdEventDataVariable Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
-    Public Declare Function Events_LoadDefinitions Lib "Cortex.dll" (ByVal FileName As String) As Integer
+    Public Declare Function Events_LoadDefinitions Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String) As Integer
     Public Declare Function Events_Post_AutoDiscoverEvents Lib "Cortex.dll" () As Integer
     Public Declare Function Events_RemoveEventInstance Lib "Cortex.dll" (ByVal nEvent As Integer, ByVal nInstance As Integer) As Integer
     Public Declare Function Events_RemoveEventInstance_Context Lib "Cortex.dll" (ByVal iEvent As Integer, ByVal iValue As Integer) As Integer
     Public Declare Function Events_SetCycleIntsanceSelection Lib "Cortex.dll" (ByVal ClickedCycle As Integer, ByVal ClickedCycleInstance As Integer, ByVal bValue As Boolean) As Integer
-    Public Declare Function Events_SetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
+    Public Declare Function Events_SetCycleProperty Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function Events_SetEventInstance Lib "Cortex.dll" (ByVal nEvent As Integer, ByVal nInstance As Integer, ByVal iFrame As Integer) As Integer
-    Public Declare Function Events_SetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal newValue As Object) As Integer
+    Public Declare Function Events_SetEventProperty Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal newValue As Object) As Integer
     Public Declare Function Events_SetEventSelection Lib "Cortex.dll" (ByVal Index As Integer, ByVal nInstance As Integer) As Integer
     Public Declare Function Events_UnloadDefinitions Lib "Cortex.dll" () As Integer
 
-    Public Declare Function Export_AnalysisFile Lib "Cortex.dll" (ByVal sFileNameOut As String, ByVal bValue As Boolean, ByVal bValue2 As Boolean) As Integer
-    Public Declare Function Export_C3D_File Lib "Cortex.dll" (ByVal szFilename As String, ByVal bValue As Boolean, ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal arg() As Boolean, ByVal bValue2 As Boolean, ByVal bValue3 As Boolean, ByVal bValue4 As Boolean) As Integer
-    Public Declare Function Export_Forces_File Lib "Cortex.dll" (ByVal szFilename As String) As Integer
+    Public Declare Function Export_AnalysisFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sFileNameOut As String, ByVal bValue As Boolean, ByVal bValue2 As Boolean) As Integer
+    Public Declare Function Export_C3D_File Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szFilename As String, ByVal bValue As Boolean, ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal arg() As Boolean, ByVal bValue2 As Boolean, ByVal bValue3 As Boolean, ByVal bValue4 As Boolean) As Integer
+    Public Declare Function Export_Forces_File Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szFilename As String) As Integer
     Public Declare Function Export_GetSelectedFramesWarning Lib "Cortex.dll" () As Integer
 
     Public Declare Function EyeTracker_AddCalibrationPoint Lib "Cortex.dll" () As Integer
@@ -532,20 +533,20 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function FIFO_GetFrameNumber Lib "Cortex.dll" () As Integer
     Public Declare Function FIFO_SetFrameNumber Lib "Cortex.dll" (ByVal iFrameNumClicked As Integer) As Integer
 
-    Public Declare Function Filename_Exists Lib "Cortex.dll" (ByVal c As String) As Integer
-    Public Declare Function Filename_Exists_VC Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Filename_GetDirectory Lib "Cortex.dll" (ByVal strFilename As String, ByVal outputdirectory As StringBuilder) As Integer
-    Public Declare Function Filename_GetName Lib "Cortex.dll" (ByVal fileName As String, ByVal filedirectory As StringBuilder) As Integer
-    Public Declare Function Filename_GetSuffix Lib "Cortex.dll" (ByVal sFilePath As String, ByVal stSuffix As StringBuilder) As Integer
-    Public Declare Function Filename_InsertPathSymbols Lib "Cortex.dll" (ByVal RealPath As String, ByVal SymbolPath As StringBuilder) As Integer
-    Public Declare Function Filename_IsLocal Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Filename_IsSamePath Lib "Cortex.dll" (ByVal ScriptToCheck As String, ByVal ModifiedScript As String) As Integer
+    Public Declare Function Filename_Exists Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal c As String) As Integer
+    Public Declare Function Filename_Exists_VC Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Filename_GetDirectory Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String, ByVal outputdirectory As StringBuilder) As Integer
+    Public Declare Function Filename_GetName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String, ByVal filedirectory As StringBuilder) As Integer
+    Public Declare Function Filename_GetSuffix Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sFilePath As String, ByVal stSuffix As StringBuilder) As Integer
+    Public Declare Function Filename_InsertPathSymbols Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal RealPath As String, ByVal SymbolPath As StringBuilder) As Integer
+    Public Declare Function Filename_IsLocal Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Filename_IsSamePath Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal ScriptToCheck As String, <MarshalAs(UnmanagedType.LPStr)> ByVal ModifiedScript As String) As Integer
     Public Declare Function Filename_MakeAbsolute Lib "Cortex.dll" (ByVal Result As StringBuilder) As Integer
     Public Declare Function Filename_MakeRelative Lib "Cortex.dll" (ByVal sFile As StringBuilder) As Integer
-    Public Declare Function Filename_MakeRelativeTo Lib "Cortex.dll" (ByVal Result As StringBuilder, ByVal directory As String) As Integer
-    Public Declare Function Filename_RemovePathSymbols Lib "Cortex.dll" (ByVal SymbolPath As String, ByVal RealPath As StringBuilder) As Integer
+    Public Declare Function Filename_MakeRelativeTo Lib "Cortex.dll" (ByVal Result As StringBuilder, <MarshalAs(UnmanagedType.LPStr)> ByVal directory As String) As Integer
+    Public Declare Function Filename_RemovePathSymbols Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal SymbolPath As String, ByVal RealPath As StringBuilder) As Integer
     Public Declare Function Filename_RemoveSuffix Lib "Cortex.dll" (ByVal strFilename As StringBuilder) As Integer
-    Public Declare Function Filename_ReplaceSuffix Lib "Cortex.dll" (ByVal filename As StringBuilder, ByVal extension As String) As Integer
+    Public Declare Function Filename_ReplaceSuffix Lib "Cortex.dll" (ByVal filename As StringBuilder, <MarshalAs(UnmanagedType.LPStr)> ByVal extension As String) As Integer
 
     Public Declare Function ForcePlates_AutozeroMultipleFrames Lib "Cortex.dll" (ByVal fValue As Single) As Integer
     Public Declare Function ForcePlates_GetAutozero Lib "Cortex.dll" () As Integer
@@ -560,7 +561,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ForcePlates_GetThreshold Lib "Cortex.dll" () As Single
     Public Declare Function ForcePlates_GetUseThreshold Lib "Cortex.dll" () As Integer
     Public Declare Function ForcePlates_GetUsingSteps Lib "Cortex.dll" () As Integer
-    Public Declare Function ForcePlates_ReadForceplaCalFile Lib "Cortex.dll" (ByVal szText As String, ByVal ppData As IntPtr, ByVal NumPlates As Integer) As Integer
+    Public Declare Function ForcePlates_ReadForceplaCalFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal ppData As IntPtr, ByVal NumPlates As Integer) As Integer
     Public Declare Function ForcePlates_ReadOriginFromDevice Lib "Cortex.dll" (ByVal iPlate As Integer, ByRef fX As Single, ByRef fY As Single, ByRef fZ As Single) As Integer
     Public Declare Function ForcePlates_SetAutozero Lib "Cortex.dll" (ByVal iOption As Integer) As Integer
     Public Declare Function ForcePlates_SetCheckOnPlate Lib "Cortex.dll" (ByVal bEnabled As Boolean) As Integer
@@ -574,7 +575,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ForcePlates_SetUseThreshold Lib "Cortex.dll" (ByVal bEnabled As Boolean) As Integer
     Public Declare Function ForcePlates_SetUsingSteps Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
     Public Declare Function ForcePlates_StoreForcePlateOffsets Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function ForcePlates_WriteForceplaCalFile Lib "Cortex.dll" (ByVal szText As String, ByVal ppData As IntPtr, ByVal NumPlates As Integer) As Integer
+    Public Declare Function ForcePlates_WriteForceplaCalFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal ppData As IntPtr, ByVal NumPlates As Integer) As Integer
 
     Public Declare Function Gait_GetWalkAxis Lib "Cortex.dll" () As Integer
     Public Declare Function Gait_SetWalkAxis Lib "Cortex.dll" (ByVal iAxis As Integer) As Integer
@@ -586,8 +587,8 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function GetData_CameraCentroid Lib "Cortex.dll" (ByVal iCamera As Integer, ByVal iMarker As Integer, ByVal fPt() As Single) As Integer
     Public Declare Function GetData_CameraResidual Lib "Cortex.dll" (ByVal CameraIndex As Integer, ByVal Residuals() As Single) As Integer
     Public Declare Function GetData_CameraSeesMarker Lib "Cortex.dll" (ByVal iCamera As Integer, ByVal iMarker As Integer) As Integer
-    Public Declare Function GetData_EncoderFocus Lib "Cortex.dll" (ByVal EncoderPort As String) As Integer
-    Public Declare Function GetData_EncoderZoom Lib "Cortex.dll" (ByVal EncoderPort As String) As Integer
+    Public Declare Function GetData_EncoderFocus Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal EncoderPort As String) As Integer
+    Public Declare Function GetData_EncoderZoom Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal EncoderPort As String) As Integer
     Public Declare Function GetData_ForcePlateForces Lib "Cortex.dll" (ByVal iPlate As Integer, ByVal f7Forces() As Single) As Integer
     Public Declare Function GetData_ForcePlateForcesSubsample Lib "Cortex.dll" (ByVal iSubsample As Integer, ByVal iPlate As Integer, ByVal f7Forces() As Single) As Integer
     Public Declare Function GetData_FrameNumber Lib "Cortex.dll" () As Integer
@@ -595,7 +596,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function GetData_Kite Lib "Cortex.dll" (ByVal iCamera As Integer, ByVal Values() As Double) As Integer
     Public Declare Function GetData_KiteResidual Lib "Cortex.dll" (ByVal KiteBeingTested As Integer) As Double
     Public Declare Function GetData_Marker Lib "Cortex.dll" (ByVal iOneMarker As Integer, ByVal MarkerPosition() As Single) As Integer
-    Public Declare Function GetData_MarkerIndex Lib "Cortex.dll" (ByVal markerName As String) As Integer
+    Public Declare Function GetData_MarkerIndex Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal markerName As String) As Integer
     Public Declare Function GetData_MarkerName Lib "Cortex.dll" (ByVal iMarker As Integer, ByVal OutName As StringBuilder) As Integer
     Public Declare Function GetData_MarkerSet Lib "Cortex.dll" () As Integer
     Public Declare Function GetData_MarkerSet3dResidual Lib "Cortex.dll" () As Double
@@ -616,7 +617,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function GetData_SegmentCenterOfMass Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal fCenterOfMass() As Single) As Integer
     Public Declare Function GetData_SegmentForces Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal fForces() As Single) As Integer
     Public Declare Function GetData_SegmentFP Lib "Cortex.dll" (ByVal iSegment As Integer) As Single
-    Public Declare Function GetData_SegmentIndex Lib "Cortex.dll" (ByVal segmentName As String) As Integer
+    Public Declare Function GetData_SegmentIndex Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal segmentName As String) As Integer
     Public Declare Function GetData_SegmentLength Lib "Cortex.dll" (ByVal iSegment As Integer) As Single
     Public Declare Function GetData_SegmentMatrix Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal Matrix() As Double) As Integer
     Public Declare Function GetData_SegmentMoments Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal fMoments() As Single) As Integer
@@ -636,7 +637,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function GetData_UserGraphs Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal ithDerivative As Integer) As Single
     Public Declare Function GetData_UserGraphSeries Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeries As Integer) As Double
     Public Declare Function GetData_VMarker Lib "Cortex.dll" (ByVal iVMarker As Integer, ByVal fPt() As Single) As Integer
-    Public Declare Function GetData_VMarkerIndex Lib "Cortex.dll" (ByVal markerName As String) As Integer
+    Public Declare Function GetData_VMarkerIndex Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal markerName As String) As Integer
     Public Declare Function GetData_VMarkerName Lib "Cortex.dll" (ByVal iVMarker As Integer, ByVal OutName As StringBuilder) As Integer
 
     Public Declare Function GetSave_ADD Lib "Cortex.dll" () As Integer
@@ -654,7 +655,7 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function GizmoManager_DisableAllGizmos Lib "Cortex.dll" () As Integer
     Public Declare Function GizmoManager_DisableGizmo Lib "Cortex.dll" (ByVal lIndex As Integer) As Integer
-    Public Declare Function GizmoManager_EnableGizmo Lib "Cortex.dll" (ByVal iType As Integer, ByVal iIndexSelected As Integer, ByVal szGizmoType As String) As Integer
+    Public Declare Function GizmoManager_EnableGizmo Lib "Cortex.dll" (ByVal iType As Integer, ByVal iIndexSelected As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szGizmoType As String) As Integer
     Public Declare Function GizmoManager_MouseDown Lib "Cortex.dll" (ByVal iFlags As Integer, ByVal iPointX As Integer, ByVal iPointY As Integer) As Integer
     Public Declare Function GizmoManager_MouseMove Lib "Cortex.dll" (ByVal iFlags As Integer, ByVal iPointX As Integer, ByVal iPointY As Integer) As Integer
     Public Declare Function GizmoManager_MouseUp Lib "Cortex.dll" (ByVal iFlags As Integer, ByVal iPointX As Integer, ByVal iPointY As Integer) As Integer
@@ -676,15 +677,15 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Kinetics_Calculate Lib "Cortex.dll" (ByVal bMainMarkerSetOnly As Integer) As Integer
     Public Declare Function Kinetics_ClearModelDefinition Lib "Cortex.dll" () As Integer
     Public Declare Function Kinetics_CreateModelDefinition Lib "Cortex.dll" () As Integer
-    Public Declare Function Kinetics_ExportKineticsFile Lib "Cortex.dll" (ByVal strFilename As String) As Integer
+    Public Declare Function Kinetics_ExportKineticsFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String) As Integer
     Public Declare Function Kinetics_GetMassModelType Lib "Cortex.dll" () As Integer
     Public Declare Function Kinetics_GetNumberOfSegments Lib "Cortex.dll" () As Integer
     Public Declare Function Kinetics_GetSegment Lib "Cortex.dll" (ByVal rowcount As Integer, ByRef KineticSegment As DataTypes.structKineticSegment) As Integer
     Public Declare Function Kinetics_GetSex Lib "Cortex.dll" () As Integer
     Public Declare Function Kinetics_HaveModel Lib "Cortex.dll" () As Integer
-    Public Declare Function Kinetics_ImportKineticsFile Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Kinetics_LoadModelDefinition Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Kinetics_SaveModelDefinition Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function Kinetics_ImportKineticsFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Kinetics_LoadModelDefinition Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Kinetics_SaveModelDefinition Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Kinetics_SetForcesWithoutForceplates Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Kinetics_SetMassModelType Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Kinetics_SetSegment Lib "Cortex.dll" (ByVal rowcount As Integer, ByRef KineticSegment As DataTypes.structKineticSegment) As Integer
@@ -700,7 +701,7 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function KineticsGraph_GetChildren Lib "Cortex.dll" (ByVal kGraph As Integer, <MarshalAs(UnmanagedType.Struct)> ByRef vParent As Object) As Integer
     Public Declare Function KineticsGraph_GetCurrentGraph Lib "Cortex.dll" () As Integer
-    Public Declare Function KineticsGraph_GetProperty Lib "Cortex.dll" (ByVal kGraph As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef sHeader As Object) As Integer
+    Public Declare Function KineticsGraph_GetProperty Lib "Cortex.dll" (ByVal kGraph As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef sHeader As Object) As Integer
     Public Declare Function KineticsGraph_GetSeriesList Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.Struct)> ByRef vNames As Object) As Integer
     Public Declare Function KineticsGraph_GetSeriesValue Lib "Cortex.dll" (ByVal iValue As Integer) As Double
     Public Declare Function KineticsGraph_SetVisibility Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
@@ -716,7 +717,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function KinGraphs_Redraw Lib "Cortex.dll" () As Integer
     Public Declare Function KinGraphs_RedrawHighLights Lib "Cortex.dll" () As Integer
     Public Declare Function KinGraphs_Release Lib "Cortex.dll" () As Integer
-    Public Declare Function KinGraphs_SetProperty Lib "Cortex.dll" (ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal propval As Object) As Integer
+    Public Declare Function KinGraphs_SetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal propname As String, <MarshalAs(UnmanagedType.Struct)> ByVal propval As Object) As Integer
     Public Declare Function KinGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
     Public Declare Function KinGraphs_Zoom Lib "Cortex.dll" (ByVal iStep As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
 
@@ -767,11 +768,11 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function LoadedAnalog_ReplaceSetup Lib "Cortex.dll" () As Integer
 
     Public Declare Function LoadedTracks_AdjustData Lib "Cortex.dll" (ByVal xt As Double, ByVal yt As Double, ByVal zt As Double, ByVal RotateX As Double, ByVal RotateY As Double, ByVal RotateZ As Double, ByVal GScale As Double) As Integer
-    Public Declare Function LoadedTracks_ExportAncFile Lib "Cortex.dll" (ByVal vbNullString As String) As Integer
-    Public Declare Function LoadedTracks_ExportMergedTrb Lib "Cortex.dll" (ByVal strFileName As String) As Integer
-    Public Declare Function LoadedTracks_ExportMergedTrc Lib "Cortex.dll" (ByVal strFileName As String) As Integer
-    Public Declare Function LoadedTracks_ExportTrb Lib "Cortex.dll" (ByVal strFileName As String) As Integer
-    Public Declare Function LoadedTracks_ExportTrc Lib "Cortex.dll" (ByVal strFileName As String) As Integer
+    Public Declare Function LoadedTracks_ExportAncFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal vbNullString As String) As Integer
+    Public Declare Function LoadedTracks_ExportMergedTrb Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
+    Public Declare Function LoadedTracks_ExportMergedTrc Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
+    Public Declare Function LoadedTracks_ExportTrb Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
+    Public Declare Function LoadedTracks_ExportTrc Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
     Public Declare Function LoadedTracks_GetFrameNumber Lib "Cortex.dll" () As Integer
     Public Declare Function LoadedTracks_GetHighFrame Lib "Cortex.dll" () As Integer
     Public Declare Function LoadedTracks_GetHighFrameLock Lib "Cortex.dll" () As Integer
@@ -779,7 +780,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function LoadedTracks_GetLowFrameLock Lib "Cortex.dll" () As Integer
     Public Declare Function LoadedTracks_GetNumberOfFrames Lib "Cortex.dll" () As Integer
     Public Declare Function LoadedTracks_GetPlayMode Lib "Cortex.dll" () As Integer
-    Public Declare Function LoadedTracks_ImportAncFile Lib "Cortex.dll" (ByVal fileName As String) As Integer
+    Public Declare Function LoadedTracks_ImportAncFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
     Public Declare Function LoadedTracks_ModifySpeedFactor Lib "Cortex.dll" (ByVal iNumericUpDownValue As Integer) As Integer
     Public Declare Function LoadedTracks_SelectNoFrames Lib "Cortex.dll" () As Integer
     Public Declare Function LoadedTracks_SetFrameNumber Lib "Cortex.dll" (ByVal iFrame As Integer) As Integer
@@ -960,10 +961,10 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function MarkerSet_Prop_StartRemeasure Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iMarkerSet As Integer) As Integer
     Public Declare Function MarkerSet_Prop_StopRemeasure Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iMarkerSet As Integer) As Integer
     Public Declare Function MarkerSet_PropOrigin_SnapTo Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function MarkerSet_ResetIDs Lib "Cortex.dll" (ByVal sMarkerSetNameString As String) As Integer
+    Public Declare Function MarkerSet_ResetIDs Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sMarkerSetNameString As String) As Integer
     Public Declare Function MarkerSet_SetMergePrefixOption Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function MarkerSet_SetPersonHeight Lib "Cortex.dll" (ByVal SubjectHeight As Double) As Integer
-    Public Declare Function MarkerSet_SetPersonName Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function MarkerSet_SetPersonName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function MarkerSet_SetPersonWeight Lib "Cortex.dll" (ByVal SubjectWeight As Double) As Integer
     Public Declare Function MarkerSet_SetPropExtraStretch Lib "Cortex.dll" (ByVal setd As Integer, ByVal ExtraStretch As Double) As Integer
     Public Declare Function MarkerSet_SetPropIsPrecise Lib "Cortex.dll" (ByVal setd As Integer, ByVal IsPrecise As Boolean) As Integer
@@ -1006,7 +1007,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function MocapDevices_GetModelDofValueAtCalMax Lib "Cortex.dll" (ByVal iGloveID As Integer, ByVal iDof As Integer, ByRef dValueAtMax As Double) As Integer
     Public Declare Function MocapDevices_GetModelDofValueAtCalMin Lib "Cortex.dll" (ByVal iGloveID As Integer, ByVal iDof As Integer, ByRef dValueAtMin As Double) As Integer
     Public Declare Function MocapDevices_GetNumberOfDevices Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
-    Public Declare Function MocapDevices_GetProperty Lib "Cortex.dll" (ByVal GetID As Integer, ByVal szText As String, ByVal sev As StringBuilder) As Integer
+    Public Declare Function MocapDevices_GetProperty Lib "Cortex.dll" (ByVal GetID As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal sev As StringBuilder) As Integer
     Public Declare Function MocapDevices_GetRootNodeOffset Lib "Cortex.dll" (ByVal iValue As Integer, ByVal arg() As Double) As Integer
     Public Declare Function MocapDevices_GetSensorCalibrated Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal iValue3 As Integer, ByVal dValue As Double) As Double
     Public Declare Function MocapDevices_GetSensorName Lib "Cortex.dll" (ByVal iGlove As Integer, ByVal iFinger As Integer, ByVal iSensor As Integer, ByVal sev As StringBuilder) As Integer
@@ -1035,14 +1036,14 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function MocapDevices_StopCalibration Lib "Cortex.dll" (ByVal iLastGloveID As Integer) As Integer
 
     Public Declare Function Model_AddLink Lib "Cortex.dll" (ByVal iMarker1 As Integer, ByVal iMarker2 As Integer, ByVal iColor As Integer) As Integer
-    Public Declare Function Model_AddVMdefinition Lib "Cortex.dll" (ByVal iNewM As Integer, ByVal strName As String, ByVal iType As Integer, ByVal iOriginMarker As Integer, ByVal iLongMarker As Integer, ByVal iPlaneMarker As Integer, ByVal sx As Double, ByVal sy As Double, ByVal sz As Double, ByVal iSegmentIndex As Integer) As Integer
+    Public Declare Function Model_AddVMdefinition Lib "Cortex.dll" (ByVal iNewM As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strName As String, ByVal iType As Integer, ByVal iOriginMarker As Integer, ByVal iLongMarker As Integer, ByVal iPlaneMarker As Integer, ByVal sx As Double, ByVal sy As Double, ByVal sz As Double, ByVal iSegmentIndex As Integer) As Integer
     Public Declare Function Model_ClearAll Lib "Cortex.dll" () As Integer
-    Public Declare Function Model_CreateOrthotrakSkeleton Lib "Cortex.dll" (ByVal szText As String, ByVal szText2 As String) As Integer
+    Public Declare Function Model_CreateOrthotrakSkeleton Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, <MarshalAs(UnmanagedType.LPStr)> ByVal szText2 As String) As Integer
     Public Declare Function Model_DeleteAllLinks Lib "Cortex.dll" () As Integer
     Public Declare Function Model_DeleteLink Lib "Cortex.dll" (ByVal iLink As Integer) As Integer
     Public Declare Function Model_DeleteMarker Lib "Cortex.dll" (ByVal iMarker As Integer) As Integer
     Public Declare Function Model_DeleteVMarker Lib "Cortex.dll" (ByVal iVmarker As Integer) As Integer
-    Public Declare Function Model_EditVMdefinition Lib "Cortex.dll" (ByVal iNumVmarkers As Short, ByVal strName As String, ByVal iType As Integer, ByVal iOriginMarker As Integer, ByVal iLongMarker As Integer, ByVal iPlaneMarker As Integer, ByVal sx As Double, ByVal sy As Double, ByVal sz As Double, ByVal iSegmentIndex As Integer) As Integer
+    Public Declare Function Model_EditVMdefinition Lib "Cortex.dll" (ByVal iNumVmarkers As Short, <MarshalAs(UnmanagedType.LPStr)> ByVal strName As String, ByVal iType As Integer, ByVal iOriginMarker As Integer, ByVal iLongMarker As Integer, ByVal iPlaneMarker As Integer, ByVal sx As Double, ByVal sy As Double, ByVal sz As Double, ByVal iSegmentIndex As Integer) As Integer
     Public Declare Function Model_GetCurrentMarker Lib "Cortex.dll" () As Integer
     Public Declare Function Model_GetFilteringDelay Lib "Cortex.dll" () As Double
     Public Declare Function Model_GetLink Lib "Cortex.dll" (ByVal Index As Integer, ByRef iMarker1 As Integer, ByRef iMarker2 As Integer, ByRef iColorIndex As Integer, ByRef fExtraStretch As Single) As Integer
@@ -1052,7 +1053,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Model_GetMarkerColor Lib "Cortex.dll" (ByVal iM1 As Integer) As Integer
     Public Declare Function Model_GetMarkerColorIndex Lib "Cortex.dll" (ByVal Index As Integer) As Integer
     Public Declare Function Model_GetMarkerFiltering Lib "Cortex.dll" () As Integer
-    Public Declare Function Model_GetMarkerIndex Lib "Cortex.dll" (ByVal strMarker As String) As Integer
+    Public Declare Function Model_GetMarkerIndex Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strMarker As String) As Integer
     Public Declare Function Model_GetMarkerName Lib "Cortex.dll" (ByVal iM1 As Integer, ByVal MarkerName As StringBuilder) As Integer
     Public Declare Function Model_GetMarkerOptional Lib "Cortex.dll" (ByVal Index As Integer) As Integer
     Public Declare Function Model_GetModelPoseMarker Lib "Cortex.dll" (ByVal iMarker As Integer, ByVal fValue As Single, ByVal fValue2 As Single, ByVal fValue3 As Single) As Integer
@@ -1061,7 +1062,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Model_GetNumberOfMarkers Lib "Cortex.dll" () As Integer
     Public Declare Function Model_GetNumberOfVMarkers Lib "Cortex.dll" () As Integer
     Public Declare Function Model_GetRBFiltering Lib "Cortex.dll" () As Integer
-    Public Declare Function Model_GetSegmentIndex Lib "Cortex.dll" (ByVal strName As String) As Integer
+    Public Declare Function Model_GetSegmentIndex Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strName As String) As Integer
     Public Declare Function Model_GetSkeletonAngleOrder Lib "Cortex.dll" () As Integer
     Public Declare Function Model_GetSkeletonBoneAxis Lib "Cortex.dll" () As Integer
     Public Declare Function Model_GetSkeletonType Lib "Cortex.dll" () As Integer
@@ -1078,7 +1079,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Model_GetVMarkerOffsets Lib "Cortex.dll" (ByVal iMarker As Integer, ByRef sx As Single, ByRef sy As Single, ByRef sz As Single) As Integer
     Public Declare Function Model_GetVMarkerType Lib "Cortex.dll" (ByVal iMarker As Integer) As Integer
     Public Declare Function Model_GetVMJoinDef Lib "Cortex.dll" (ByVal iMarker As Integer, ByVal iDef As Integer, ByRef iType As Integer, ByRef iOriginMarker As Integer, ByRef iLongMarker As Integer, ByRef iPlaneMarker As Integer) As Integer
-    Public Declare Function Model_ImportProp Lib "Cortex.dll" (ByVal sPropFilePath As String) As Integer
+    Public Declare Function Model_ImportProp Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sPropFilePath As String) As Integer
     Public Declare Function Model_InsertMarker Lib "Cortex.dll" (ByVal Model_GetNumberOfMarkers As Integer) As Integer
     Public Declare Function Model_MoveMarkerIndex Lib "Cortex.dll" (ByVal iOld As Integer, ByVal iNew As Integer) As Integer
     Public Declare Function Model_MoveVMarkerIndex Lib "Cortex.dll" (ByVal iOld As Integer, ByVal iNew As Integer) As Integer
@@ -1094,15 +1095,15 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Model_SetLinkVisible Lib "Cortex.dll" (ByVal Index As Integer, ByVal bValue As Boolean) As Integer
     Public Declare Function Model_SetMarkerColorIndex Lib "Cortex.dll" (ByVal Index As Integer, ByVal iColorindex As Integer) As Integer
     Public Declare Function Model_SetMarkerFiltering Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function Model_SetMarkerName Lib "Cortex.dll" (ByVal Index As Integer, ByVal str_Renamed As String) As Integer
+    Public Declare Function Model_SetMarkerName Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal str_Renamed As String) As Integer
     Public Declare Function Model_SetMarkerOptional Lib "Cortex.dll" (ByVal Index As Integer, ByVal IsOptional As Integer) As Integer
     Public Declare Function Model_SetModelPoseMarker Lib "Cortex.dll" (ByVal iMarker As Integer, ByVal fValue As Single, ByVal fValue2 As Single, ByVal fValue3 As Single) As Integer
-    Public Declare Function Model_SetName Lib "Cortex.dll" (ByVal strName As String) As Integer
+    Public Declare Function Model_SetName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strName As String) As Integer
     Public Declare Function Model_SetRBFiltering Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Model_SetSkeletonAngleOrder Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Model_SetSkeletonBoneAxis Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Model_SetSkeletonType Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function Model_SetSkinFilename Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function Model_SetSkinFilename Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Model_SetSkinTransparency Lib "Cortex.dll" (ByVal fSkinTransparency As Single) As Integer
     Public Declare Function Model_SetStationaryLimit_Orientation Lib "Cortex.dll" (ByVal Val As Single) As Integer
     Public Declare Function Model_SetStationaryLimit_Position Lib "Cortex.dll" (ByVal Val As Single) As Integer
@@ -1124,9 +1125,9 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ModelControl_SetSkinUseInverseGlobalScale Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
 
     Public Declare Function MQ16_Add Lib "Cortex.dll" () As Integer
-    Public Declare Function MQ16_GetProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef vValue As Object) As Integer
+    Public Declare Function MQ16_GetProperty Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef vValue As Object) As Integer
     Public Declare Function MQ16_Remove Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function MQ16_SetProperty Lib "Cortex.dll" (ByVal Index As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
+    Public Declare Function MQ16_SetProperty Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
 
     Public Declare Function Nail_ChangeSubRegionIndex Lib "Cortex.dll" (ByVal iOld As Integer, ByVal iNew As Integer) As Integer
     Public Declare Function Nail_GetMarkerInSubRegion Lib "Cortex.dll" (ByVal iRegion As Integer, ByVal iAttachment As Integer, ByRef iMarker As Integer, ByRef fValue As Single, ByRef fValue2 As Single, ByRef z As Single, ByRef fMaxErr As Single) As Integer
@@ -1137,13 +1138,13 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Nail_InsertSubRegion Lib "Cortex.dll" (ByVal numRB As Integer) As Integer
     Public Declare Function Nail_RemoveSubRegion Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Nail_SetMaxErrorForSubRegionMarker Lib "Cortex.dll" (ByVal iRegion As Integer, ByVal iAttachment As Integer, ByVal fValue As Single) As Integer
-    Public Declare Function Nail_SetSubRegionName Lib "Cortex.dll" (ByVal iSubset As Integer, ByVal szText As String) As Integer
+    Public Declare Function Nail_SetSubRegionName Lib "Cortex.dll" (ByVal iSubset As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Nail_ToggleMarkerInSubRegion Lib "Cortex.dll" (ByVal iRegion As Integer, ByVal iMarker As Integer) As Integer
 
     Public Declare Function OGL_CreateBinding Lib "Cortex.dll" (ByVal hHandle As IntPtr) As IntPtr
     Public Declare Function OGL_DestroyBinding Lib "Cortex.dll" (ByVal RenderHandle As IntPtr) As Integer
 
-    Public Declare Function Orion_AdditionalCapture_CanBeLoaded Lib "Cortex.dll" (ByVal iValue As Integer, ByVal sFilePath As String, ByVal sErrorMessage As StringBuilder, ByVal iValue2 As Integer) As Integer
+    Public Declare Function Orion_AdditionalCapture_CanBeLoaded Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal sFilePath As String, ByVal sErrorMessage As StringBuilder, ByVal iValue2 As Integer) As Integer
     Public Declare Function Orion_AdditionalCapture_Count Lib "Cortex.dll" (ByVal iFile As Integer) As Integer
     Public Declare Function Orion_AdditionalCapture_GetFileName Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal strFileName As StringBuilder) As Integer
     Public Declare Function Orion_AdditionalCapture_GetHandle Lib "Cortex.dll" (ByVal iFile As Integer, ByVal iCapture As Integer) As IntPtr
@@ -1159,80 +1160,80 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Orion_AdditionalCapture_GetShadeColorEnabled Lib "Cortex.dll" (ByVal Handle As IntPtr) As Integer
     Public Declare Function Orion_AdditionalCapture_GetTriggerMode Lib "Cortex.dll" (ByVal Handle As IntPtr) As Integer
     Public Declare Function Orion_AdditionalCapture_GetVisible3d Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iContext As Integer) As Integer
-    Public Declare Function Orion_AdditionalCapture_Load Lib "Cortex.dll" (ByVal iValue As Integer, ByVal sFilePath As String) As IntPtr
-    Public Declare Function Orion_AdditionalCapture_LoadList Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szText As String) As Integer
-    Public Declare Function Orion_AdditionalCapture_SaveList Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szText As String) As Integer
+    Public Declare Function Orion_AdditionalCapture_Load Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal sFilePath As String) As IntPtr
+    Public Declare Function Orion_AdditionalCapture_LoadList Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Orion_AdditionalCapture_SaveList Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Orion_AdditionalCapture_SetAsActive Lib "Cortex.dll" (ByVal pCapture As IntPtr) As Integer
-    Public Declare Function Orion_AdditionalCapture_SetLiveStartEvent Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szText As String) As Integer
+    Public Declare Function Orion_AdditionalCapture_SetLiveStartEvent Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Orion_AdditionalCapture_SetLiveStartFrame Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iValue As Integer) As Integer
     Public Declare Function Orion_AdditionalCapture_SetOffset3d Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal fX As Single, ByVal fY As Single, ByVal fZ As Single) As Integer
     Public Declare Function Orion_AdditionalCapture_SetOpacity Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal fValue As Single) As Integer
-    Public Declare Function Orion_AdditionalCapture_SetPostEndEvent Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szText As String) As Integer
+    Public Declare Function Orion_AdditionalCapture_SetPostEndEvent Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Orion_AdditionalCapture_SetPostEndFrame Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iValue As Integer) As Integer
-    Public Declare Function Orion_AdditionalCapture_SetPostStartEvent Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szText As String) As Integer
+    Public Declare Function Orion_AdditionalCapture_SetPostStartEvent Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Orion_AdditionalCapture_SetPostStartFrame Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iValue As Integer) As Integer
     Public Declare Function Orion_AdditionalCapture_SetShadeColor Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal r As Single, ByVal g As Single, ByVal fValue As Single) As Integer
     Public Declare Function Orion_AdditionalCapture_SetShadeColorEnabled Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal bValue As Boolean) As Integer
     Public Declare Function Orion_AdditionalCapture_SetTriggerMode Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iValue As Integer) As Integer
     Public Declare Function Orion_AdditionalCapture_SetVisible3d Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal iContext As Integer, ByVal bValue As Boolean) As Integer
     Public Declare Function Orion_AdditionalCapture_Unload Lib "Cortex.dll" (ByVal iValue As Integer, ByVal p As IntPtr) As Integer
-    Public Declare Function Orion_AddMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal strFullPath As String) As Integer
+    Public Declare Function Orion_AddMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strFullPath As String) As Integer
     Public Declare Function Orion_ClearCaptureFilename Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Orion_ClearLoadedSetupFileName Lib "Cortex.dll" () As Integer
-    Public Declare Function Orion_FindMarkerSetIndexByFileName Lib "Cortex.dll" (ByVal nMode As Integer, ByVal FileName As String) As Integer
-    Public Declare Function Orion_FindMarkerSetIndexByName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal LastMMS As String) As Integer
+    Public Declare Function Orion_FindMarkerSetIndexByFileName Lib "Cortex.dll" (ByVal nMode As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal FileName As String) As Integer
+    Public Declare Function Orion_FindMarkerSetIndexByName Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal LastMMS As String) As Integer
     Public Declare Function Orion_GetAddHtrEnabled Lib "Cortex.dll" () As Integer
     Public Declare Function Orion_GetCaptureFilename Lib "Cortex.dll" (ByVal iValue As Integer, ByVal strFilename As StringBuilder) As Integer
     Public Declare Function Orion_GetLoadedSetupFileName Lib "Cortex.dll" (ByVal sbSetupFileName As StringBuilder) As Integer
     Public Declare Function Orion_GetMainMarkerSet Lib "Cortex.dll" (ByVal iContext As Integer, Optional ByVal iGroup As Integer = 0) As Integer
     Public Declare Function Orion_GetMarkerSetFileName Lib "Cortex.dll" (ByVal iCapContext As Integer, ByVal iMMS As Integer, ByVal sFile As StringBuilder) As Integer
     Public Declare Function Orion_GetMarkerSetName Lib "Cortex.dll" (ByVal iCapContext As Integer, ByVal iMainMarkerSet As Integer, ByVal MarkerSetName As StringBuilder) As Integer
-    Public Declare Function Orion_GetMetaData Lib "Cortex.dll" (ByVal CapFileName As String, ByVal szText As String, ByVal sb As StringBuilder) As Integer
-    Public Declare Function Orion_GetMetaDataLength Lib "Cortex.dll" (ByVal CapFileName As String, ByVal szText As String) As Integer
+    Public Declare Function Orion_GetMetaData Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal CapFileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal sb As StringBuilder) As Integer
+    Public Declare Function Orion_GetMetaDataLength Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal CapFileName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Orion_GetNumberOfMarkerSets Lib "Cortex.dll" (ByVal iCapContext As Integer) As Integer
     Public Declare Function Orion_GetRelativeFolder Lib "Cortex.dll" (ByVal iFolder As Integer, ByVal folder As StringBuilder) As Integer
     Public Declare Function Orion_GetSingleMSLegacyNamingEnabled Lib "Cortex.dll" () As Integer
     Public Declare Function Orion_GetSystemSetupFileName Lib "Cortex.dll" (ByVal calFilename As StringBuilder, ByVal iValue As Integer) As Integer
     Public Declare Function Orion_Live_CaptureIsLoaded Lib "Cortex.dll" () As Integer
     Public Declare Function Orion_Live_CloseCapture Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function Orion_Live_LoadCapture Lib "Cortex.dll" (ByVal strCaptureFile As String, ByVal bLoadCal As Integer) As Integer
-    Public Declare Function Orion_LoadSetup Lib "Cortex.dll" (ByVal fileName As String, ByVal iValue As Integer, ByVal nSetupFileStructVersion As Integer) As Integer
+    Public Declare Function Orion_Live_LoadCapture Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strCaptureFile As String, ByVal bLoadCal As Integer) As Integer
+    Public Declare Function Orion_LoadSetup Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String, ByVal iValue As Integer, ByVal nSetupFileStructVersion As Integer) As Integer
     Public Declare Function Orion_MarkerSetIsEdited Lib "Cortex.dll" (ByVal iContext As Integer, ByVal MSet As Integer) As Integer
-    Public Declare Function Orion_MarkerSetIsLoaded Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szText As String) As Integer
-    Public Declare Function Orion_MergeCapture_Add Lib "Cortex.dll" (ByVal capFile As String, ByVal frameOffset As Integer) As Integer
+    Public Declare Function Orion_MarkerSetIsLoaded Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Orion_MergeCapture_Add Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal capFile As String, ByVal frameOffset As Integer) As Integer
     Public Declare Function Orion_MergeCapture_Clear Lib "Cortex.dll" () As Integer
     Public Declare Function Orion_MergeCapture_Merge Lib "Cortex.dll" (ByVal buf As StringBuilder, ByVal bufCap As Integer) As Integer
     Public Declare Function Orion_MoveMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iMarkerSet As Integer, ByVal iValue2 As Integer) As Integer
-    Public Declare Function Orion_NewMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szText As String, ByVal opt As Integer) As Integer
+    Public Declare Function Orion_NewMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal opt As Integer) As Integer
     Public Declare Function Orion_PickNearestMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal iValue3 As Integer) As Integer
     Public Declare Function Orion_Post_CaptureIsEdited Lib "Cortex.dll" (ByVal bManifestInt As Integer, ByVal bMarkerSetsInt As Integer, ByVal bDataInt As Integer) As Integer
     Public Declare Function Orion_Post_CaptureIsLoaded Lib "Cortex.dll" () As Integer
     Public Declare Function Orion_Post_CloseCapture Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
     Public Declare Function Orion_Post_HaveMarkerSetData Lib "Cortex.dll" (ByVal iMarkerSet As Integer) As Integer
-    Public Declare Function Orion_Post_LoadCapture Lib "Cortex.dll" (ByVal strCaptureFile As String, ByVal bLoadCal As Integer) As Integer
+    Public Declare Function Orion_Post_LoadCapture Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strCaptureFile As String, ByVal bLoadCal As Integer) As Integer
     Public Declare Function Orion_Post_MarkerSetHasSkeletonData Lib "Cortex.dll" (ByVal iMainMarkerSetId As Integer) As Integer
     Public Declare Function Orion_Post_Package_GetOptions Lib "Cortex.dll" (ByRef Options As DataTypes.sPackageCaptureOptions) As Integer
     Public Declare Function Orion_Post_Package_PopOptions Lib "Cortex.dll" () As Integer
     Public Declare Function Orion_Post_Package_PushOptions Lib "Cortex.dll" () As Integer
     Public Declare Function Orion_Post_Package_SetOptions Lib "Cortex.dll" (ByRef Options As DataTypes.sPackageCaptureOptions) As Integer
-    Public Declare Function Orion_Post_PackageCapture Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Orion_Post_ReplaceTracks Lib "Cortex.dll" (ByVal szText As String, ByRef numWarnings As Integer) As Integer
+    Public Declare Function Orion_Post_PackageCapture Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Orion_Post_ReplaceTracks Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByRef numWarnings As Integer) As Integer
     Public Declare Function Orion_Post_SaveCapture Lib "Cortex.dll" () As Integer
-    Public Declare Function Orion_Post_SaveCaptureAs Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function Orion_Post_TrimCapture Lib "Cortex.dll" (ByVal strCapFileName As String, ByRef arg As DataTypes.sTrimCaptureOptions) As Integer
-    Public Declare Function Orion_QuickProp Lib "Cortex.dll" (ByVal iValue As Integer, ByVal opt As Integer, ByVal szText As String) As Integer
+    Public Declare Function Orion_Post_SaveCaptureAs Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function Orion_Post_TrimCapture Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strCapFileName As String, ByRef arg As DataTypes.sTrimCaptureOptions) As Integer
+    Public Declare Function Orion_QuickProp Lib "Cortex.dll" (ByVal iValue As Integer, ByVal opt As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Orion_RemoveAllMarkerSets Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Orion_RemoveMainMarkerSet Lib "Cortex.dll" (ByVal iSet As Integer) As Integer
     Public Declare Function Orion_RemoveMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iMarkerSet As Integer) As Integer
-    Public Declare Function Orion_RemoveMarkerSetByFileName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal sMarkerSetPath As String) As Integer
-    Public Declare Function Orion_ReplaceMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iOtherMS As Integer, ByVal fileName As String, ByVal bForceReload As Boolean) As Integer
-    Public Declare Function Orion_SaveMarkerSet Lib "Cortex.dll" (ByVal iContext As Integer, ByVal iMarkerSet As Integer, ByVal fileName As String) As Integer
-    Public Declare Function Orion_SaveSetup Lib "Cortex.dll" (ByVal strCalName As String, ByVal iValue As Integer) As Integer
+    Public Declare Function Orion_RemoveMarkerSetByFileName Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal sMarkerSetPath As String) As Integer
+    Public Declare Function Orion_ReplaceMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iOtherMS As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String, ByVal bForceReload As Boolean) As Integer
+    Public Declare Function Orion_SaveMarkerSet Lib "Cortex.dll" (ByVal iContext As Integer, ByVal iMarkerSet As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
+    Public Declare Function Orion_SaveSetup Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strCalName As String, ByVal iValue As Integer) As Integer
     Public Declare Function Orion_SetAddHtrEnabled Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
     Public Declare Function Orion_SetMainMarkerSet Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iNextMS As Integer) As Integer
-    Public Declare Function Orion_SetMarkerSetName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iMarkerSet As Integer, ByVal strName As String) As Integer
-    Public Declare Function Orion_SetMetaData Lib "Cortex.dll" (ByVal szText As String, ByVal szText2 As String, ByVal sSelected As String, ByVal iValue As Integer) As Integer
-    Public Declare Function Orion_SetRelativeFolder Lib "Cortex.dll" (ByVal iFolder As Integer, ByVal cleaned As String) As Integer
+    Public Declare Function Orion_SetMarkerSetName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iMarkerSet As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strName As String) As Integer
+    Public Declare Function Orion_SetMetaData Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, <MarshalAs(UnmanagedType.LPStr)> ByVal szText2 As String, <MarshalAs(UnmanagedType.LPStr)> ByVal sSelected As String, ByVal iValue As Integer) As Integer
+    Public Declare Function Orion_SetRelativeFolder Lib "Cortex.dll" (ByVal iFolder As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal cleaned As String) As Integer
     Public Declare Function Orion_SetSingleMSLegacyNamingEnabled Lib "Cortex.dll" (ByVal bEnabled As Integer) As Integer
 
     Public Declare Function OrVelAndAcc_SetDifference Lib "Cortex.dll" (ByVal iDiff As Integer) As Integer
@@ -1263,7 +1264,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Post_DeleteShortSnippets Lib "Cortex.dll" (ByVal nFramesSnippetLength As Integer) As Integer
     Public Declare Function Post_DeleteUnnamed Lib "Cortex.dll" () As Integer
     Public Declare Function Post_ExchangeMarkers Lib "Cortex.dll" (ByVal iMarkerNum1 As Integer, ByVal bIsUnamed1 As Integer, ByVal iMarkerNum2 As Integer, ByVal bIsUnamed2 As Integer) As Integer
-    Public Declare Function Post_ExportFBX Lib "Cortex.dll" (ByVal szText As String, ByVal szText2 As String) As Integer
+    Public Declare Function Post_ExportFBX Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, <MarshalAs(UnmanagedType.LPStr)> ByVal szText2 As String) As Integer
     Public Declare Function Post_ExtendTemplate Lib "Cortex.dll" (ByVal iTemplateType As Integer, ByVal iLo As Integer, ByVal iHi As Integer) As Integer
     Public Declare Function Post_FilterAll Lib "Cortex.dll" (ByVal iFilterType As Integer, ByVal fValue As Single) As Integer
     Public Declare Function Post_GetRangeHi Lib "Cortex.dll" () As Integer
@@ -1284,7 +1285,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Post_JoinRigidBody Lib "Cortex.dll" () As Integer
     Public Declare Function Post_JoinVirtual Lib "Cortex.dll" (ByVal iMarker As Integer, ByVal iDef As Integer) As Integer
     Public Declare Function Post_JoinVirtual_Multiple Lib "Cortex.dll" () As Integer
-    Public Declare Function Post_LoadRawFiles Lib "Cortex.dll" (ByVal strFilename As String, ByVal iValue As Integer) As Integer
+    Public Declare Function Post_LoadRawFiles Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String, ByVal iValue As Integer) As Integer
     Public Declare Function Post_MakeUnnamed Lib "Cortex.dll" () As Integer
     Public Declare Function Post_MarkerIsHidden Lib "Cortex.dll" (ByVal Index As Integer) As Integer
     Public Declare Function Post_MeasureProp Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iLo As Integer, ByVal iHi As Integer) As Integer
@@ -1295,7 +1296,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Post_RectifySolidObject Lib "Cortex.dll" () As Integer
     Public Declare Function Post_RefineSolverModel Lib "Cortex.dll" () As Integer
     Public Declare Function Post_RetrackAll Lib "Cortex.dll" (ByVal nFramesTest As Integer) As Integer
-    Public Declare Function Post_SaveHtr Lib "Cortex.dll" (ByVal strFileName As String, ByVal bBasePosition As Boolean) As Integer
+    Public Declare Function Post_SaveHtr Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String, ByVal bBasePosition As Boolean) As Integer
     Public Declare Function Post_SaveHtr_GetBasePositionOption Lib "Cortex.dll" () As Integer
     Public Declare Function Post_SaveHtr_SetBasePositionOption Lib "Cortex.dll" (ByVal iBasePosition As Integer) As Integer
     Public Declare Function Post_SaveHtr_SetRotationOrder Lib "Cortex.dll" (ByVal iRotationOrder As Integer) As Integer
@@ -1314,8 +1315,8 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Post_Undo Lib "Cortex.dll" () As Integer
     Public Declare Function Post_UnhideMarkers Lib "Cortex.dll" () As Integer
     Public Declare Function Post_UpdatePropMeasurement Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iLo As Integer, ByVal iHi As Integer) As Integer
-    Public Declare Function Post_WriteAnbFile_AllFrames Lib "Cortex.dll" (ByVal fileName As String) As Integer
-    Public Declare Function Post_WriteAnbFile_SelectedFrames Lib "Cortex.dll" (ByVal strFilename As String) As Integer
+    Public Declare Function Post_WriteAnbFile_AllFrames Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
+    Public Declare Function Post_WriteAnbFile_SelectedFrames Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String) As Integer
 
     Public Declare Function PostTimeCode_GetStandard Lib "Cortex.dll" () As Integer
 
@@ -1330,18 +1331,18 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function PostUndo_Reset Lib "Cortex.dll" () As Integer
     Public Declare Function PostUndo_SetActive Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
-    Public Declare Function Project_ExportedMergedFile Lib "Cortex.dll" (ByVal strFileName As String) As Integer
+    Public Declare Function Project_ExportedMergedFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
     Public Declare Function Project_GetCameraEnabledFlag Lib "Cortex.dll" (ByVal iCamera As Integer) As Integer
     Public Declare Function Project_GetNumberOfCameras Lib "Cortex.dll" () As Integer
     Public Declare Function Project_GetUnits Lib "Cortex.dll" (ByVal GroupName As StringBuilder) As Integer
     Public Declare Function Project_GetUpAxis Lib "Cortex.dll" () As Integer
-    Public Declare Function Project_Load Lib "Cortex.dll" (ByVal strFilename As String) As Integer
-    Public Declare Function Project_Save Lib "Cortex.dll" (ByVal strFileName As String) As Integer
-    Public Declare Function Project_SetCollectionName Lib "Cortex.dll" (ByVal str As String) As Integer
+    Public Declare Function Project_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String) As Integer
+    Public Declare Function Project_Save Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
+    Public Declare Function Project_SetCollectionName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal str As String) As Integer
     Public Declare Function Project_SetCollectionNumber Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
-    Public Declare Function ProjectFile_GetNumberOfCameras Lib "Cortex.dll" (ByVal szCustomCalFileName As String) As Integer
-    Public Declare Function ProjectFile_IsCompatible Lib "Cortex.dll" (ByVal fileName As String) As Integer
+    Public Declare Function ProjectFile_GetNumberOfCameras Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szCustomCalFileName As String) As Integer
+    Public Declare Function ProjectFile_IsCompatible Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
 
     Public Declare Function Raptor_GetFocusEnable Lib "Cortex.dll" () As Integer
     Public Declare Function Raptor_GetGSMargin Lib "Cortex.dll" (ByVal iFirstCamera As Integer) As Integer
@@ -1376,7 +1377,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Recording_Start Lib "Cortex.dll" () As Integer
     Public Declare Function Recording_Stop Lib "Cortex.dll" () As Integer
 
-    Public Declare Function Retarget_Create Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function Retarget_Create Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Retarget_Exists Lib "Cortex.dll" () As Integer
     Public Declare Function Retarget_GetShowRetarget Lib "Cortex.dll" () As Integer
     Public Declare Function Retarget_SetShowRetarget Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -1386,18 +1387,18 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function RigidSubset_SetIsUnique Lib "Cortex.dll" (ByVal iSubset As Integer, ByVal bValue As Boolean) As Integer
 
     Public Declare Function RtAna_AnalogOutputSetVoltage Lib "Cortex.dll" (ByVal iChannel As Integer, ByVal voltage As Double) As Integer
-    Public Declare Function RtAna_AnalogOutputSetVoltage2 Lib "Cortex.dll" (ByVal DeviceName As String, ByVal iChannel As Integer, ByVal voltage As Double) As Integer
+    Public Declare Function RtAna_AnalogOutputSetVoltage2 Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal DeviceName As String, ByVal iChannel As Integer, ByVal voltage As Double) As Integer
     Public Declare Function RtAna_DigitalOutputIsOn Lib "Cortex.dll" (ByVal iChannel As Integer) As Integer
-    Public Declare Function RtAna_DigitalOutputIsOn2 Lib "Cortex.dll" (ByVal DeviceName As String, ByVal iChannel As Integer) As Integer
+    Public Declare Function RtAna_DigitalOutputIsOn2 Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal DeviceName As String, ByVal iChannel As Integer) As Integer
     Public Declare Function RtAna_DigitalOutputOff Lib "Cortex.dll" (ByVal iChannel As Integer) As Integer
-    Public Declare Function RtAna_DigitalOutputOff2 Lib "Cortex.dll" (ByVal DeviceName As String, ByVal iChannel As Integer) As Integer
+    Public Declare Function RtAna_DigitalOutputOff2 Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal DeviceName As String, ByVal iChannel As Integer) As Integer
     Public Declare Function RtAna_DigitalOutputOn Lib "Cortex.dll" (ByVal iChannel As Integer) As Integer
-    Public Declare Function RtAna_DigitalOutputOn2 Lib "Cortex.dll" (ByVal DeviceName As String, ByVal iChannel As Integer) As Integer
+    Public Declare Function RtAna_DigitalOutputOn2 Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal DeviceName As String, ByVal iChannel As Integer) As Integer
 
     Public Declare Function SceneControl_GetFile Lib "Cortex.dll" (ByVal strFile As StringBuilder) As Integer
     Public Declare Function SceneControl_GetOrientation Lib "Cortex.dll" (ByVal dValue As Double, ByVal dValue2 As Double, ByVal dValue3 As Double) As Integer
     Public Declare Function SceneControl_GetOrigin Lib "Cortex.dll" (ByVal dValue As Double, ByVal dValue2 As Double, ByVal dValue3 As Double) As Integer
-    Public Declare Function SceneControl_SetFile Lib "Cortex.dll" (ByVal strFile As String) As Integer
+    Public Declare Function SceneControl_SetFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFile As String) As Integer
     Public Declare Function SceneControl_SetOrientation Lib "Cortex.dll" (ByVal dValue As Double, ByVal dValue2 As Double, ByVal dValue3 As Double) As Integer
     Public Declare Function SceneControl_SetOrigin Lib "Cortex.dll" (ByVal dValue As Double, ByVal dValue2 As Double, ByVal dValue3 As Double) As Integer
 
@@ -1416,7 +1417,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function SDK2_SetGeneralRequestPort Lib "Cortex.dll" (ByVal portNumber As Integer) As Integer
     Public Declare Function SDK2_SetMaxHops Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SDK2_SetMulticastPort Lib "Cortex.dll" (ByVal portNumber As Integer) As Integer
-    Public Declare Function SDK2_SetNicCard Lib "Cortex.dll" (ByVal address As String) As Integer
+    Public Declare Function SDK2_SetNicCard Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal address As String) As Integer
 
     Public Declare Function Segment_GetCurrent Lib "Cortex.dll" () As Integer
     Public Declare Function Segment_IsSelected Lib "Cortex.dll" (ByVal iTempSelection As Integer) As Integer
@@ -1426,7 +1427,7 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function Segro_GetSegmentMarkers Lib "Cortex.dll" (ByVal Index As Integer, ByRef iOriginMarker As Integer, ByRef iLongAxisMarker As Integer, ByRef iPlaneAxisMarker As Integer) As Integer
     Public Declare Function Segro_GetSegmentOffsets Lib "Cortex.dll" (ByVal iSegment As Integer, ByRef fRotateX As Single, ByRef fRotateY As Single, ByRef z As Single) As Integer
-    Public Declare Function Segro_SetSegment Lib "Cortex.dll" (ByVal Index As Integer, ByVal strName As String, ByVal iOriginMarker As Integer, ByVal iLongAxisMarker As Integer, ByVal iPlaneAxisMarker As Integer, ByVal fRotateX As Single, ByVal fRotateY As Single, ByVal fRotateZ As Single) As Integer
+    Public Declare Function Segro_SetSegment Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strName As String, ByVal iOriginMarker As Integer, ByVal iLongAxisMarker As Integer, ByVal iPlaneAxisMarker As Integer, ByVal fRotateX As Single, ByVal fRotateY As Single, ByVal fRotateZ As Single) As Integer
     Public Declare Function Segro_SetSegmentMarkers Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal iNewM1 As Integer, ByVal iOldM2 As Integer, ByVal iOldM3 As Integer) As Integer
     Public Declare Function Segro_SetSegmentOffsets Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal xOff As Single, ByVal yOff As Single, ByVal z As Single) As Single
 
@@ -1443,7 +1444,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function SetSave_Duration Lib "Cortex.dll" (ByVal iValue As Double) As Integer
     Public Declare Function SetSave_EMG Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SetSave_EVT Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function SetSave_Filename Lib "Cortex.dll" (ByVal tmp As String) As Integer
+    Public Declare Function SetSave_Filename Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal tmp As String) As Integer
     Public Declare Function SetSave_GTR Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SetSave_PostTriggerMode Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
     Public Declare Function SetSave_TRB Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -1462,11 +1463,11 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Skeleton_InsertSegment Lib "Cortex.dll" (ByVal Skeleton_GetNumberOfSegments As Integer) As Integer
     Public Declare Function Skeleton_IsCalcium Lib "Cortex.dll" () As Integer
     Public Declare Function Skeleton_IsHybrid Lib "Cortex.dll" () As Integer
-    Public Declare Function Skeleton_IsSegmentNameUsed Lib "Cortex.dll" (ByVal szText As String) As Boolean
-    Public Declare Function Skeleton_IsSegmentNameValid Lib "Cortex.dll" (ByVal szText As String, ByVal bValue As Boolean) As Boolean
+    Public Declare Function Skeleton_IsSegmentNameUsed Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Boolean
+    Public Declare Function Skeleton_IsSegmentNameValid Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal bValue As Boolean) As Boolean
     Public Declare Function Skeleton_RefitByGlobalScale Lib "Cortex.dll" () As Integer
     Public Declare Function Skeleton_SetFillInTheGaps Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
-    Public Declare Function Skeleton_SetSegmentName Lib "Cortex.dll" (ByVal Index As Integer, ByVal szText As String) As Integer
+    Public Declare Function Skeleton_SetSegmentName Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Skeleton_SetSegmentParent Lib "Cortex.dll" (ByVal Index As Integer, ByVal Parent As Integer) As Integer
     Public Declare Function Skeleton_Undo Lib "Cortex.dll" () As Integer
 
@@ -1476,14 +1477,14 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function Solver_AttachMarker Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal iGridRow As Integer, ByVal iValue As Integer) As Integer
     Public Declare Function Solver_AttachSelectedMarkers Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal iValue As Integer) As Integer
-    Public Declare Function Solver_ChangeUnits Lib "Cortex.dll" (ByVal szUnits As String) As Integer
+    Public Declare Function Solver_ChangeUnits Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szUnits As String) As Integer
     Public Declare Function Solver_CommitChangesToModel Lib "Cortex.dll" () As Integer
     Public Declare Function Solver_ComputeSnapToValues Lib "Cortex.dll" (ByVal iSegment As Integer, ByVal iValue As Integer, ByVal fpSnapVector() As Double) As Integer
-    Public Declare Function Solver_ExportMotionFile Lib "Cortex.dll" (ByVal szFilename As String) As Integer
+    Public Declare Function Solver_ExportMotionFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szFilename As String) As Integer
     Public Declare Function Solver_GetModelInfo Lib "Cortex.dll" (ByRef m_CalciumInfo As DataTypes.SolverModelInfo) As Integer
     Public Declare Function Solver_GetSegment Lib "Cortex.dll" (ByVal Index As Long, ByRef sSolverSegment As DataTypes.SolverSegment) As Integer
     Public Declare Function Solver_GetUnitsFactor Lib "Cortex.dll" () As Double
-    Public Declare Function Solver_ReadModFile Lib "Cortex.dll" (ByVal szFilename As String) As Integer
+    Public Declare Function Solver_ReadModFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szFilename As String) As Integer
     Public Declare Function Solver_ScaleModel Lib "Cortex.dll" (ByVal NewScaleFactor As Double) As Integer
     Public Declare Function Solver_SetAccuracyOption Lib "Cortex.dll" (ByVal fValue As Single) As Integer
     Public Declare Function Solver_SetFootContactOption Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -1492,8 +1493,8 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Solver_SetSegment Lib "Cortex.dll" (ByVal Index As Long, ByRef sSolverSegment As DataTypes.SolverSegment) As Integer
     Public Declare Function Solver_SetSegment_Preview Lib "Cortex.dll" (ByVal iSeg As Integer, ByRef arg As DataTypes.SolverSegment) As Integer
     Public Declare Function Solver_SetSegmentLength Lib "Cortex.dll" (ByVal Index As Integer, ByVal NewLength As Double, ByVal bAdjustChildren As Integer) As Integer
-    Public Declare Function Solver_WriteModFile Lib "Cortex.dll" (ByVal szFilename As String) As Integer
-    Public Declare Function Solver_WriteModFileFromMarkerSetFile Lib "Cortex.dll" (ByVal mstrFileNameNoPath As String, ByVal modFileName As String) As Integer
+    Public Declare Function Solver_WriteModFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szFilename As String) As Integer
+    Public Declare Function Solver_WriteModFileFromMarkerSetFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal mstrFileNameNoPath As String, <MarshalAs(UnmanagedType.LPStr)> ByVal modFileName As String) As Integer
 
     Public Declare Function Sounds_GetQuietMode Lib "Cortex.dll" () As Integer
     Public Declare Function Sounds_SetQuietMode Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -1520,7 +1521,7 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function TemplateControl_GetLinkStretchParm Lib "Cortex.dll" (ByVal strGetBadSearchUsesFrame As StringBuilder, ByVal strGetNewID As StringBuilder) As Integer
     Public Declare Function TemplateControl_ResetIds Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function TemplateControl_SetLinkStretchParm Lib "Cortex.dll" (ByVal strBadSearchFrame As String, ByVal strNewId As String) As Integer
+    Public Declare Function TemplateControl_SetLinkStretchParm Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strBadSearchFrame As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strNewId As String) As Integer
 
     Public Declare Function Threads_GetCalcSkeleton Lib "Cortex.dll" () As Integer
     Public Declare Function Threads_GetCalcSkeletonCount Lib "Cortex.dll" () As Integer
@@ -1605,14 +1606,14 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UMarker_SetSelected Lib "Cortex.dll" (ByVal iCurObjectID As Integer, ByVal iValue As Integer) As Integer
     Public Declare Function UMarker_ToggleSelected Lib "Cortex.dll" (ByVal nVertIndex As Integer) As Integer
 
-    Public Declare Function UserCalculation_Create Lib "Cortex.dll" (ByVal str As String, ByVal iValue As Integer) As IntPtr
+    Public Declare Function UserCalculation_Create Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal str As String, ByVal iValue As Integer) As IntPtr
     Public Declare Function UserCalculation_Destroy Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr) As Integer
     Public Declare Function UserCalculation_GetCount Lib "Cortex.dll" () As Integer
     Public Declare Function UserCalculation_GetFileName Lib "Cortex.dll" (ByVal calchandle As IntPtr, ByVal cal As StringBuilder) As Integer
     Public Declare Function UserCalculation_GetHandle Lib "Cortex.dll" (ByVal calcIndex As Integer) As IntPtr
-    Public Declare Function UserCalculation_GetIndex Lib "Cortex.dll" (ByVal str As String) As Integer
+    Public Declare Function UserCalculation_GetIndex Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal str As String) As Integer
     Public Declare Function UserCalculation_GetLeftOperandHandle Lib "Cortex.dll" (ByVal calchandle As IntPtr) As IntPtr
-    Public Declare Function UserCalculation_GetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef psz As Object) As Integer
+    Public Declare Function UserCalculation_GetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef psz As Object) As Integer
     Public Declare Function UserCalculation_GetRightOperandHandle Lib "Cortex.dll" (ByVal calchandle As IntPtr) As IntPtr
     Public Declare Function UserCalculation_InitializeLeftOperand Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr, ByVal iValue As Integer) As Integer
     Public Declare Function UserCalculation_InitializeRightOperand Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr, ByVal iValue As Integer) As Integer
@@ -1620,7 +1621,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserCalculation_LoadLocal Lib "Cortex.dll" () As Integer
     Public Declare Function UserCalculation_MoveDown Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr) As Integer
     Public Declare Function UserCalculation_MoveUp Lib "Cortex.dll" (ByVal ptrCalculation As IntPtr) As Integer
-    Public Declare Function UserCalculation_SetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal szText As String, <MarshalAs(UnmanagedType.Struct)> ByVal szText2 As Object) As Integer
+    Public Declare Function UserCalculation_SetProperty Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, <MarshalAs(UnmanagedType.Struct)> ByVal szText2 As Object) As Integer
 
     Public Declare Function UserGraphs_AddPage Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_CalculateDataVariables_Post Lib "Cortex.dll" (ByVal iFrame As Integer) As Integer
@@ -1634,18 +1635,18 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserGraphs_ExtendNormalRangeForAllSelectedPages Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetDrawCycles Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetGraphIndex Lib "Cortex.dll" () As Integer
-    Public Declare Function UserGraphs_GetGraphPageProperty Lib "Cortex.dll" (ByVal iPage As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef vRetVal As Object) As Integer
-    Public Declare Function UserGraphs_GetGraphProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varProperty As Object) As Integer
+    Public Declare Function UserGraphs_GetGraphPageProperty Lib "Cortex.dll" (ByVal iPage As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef vRetVal As Object) As Integer
+    Public Declare Function UserGraphs_GetGraphProperty Lib "Cortex.dll" (ByVal iGraph As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varProperty As Object) As Integer
     Public Declare Function UserGraphs_GetHighFrame Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetLowFrame Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetNumberOfGraphPages Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetNumberOfGraphs Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_GetNumberOfSeries Lib "Cortex.dll" (ByVal iGraph As Integer) As Integer
     Public Declare Function UserGraphs_GetPageIndex Lib "Cortex.dll" () As Integer
-    Public Declare Function UserGraphs_GetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varName As Object) As Integer
+    Public Declare Function UserGraphs_GetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varName As Object) As Integer
     Public Declare Function UserGraphs_GetRectangle Lib "Cortex.dll" (ByVal iGraph As Integer, ByRef left As Integer, ByRef right As Integer, ByRef top As Integer, ByRef bottom As Integer) As Integer
     Public Declare Function UserGraphs_GetSeriesDataVariableHandle Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeriesIndex As Integer) As IntPtr
-    Public Declare Function UserGraphs_GetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeries As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varProperty As Object) As Integer
+    Public Declare Function UserGraphs_GetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeries As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByRef varProperty As Object) As Integer
     Public Declare Function UserGraphs_GetSeriesStatistics_Maximum Lib "Cortex.dll" (ByVal iPage As Integer, ByVal iGraph As Integer, ByVal iSeries As Integer) As Single
     Public Declare Function UserGraphs_GetSeriesStatistics_Mean Lib "Cortex.dll" (ByVal iPage As Integer, ByVal iGraph As Integer, ByVal iSeries As Integer) As Single
     Public Declare Function UserGraphs_GetSeriesStatistics_Minimum Lib "Cortex.dll" (ByVal iPage As Integer, ByVal iGraph As Integer, ByVal iSeries As Integer) As Single
@@ -1658,7 +1659,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserGraphs_InsertPage Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_InsertSeries Lib "Cortex.dll" (ByVal iSelectedGraph As Integer, ByVal iSelectedSeries As Integer) As Integer
     Public Declare Function UserGraphs_IsDirty Lib "Cortex.dll" () As Integer
-    Public Declare Function UserGraphs_Load Lib "Cortex.dll" (ByVal gaitgraphfn As String) As Integer
+    Public Declare Function UserGraphs_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal gaitgraphfn As String) As Integer
     Public Declare Function UserGraphs_Pan Lib "Cortex.dll" (ByVal iState As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
     Public Declare Function UserGraphs_PixelToFrame Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
     Public Declare Function UserGraphs_PixelToGraph Lib "Cortex.dll" (ByVal CursorX As Integer, ByVal CursorY As Integer) As Integer
@@ -1667,20 +1668,20 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserGraphs_RefreshAllocatedSpace Lib "Cortex.dll" (ByVal index As Integer) As Integer
     Public Declare Function UserGraphs_Release Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_RunAllTheLiveScripts Lib "Cortex.dll" () As Integer
-    Public Declare Function UserGraphs_Save Lib "Cortex.dll" (ByVal DescFilename As String) As Integer
-    Public Declare Function UserGraphs_SaveData Lib "Cortex.dll" (ByVal strFilename As String, ByVal bSelectedRange As Integer) As Integer
-    Public Declare Function UserGraphs_SaveImage Lib "Cortex.dll" (ByVal sFilename As String) As Integer
+    Public Declare Function UserGraphs_Save Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal DescFilename As String) As Integer
+    Public Declare Function UserGraphs_SaveData Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String, ByVal bSelectedRange As Integer) As Integer
+    Public Declare Function UserGraphs_SaveImage Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sFilename As String) As Integer
     Public Declare Function UserGraphs_SelectPage Lib "Cortex.dll" (ByVal iSelectedPage As Integer) As Integer
     Public Declare Function UserGraphs_SetDrawCycles Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function UserGraphs_SetError Lib "Cortex.dll" (ByVal index As Integer, ByVal szText As String) As Integer
+    Public Declare Function UserGraphs_SetError Lib "Cortex.dll" (ByVal index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function UserGraphs_SetFrame_Post Lib "Cortex.dll" (ByVal iFrame As Integer, ByVal bValue As Boolean) As Integer
     Public Declare Function UserGraphs_SetGraphIndex Lib "Cortex.dll" (ByVal iCurrentGraph As Integer) As Integer
-    Public Declare Function UserGraphs_SetGraphProperty Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
+    Public Declare Function UserGraphs_SetGraphProperty Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function UserGraphs_SetNumberOfGraphs Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function UserGraphs_SetPageForGetProperty Lib "Cortex.dll" (ByVal iPage As Integer) As Integer
     Public Declare Function UserGraphs_SetPageIndex Lib "Cortex.dll" (ByVal iSelectedPage As Integer) As Integer
-    Public Declare Function UserGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal FullSpec As Object) As Integer
-    Public Declare Function UserGraphs_SetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iValue As Integer, ByVal szText As String, <MarshalAs(UnmanagedType.Struct)> ByVal lValue As Object) As Integer
+    Public Declare Function UserGraphs_SetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal FullSpec As Object) As Integer
+    Public Declare Function UserGraphs_SetSeriesProperty Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, <MarshalAs(UnmanagedType.Struct)> ByVal lValue As Object) As Integer
     Public Declare Function UserGraphs_SetSeriesValue Lib "Cortex.dll" (ByVal iGraph As Integer, ByVal iSeries As Integer, ByVal dValue As Double) As Integer
     Public Declare Function UserGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
     Public Declare Function UserGraphs_XY_AddGraph Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
@@ -1691,7 +1692,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserGraphs_XY_GetPageName Lib "Cortex.dll" (ByVal iPage As Integer, ByVal sName As StringBuilder) As Integer
     Public Declare Function UserGraphs_XY_GetSeries Lib "Cortex.dll" (ByVal iPage As Integer, ByVal iGraph As Integer, ByVal iValue As Integer, ByRef iFileH As Integer, ByRef iGraphH As Integer, ByRef iSeriesH As Integer) As Integer
     Public Declare Function UserGraphs_XY_Init Lib "Cortex.dll" () As Integer
-    Public Declare Function UserGraphs_XY_Load Lib "Cortex.dll" (ByVal LoadedFileName As String) As Integer
+    Public Declare Function UserGraphs_XY_Load Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal LoadedFileName As String) As Integer
     Public Declare Function UserGraphs_XY_MoveGraphDown Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
     Public Declare Function UserGraphs_XY_MoveGraphUp Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
     Public Declare Function UserGraphs_XY_MovePageDown Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -1699,9 +1700,9 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function UserGraphs_XY_Redraw Lib "Cortex.dll" () As Integer
     Public Declare Function UserGraphs_XY_RemoveGraph Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer) As Integer
     Public Declare Function UserGraphs_XY_RemovePage Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function UserGraphs_XY_Save Lib "Cortex.dll" (ByVal LoadedFileName As String) As Integer
-    Public Declare Function UserGraphs_XY_SetGraphName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal szText As String) As Integer
-    Public Declare Function UserGraphs_XY_SetPageName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal szText As String) As Integer
+    Public Declare Function UserGraphs_XY_Save Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal LoadedFileName As String) As Integer
+    Public Declare Function UserGraphs_XY_SetGraphName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function UserGraphs_XY_SetPageName Lib "Cortex.dll" (ByVal iValue As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function UserGraphs_XY_SetSeries Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal iValue3 As Integer, ByVal iFile As Integer, ByVal iGraph As Integer, ByVal iSeries As Integer) As Integer
     Public Declare Function UserGraphs_XY_SetWindow Lib "Cortex.dll" (ByVal hWnd As IntPtr) As Integer
     Public Declare Function UserGraphs_Zoom Lib "Cortex.dll" (ByVal iStep As Integer, ByVal iX As Integer, ByVal iY As Integer) As Integer
@@ -1713,7 +1714,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ViewVideo_DeleteReferenceVideoCalibration Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function ViewVideo_DiscoverCaptureDevices Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function ViewVideo_DrawFrame Lib "Cortex.dll" (ByVal iCurFrame As Integer) As Integer
-    Public Declare Function ViewVideo_GetAlias Lib "Cortex.dll" (ByVal sDeviceName As String, ByVal sAlias As StringBuilder) As Integer
+    Public Declare Function ViewVideo_GetAlias Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sDeviceName As String, ByVal sAlias As StringBuilder) As Integer
     Public Declare Function ViewVideo_GetAliasCount Lib "Cortex.dll" () As Integer
     Public Declare Function ViewVideo_GetAliasInfo Lib "Cortex.dll" (ByVal iValue As Integer, ByVal devId As StringBuilder, ByVal devAlias As StringBuilder) As Integer
     Public Declare Function ViewVideo_GetAudioCaptureDeviceName Lib "Cortex.dll" (ByVal sName As StringBuilder) As Integer
@@ -1722,8 +1723,8 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ViewVideo_GetCompressionFilterName Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iFilterName As StringBuilder) As Integer
     Public Declare Function ViewVideo_GetDeviceCount Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function ViewVideo_GetDeviceHandleFromIndex Lib "Cortex.dll" (ByVal iDeviceID As Integer, ByVal iValue As Integer) As IntPtr
-    Public Declare Function ViewVideo_GetDeviceHandleFromName Lib "Cortex.dll" (ByVal szText As String) As IntPtr
-    Public Declare Function ViewVideo_GetDeviceInfoFromAviFileName Lib "Cortex.dll" (ByVal DeviceID As String, ByVal sName As StringBuilder, ByVal sAlias As StringBuilder) As Integer
+    Public Declare Function ViewVideo_GetDeviceHandleFromName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As IntPtr
+    Public Declare Function ViewVideo_GetDeviceInfoFromAviFileName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal DeviceID As String, ByVal sName As StringBuilder, ByVal sAlias As StringBuilder) As Integer
     Public Declare Function ViewVideo_GetDeviceName Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal sb As StringBuilder) As Integer
     Public Declare Function ViewVideo_GetEnabled Lib "Cortex.dll" (ByVal dev As IntPtr) As Integer
     Public Declare Function ViewVideo_GetFilterCount Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
@@ -1747,20 +1748,20 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ViewVideo_RefitWindow Lib "Cortex.dll" () As Integer
     Public Declare Function ViewVideo_ResetDevice Lib "Cortex.dll" (ByVal Handle As IntPtr) As Integer
     Public Declare Function ViewVideo_ResetZoom Lib "Cortex.dll" () As Integer
-    Public Declare Function ViewVideo_SetAlias Lib "Cortex.dll" (ByVal DeviceID As String, ByVal sAlias As String) As Integer
-    Public Declare Function ViewVideo_SetAudioCaptureDeviceName Lib "Cortex.dll" (ByVal szText As String) As Integer
-    Public Declare Function ViewVideo_SetAudioSource Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal Source As String) As Integer
-    Public Declare Function ViewVideo_SetBackdropDevice Lib "Cortex.dll" (ByVal strTypeEx As String) As Integer
+    Public Declare Function ViewVideo_SetAlias Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal DeviceID As String, <MarshalAs(UnmanagedType.LPStr)> ByVal sAlias As String) As Integer
+    Public Declare Function ViewVideo_SetAudioCaptureDeviceName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
+    Public Declare Function ViewVideo_SetAudioSource Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal Source As String) As Integer
+    Public Declare Function ViewVideo_SetBackdropDevice Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strTypeEx As String) As Integer
     Public Declare Function ViewVideo_SetBackdropEnabled Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function ViewVideo_SetEnabled Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal bEnabled As Boolean) As Integer
     Public Declare Function ViewVideo_SetForceInterlaced Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal bForce As Boolean) As Integer
     Public Declare Function ViewVideo_SetFrameOffset Lib "Cortex.dll" (ByVal val As Integer) As Integer
     Public Declare Function ViewVideo_SetPreferredFormat Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal Format As Integer) As Integer
-    Public Declare Function ViewVideo_SetSaveFilePath Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal sPath As String) As Integer
+    Public Declare Function ViewVideo_SetSaveFilePath Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal sPath As String) As Integer
     Public Declare Function ViewVideo_SetSelection Lib "Cortex.dll" (ByVal Handle As IntPtr) As Integer
-    Public Declare Function ViewVideo_SetTempFolder Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function ViewVideo_SetTempFolder Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function ViewVideo_SetUsingSaveFilePath Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal bUsing As Boolean) As Integer
-    Public Declare Function ViewVideo_SetVideoCompression Lib "Cortex.dll" (ByVal Handle As IntPtr, ByVal CompressionName As String) As Integer
+    Public Declare Function ViewVideo_SetVideoCompression Lib "Cortex.dll" (ByVal Handle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal CompressionName As String) As Integer
     Public Declare Function ViewVideo_SetWavFrameOffset Lib "Cortex.dll" (ByVal val As Short) As Integer
     Public Declare Function ViewVideo_SetWindow Lib "Cortex.dll" (ByVal handle As IntPtr) As Integer
     Public Declare Function ViewVideo_ShowDeviceSettings Lib "Cortex.dll" (ByVal bStopVideoFlag As Boolean) As Integer
@@ -1777,7 +1778,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function VMarker_ToggleSelected Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
     Public Declare Function WaveFile_Done Lib "Cortex.dll" () As Integer
-    Public Declare Function WaveFile_Play Lib "Cortex.dll" (ByVal szText As String) As Integer
+    Public Declare Function WaveFile_Play Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
 
     Public Declare Function XYZGraphs_DoubleClick Lib "Cortex.dll" (ByVal iX As Integer, ByVal iY As Integer) As Integer
     Public Declare Function XYZGraphs_GetRectangle Lib "Cortex.dll" (ByVal iGraph As Integer, ByRef left As Integer, ByRef right As Integer, ByRef top As Integer, ByRef bottom As Integer) As Integer
@@ -1792,7 +1793,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function XYZGraphs_RedrawHighLights Lib "Cortex.dll" () As Integer
     Public Declare Function XYZGraphs_Release Lib "Cortex.dll" () As Integer
     Public Declare Function XYZGraphs_SetAccelForSpikes Lib "Cortex.dll" (ByVal sngSizeOfBigAccel As Single) As Integer
-    Public Declare Function XYZGraphs_SetProperty Lib "Cortex.dll" (ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
+    Public Declare Function XYZGraphs_SetProperty Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szProperty As String, <MarshalAs(UnmanagedType.Struct)> ByVal vValue As Object) As Integer
     Public Declare Function XYZGraphs_SetSizeOfSpikes Lib "Cortex.dll" (ByVal sngSizeOfSpikes As Single) As Integer
     Public Declare Function XYZGraphs_SetSizeOfSwitches Lib "Cortex.dll" (ByVal sngSizeOfSwitches As Single) As Integer
     Public Declare Function XYZGraphs_SetWindow Lib "Cortex.dll" (ByVal iWindow As IntPtr) As Integer
@@ -1800,10 +1801,10 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function ConvertToString Lib "Cortex.dll" (ByVal pSource As IntPtr, ByVal sbText As StringBuilder) As Integer
     Public Declare Function DrawRuler Lib "Cortex.dll" (ByVal RenderHandle As IntPtr, ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal fRed As Single, ByVal fGreen As Single, ByVal fBlue As Single, ByVal iValue3 As Integer, ByVal iValue4 As Integer, ByVal iValue5 As Integer, ByVal iValue6 As Integer, ByVal iValue7 As Integer) As Integer
-    Public Declare Function ExportCentroidData Lib "Cortex.dll" (ByVal strFilename As String, ByVal eFilterIndex As Short) As Integer
+    Public Declare Function ExportCentroidData Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String, ByVal eFilterIndex As Short) As Integer
     Public Declare Function GetAbsoluteMaxNumberOfMarkers Lib "Cortex.dll" () As Integer
     Public Declare Function GetAbsoluteMinNumberOfMarkers Lib "Cortex.dll" () As Integer
-    Public Declare Function GetAnalogIndex Lib "Cortex.dll" (ByVal strChannelName As String) As Integer
+    Public Declare Function GetAnalogIndex Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strChannelName As String) As Integer
     Public Declare Function GetBackgroundColor0 Lib "Cortex.dll" () As Integer
     Public Declare Function GetFlirReferenceVideo Lib "Cortex.dll" () As Integer
     Public Declare Function GetForegroundColor Lib "Cortex.dll" () As Integer
@@ -1818,9 +1819,9 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function GetUserFilesDir Lib "Cortex.dll" (ByVal szDir As StringBuilder) As Integer
     Public Declare Function GetVideoFilename Lib "Cortex.dll" (ByVal strFilename As StringBuilder) As Integer
     Public Declare Function InitializeEverything Lib "Cortex.dll" () As Integer
-    Public Declare Function IsLicensed Lib "Cortex.dll" (ByVal AppLicense As String) As Integer
+    Public Declare Function IsLicensed Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal AppLicense As String) As Integer
     Public Declare Function IsRealTime Lib "Cortex.dll" () As Integer
-    Public Declare Function LoadTracksFile Lib "Cortex.dll" (ByVal fileName As String) As Integer
+    Public Declare Function LoadTracksFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
     Public Declare Function LookupColor Lib "Cortex.dll" (ByVal Index As Integer) As Integer
     Public Declare Function SendThisMessage Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal iValue3 As Integer) As Integer
     Public Declare Function SetBlackBackground Lib "Cortex.dll" (ByVal DarkModeEnabled As Integer) As Integer
@@ -1829,13 +1830,13 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function SetFlirReferenceVideo Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SetIdentifyingMode Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SetMessageWindow Lib "Cortex.dll" (ByRef WindowHandle As IntPtr) As Integer
-    Public Declare Function SetMySkyScriptsDir Lib "Cortex.dll" (ByVal strNetworkSkyFolder As String) As Integer
+    Public Declare Function SetMySkyScriptsDir Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strNetworkSkyFolder As String) As Integer
     Public Declare Function SetPresentationModeOnly Lib "Cortex.dll" () As Integer
     Public Declare Function SetRecordingPossible Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SetSelectedAxis Lib "Cortex.dll" (ByVal iAxis As Integer) As Integer
     Public Declare Function SetSelectedCamera Lib "Cortex.dll" (ByVal iCamera As Integer) As Integer
-    Public Declare Function SetUserFilesDir Lib "Cortex.dll" (ByVal szDir As String) As Integer
-    Public Declare Function SetVideoFilename Lib "Cortex.dll" (ByVal strFilename As String) As Integer
+    Public Declare Function SetUserFilesDir Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szDir As String) As Integer
+    Public Declare Function SetVideoFilename Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String) As Integer
     Public Declare Function TellVersionNumber Lib "Cortex.dll" (ByVal Major As Integer, ByVal Minor As Integer, ByVal Micro As Integer, ByVal Build As Integer) As Integer
     Public Declare Function UninitializeEverything Lib "Cortex.dll" () As Integer
 
