@@ -1,10 +1,16 @@
-/* Stands in for the Windows system DLLs (shell32, user32) that 001_coRTex declares and that its
- * start path reaches under Mono, where they don't exist:
+/* Stands in for the Windows system DLLs (shell32, user32, gdi32) that 001_coRTex declares and that
+ * its start path and jobs reach under Mono, where they don't exist:
  *  - SHGetFileInfo (SystemFileIconsManager.vb): the shell icon of a file or folder, asked by the
  *    directory tree of the Quick Files form, which the program makes while it starts. Here it
  *    answers a plain drawn icon of the size asked (16 small, 32 large) and an icon index that tells
  *    folders from files, the two kinds the callers ask for.
- *  - DestroyIcon (SystemFileIconsManager.vb): frees such an icon.
+ *  - DestroyIcon (SystemFileIconsManager.vb, MacCursor.vb): frees such an icon.
+ *  - GetIconInfo, CreateIconIndirect (user32) and DeleteObject (gdi32), MacCursor.vb: the graph
+ *    views' text cursor copies an icon's mask and colour bitmaps and builds a cursor from them.
+ *    The icon it has is a GDI+ image (see below), with no GDI bitmaps behind it to copy, so they
+ *    answer as Windows does when there is no icon to copy: GetIconInfo fails and leaves the info
+ *    as it is, CreateIconIndirect with no bitmaps makes no cursor (a zero handle, which WinForms
+ *    under Mono shows as the plain cursor), and DeleteObject of no object fails.
  *  - Sleep (kernel32, GlobalScope.vb): waits the milliseconds asked, as the wizards, the workflow
  *    and the progress popups do between steps.
  *  - OpenProcess and GetExitCodeProcess (kernel32, Sky/SkyHelper.vb): the Sky helper that starts a
@@ -84,6 +90,29 @@ int DestroyIcon(void *hIcon)
 {
     DisposeFn dispose = (DisposeFn)gdiplus("GdipDisposeImage");
     return hIcon && dispose && dispose(hIcon) == 0;
+}
+
+typedef struct {
+    int fIcon;
+    int xHotspot;
+    int yHotspot;
+    void *hbmMask;
+    void *hbmColor;
+} ICONINFO;
+
+int GetIconInfo(void *hIcon, ICONINFO *piconinfo)
+{
+    return 0;
+}
+
+void *CreateIconIndirect(ICONINFO *piconinfo)
+{
+    return 0;
+}
+
+int DeleteObject(void *ho)
+{
+    return 0;
 }
 
 void Sleep(int dwMilliseconds)
