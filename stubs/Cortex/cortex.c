@@ -4,7 +4,9 @@
  * It exports every entry point those declare, with the same parameter and return types. Each one
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
  * programs' own code runs with no cameras, capture or model loaded; the few commented below keep
- * what the programs set and read back, or do the plain text work on paths that their names say.
+ * what the programs set and read back (values, the live devices and additional captures they add),
+ * answer bounds and "none" where a zero would stop the callers, or do the plain text work on paths
+ * that their names say.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
@@ -20,6 +22,11 @@ typedef char *S; /* ANSI text: String in, StringBuilder buffer out */
 #define D(name, params) double name params { return 0; }
 #define H(name, params) void *name params { return 0; }
 #define V(name, params) void name params { }
+
+#define MAX_CAMERAS 64 /* the cameras a project holds */
+#define TEXT_MAX 260
+static void CopyText(S dst, const char *src) { snprintf(dst, TEXT_MAX, "%s", src); }
+int Filename_Exists(S path);
 
 int IsLicensed(S szLicence) { return -1; }
 
@@ -345,19 +352,13 @@ I(DataVariable_GetID, (P a0, S a1))
 I(DataVariable_GetProperty, (P a0, S a1, P a2))
 I(DataVariable_GetType, (P a0))
 I(DataVariable_SetProperty, (P a0, S a1, VARIANT a2))
-I(DEV_CanDestroy, (P a0))
-H(DEV_CreateLiveDevice, (int a0, P a1))
-I(DEV_DestroyLiveDevice, (P a0))
 I(DEV_DoAction, (P a0, int a1))
 I(DEV_GetActionCount, (P a0))
 I(DEV_GetActionName, (P a0, int a1, S a2))
 H(DEV_GetChild, (P a0, int a1))
 I(DEV_GetChildCount, (P a0))
 I(DEV_GetChildType, (P a0))
-H(DEV_GetDevice, (int a0, int a1))
-I(DEV_GetDeviceCount, (int a0))
 I(DEV_GetEnabled, (P a0))
-I(DEV_GetName, (P a0, S a1))
 I(DEV_GetPropertiesCount, (P a0))
 I(DEV_GetPropertyIsReadonly, (P a0, S a1))
 I(DEV_GetPropertyName, (P a0, int a1, S a2))
@@ -366,14 +367,55 @@ I(DEV_GetPropertyStandardValue, (P a0, S a1, int a2, S a3, P a4))
 I(DEV_GetPropertyType, (P a0, S a1))
 I(DEV_GetPropertyValue, (P a0, S a1, P a2, int a3))
 I(DEV_GetReceivingStatus, (P a0))
-I(DEV_GetType, (P a0))
-I(DEV_GetTypeString, (int a0, S a1))
 I(DEV_IsConnected, (P a0))
 I(DEV_RefreshStateProperties, (P a0))
 I(DEV_SetEnabled, (P a0, int a1))
 I(DEV_SetPropertyValue, (P a0, S a1, VARIANT a2, int a3))
 I(DEV_TypeIsEyeTracker, (int a0))
 I(DEV_TypeIsPlate, (int a0))
+/* The live devices the program creates (Devices tab): each is a slot of this table, its address
+ * the handle, holding its type and a number (0: free slot) that with the type makes its name;
+ * destroying one frees its slot. A device type of 13 (Unknown) asks for devices of every type. */
+#define MAX_DEVICES 64
+static struct Device { int type, number; } g_Devices[MAX_DEVICES];
+static int g_nDevicesMade;
+static const char *const g_DeviceTypes[] = { "Encoder", "AMTI Plate", "Kistler Controller", "Kistler Plate",
+    "3Space Sensor Array", "3Space Sensor", "Tobii Eye Tracker", "Delsys Trigno Base", "Delsys Trigno Sensor",
+    "Force Plate Controller", "Force Plate", "Noraxon Base", "Noraxon Sensor" };
+#define DEVICE_TYPES (int)(sizeof g_DeviceTypes / sizeof g_DeviceTypes[0])
+static struct Device *DeviceOf(P dev)
+{
+    struct Device *d = dev;
+    return d >= g_Devices && d < g_Devices + MAX_DEVICES && d->number ? d : 0;
+}
+P DEV_CreateLiveDevice(int type, P parent)
+{
+    for (int i = 0; i < MAX_DEVICES; i++)
+        if (!g_Devices[i].number) {
+            g_Devices[i].type = type;
+            g_Devices[i].number = ++g_nDevicesMade;
+            return &g_Devices[i];
+        }
+    return 0;
+}
+int DEV_DestroyLiveDevice(P dev) { if (!DeviceOf(dev)) return -1; DeviceOf(dev)->number = 0; return 0; }
+int DEV_CanDestroy(P dev) { return DeviceOf(dev) != 0; }
+P DEV_GetDevice(int index, int type)
+{
+    for (int i = 0; i < MAX_DEVICES; i++)
+        if (g_Devices[i].number && (type == 13 || g_Devices[i].type == type) && index-- == 0) return &g_Devices[i];
+    return 0;
+}
+int DEV_GetDeviceCount(int type) { int n = 0; while (DEV_GetDevice(n, type)) n++; return n; }
+int DEV_GetType(P dev) { return DeviceOf(dev) ? DeviceOf(dev)->type : 13; }
+int DEV_GetTypeString(int type, S text) { CopyText(text, type >= 0 && type < DEVICE_TYPES ? g_DeviceTypes[type] : "Unknown"); return 0; }
+int DEV_GetName(P dev, S name)
+{
+    struct Device *d = DeviceOf(dev);
+    name[0] = 0;
+    if (d) snprintf(name, TEXT_MAX, "%s %d", d->type >= 0 && d->type < DEVICE_TYPES ? g_DeviceTypes[d->type] : "Device", d->number);
+    return 0;
+}
 I(Device_Add, (S a0))
 I(Device_GetProperty, (S a0, int a1, S a2, P a3))
 I(Device_Remove, (S a0, int a1))
@@ -540,8 +582,10 @@ I(ForcePlates_StoreForcePlateOffsets, (int a0))
 I(ForcePlates_WriteForceplaCalFile, (S a0, P a1, int a2))
 I(Gait_GetWalkAxis, (void))
 I(Gait_SetWalkAxis, (int a0))
-I(GetAbsoluteMaxNumberOfMarkers, (void))
-I(GetAbsoluteMinNumberOfMarkers, (void))
+/* The bounds of the marker slots and cameras the system settings take (the settings file's
+ * defaults are 192 slots and 32 cameras). */
+int GetAbsoluteMaxNumberOfMarkers(void) { return 10000; }
+int GetAbsoluteMinNumberOfMarkers(void) { return 1; }
 I(GetAnalogIndex, (S a0))
 I(GetBackgroundColor0, (void))
 F(GetData_3dResidual, (void))
@@ -768,7 +812,10 @@ I(MainDisplay_GetButterflySegments, (void))
 I(MainDisplay_GetButterflySegmentsInterval, (void))
 I(MainDisplay_GetCamTrakDelayEnabled, (void))
 I(MainDisplay_GetCamTrakDelayFrames, (void))
-I(MainDisplay_GetClipPlanes, (P a0, P a1))
+/* The 3-D view's clip planes: the near plane keeps what is set; both start inside the settings
+ * page's spinners (near 1 to 1000, far 1 to 1,000,000). */
+static float g_NearClip = 10, g_FarClip = 100000;
+int MainDisplay_GetClipPlanes(float *nearClip, float *farClip) { *nearClip = g_NearClip; *farClip = g_FarClip; return 0; }
 I(MainDisplay_GetDebugSkinRenderOptions_BindPose, (void))
 I(MainDisplay_GetDebugSkinRenderOptions_BoneAxis, (void))
 I(MainDisplay_GetDebugSkinRenderOptions_Bones, (void))
@@ -833,7 +880,7 @@ I(MainDisplay_SetFocusByMouse, (float a0, float a1))
 I(MainDisplay_SetForceFactor, (float a0))
 I(MainDisplay_SetLinkOverride, (int a0))
 I(MainDisplay_SetMirroredDisplay, (int a0))
-I(MainDisplay_SetNearClip, (float a0))
+int MainDisplay_SetNearClip(float nearClip) { g_NearClip = nearClip; return 0; }
 I(MainDisplay_SetPane, (int a0))
 I(MainDisplay_SetRelativeViewing, (int a0))
 I(MainDisplay_SetStudioCamDrawingFieldOfView, (int a0))
@@ -1086,10 +1133,37 @@ I(Nail_SetSubRegionName, (int a0, S a1))
 I(Nail_ToggleMarkerInSubRegion, (int a0, int a1))
 H(OGL_CreateBinding, (P a0))
 I(OGL_DestroyBinding, (P a0))
-I(Orion_AdditionalCapture_CanBeLoaded, (int a0, S a1, S a2, int a3))
-I(Orion_AdditionalCapture_Count, (int a0))
-I(Orion_AdditionalCapture_GetFileName, (P a0, S a1))
-H(Orion_AdditionalCapture_GetHandle, (int a0, int a1))
+/* The additional captures the program loads beside the main one: each is a slot of this table,
+ * its address the handle, holding the capture's file name (empty: free slot); a capture file that
+ * exists can be loaded; unloading frees its slot. */
+#define MAX_CAPTURES 64
+static char g_AdditionalCaptures[MAX_CAPTURES][TEXT_MAX];
+static char *AdditionalCaptureOf(P capture)
+{
+    char (*c)[TEXT_MAX] = capture;
+    return c >= g_AdditionalCaptures && c < g_AdditionalCaptures + MAX_CAPTURES && (*c)[0] ? *c : 0;
+}
+int Orion_AdditionalCapture_CanBeLoaded(int context, S file, S error, int errorSize)
+{
+    if (Filename_Exists(file)) return 1;
+    snprintf(error, errorSize, "%s does not exist", file);
+    return 0;
+}
+P Orion_AdditionalCapture_Load(int context, S file)
+{
+    for (int i = 0; i < MAX_CAPTURES; i++)
+        if (!g_AdditionalCaptures[i][0]) { CopyText(g_AdditionalCaptures[i], file); return g_AdditionalCaptures[i]; }
+    return 0;
+}
+int Orion_AdditionalCapture_Unload(int context, P capture) { if (!AdditionalCaptureOf(capture)) return -1; AdditionalCaptureOf(capture)[0] = 0; return 0; }
+P Orion_AdditionalCapture_GetHandle(int context, int index)
+{
+    for (int i = 0; i < MAX_CAPTURES; i++)
+        if (g_AdditionalCaptures[i][0] && index-- == 0) return g_AdditionalCaptures[i];
+    return 0;
+}
+int Orion_AdditionalCapture_Count(int context) { int n = 0; while (Orion_AdditionalCapture_GetHandle(context, n)) n++; return n; }
+int Orion_AdditionalCapture_GetFileName(P capture, S file) { CopyText(file, AdditionalCaptureOf(capture) ? AdditionalCaptureOf(capture) : ""); return 0; }
 I(Orion_AdditionalCapture_GetLiveStartEvent, (P a0, S a1))
 I(Orion_AdditionalCapture_GetLiveStartFrame, (P a0))
 I(Orion_AdditionalCapture_GetOffset3d, (P a0, P a1, P a2, P a3))
@@ -1102,7 +1176,6 @@ I(Orion_AdditionalCapture_GetShadeColor, (P a0, P a1, P a2, P a3))
 I(Orion_AdditionalCapture_GetShadeColorEnabled, (P a0))
 I(Orion_AdditionalCapture_GetTriggerMode, (P a0))
 I(Orion_AdditionalCapture_GetVisible3d, (P a0, int a1))
-H(Orion_AdditionalCapture_Load, (int a0, S a1))
 I(Orion_AdditionalCapture_LoadList, (int a0, S a1))
 I(Orion_AdditionalCapture_SaveList, (int a0, S a1))
 I(Orion_AdditionalCapture_SetAsActive, (P a0))
@@ -1118,7 +1191,6 @@ I(Orion_AdditionalCapture_SetShadeColor, (P a0, float a1, float a2, float a3))
 I(Orion_AdditionalCapture_SetShadeColorEnabled, (P a0, int a1))
 I(Orion_AdditionalCapture_SetTriggerMode, (P a0, int a1))
 I(Orion_AdditionalCapture_SetVisible3d, (P a0, int a1, int a2))
-I(Orion_AdditionalCapture_Unload, (int a0, P a1))
 I(Orion_AddMarkerSet, (int a0, S a1))
 /* No capture is known: the manifest the caller passes (CaptureManifest.vb's CaptureManifestInterop,
  * 176820 bytes laid out as ANSI) comes back empty. */
@@ -1131,7 +1203,8 @@ I(Orion_FindMarkerSetIndexByName, (int a0, S a1))
 I(Orion_GetAddHtrEnabled, (void))
 I(Orion_GetCaptureFilename, (int a0, S a1))
 I(Orion_GetLoadedSetupFileName, (S a0))
-I(Orion_GetMainMarkerSet, (int a0, int a1))
+/* No marker set is ever loaded here: -1 is the callers' "no main marker set". */
+int Orion_GetMainMarkerSet(int context, int group) { return -1; }
 I(Orion_GetMarkerSetFileName, (int a0, int a1, S a2))
 I(Orion_GetMarkerSetName, (int a0, int a1, S a2))
 I(Orion_GetMetaData, (S a0, S a1, S a2))
@@ -1432,8 +1505,8 @@ I(Streaming_UseVMFill, (int a0))
 I(SubRegion_IsSelected, (int a0))
 I(SubRegion_SetSelected, (int a0, int a1))
 I(System_DumpSolverLog, (void))
-I(System_GetAbsMaxNumberOfCameras, (void))
-I(System_GetAbsMinNumberOfCameras, (void))
+int System_GetAbsMaxNumberOfCameras(void) { return MAX_CAMERAS; }
+int System_GetAbsMinNumberOfCameras(void) { return 1; }
 I(System_GetBuildDate, (S a0))
 /* The system limits the program sets from its settings are read back under the getters' names. */
 static int g_nMaxCameras, g_nMarkerSlots;
@@ -1445,9 +1518,12 @@ int System_GetNumberOfMarkerSlots(void) { return g_nMarkerSlots; }
 I(System_ToggleSolverLogEnabled, (void))
 I(TellVersionNumber, (int a0, int a1, int a2, int a3))
 I(Template_CompleteFrames, (int a0, int a1))
-I(TemplateControl_GetLinkStretchParm, (S a0, S a1))
+/* The link-stretch parameters, two whole numbers as text: what is set is given back; before any
+ * set, the settings pages' own start values. */
+static char g_LinkStretchBad[TEXT_MAX] = "12", g_LinkStretchNewId[TEXT_MAX] = "15";
+int TemplateControl_GetLinkStretchParm(S bad, S newId) { CopyText(bad, g_LinkStretchBad); CopyText(newId, g_LinkStretchNewId); return 0; }
 I(TemplateControl_ResetIds, (int a0))
-I(TemplateControl_SetLinkStretchParm, (S a0, S a1))
+int TemplateControl_SetLinkStretchParm(S bad, S newId) { CopyText(g_LinkStretchBad, bad); CopyText(g_LinkStretchNewId, newId); return 0; }
 I(Threads_GetCalcSkeleton, (void))
 I(Threads_GetCalcSkeletonCount, (void))
 I(Threads_GetDetectEvents, (void))
@@ -1716,8 +1792,6 @@ I(XYZGraphs_Zoom, (int a0, int a1, int a2))
  * (type, focal length, pose, selection), the capture-volume bounds, the display switches it
  * toggles, the user-files folder and the scene file. What a caller sets, a later get returns; the
  * start values are the ones 004's main form shows before it reads them back. */
-#define MAX_CAMERAS 64
-#define TEXT_MAX 260
 static struct { int type; float focal; double pose[6]; int selected; } g_Cameras[MAX_CAMERAS];
 static int g_nCameras, g_iCurrentCamera = -1, g_nGizmos;
 static float g_Bounds[6] = { -5000, 5000, -5000, 5000, 0, 10000 };
@@ -1725,7 +1799,6 @@ static int g_FieldOfView, g_FieldOfViewDepth = 2000, g_Coverage, g_CoverageMinCa
 static char g_UserFilesDir[TEXT_MAX], g_SceneFile[TEXT_MAX];
 
 static int CameraOk(int i) { return i >= 0 && i < g_nCameras; }
-static void CopyText(S dst, const char *src) { strncpy(dst, src, TEXT_MAX - 1); dst[TEXT_MAX - 1] = 0; }
 
 int Project_AddCamera(void)
 {

@@ -1,0 +1,283 @@
+''' <summary>
+''' Jobs that run on past the engine's answers (path helpers, link-stretch text, clip planes, system
+''' bounds, no main marker set, live devices): each test reads what one job of the started program
+''' did, from two starts shared by the tests of this class.
+''' </summary>
+Public Class EngineAnswersTests
+    Implements IClassFixture(Of EngineAnswersTests.Starts)
+
+    ''' <summary>The two starts: the file jobs on small files the steps make, then the settings,
+    ''' skeleton and devices jobs.</summary>
+    Public Class Starts
+        Public ReadOnly Files As Dictionary(Of String, String) = StartTests.Start("EngineFileJobs")
+        Public ReadOnly Others As Dictionary(Of String, String) = StartTests.Start("EngineSettingsJobs,EngineSkeletonJob,EngineDeviceJobs")
+    End Class
+
+    Private ReadOnly m_Seen As Starts
+
+    Public Sub New(ByVal seen As Starts)
+        m_Seen = seen
+    End Sub
+
+    ' Asserts that the job ran with no message box or exception and left result behind.
+    Private Shared Sub AssertJob(ByVal seen As Dictionary(Of String, String), ByVal job As String, ByVal result As String)
+        Assert.False(seen.ContainsKey(job & "Box"), If(seen.ContainsKey(job & "Box"), seen(job & "Box"), ""))
+        Assert.False(seen.ContainsKey(job & "Error"), If(seen.ContainsKey(job & "Error"), seen(job & "Error"), ""))
+        Assert.Equal(result, seen(job))
+    End Sub
+
+    <Fact>
+    Public Sub LoadSetupMakesTheSetupFolderTheWorkingFolder()
+        AssertJob(m_Seen.Files, "LoadSetup", "setup")
+    End Sub
+
+    <Fact>
+    Public Sub LoadCaptureTakesACapFile()
+        AssertJob(m_Seen.Files, "LoadCapture", "post")
+    End Sub
+
+    <Fact>
+    Public Sub LoadCaptureLiveTakesACapFileAndMakesItsFolderTheWorkingFolder()
+        AssertJob(m_Seen.Files, "LoadCaptureLive", "live")
+    End Sub
+
+    <Fact>
+    Public Sub AdditionalCapturesListsTheCapturesAdded()
+        AssertJob(m_Seen.Files, "AdditionalCaptures", "walk.cap,more.cap")
+    End Sub
+
+    <Fact>
+    Public Sub ImportLegacyDataShowsTheProjectChosen()
+        AssertJob(m_Seen.Files, "LegacyProject", "Selected project file: walk.prj")
+    End Sub
+
+    <Fact>
+    Public Sub QuickFilesLoadsACalFileClicked()
+        AssertJob(m_Seen.Files, "QuickFilesCal", "quick")
+    End Sub
+
+    <Fact>
+    Public Sub SettingsOpenTwiceOnEveryPageAndKeepAChangedMarkerSlotCount()
+        AssertJob(m_Seen.Others, "Settings", "9,9,300")
+    End Sub
+
+    <Fact>
+    Public Sub CreateSimmOrthotrakSkeletonOpensItsFormWithNoMarkerSet()
+        Assert.Equal("No MarkerSet selected.", m_Seen.Others("OrthotrakBox"))
+        Assert.False(m_Seen.Others.ContainsKey("OrthotrakError"), If(m_Seen.Others.ContainsKey("OrthotrakError"), m_Seen.Others("OrthotrakError"), ""))
+        Assert.Equal("True", m_Seen.Others("Orthotrak"))
+    End Sub
+
+    <Fact>
+    Public Sub AddEncoderAndAddDelsysShowEachDeviceInTheTreeAndGrid()
+        AssertJob(m_Seen.Others, "AddEncoder", "Encoders/[Encoder] Encoder 1,True")
+        AssertJob(m_Seen.Others, "AddDelsys", "EMGs and IMUs/Delsys Trigno Base 2,True")
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    ' The job at hand, under whose name MessageBoxes records the message boxes that come up.
+    Private Shared s_Job As String
+
+    ' Records the text of every message box that comes up while the steps run under
+    ' "<job at hand>Box" (several joined by " | ") and closes it with its first button's answer.
+    Private Shared Sub MessageBoxes(ByVal seen As List(Of String))
+        Dim poll As New Timer With {.Interval = 200}
+        AddHandler poll.Tick, Sub()
+                                  For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm").ToList()
+                                      Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)).Replace(vbCr, " ").Replace(vbLf, " ")
+                                      Dim i As Integer = seen.FindIndex(Function(l) l.StartsWith(s_Job & "Box="))
+                                      If i < 0 Then seen.Add(s_Job & "Box=" & text) Else seen(i) &= " | " & text
+                                      box.Close()
+                                  Next
+                              End Sub
+        poll.Start()
+    End Sub
+
+    ' Runs one job under its name: message boxes and an exception it ends in are recorded for it.
+    Private Shared Sub Job(ByVal seen As List(Of String), ByVal name As String, ByVal act As Action)
+        s_Job = name
+        Try
+            act()
+        Catch ex As Exception
+            seen.Add(name & "Error=" & ex.ToString().Replace(vbLf, " "))
+        End Try
+        Application.DoEvents()
+    End Sub
+
+    ' Answers the next file dialog as the user does: types file into its name box and clicks Open.
+    Private Shared Sub WhenFileDialogShown(ByVal file As String)
+        WhenShown(Function(f) f.GetType().Name = "DialogForm",
+                  Sub(form)
+                      Dim dialog As Object = form.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+                      CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Control).Text = file
+                      CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Button).PerformClick()
+                  End Sub)
+    End Sub
+
+    ' Answers Load Capture's options window and the file dialog it opens with capture.
+    Private Shared Sub ChooseCapture(ByVal capture As String)
+        WhenFileDialogShown(capture)
+        WhenShown(Function(f) f.Controls.OfType(Of coRTex.LoadCaptureEx)().Any() AndAlso Not Application.OpenForms.Cast(Of Form)().Any(Function(d) d.GetType().Name = "DialogForm"),
+                  Sub(host) host.AcceptButton.PerformClick())
+    End Sub
+
+    ' Clicks a menu item of the main window that the form keeps to itself.
+    Private Shared Sub ClickMenu(ByVal main As coRTex.MainForm, ByVal name As String)
+        CType(GetType(coRTex.MainForm).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main), ToolStripMenuItem).PerformClick()
+    End Sub
+
+    ' Clicks a control as the user does (a check box changes its check first).
+    Private Shared Sub ClickControl(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ' Makes a folder of the given name with the named files in it (a line of text each: the
+    ' engine stand-in reads none of them).
+    Private Shared Function FolderWith(ByVal root As String, ByVal name As String, ParamArray files() As String) As String
+        Dim folder As String = Path.Combine(root, name)
+        Directory.CreateDirectory(folder)
+        For Each f As String In files
+            File.WriteAllText(Path.Combine(folder, f), "test" & vbLf)
+        Next
+        Return folder
+    End Function
+
+    Public Shared Sub EngineFileJobs(main As coRTex.MainForm, seen As List(Of String))
+        Dim root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        MessageBoxes(seen)
+
+        Job(seen, "LoadSetup", Sub()
+                                   WhenFileDialogShown(Path.Combine(FolderWith(root, "setup", "walk.cal"), "walk.cal"))
+                                   main.mnuLoadSetup.PerformClick()
+                                   seen.Add("LoadSetup=" & Path.GetFileName(CurDir()))
+                               End Sub)
+
+        ' Load Capture shows its options window, which opens the file dialog; the file chosen,
+        ' its Open button loads it. Post: the capture the program records as last loaded; live:
+        ' the working folder.
+        Job(seen, "LoadCapture", Sub()
+                                     ChooseCapture(Path.Combine(FolderWith(root, "post", "walk.cap"), "walk.cap"))
+                                     main.mnuLoadCapture.PerformClick()
+                                     Dim loaded As String = CStr(GetType(coRTex.MainForm).GetField("m_LastLoadedCapture", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main))
+                                     seen.Add("LoadCapture=" & Path.GetFileName(Path.GetDirectoryName(loaded)))
+                                 End Sub)
+        Job(seen, "LoadCaptureLive", Sub()
+                                         ChooseCapture(Path.Combine(FolderWith(root, "live", "walk.cap"), "walk.cap"))
+                                         ClickMenu(main, "mnuLoadCaptureLive")
+                                         seen.Add("LoadCaptureLive=" & Path.GetFileName(CurDir()))
+                                     End Sub)
+
+        Job(seen, "AdditionalCaptures", Sub()
+                                            Dim folder As String = FolderWith(root, "more", "walk.cap", "more.cap")
+                                            ClickMenu(main, "ManageAdditionalCapturesToolStripMenuItem")
+                                            Dim dialog As Form = Application.OpenForms.OfType(Of coRTex.AdditionalCapturesDialog)().First()
+                                            For Each capture As String In {"walk.cap", "more.cap"}
+                                                WhenFileDialogShown(Path.Combine(folder, capture))
+                                                CType(dialog.Controls.Find("btnAddCapture", True)(0), Button).PerformClick()
+                                            Next
+                                            Dim grid As DataGridView = CType(dialog.Controls.Find("gridCaptures", True)(0), DataGridView)
+                                            seen.Add("AdditionalCaptures=" & String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value))))
+                                            dialog.Close()
+                                        End Sub)
+
+        Job(seen, "LegacyProject", Sub()
+                                       Dim project As String = Path.Combine(FolderWith(root, "legacy", "walk.prj"), "walk.prj")
+                                       main.ImportLegacyDataToolStripMenuItem.PerformClick()
+                                       Dim dialog As Form = Application.OpenForms.OfType(Of coRTex.LegacyDataDialog)().First()
+                                       Dim batch As TabPage = CType(dialog.Controls.Find("m_tpBatchLoader", True)(0), TabPage)
+                                       CType(batch.Parent, TabControl).SelectedTab = batch
+                                       WhenFileDialogShown(project)
+                                       CType(batch.Controls.Find("m_btnBatchPrj", True)(0), Button).PerformClick()
+                                       seen.Add("LegacyProject=" & dialog.Controls.Find("m_lblPrjPreview", True)(0).Text)
+                                       dialog.Close()
+                                   End Sub)
+
+        ' Quick Files: the user picks the folder in its tree, lists .cal files and clicks the one listed.
+        Job(seen, "QuickFilesCal", Sub()
+                                       Dim folder As String = FolderWith(root, "quick", "walk.cal")
+                                       main.ToolStripMenuItem_Tools_QuickFiles.PerformClick()
+                                       Dim quick As Form = Application.OpenForms.OfType(Of coRTex.frmQuickFiles1)().First()
+                                       Dim tree As Object = quick.Controls.Find("DirTree", True)(0)
+                                       tree.SelectedDirectory = New DirectoryInfo(folder)
+                                       ClickControl(quick.Controls.Find("CheckBoxCal", True)(0))
+                                       Dim list As DataGridView = CType(quick.Controls.Find("FileList", True)(0), DataGridView)
+                                       Dim row As Integer = list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "walk.cal").Index
+                                       GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {New DataGridViewCellEventArgs(0, row)})
+                                       seen.Add("QuickFilesCal=" & Path.GetFileName(CurDir()))
+                                       quick.Close()
+                                   End Sub)
+        s_Job = "After"
+    End Sub
+
+    ' Opens Tools, Settings and shows each page, sets the marker-slot count, closes it, and opens it
+    ' again on each page: "<pages>,<pages again>,<marker slots shown>".
+    Public Shared Sub EngineSettingsJobs(main As coRTex.MainForm, seen As List(Of String))
+        MessageBoxes(seen)
+        Job(seen, "Settings", Sub()
+                                  Dim pages As New List(Of Integer)
+                                  For Each opening As Integer In {1, 2}
+                                      main.SettingsToolStripMenuItem.PerformClick()
+                                      Dim settings As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().First()
+                                      Dim tabs As TabControl = CType(settings.Controls.Find("SettingsTabs", True)(0), TabControl)
+                                      For i As Integer = 0 To tabs.TabCount - 1
+                                          tabs.SelectedIndex = i
+                                          Application.DoEvents()
+                                      Next
+                                      pages.Add(tabs.TabCount)
+                                      Dim slots As Control = settings.Controls.Find("MarkerSlotsTB", True)(0)
+                                      If opening = 1 Then
+                                          ' The count takes effect after a restart: the message saying so is
+                                          ' not an error.
+                                          s_Job = "SettingsRestart"
+                                          slots.Text = "300"
+                                          Application.DoEvents()
+                                          s_Job = "Settings"
+                                          settings.Close()
+                                      Else
+                                          seen.Add("Settings=" & String.Join(",", pages) & "," & slots.Text)
+                                          settings.Close()
+                                      End If
+                                  Next
+                              End Sub)
+        s_Job = "After"
+    End Sub
+
+    Public Shared Sub EngineSkeletonJob(main As coRTex.MainForm, seen As List(Of String))
+        MessageBoxes(seen)
+        Job(seen, "Orthotrak", Sub()
+                                   main.ToolStripMenuItem_File_CreateSimmOrthotrakSkeleton.PerformClick()
+                                   Application.DoEvents()
+                                   Dim form As Form = Application.OpenForms.OfType(Of coRTex.CreateOrthotrakModelForm)().FirstOrDefault()
+                                   seen.Add("Orthotrak=" & (form IsNot Nothing AndAlso form.Visible))
+                                   If form IsNot Nothing Then form.Close()
+                               End Sub)
+        s_Job = "After"
+    End Sub
+
+    ' Devices tab (live mode), Add, then Encoder / Delsys: "<group node>/<device node>,<grid shows
+    ' the device>".
+    Public Shared Sub EngineDeviceJobs(main As coRTex.MainForm, seen As List(Of String))
+        MessageBoxes(seen)
+        Live(main, seen)
+        Dim tabs As Object = main.ctlDevicesPanel.Parent
+        For Each tab As Object In tabs.Tabs
+            If tab.AttachedControl Is main.ctlDevicesPanel Then tabs.SelectedTab = tab
+        Next
+        Application.DoEvents()
+        For Each add In {New With {.Job = "AddEncoder", .Item = "btnAddEncoder"}, New With {.Job = "AddDelsys", .Item = "btnAddDelsys"}}
+            Job(seen, add.Job, Sub()
+                                   Dim item As Object = GetType(coRTex.DevicesControl).GetProperty(add.Item, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main.ctlDevicesPanel)
+                                   item.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(item, {EventArgs.Empty})
+                                   Application.DoEvents()
+                                   Dim node As TreeNode = main.ctlDevicesPanel.DevicesTree.GetSelectedNode()
+                                   Dim grid As PropertyGrid = CType(main.ctlDevicesPanel.DevicesTree.Controls.Find("Grid", True)(0), PropertyGrid)
+                                   seen.Add(add.Job & "=" & If(node Is Nothing, "", node.Parent.Text & "/" & node.Text) & "," & (node IsNot Nothing AndAlso grid.SelectedObject Is node.Tag AndAlso TypeOf node.Tag Is coRTex.GenericDevice))
+                               End Sub)
+        Next
+        s_Job = "After"
+    End Sub
+
+End Class
