@@ -476,10 +476,11 @@ Partial Friend Class MainForm
                 Else
                     SetStatusBarText("Sky Script, " + argParam + " does not exist", True)
                 End If
-                ' The application closes whether the script ran, failed or was missing.
+                ' The application closes whether the script ran, failed or was missing, once Load
+                ' has returned.
                 SetStatusBarText("Closing " + My.Application.Info.ProductName, True)
                 PLAYER_MODE_STANDALONE = True
-                Me.Close()
+                BeginInvoke(New MethodInvoker(AddressOf Close))
             End If
         End If
     End Sub

@@ -46,6 +46,8 @@ Partial Class SkyForm
     Private WithEvents TabItem1 As DevComponents.DotNetBar.TabItem
 
     Public Sub New()
+        ' Mono's VBCodeProvider runs the compiler vbnc from PATH: the program's folder holds it.
+        Environment.SetEnvironmentVariable("PATH", My.Application.Info.DirectoryPath & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         m_objScriptCtl = New SkyScript("VisualBasic")
         m_StoredObjects_Live = New System.Collections.Hashtable()
         m_StoredObjects_Post = New System.Collections.Hashtable()

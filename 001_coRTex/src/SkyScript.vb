@@ -5,11 +5,12 @@ Imports System.IO
 Partial Friend Class SkyScript
 
     ''' <summary>
-    ''' These are file names only. The compiler resolves them from the framework directory.
+    ''' These are file names only. The compiler resolves them from the framework directory, and
+    ''' those that directory lacks are left out.
     ''' </summary>
     Private DotNetDLLs() As String = { _
         "Microsoft.VisualBasic.dll", _
-        "System.configuration.dll", _
+        "System.Configuration.dll", _
         "System.Data.dll", _
         "System.Data.OracleClient.dll", _
         "System.Data.SqlXml.dll", _
@@ -24,7 +25,7 @@ Partial Friend Class SkyScript
         "System.Transactions.dll", _
         "System.Web.dll", _
         "System.Windows.Forms.dll", _
-        "System.XML.dll"}
+        "System.Xml.dll"}
     Private m_strScriptDir As String
 
     ''' <summary>
@@ -169,7 +170,9 @@ Partial Friend Class SkyScript
 
         Dim i As Integer
         For i = 0 To DotNetDLLs.Length - 1
-            compilerParams.ReferencedAssemblies.Add(DotNetDLLs(i))
+            If File.Exists(Path.Combine(RuntimeEnvironment.GetRuntimeDirectory(), DotNetDLLs(i))) Then
+                compilerParams.ReferencedAssemblies.Add(DotNetDLLs(i))
+            End If
         Next
     End Sub
 
@@ -178,14 +181,14 @@ Partial Friend Class SkyScript
         Dim bneedcortetextypes As Boolean = False
 
         ' Every plugin type implementing ISkyCommand adds its assembly's path. CortexTypes.dll is
-        ' added once if at least one does.
+        ' added once if at least one does and the file is beside the program.
         For Each t As Type In GlobalScope.m_PluginManager.listTypes
             If GetType(MACTypes.ISkyCommand).IsAssignableFrom(t) Then
                 lret.Add(t.Assembly.Location)
                 bneedcortetextypes = True
             End If
         Next
-        If bneedcortetextypes Then
+        If bneedcortetextypes AndAlso File.Exists(My.Application.Info.DirectoryPath & "\\CortexTypes.dll") Then
             ' VB string literals have no escape sequences, so "\\" puts two backslashes into the
             ' path.
             lret.Add(My.Application.Info.DirectoryPath & "\\CortexTypes.dll")
@@ -1010,6 +1013,8 @@ Partial Friend Class SkyScript
             If cResults.Output.Count > 0 Then
                 Return CleanupErrorDetail(cResults.Output)
             End If
+            ' Mono's compiler leaves Output empty: the text is taken from Errors.
+            Return String.Join(vbCrLf, cResults.Errors.Cast(Of CodeDom.Compiler.CompilerError)().Select(Function(e) e.ToString()))
         Catch ex As Exception
             Console.WriteLine(ex)
         End Try
