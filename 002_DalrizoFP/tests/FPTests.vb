@@ -128,6 +128,26 @@ Public Class FPTests
     End Sub
 
     <Fact>
+    Public Sub Az0EnableAndOutLimit_AreKeptPerPlate()
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      driver.IsFPAz0Enable(1) = True
+                      driver.IsFPOutLimited(1) = True
+                      driver.Disconnect()
+                      Assert.True(Connected(driver))
+                      Assert.True(driver.IsFPAz0Enable(1))
+                      Assert.True(driver.IsFPOutLimited(1))
+                      Assert.False(driver.IsFPAz0Enable(0))
+                      Assert.False(driver.IsFPOutLimited(0))
+                      driver.IsFPAz0Enable(1) = False
+                      driver.IsFPOutLimited(1) = False
+                      Assert.False(driver.IsFPAz0Enable(1))
+                      Assert.False(driver.IsFPOutLimited(1))
+                      Assert.Equal(0, driver.SystemErrorCount)
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Disconnect_DropsThePlatesUntilConnectedAgain()
         Run(True, Sub(driver)
                       Assert.True(Connected(driver))

@@ -116,8 +116,10 @@ namespace FTD2XX_NET
                 case "GETREV": return "REV_A";
                 case "TYPE": return "TYPE_STANDARD";
                 case "ERROR": return Pop(p.Errors);
-                case "GET_AZ0ENABLE": return "AZ0_DISABLE";
-                case "LIMIT": return "LIMIT_OFF";
+                case "GET_AZ0ENABLE": return p.Az0Enable ? "AZ0_ENABLE" : "AZ0_DISABLE";
+                case "SET_AZ0ENABLE_ON": case "SET_AZ0ENABLE_OFF": p.Az0Enable = cmd.EndsWith("_ON"); return "SET_AZ0ENABLE_OK";
+                case "LIMIT": return p.Limited ? "LIMIT_ON" : "LIMIT_OFF";
+                case "LIMIT_ON": case "LIMIT_OFF": p.Limited = cmd == "LIMIT_ON"; return cmd + "_OK";
                 // Storing to flash: this unit keeps its values while the process runs.
                 case "IA_GAIN_REC": return "GAIN_REC_OK";
                 case "DAC_RECDATA": case "RECCOEF": return cmd + "_OK";
@@ -159,6 +161,7 @@ namespace FTD2XX_NET
     {
         public readonly int Serial, Load;
         public int Tare;
+        public bool Az0Enable, Limited;
         public readonly string[] Gain = Enumerable.Repeat("1", 3 * 24).ToArray();
         public readonly List<string> Errors = new List<string>();
         public readonly Table[] Tables =
