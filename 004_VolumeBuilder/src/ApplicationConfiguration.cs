@@ -127,12 +127,13 @@ namespace VolumeBuilder
         /// <summary>
         /// A missing file leaves all settings unchanged. Otherwise camera settings are cleared, but
         /// general settings read from the file are appended after any already added, so a name
-        /// loaded on top of an AddSetting entry is shadowed by the earlier entry.
+        /// loaded on top of an AddSetting entry is shadowed by the earlier entry. Returns whether the
+        /// file was read.
         /// </summary>
-        public void Read(string FileName)
+        public bool Read(string FileName)
         {
             if (File.Exists(FileName) == false)
-                return;
+                return false;
 
             m_CameraSettings = new List<List<Setting>>();
 
@@ -194,12 +195,14 @@ namespace VolumeBuilder
             catch (Exception ex)
             {
                 MessageBox.Show("Error parsing config file: " + ex.Message);
+                return false;
             }
             finally
             {
                 // Close the XmlReader
                 if (xmlr != null) xmlr.Close();
             }
+            return true;
         }
 
         /// <summary>

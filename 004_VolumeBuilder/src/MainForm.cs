@@ -36,6 +36,7 @@ namespace VolumeBuilder {
             float[] bounds = new float[6];
             CortexDLL.Calibration_GetSpaceBounds(bounds);
             System.Text.StringBuilder szFile = new System.Text.StringBuilder(1024);
+            CortexDLL.SceneControl_GetFile(szFile);
             cbSceneFile.Text = szFile.ToString();
             m_cbShowFOV.Checked = (isFieldOfView != 0) ? true : false;
             m_sliderFOVDistance.Value = FovDepth;
@@ -51,6 +52,7 @@ namespace VolumeBuilder {
 
         private void AddCamera() {
             CortexDLL.Project_AddCamera();
+            m_bIsDirty = true;
             ResetCamerasList();        
         }
 
@@ -65,6 +67,7 @@ namespace VolumeBuilder {
                 for (int icam = rows.Length - 1; icam >= 0; --icam) {
                     CortexDLL.Project_RemoveCamera(rows[icam]);
                 }
+                m_bIsDirty = true;
             }
             ResetCamerasList();
         }
@@ -80,6 +83,9 @@ namespace VolumeBuilder {
         /// </summary>
         private void ResetCamerasList() {
             int[] selection = GetSelectedRows();
+            // Emptying the list drops the grid selection while the old rows are left without
+            // their cameras, so it is dropped first and no null camera reaches the property grid.
+            m_CamerasGrid.ClearSelection();
             m_DataSource.Clear();
             int ncams = CortexDLL.Project_GetNumberOfCameras();
             for (int icam = 0; icam < ncams; ++icam) {
@@ -227,6 +233,7 @@ namespace VolumeBuilder {
                 return;
             m_LoadedFileName = null;
             DeleteAllCameras();
+            m_bIsDirty = false;
         }
 
         public void OpenConfiguration() {
@@ -241,11 +248,12 @@ namespace VolumeBuilder {
             // Both the local list and the DLL are emptied before reading. A failing Read leaves
             // the project with no cameras.
             int[] selection = GetSelectedRows();
+            m_CamerasGrid.ClearSelection();
             m_DataSource.Clear();
             CortexDLL.Project_RemoveAllCameras();
             ApplicationConfiguration appConfig = new ApplicationConfiguration();
-            appConfig.Read(FileName);
-            m_LoadedFileName = FileName;
+            if (appConfig.Read(FileName))
+                m_LoadedFileName = FileName;
             int ncams = appConfig.GetNumberOfCameras();
             for (int icam = 0; icam < ncams; ++icam) {
                 // The camera is added to the DLL before CameraProperties is built for it, so the
@@ -275,6 +283,7 @@ namespace VolumeBuilder {
                     inputs[ib].Value = result;
                 }
             };
+            m_bIsDirty = false;
             RefreshGrid(selection);
         }
 
@@ -306,6 +315,7 @@ namespace VolumeBuilder {
             appConfig.SetSetting("VolumeBounds", boundStr);
             appConfig.Write(FileName);
             m_LoadedFileName = FileName;
+            m_bIsDirty = false;
         }
 
         public void SaveConfigurationAs() {
@@ -330,6 +340,7 @@ namespace VolumeBuilder {
                 // The camera list is rebuilt only after the load, because the DLL decides how many
                 // cameras the file creates.
                 CortexDLL.Calibration_Load(dialog.FileName, 0);
+                m_bIsDirty = true;
                 ResetCamerasList();
             }
         }
@@ -339,9 +350,17 @@ namespace VolumeBuilder {
 
 
         public DialogResult SaveIfNeededAndWanted() {
-            // Callers only abort on Cancel. Yes and No both continue, and Yes does not save here.
-            if (m_bIsDirty)
-                return MessageBox.Show("This configuration has been edited. Would you like to save it?", "Save?", MessageBoxButtons.YesNoCancel);
+            // Callers only abort on Cancel. Yes saves first (a cancelled Save As aborts too); No
+            // continues without saving.
+            if (m_bIsDirty) {
+                DialogResult result = MessageBox.Show("This configuration has been edited. Would you like to save it?", "Save?", MessageBoxButtons.YesNoCancel);
+                if (result == DialogResult.Yes) {
+                    SaveConfiguration();
+                    if (m_bIsDirty)
+                        return DialogResult.Cancel;
+                }
+                return result;
+            }
             // Returning OK when not dirty lets callers proceed without prompting.
             return DialogResult.OK;
         }
@@ -378,6 +397,7 @@ namespace VolumeBuilder {
         private void m_CameraProperties_PropertyValueChanged( object s, PropertyValueChangedEventArgs e ) {
             // Refreshes the grid through the global form instance so the Type column reflects
             // edits made in the property grid.
+            m_bIsDirty = true;
             Program.g_Main.RefreshGrid();
         }
 
@@ -487,6 +507,9 @@ namespace VolumeBuilder {
         {
             float[] bounds = new float[6];
             CortexDLL.Calibration_GetSpaceBounds(bounds);
+            // Showing the engine's own bounds is no edit.
+            if (bounds[Component] != Value)
+                m_bIsDirty = true;
             bounds[Component] = Value;
             CortexDLL.Calibration_SetSpaceBounds(bounds);
         }

@@ -80,8 +80,8 @@ public class MainFormTests : IDisposable
     }
 
     // Answers the dialogs the next action opens: a file dialog gets fileName and is accepted, a
-    // message box is acknowledged. Returns the type and caption of each dialog seen.
-    private List<string> AnswerDialogs(string fileName)
+    // message box is acknowledged or answered. Returns the type and caption of each dialog seen.
+    private List<string> AnswerDialogs(string fileName, string answer = "Yes")
     {
         var seen = new List<string>();
         var timer = new Timer { Interval = 200 };
@@ -94,7 +94,7 @@ public class MainFormTests : IDisposable
                 ComboBox name = controls.OfType<ComboBox>().FirstOrDefault(c => c.DropDownStyle == ComboBoxStyle.DropDown);
                 if (name != null)
                     name.Text = fileName;
-                Button accept = controls.OfType<Button>().FirstOrDefault(b => b.Text == "Save" || b.Text == "Open" || b.Text == "OK");
+                Button accept = controls.OfType<Button>().FirstOrDefault(b => b.Text == "Save" || b.Text == "Open" || b.Text == "OK" || b.Text == answer);
                 if (accept != null)
                     accept.PerformClick();
                 else
@@ -120,9 +120,24 @@ public class MainFormTests : IDisposable
     public void NewConfigurationRemovesAllCameras()
     {
         AddCameras(2);
+        AnswerDialogs(null, "No");
         Click("mnuNewConfig");
         Assert.Empty(Rows());
         Assert.Equal(0, CortexDLL.Project_GetNumberOfCameras());
+    }
+
+    [Fact]
+    public void NewAfterAnEditAsksAndYesSaves()
+    {
+        string file = Path.Combine(m_Dir, "edited.mvb");
+        AddCameras(1);
+        List<string> dialogs = AnswerDialogs(file);
+
+        Click("mnuNewConfig");
+
+        Assert.Equal("MessageBoxForm: Save?", dialogs[0]);
+        Assert.Contains("<Camera>", File.ReadAllText(file));
+        Assert.Empty(Rows());
     }
 
     [Fact]
@@ -141,6 +156,19 @@ public class MainFormTests : IDisposable
 
         Click("btnRemove");
         Assert.Equal(new[] { "1 EAGLE" }, Rows());
+    }
+
+    [Fact]
+    public void RemovingTwoSelectedCamerasLeavesTheThird()
+    {
+        AddCameras(3);
+        SelectRow(0);
+        Grid.Rows[2].Selected = true;
+
+        Click("btnRemove");
+
+        Assert.Equal(new[] { "1 EAGLE" }, Rows());
+        Assert.Equal(1, CortexDLL.Project_GetNumberOfCameras());
     }
 
     [Fact]
@@ -245,11 +273,13 @@ public class MainFormTests : IDisposable
         string file = Path.Combine(m_Dir, "setup.cal");
         File.WriteAllText(file, "");
         AddCameras(2);
+        CortexDLL.SceneControl_SetFile("studio.fbx");
         List<string> dialogs = AnswerDialogs(file);
 
         Click("mnuImportSetup");
 
         Assert.Single(dialogs);
+        Assert.Equal("studio.fbx", Get<ComboBox>("cbSceneFile").Text);
         // The stand-in engine loads no cameras from a setup file.
         Assert.Empty(Rows());
         Assert.False(Get<ToolStripMenuItem>("mnuExportSetup").Visible);
@@ -281,16 +311,32 @@ public class MainFormTests : IDisposable
         string file = Path.Combine(m_Dir, "notes.mvb");
         File.WriteAllText(file, "not a configuration");
         Get<DevComponents.Editors.DoubleInput>("m_MaxY").Value = 2500;
-        List<string> dialogs = AnswerDialogs(file);
+        List<string> dialogs = AnswerDialogs(file, "No");
 
         Click("mnuOpenConfig");
 
-        Assert.Equal(2, dialogs.Count);
-        Assert.StartsWith("MessageBoxForm", dialogs[1]);
+        // The unsaved bounds edit is not saved, then the file is chosen and its error shown.
+        Assert.Equal(3, dialogs.Count);
+        Assert.StartsWith("MessageBoxForm", dialogs[2]);
         Assert.False(m_Form.IsDisposed);
         Assert.Empty(Rows());
         Assert.Equal(2500, Get<DevComponents.Editors.DoubleInput>("m_MaxY").Value);
         AddCameras(1);
         Assert.Single(Rows());
+    }
+
+    [Fact]
+    public void SaveAfterAFailedOpenAsksForAFileNameInsteadOfOverwriting()
+    {
+        string file = Path.Combine(m_Dir, "notes.mvb"), named = Path.Combine(m_Dir, "named.mvb");
+        File.WriteAllText(file, "not a configuration");
+        List<string> dialogs = AnswerDialogs(named);
+
+        m_Form.OpenConfiguration(file);
+        Click("mnuSaveConfig");
+
+        Assert.Equal(2, dialogs.Count);
+        Assert.Equal("not a configuration", File.ReadAllText(file));
+        Assert.True(File.Exists(named));
     }
 }
