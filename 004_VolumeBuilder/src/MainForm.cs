@@ -374,6 +374,10 @@ namespace VolumeBuilder {
         }
 
         private void MainForm_FormClosing( object sender, FormClosingEventArgs e ) {
+            if (SaveIfNeededAndWanted() == DialogResult.Cancel) {
+                e.Cancel = true;
+                return;
+            }
             // Releases everything held by the DLL. No DLL call may follow this one.
             CortexDLL.UninitializeEverything();
         }

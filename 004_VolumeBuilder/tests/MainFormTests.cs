@@ -28,6 +28,8 @@ public class MainFormTests : IDisposable
 
     public void Dispose()
     {
+        // A test's unsaved edits are not saved.
+        typeof(MainForm).GetField("m_bIsDirty", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(m_Form, false);
         m_Form.Close();
         m_Form.Dispose();
         Directory.Delete(m_Dir, true);
@@ -138,6 +140,19 @@ public class MainFormTests : IDisposable
         Assert.Equal("MessageBoxForm: Save?", dialogs[0]);
         Assert.Contains("<Camera>", File.ReadAllText(file));
         Assert.Empty(Rows());
+    }
+
+    [Fact]
+    public void ClosingAfterAnEditAsksAndCancelKeepsTheWindow()
+    {
+        AddCameras(1);
+        List<string> dialogs = AnswerDialogs(null, "Cancel");
+
+        m_Form.Close();
+
+        Assert.Equal("MessageBoxForm: Save?", dialogs[0]);
+        Assert.False(m_Form.IsDisposed);
+        Assert.Single(Rows());
     }
 
     [Fact]
