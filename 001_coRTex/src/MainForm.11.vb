@@ -339,6 +339,14 @@ Partial Friend Class MainForm
         End Try
         Return 0
     End Function
+    Private Sub mnuExportTRB_Click(sender As Object, e As EventArgs) Handles mnuExportTRB.Click
+        ExportTrb(False)
+    End Sub
+
+    Private Sub mnuExportTRC_Click(sender As Object, e As EventArgs) Handles mnuExportTRC.Click
+        ExportTrc(False)
+    End Sub
+
     Private Sub ToolStripMenuItem_file_Export_c3d_file_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_file_Export_c3d_file.Click
         If Orion_Post_CaptureIsLoaded() = 0 Then
             MsgBox("No capture loaded")

@@ -92,8 +92,9 @@ namespace DevComponents.DotNetBar
         }
     }
 
-    /// <summary>A tab strip above a client area: the selected tab's AttachedControl shows there and the
-    /// other child controls are hidden. Clicking a tab selects it; the close box raises TabItemClose.</summary>
+    /// <summary>A tab strip (as many rows as its tabs need) above a client area: the selected tab's
+    /// AttachedControl shows there and the other child controls are hidden. Clicking a tab selects it; the
+    /// close box raises TabItemClose.</summary>
     public class TabControl : Control, ISupportInitialize
     {
         TabItem m_SelectedTab;
@@ -208,27 +209,33 @@ namespace DevComponents.DotNetBar
             else if (!m_Syncing) SyncPanels();
         }
 
-        int StripHeight { get { return Math.Max(Font.Height, (SelectedTabFont ?? Font).Height) + 10; } }
+        int m_Rows = 1;
+        int RowHeight { get { return Math.Max(Font.Height, (SelectedTabFont ?? Font).Height) + 10; } }
+        int StripHeight { get { return RowHeight * m_Rows; } }
 
         public override Rectangle DisplayRectangle
         {
             get { int h = StripHeight; return new Rectangle(0, h, Width, Math.Max(0, Height - h)); }
         }
 
-        void LayoutTabs(Graphics g)
+        /// <summary>Places the tabs in rows, starting a new row where the next tab would pass the right
+        /// edge; when the number of rows changes, the client area below the strip is laid out again.</summary>
+        void LayoutTabs()
         {
             m_TabRects.Clear();
-            int x = 2, h = StripHeight;
+            int x = 2, h = RowHeight, rows = 1;
             foreach (var tab in Tabs)
             {
                 if (!tab.Visible) { m_TabRects.Add(Rectangle.Empty); continue; }
                 Font f = tab == m_SelectedTab && SelectedTabFont != null ? SelectedTabFont : Font;
-                int w = TextRenderer.MeasureText(g, tab.Text, f).Width + 16;
+                int w = TextRenderer.MeasureText(tab.Text, f).Width + 16;
                 if (tab.Image != null) w += 18;
                 if (CloseButtonOnTabsVisible && tab == m_SelectedTab) w += 14;
-                m_TabRects.Add(new Rectangle(x, 2, w, h - 2));
+                if (x > 2 && x + w > Width) { x = 2; rows++; }
+                m_TabRects.Add(new Rectangle(x, 2 + (rows - 1) * h, w, h - 2));
                 x += w;
             }
+            if (rows != m_Rows) { m_Rows = rows; PerformLayout(); Invalidate(); }
             m_CloseRect = Rectangle.Empty;
             if (m_SelectedTab != null && (CloseButtonOnTabsVisible || CloseButtonVisible))
             {
@@ -246,10 +253,10 @@ namespace DevComponents.DotNetBar
         protected override void OnPaint(PaintEventArgs e)
         {
             Graphics g = e.Graphics;
+            LayoutTabs();
             int h = StripHeight;
             using (var b = new SolidBrush(Or(ColorScheme.TabBackground, SystemColors.Control))) g.FillRectangle(b, 0, 0, Width, h);
             using (var b = new SolidBrush(Or(ColorScheme.TabPanelBackground, BackColor))) g.FillRectangle(b, 0, h, Width, Height - h);
-            LayoutTabs(g);
             for (int i = 0; i < Tabs.Count; i++)
             {
                 Rectangle r = m_TabRects[i];
@@ -279,7 +286,7 @@ namespace DevComponents.DotNetBar
         {
             base.OnMouseDown(e);
             if (e.Button != MouseButtons.Left || e.Y >= StripHeight) return;
-            using (Graphics g = CreateGraphics()) LayoutTabs(g);
+            LayoutTabs();
             if (!m_CloseRect.IsEmpty && Rectangle.Inflate(m_CloseRect, 3, 3).Contains(e.Location))
             {
                 CloseTab(m_SelectedTab);
