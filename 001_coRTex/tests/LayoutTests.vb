@@ -1,0 +1,84 @@
+''' <summary>
+''' The main window's layout at its default size: the graphics area between the tool strips and the
+''' dashboard, its panes under the Layouts menu, and the windows that menu items open.
+''' </summary>
+Public Class LayoutTests
+
+    <Fact>
+    Public Sub TheGraphicsAreaShowsAtStartAndFourPanesDivideIt()
+        Dim seen = StartTests.Start("Live,GraphicsArea")
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        ' Height of the graphics area, then the share of it (in %) that the shown panes cover.
+        Dim start() As Integer = Array.ConvertAll(seen("GraphicsArea").Split(","c), AddressOf Integer.Parse)
+        Assert.True(start(0) >= 200, seen("GraphicsArea"))
+        Assert.True(start(1) >= 90, seen("GraphicsArea"))
+        ' Layouts, 4 Panes: four panes, each taking about a quarter of the area.
+        Dim quarters() As Integer = Array.ConvertAll(seen("FourPanes").Split(","c), AddressOf Integer.Parse)
+        Assert.Equal(4, quarters.Length)
+        Assert.All(quarters, Sub(share) Assert.InRange(share, 20, 25))
+    End Sub
+
+    <Fact>
+    Public Sub ToolsSettingsAndTheTrackExportsOpenTheirWindows()
+        Dim seen = StartTests.Start("Settings,ExportTracks")
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        Assert.Equal("True", seen("Settings"))
+        Assert.Equal(coRTex.My.Resources.Resources.strExportTrb, seen("mnuExportTRB"))
+        Assert.Equal(coRTex.My.Resources.Resources.strExportTrc, seen("mnuExportTRC"))
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    ' Records the graphics area's height and the share of it the shown panes cover, then picks
+    ' Layouts, 4 Panes and records each shown pane's share.
+    Public Shared Sub GraphicsArea(main As coRTex.MainForm, seen As List(Of String))
+        Dim area As Control = main.GraphicsControl
+        seen.Add("GraphicsArea=" & area.Height & "," & ShownPanes(area).Sum(Function(share) share))
+        main.ToolStripMenuItem_Layouts_4Panes.PerformClick()
+        Application.DoEvents()
+        seen.Add("FourPanes=" & String.Join(",", ShownPanes(area)))
+    End Sub
+
+    ' The share (in %) of area that each shown pane covers, clipped to what its containers show.
+    Private Shared Function ShownPanes(area As Control) As List(Of Integer)
+        Dim shares As New List(Of Integer)
+        Dim total As Double = Math.Max(1, area.Width * area.Height)
+        Dim visit As Action(Of Control, Rectangle) = Nothing
+        visit = Sub(c, clip)
+                    For Each child As Control In c.Controls
+                        If Not child.Visible Then Continue For
+                        Dim shown As Rectangle = Rectangle.Intersect(clip, area.RectangleToClient(child.RectangleToScreen(child.ClientRectangle)))
+                        If child.GetType().Name = "GraphicsPane" Then
+                            shares.Add(CInt(100 * shown.Width * shown.Height / total))
+                        Else
+                            visit(child, shown)
+                        End If
+                    Next
+                End Sub
+        visit(area, area.ClientRectangle)
+        Return shares
+    End Function
+
+    Public Shared Sub Settings(main As coRTex.MainForm, seen As List(Of String))
+        main.SettingsToolStripMenuItem.PerformClick()
+        Dim popup As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().FirstOrDefault()
+        seen.Add("Settings=" & (popup IsNot Nothing AndAlso popup.Visible))
+        If popup IsNot Nothing Then popup.Close()
+    End Sub
+
+    ' File, Import/Export, Export TRB and Export TRC: records the title of the save dialog each opens.
+    Public Shared Sub ExportTracks(main As coRTex.MainForm, seen As List(Of String))
+        For Each item As ToolStripMenuItem In {main.mnuExportTRB, main.mnuExportTRC}
+            Dim key As String = item.Name
+            WhenShown(Function(f) f.Text = coRTex.My.Resources.Resources.strExportTrb OrElse f.Text = coRTex.My.Resources.Resources.strExportTrc,
+                      Sub(dialog)
+                          seen.Add(key & "=" & dialog.Text)
+                          dialog.Close()
+                      End Sub)
+            item.PerformClick()
+        Next
+    End Sub
+
+End Class
