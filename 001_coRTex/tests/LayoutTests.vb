@@ -20,11 +20,11 @@ Public Class LayoutTests
 
     <Fact>
     Public Sub ToolsSettingsAndTheTrackExportsOpenTheirWindows()
-        Dim seen = StartTests.Start("Settings,ExportTracks")
-        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
-        Assert.Equal("True", seen("Settings"))
+        Dim seen = StartTests.Start("ExportTracks,Settings")
         Assert.Equal(coRTex.My.Resources.Resources.strExportTrb, seen("mnuExportTRB"))
         Assert.Equal(coRTex.My.Resources.Resources.strExportTrc, seen("mnuExportTRC"))
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        Assert.Equal("True", seen("Settings"))
     End Sub
 
 End Class
