@@ -911,9 +911,9 @@ Partial Module GlobalScope
         Dim iFileStart As Integer
 
         ' parse the path into folder and filename
-        iFileStart = InStrRev(strFilePath, "\", , vbTextCompare)
-        ' Splits at the last backslash, and the folder keeps its trailing "\". For example,
-        ' "C:\cap\Walk1.cap" gives "C:\cap\" and "Walk1.cap". With no backslash, the folder is ""
+        iFileStart = Math.Max(InStrRev(strFilePath, "\", , vbTextCompare), InStrRev(strFilePath, "/", , vbTextCompare))
+        ' Splits at the last "\" or "/", and the folder keeps that trailing separator. For example,
+        ' "C:\cap\Walk1.cap" gives "C:\cap\" and "Walk1.cap". With no separator, the folder is ""
         ' and the file name is the whole string.
         strFilename = Right(strFilePath, Len(strFilePath) - iFileStart)
         strFolder = Left(strFilePath, iFileStart)

@@ -14,6 +14,9 @@ Friend Class NewSession_Popup
 
     Public Sub New()
         InitializeComponent()
+        ' Closed rather than hidden when shown as a dialog: under Mono only a close gives back
+        ' the forms a dialog disabled, and a dialog's close there comes as a user's close.
+        HandleClosing = False
     End Sub
 
 
@@ -22,6 +25,8 @@ Friend Class NewSession_Popup
     ''' </summary>
     Private Sub OrionObjects_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then
+            ' Mono's modal show disables every open form, this one too when it was shown before.
+            Enabled = True
             'Render the form.
             RefreshMe()
         End If
@@ -156,7 +161,7 @@ Friend Class NewSession_Popup
             Exit Sub
         End If
 
-        m_NewDirInfo = New IO.DirectoryInfo(ParentDirectory.Input & "\" & NewDirectoryName.Input)
+        m_NewDirInfo = New IO.DirectoryInfo(IO.Path.Combine(ParentDirectory.Input, NewDirectoryName.Input))
         ' Refused rather than merged, since the copy below overwrites files of the same name.
         If m_NewDirInfo.Exists Then
             MsgBox("Directory already exists.")
@@ -164,6 +169,7 @@ Friend Class NewSession_Popup
         End If
 
         CreateNewSession()
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Visible = False
 
     End Sub
