@@ -777,7 +777,7 @@ Module Actions
         TimeLinesForm.LoadOrPop(Nothing)
     End Sub
     ''' <summary>
-    ''' Initializer runs before LoadOrPop so the form opens in editing mode with index -1.
+    ''' Initializer runs before LoadOrPop; with index -1 the form opens to add a new one at the end.
     ''' </summary>
     Public Sub Action_PopupVMDef()
         VMdefnForm.Initializer(VMdefnForm.Actions.Editing, -1)

@@ -1,8 +1,9 @@
 ''' <summary>
 ''' Defines one virtual marker: its name, the engine's type number, the three markers it is built
 ''' from (origin, long axis, plane) and its offsets. Initializer says which virtual marker and
-''' whether it is added or edited; OK writes the definition with Model_AddVMdefinition. While one
-''' of the marker boxes has the focus, a click in the 3D view picks that marker.
+''' whether it is added or edited; OK adds the definition with Model_AddVMdefinition or edits it
+''' with Model_EditVMdefinition. While one of the marker boxes has the focus, a click in the 3D
+''' view picks that marker.
 ''' </summary>
 Friend Class VMdefnForm
     Inherits SmartForm
@@ -56,15 +57,15 @@ Friend Class VMdefnForm
 
     ''' <summary>
     ''' Sets up the form for adding virtual marker iVMarker, or for editing it (its definition is
-    ''' read from the model).
+    ''' read from the model). An index below 0 adds a new one at the end.
     ''' </summary>
     Public Sub Initializer(ByVal action As Actions, ByVal iVMarker As Integer)
-        m_Action = action
-        m_iVMarker = If(action = Actions.Adding AndAlso iVMarker < 0, Model_GetNumberOfVMarkers(), iVMarker)
+        m_Action = If(iVMarker < 0, Actions.Adding, action)
+        m_iVMarker = If(iVMarker < 0, Model_GetNumberOfVMarkers(), iVMarker)
         DefinitionMarkersChanged()
         Dim markers() As Integer = {-1, -1, -1}
         Dim offsets() As Single = {0, 0, 0}
-        If action = Actions.Editing AndAlso m_iVMarker >= 0 Then
+        If m_Action = Actions.Editing Then
             Dim sb As New Text.StringBuilder(256)
             Model_GetVMarkerName(m_iVMarker, sb)
             txtName.Text = sb.ToString()
@@ -120,9 +121,15 @@ Friend Class VMdefnForm
     End Function
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-        Model_AddVMdefinition(m_iVMarker, txtName.Text, CInt(udType.Value),
-                              cboMarkers(0).SelectedIndex - 1, cboMarkers(1).SelectedIndex - 1, cboMarkers(2).SelectedIndex - 1,
-                              CDbl(udOffsets(0).Value), CDbl(udOffsets(1).Value), CDbl(udOffsets(2).Value), -1)
+        If m_Action = Actions.Editing Then
+            Model_EditVMdefinition(m_iVMarker, txtName.Text, CInt(udType.Value),
+                                   cboMarkers(0).SelectedIndex - 1, cboMarkers(1).SelectedIndex - 1, cboMarkers(2).SelectedIndex - 1,
+                                   CDbl(udOffsets(0).Value), CDbl(udOffsets(1).Value), CDbl(udOffsets(2).Value), -1)
+        Else
+            Model_AddVMdefinition(m_iVMarker, txtName.Text, CInt(udType.Value),
+                                  cboMarkers(0).SelectedIndex - 1, cboMarkers(1).SelectedIndex - 1, cboMarkers(2).SelectedIndex - 1,
+                                  CDbl(udOffsets(0).Value), CDbl(udOffsets(1).Value), CDbl(udOffsets(2).Value), -1)
+        End If
         Visible = False
     End Sub
 
