@@ -38,7 +38,7 @@ Public Class SetupFilesJobsTests
 
     <Fact>
     Public Sub ACaptureAddedToTheCaptureListIsSavedInTheListFile()
-        Assert.Contains("<Capture>    <Name>Walk</Name>", m_Seen("SaveCaptureList"))
+        Assert.Contains("<Capture><Name>Walk</Name>", m_Seen("SaveCaptureList"))
     End Sub
 
 End Class
@@ -96,7 +96,7 @@ Partial Friend Class DriverSteps
         IO.File.Delete(file)
         WhenFileDialogShown(file)
         Click(manager, "SaveCaptureListAsButton")
-        seen.Add("SaveCaptureList=" & IO.File.ReadAllText(file).Replace(vbCr, "").Replace(vbLf, " "))
+        seen.Add("SaveCaptureList=" & String.Join("", IO.File.ReadAllLines(file).Select(Function(l) l.Trim())))
         manager.Close()
     End Sub
 

@@ -1,0 +1,122 @@
+''' <summary>
+''' Calibration and hardware-tool jobs in one start: continuous, kite-ceiling and reference-video
+''' calibration, eye-tracker calibration, glove configuration export and force-plate configuration.
+''' </summary>
+Public Class CalibrationJobsStart
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("ContinuousCalibration,KiteCeiling,ReferenceVideoCalibration,EyeTrackerCalibration,ExportGloveConfig,ForcePlates")
+End Class
+
+Public Class CalibrationJobsTests
+    Implements IClassFixture(Of CalibrationJobsStart)
+
+    Private ReadOnly m_Seen As Dictionary(Of String, String)
+
+    Public Sub New(start As CalibrationJobsStart)
+        m_Seen = start.Seen
+        Assert.False(m_Seen.ContainsKey("Error"), If(m_Seen.ContainsKey("Error"), m_Seen("Error"), ""))
+    End Sub
+
+    <Fact>
+    Public Sub ContinuousCalibrationShowsTheStateTheEngineTakesNotTheOneAskedFor()
+        Assert.Equal("False", m_Seen("ContinuousCalibration"))
+    End Sub
+
+    <Fact>
+    Public Sub KiteCeilingCalibrationRefusesACountThatIsNoNumber()
+        Assert.Equal("Invalid input: four", m_Seen("KiteCeiling"))
+    End Sub
+
+    <Fact>
+    Public Sub ReferenceVideoCalibrationOpensTheStationaryWizard()
+        Assert.Equal("Stationary Reference Video Calibration", m_Seen("ReferenceVideoCalibration"))
+    End Sub
+
+    <Fact>
+    Public Sub EyeTrackerCalibrationAsksForAMarkerSetFirst()
+        Assert.Equal("Select a MarkerSet from the MarkerSet drop down.", m_Seen("EyeTrackerCalibration"))
+    End Sub
+
+    <Fact>
+    Public Sub GloveConfigExportTakesTheChosenFile()
+        Assert.Equal(Path.Combine(Path.GetTempPath(), "jobs_glove.gcf") & "|False", m_Seen("ExportGloveConfig"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAddedForcePlateIsListedAsAdded()
+        Assert.Equal("1|(+)", m_Seen("ForcePlates"))
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    Public Shared Sub ContinuousCalibration(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "DynamicCalibrationToolStripMenuItem")
+        Dim popup As coRTex.ContinuousCalibration_Popup = Shown(Of coRTex.ContinuousCalibration_Popup)()
+        Press(Find(popup, "Enabled_CheckBox"))
+        seen.Add("ContinuousCalibration=" & CType(Find(popup, "Enabled_CheckBox"), CheckBox).Checked)
+        popup.Hide()
+    End Sub
+
+    Public Shared Sub KiteCeiling(main As coRTex.MainForm, seen As List(Of String))
+        ' The count box asks again after the message; the second time it is cancelled.
+        WhenShown(Function(f) f.Modal AndAlso FindOfType(f, GetType(TextBox)) IsNot Nothing,
+                  Sub(box)
+                      FindOfType(box, GetType(TextBox)).Text = "four"
+                      WhenMessageShown(seen, "KiteCeiling")
+                      WhenShown(Function(f) f.Modal AndAlso f IsNot box AndAlso FindOfType(f, GetType(TextBox)) IsNot Nothing, Sub(again) again.Close())
+                      box.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                  End Sub)
+        Click(main, "CyclopsCeilingCalToolStripMenuItem")
+    End Sub
+
+    Public Shared Sub ReferenceVideoCalibration(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "ColorVideoCalibrationToolStripMenuItem")
+        Dim wizard As Form = Shown(Of coRTex.CamTrackCal_Wizard)()
+        seen.Add("ReferenceVideoCalibration=" & wizard.Text)
+        wizard.Hide()
+    End Sub
+
+    Public Shared Sub EyeTrackerCalibration(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "TobiiCalibrationToolStripMenuItem")
+        Dim dialog As Form = Shown(Of coRTex.EyeTrackerCalibrationDialog)()
+        WhenMessageShown(seen, "EyeTrackerCalibration")
+        Press(Find(dialog, "btnStartFinish"))
+        dialog.Hide()
+    End Sub
+
+    Public Shared Sub ExportGloveConfig(main As coRTex.MainForm, seen As List(Of String))
+        WhenShown(Function(f) TypeOf f Is coRTex.ExportGloveConfig,
+                  Sub(dialog)
+                      WhenFileDialogShown(Path.Combine(Path.GetTempPath(), "jobs_glove.gcf"))
+                      Press(Find(dialog, "ButtonSelectDir"))
+                      Dim chosen As String = Find(dialog, "TextBoxFilename").Text
+                      Press(Find(dialog, "ButtonExport"))
+                      seen.Add("ExportGloveConfig=" & chosen & "|" & dialog.Visible)
+                  End Sub)
+        Click(main, "ToolStripMenuItemExportGloveConfig")
+    End Sub
+
+    Public Shared Sub ForcePlates(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "ForcePlateConfigurationToolStripMenuItem")
+        Dim popup As Form = Shown(Of coRTex.ForcePlateConfigPopup)()
+        Press(Find(popup, "m_AddButton"))
+        Dim grid As DataGridView = Find(popup, "m_PlateGrid")
+        seen.Add("ForcePlates=" & grid.Rows.Count & "|" & CStr(grid.Rows(0).Cells(0).Value))
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Owner Is popup).ToList()
+            f.Hide()
+        Next
+        popup.Hide()
+    End Sub
+
+    ' The first control of type kind inside parent, or Nothing.
+    Friend Shared Function FindOfType(parent As Control, kind As Type) As Control
+        For Each c As Control In parent.Controls
+            If kind.IsInstanceOfType(c) Then Return c
+            Dim inner As Control = FindOfType(c, kind)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+End Class
