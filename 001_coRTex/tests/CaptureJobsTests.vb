@@ -1,0 +1,123 @@
+''' <summary>
+''' Post-processing jobs on capture files in one start (the settings file is put back afterwards,
+''' as saving a capture moves the working folder). The engine stand-in loads no capture, so the
+''' jobs that need one answer with the program's own "no capture" checks.
+''' </summary>
+Public Class CaptureJobsStart
+    Public Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "jobs_caps")
+    Public ReadOnly Seen As Dictionary(Of String, String)
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+        File.WriteAllText(Path.Combine(Folder, "a.cap"), "")
+        Seen = LiveJobsStart.StartKeepingSettings("Post,SaveCapture,PackageCapture,TrimCapture,MergeCaptures,ReplaceTracks")
+    End Sub
+End Class
+
+Public Class CaptureJobsTests
+    Implements IClassFixture(Of CaptureJobsStart)
+
+    Private ReadOnly m_Seen As Dictionary(Of String, String)
+
+    Public Sub New(start As CaptureJobsStart)
+        m_Seen = start.Seen
+        Assert.False(m_Seen.ContainsKey("Error"), If(m_Seen.ContainsKey("Error"), m_Seen("Error"), ""))
+    End Sub
+
+    <Fact>
+    Public Sub SavingAnUnnamedCaptureAsksForItsNameThenItsSetupAndMovesToItsFolder()
+        Assert.Equal("Save Capture As...|Save Setup|" & CaptureJobsStart.Folder, m_Seen("SaveCapture"))
+    End Sub
+
+    <Fact>
+    Public Sub PackagingWithNoCaptureLoadedIsRefused()
+        Assert.Equal("No capture loaded to package.", m_Seen("PackageCapture"))
+    End Sub
+
+    <Fact>
+    Public Sub TrimmingWithNoCaptureLoadedIsRefused()
+        Assert.Equal("No capture is loaded to trim.", m_Seen("TrimCapture"))
+    End Sub
+
+    <Fact>
+    Public Sub ACaptureIsAddedToTheMergeListOnce()
+        Assert.Equal("a.cap", m_Seen("MergeCaptures"))
+        Assert.Equal("This capture is already in the merge list", m_Seen("MergeTwice"))
+    End Sub
+
+    <Fact>
+    Public Sub ReplacingTracksWarnsThenAsksForTheCapture()
+        Assert.Equal("This will unload all non-tracks data.", m_Seen("ReplaceTracks"))
+        Assert.Equal("Load Capture", m_Seen("ReplaceTracksFrom"))
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    Public Shared Sub SaveCapture(main As coRTex.MainForm, seen As List(Of String))
+        Dim titles As String = ""
+        WhenFileDialogShown(Path.Combine(CaptureJobsStart.Folder, "walk.cap"), Sub(f)
+                                                                                    titles = f.Text
+                                                                                    WhenFileDialogShown(Path.Combine(CaptureJobsStart.Folder, "walk.cal"), Sub(g) titles &= "|" & g.Text)
+                                                                                End Sub)
+        Click(main, "mnuSaveCapture")
+        seen.Add("SaveCapture=" & titles & "|" & Environment.CurrentDirectory)
+    End Sub
+
+    Public Shared Sub PackageCapture(main As coRTex.MainForm, seen As List(Of String))
+        WhenMessageShown(seen, "PackageCapture")
+        Click(main, "mnuPackageCapture")
+    End Sub
+
+    Public Shared Sub TrimCapture(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "mnuTrimCaptureWithOptions")
+        WhenMessageShown(seen, "TrimCapture")
+        Press(Find(Shown(Of coRTex.ExportOptionsForm)(), "ExportTrimmedCapture_Button"))
+    End Sub
+
+    Public Shared Sub MergeCaptures(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "mnuMergeCaptures")
+        Dim merger As Form = Shown(Of coRTex.CaptureMerger)()
+        WhenCaptureChosen(Path.Combine(CaptureJobsStart.Folder, "a.cap"))
+        Press(Find(merger, "m_btnAddCapture"))
+        seen.Add("MergeCaptures=" & String.Join(",", CType(Find(merger, "m_CapturesToMerge"), TabControl).TabPages.Cast(Of TabPage).Select(Function(p) p.Text)))
+        WhenCaptureChosen(Path.Combine(CaptureJobsStart.Folder, "a.cap"))
+        WhenMessageShown(seen, "MergeTwice")
+        Press(Find(merger, "m_btnAddCapture"))
+        merger.Hide()
+    End Sub
+
+    Public Shared Sub ReplaceTracks(main As coRTex.MainForm, seen As List(Of String))
+        WhenShown(Function(f) f.GetType().Name = "MessageBoxForm",
+                  Sub(box)
+                      seen.Add("ReplaceTracks=" & CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                      FindButton(box, "OK").PerformClick()
+                  End Sub)
+        WhenShown(Function(f) f.Controls.OfType(Of coRTex.LoadCaptureEx)().Any(),
+                  Sub(host)
+                      seen.Add("ReplaceTracksFrom=" & host.Text)
+                      WhenShown(Function(f) f.Modal AndAlso f.Controls.OfType(Of ComboBox)().Any(), Sub(f) f.Close())
+                  End Sub)
+        Click(main, "mnuReplaceTracks")
+    End Sub
+
+    ' Answers the next capture dialog (a file dialog in a window with the capture's options) with
+    ' fileName, then presses its Open button.
+    Friend Shared Sub WhenCaptureChosen(fileName As String)
+        WhenFileDialogShown(fileName)
+        WhenShown(Function(f) f.Controls.OfType(Of coRTex.LoadCaptureEx)().Any(Function(c) c.FileDlgFileName = fileName),
+                  Sub(host) FindButton(host, "Open").PerformClick())
+    End Sub
+
+    ' The button with text inside parent.
+    Friend Shared Function FindButton(parent As Control, text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = text Then Return c
+            Dim inner As Button = FindButton(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+End Class

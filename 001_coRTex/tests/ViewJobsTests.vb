@@ -1,0 +1,72 @@
+''' <summary>
+''' Jobs on what the main window shows, in one start: the composer's presentation preview, the 2-D
+''' view's grid, and the marker sets (new, overview).
+''' </summary>
+Public Class ViewJobsStart
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Post,Presentation,TwoDGridSize,NewMarkerSet,MarkerSetOverview")
+End Class
+
+Public Class ViewJobsTests
+    Implements IClassFixture(Of ViewJobsStart)
+
+    Private ReadOnly m_Seen As Dictionary(Of String, String)
+
+    Public Sub New(start As ViewJobsStart)
+        m_Seen = start.Seen
+        Assert.False(m_Seen.ContainsKey("Error"), If(m_Seen.ContainsKey("Error"), m_Seen("Error"), ""))
+    End Sub
+
+    <Fact>
+    Public Sub ThePresentationPreviewHidesTheMenusAndReturnsToTheModeItCameFrom()
+        Assert.Equal("3,False|2,True", m_Seen("Presentation"))
+    End Sub
+
+    <Fact>
+    Public Sub TheTwoDGridSizeRefusesAValueThatIsNoNumber()
+        Assert.Equal("Invalid Value. Enter an integer in the range [1,100].", m_Seen("TwoDGridSize"))
+    End Sub
+
+    <Fact>
+    Public Sub ANewMarkerSetNeedsAName()
+        Assert.Equal("A marker set name must be entered.", m_Seen("NewMarkerSet"))
+    End Sub
+
+    <Fact>
+    Public Sub TheMarkerSetOverviewCountsTheLoadedSets()
+        Assert.Equal("0 MarkerSets Loaded. Live (0) Post (0)", m_Seen("MarkerSetOverview"))
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    Public Shared Sub Presentation(main As coRTex.MainForm, seen As List(Of String))
+        Click(main.ctlMotionComposer, "PreviewButton")
+        Dim preview As String = coRTex.GlobalScope.g_ProgramMode & "," & main.MenuStripMainForm.Visible
+        Click(coRTex.GlobalScope.PresentationControl1, "buttonReturn")
+        seen.Add("Presentation=" & preview & "|" & coRTex.GlobalScope.g_ProgramMode & "," & main.MenuStripMainForm.Visible)
+    End Sub
+
+    Public Shared Sub TwoDGridSize(main As coRTex.MainForm, seen As List(Of String))
+        Dim box As ToolStripTextBox = main.GridSizeToolStripTextBox
+        box.Text = "ten"
+        WhenMessageShown(seen, "TwoDGridSize")
+        GetType(ToolStripControlHost).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    Public Shared Sub NewMarkerSet(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "mnuNewMarkerSet")
+        Dim dialog As Form = Shown(Of coRTex.NewMarkerSetDialog)()
+        WhenMessageShown(seen, "NewMarkerSet")
+        Press(Find(dialog, "m_btnCreate"))
+        dialog.Hide()
+    End Sub
+
+    Public Shared Sub MarkerSetOverview(main As coRTex.MainForm, seen As List(Of String))
+        Click(main, "MarkerSetOverviewToolStripMenuItem")
+        Dim popup As Form = Shown(Of coRTex.LoadedMarkerSetsOverviewPopup)()
+        seen.Add("MarkerSetOverview=" & popup.Text)
+        popup.Hide()
+    End Sub
+
+End Class
