@@ -3,7 +3,7 @@
 ''' calibration, eye-tracker calibration, glove configuration export and force-plate configuration.
 ''' </summary>
 Public Class CalibrationJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("ContinuousCalibration,KiteCeiling,ReferenceVideoCalibration,EyeTrackerCalibration,ExportGloveConfig,ForcePlates")
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Watchdog,ContinuousCalibration,KiteCeiling,ReferenceVideoCalibration,EyeTrackerCalibration,ExportGloveConfig,ForcePlates")
 End Class
 
 Public Class CalibrationJobsTests
@@ -13,7 +13,7 @@ Public Class CalibrationJobsTests
 
     Public Sub New(start As CalibrationJobsStart)
         m_Seen = start.Seen
-        Assert.False(m_Seen.ContainsKey("Error"), If(m_Seen.ContainsKey("Error"), m_Seen("Error"), ""))
+        DriverSteps.AssertRanClean(m_Seen)
     End Sub
 
     <Fact>

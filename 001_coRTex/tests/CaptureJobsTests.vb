@@ -10,7 +10,7 @@ Public Class CaptureJobsStart
     Public Sub New()
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "a.cap"), "")
-        Seen = LiveJobsStart.StartKeepingSettings("Post,SaveCapture,PackageCapture,TrimCapture,MergeCaptures,ReplaceTracks")
+        Seen = LiveJobsStart.StartKeepingSettings("Watchdog,Post,SaveCapture,PackageCapture,TrimCapture,MergeCaptures,ReplaceTracks")
     End Sub
 End Class
 
@@ -21,7 +21,7 @@ Public Class CaptureJobsTests
 
     Public Sub New(start As CaptureJobsStart)
         m_Seen = start.Seen
-        Assert.False(m_Seen.ContainsKey("Error"), If(m_Seen.ContainsKey("Error"), m_Seen("Error"), ""))
+        DriverSteps.AssertRanClean(m_Seen)
     End Sub
 
     <Fact>

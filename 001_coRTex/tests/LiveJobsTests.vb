@@ -10,7 +10,7 @@ Public Class LiveJobsStart
         ' The session file names the last live session's folder and "Resume live session" as the
         ' option.
         Directory.CreateDirectory(LiveDir)
-        Seen = StartKeepingSettings("ConnectCameras,RecordingSettings,CalibrationWizard", "LastStartupOption=ResumeLiveSession" & vbLf & "LiveModeDirectory=" & LiveDir & vbLf)
+        Seen = StartKeepingSettings("Watchdog,ConnectCameras,RecordingSettings,CalibrationWizard", "LastStartupOption=ResumeLiveSession" & vbLf & "LiveModeDirectory=" & LiveDir & vbLf)
     End Sub
 
     ' Starts the program with steps (and with session as its session file), then puts the session and
@@ -38,7 +38,7 @@ Public Class LiveJobsTests
 
     Public Sub New(start As LiveJobsStart)
         m_Start = start
-        Assert.False(start.Seen.ContainsKey("Error"), If(start.Seen.ContainsKey("Error"), start.Seen("Error"), ""))
+        DriverSteps.AssertRanClean(start.Seen)
     End Sub
 
     <Fact>

@@ -3,7 +3,7 @@
 ''' program; each test reads what one step saw.
 ''' </summary>
 Public Class SetupFilesJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("SaveSystemSetup,LoadCalibration,LoadAnalogSetup,CreateProfile,SaveCaptureList")
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Watchdog,SaveSystemSetup,LoadCalibration,LoadAnalogSetup,CreateProfile,SaveCaptureList")
 End Class
 
 Public Class SetupFilesJobsTests
@@ -13,7 +13,7 @@ Public Class SetupFilesJobsTests
 
     Public Sub New(start As SetupFilesJobsStart)
         m_Seen = start.Seen
-        Assert.False(m_Seen.ContainsKey("Error"), If(m_Seen.ContainsKey("Error"), m_Seen("Error"), ""))
+        DriverSteps.AssertRanClean(m_Seen)
     End Sub
 
     <Fact>
@@ -98,6 +98,28 @@ Partial Friend Class DriverSteps
         Click(manager, "SaveCaptureListAsButton")
         seen.Add("SaveCaptureList=" & String.Join("", IO.File.ReadAllLines(file).Select(Function(l) l.Trim())))
         manager.Close()
+    End Sub
+
+    ' Closes a modal window left open over five seconds (a dialog no step answers, as when a job
+    ' breaks) and notes it, so that the start ends at once instead of at its time-out.
+    Public Shared Sub Watchdog(main As coRTex.MainForm, seen As List(Of String))
+        Dim since As New Dictionary(Of Form, Date)
+        Dim dog As New Timer With {.Interval = 1000}
+        AddHandler dog.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Visible AndAlso o.Modal).ToList()
+                                     If Not since.ContainsKey(f) Then since(f) = Date.Now
+                                     If (Date.Now - since(f)).TotalSeconds < 5 Then Continue For
+                                     seen.Add("Stuck" & seen.Count & "=" & f.Text)
+                                     f.Close()
+                                 Next
+                             End Sub
+        dog.Start()
+    End Sub
+
+    ' Fails with what went wrong when a step threw or left a dialog open.
+    Friend Shared Sub AssertRanClean(seen As Dictionary(Of String, String))
+        Dim wrong As String = String.Join(" ", seen.Where(Function(kv) kv.Key = "Error" OrElse kv.Key.StartsWith("Stuck")).Select(Function(kv) kv.Key & "=" & kv.Value))
+        Assert.True(wrong = "", wrong)
     End Sub
 
     ' The control named name inside parent.

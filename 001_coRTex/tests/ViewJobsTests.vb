@@ -3,7 +3,7 @@
 ''' view's grid, and the marker sets (new, overview).
 ''' </summary>
 Public Class ViewJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Post,Presentation,TwoDGridSize,NewMarkerSet,MarkerSetOverview")
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Watchdog,Post,Presentation,TwoDGridSize,NewMarkerSet,MarkerSetOverview")
 End Class
 
 Public Class ViewJobsTests
@@ -13,7 +13,7 @@ Public Class ViewJobsTests
 
     Public Sub New(start As ViewJobsStart)
         m_Seen = start.Seen
-        Assert.False(m_Seen.ContainsKey("Error"), If(m_Seen.ContainsKey("Error"), m_Seen("Error"), ""))
+        DriverSteps.AssertRanClean(m_Seen)
     End Sub
 
     <Fact>
