@@ -3,7 +3,7 @@
 ''' calibration, eye-tracker calibration, glove configuration export and force-plate configuration.
 ''' </summary>
 Public Class CalibrationJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Watchdog,ContinuousCalibration,KiteCeiling,ReferenceVideoCalibration,EyeTrackerCalibration,ExportGloveConfig,ForcePlates")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,ContinuousCalibration,KiteCeiling,ReferenceVideoCalibration,EyeTrackerCalibration,ExportGloveConfig,ForcePlates")
 End Class
 
 Public Class CalibrationJobsTests

@@ -1,6 +1,5 @@
 ''' <summary>
-''' Post-processing jobs on capture files in one start (the settings file is put back afterwards,
-''' as saving a capture moves the working folder). The engine stand-in loads no capture, so the
+''' Post-processing jobs on capture files in one start. The engine stand-in loads no capture, so the
 ''' jobs that need one answer with the program's own "no capture" checks.
 ''' </summary>
 Public Class CaptureJobsStart
@@ -10,7 +9,7 @@ Public Class CaptureJobsStart
     Public Sub New()
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "a.cap"), "")
-        Seen = LiveJobsStart.StartKeepingSettings("Watchdog,Post,SaveCapture,PackageCapture,TrimCapture,MergeCaptures,ReplaceTracks")
+        Seen = JobStarts.StartKeepingSettings("Watchdog,Post,SaveCapture,PackageCapture,TrimCapture,MergeCaptures,ReplaceTracks")
     End Sub
 End Class
 

@@ -10,25 +10,8 @@ Public Class LiveJobsStart
         ' The session file names the last live session's folder and "Resume live session" as the
         ' option.
         Directory.CreateDirectory(LiveDir)
-        Seen = StartKeepingSettings("Watchdog,ConnectCameras,RecordingSettings,CalibrationWizard", "LastStartupOption=ResumeLiveSession" & vbLf & "LiveModeDirectory=" & LiveDir & vbLf)
+        Seen = JobStarts.StartKeepingSettings("Watchdog,ConnectCameras,RecordingSettings,CalibrationWizard", "LastStartupOption=ResumeLiveSession" & vbLf & "LiveModeDirectory=" & LiveDir & vbLf)
     End Sub
-
-    ' Starts the program with steps (and with session as its session file), then puts the session and
-    ' settings files back, for jobs that change the folder or the way the next start begins.
-    Friend Shared Function StartKeepingSettings(steps As String, Optional session As String = Nothing) As Dictionary(Of String, String)
-        Dim system As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "FenvoLin/Cortex9/UserFiles/System")
-        Dim kept As String() = {Path.Combine(system, "SessionInfo.txt"), Path.Combine(system, "Cortex.xml")}
-        Dim contents = kept.Select(Function(f) If(File.Exists(f), File.ReadAllBytes(f), Nothing)).ToList()
-        Directory.CreateDirectory(system)
-        If session IsNot Nothing Then File.WriteAllText(kept(0), session)
-        Try
-            Return StartTests.Start(steps)
-        Finally
-            For i As Integer = 0 To kept.Length - 1
-                If contents(i) Is Nothing Then File.Delete(kept(i)) Else File.WriteAllBytes(kept(i), contents(i))
-            Next
-        End Try
-    End Function
 End Class
 
 Public Class LiveJobsTests

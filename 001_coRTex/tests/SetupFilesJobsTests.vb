@@ -3,8 +3,29 @@
 ''' program; each test reads what one step saw.
 ''' </summary>
 Public Class SetupFilesJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Watchdog,SaveSystemSetup,LoadCalibration,LoadAnalogSetup,CreateProfile,SaveCaptureList")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,SaveSystemSetup,LoadCalibration,LoadAnalogSetup,CreateProfile,SaveCaptureList")
 End Class
+
+Friend Module JobStarts
+
+    ' Starts the program with steps (and with session as its session file), then puts the session and
+    ' settings files back, so that the next start begins as before (folder, mode, profile, option).
+    Friend Function StartKeepingSettings(steps As String, Optional session As String = Nothing) As Dictionary(Of String, String)
+        Dim system As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "FenvoLin/Cortex9/UserFiles/System")
+        Dim kept As String() = {Path.Combine(system, "SessionInfo.txt"), Path.Combine(system, "Cortex.xml")}
+        Dim contents = kept.Select(Function(f) If(File.Exists(f), File.ReadAllBytes(f), Nothing)).ToList()
+        Directory.CreateDirectory(system)
+        If session IsNot Nothing Then File.WriteAllText(kept(0), session)
+        Try
+            Return StartTests.Start(steps)
+        Finally
+            For i As Integer = 0 To kept.Length - 1
+                If contents(i) Is Nothing Then File.Delete(kept(i)) Else File.WriteAllBytes(kept(i), contents(i))
+            Next
+        End Try
+    End Function
+
+End Module
 
 Public Class SetupFilesJobsTests
     Implements IClassFixture(Of SetupFilesJobsStart)

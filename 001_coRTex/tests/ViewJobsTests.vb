@@ -3,7 +3,7 @@
 ''' view's grid, and the marker sets (new, overview).
 ''' </summary>
 Public Class ViewJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("Watchdog,Post,Presentation,TwoDGridSize,NewMarkerSet,MarkerSetOverview")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,Presentation,TwoDGridSize,NewMarkerSet,MarkerSetOverview")
 End Class
 
 Public Class ViewJobsTests
