@@ -4,9 +4,12 @@
  * It exports every entry point those declare, with the same parameter and return types. Each one
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
  * programs' own code runs with no cameras, capture or model loaded; the few commented below keep
- * what the programs set and read back. IsLicensed answers "not licensed" (-1) for every licence.
+ * what the programs set and read back, or do the plain text work on paths that their names say.
+ * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
+#include <stdio.h>
 #include <string.h>
+#include <unistd.h>
 
 typedef void *P; /* handle, ByRef value (a ByRef Object is a VARIANT *), array */
 typedef struct { unsigned short vt, reserved[3]; long long value[2]; } VARIANT; /* ByVal Object */
@@ -507,18 +510,6 @@ I(EyeTracker_GetNumberOfCalibrationPoints, (void))
 I(EyeTracker_StartCalibration, (int a0, int a1))
 I(FIFO_GetFrameNumber, (void))
 I(FIFO_SetFrameNumber, (int a0))
-I(Filename_Exists, (S a0))
-I(Filename_Exists_VC, (S a0))
-I(Filename_GetDirectory, (S a0, S a1))
-I(Filename_GetName, (S a0, S a1))
-I(Filename_GetSuffix, (S a0, S a1))
-I(Filename_IsLocal, (S a0))
-I(Filename_IsSamePath, (S a0, S a1))
-I(Filename_MakeAbsolute, (S a0))
-I(Filename_MakeRelative, (S a0))
-I(Filename_MakeRelativeTo, (S a0, S a1))
-I(Filename_RemoveSuffix, (S a0))
-I(Filename_ReplaceSuffix, (S a0, S a1))
 I(ForcePlates_AutozeroMultipleFrames, (float a0))
 I(ForcePlates_GetAutozero, (void))
 I(ForcePlates_GetCheckOnPlate, (void))
@@ -1791,3 +1782,87 @@ int SceneControl_SetFile(S file) { CopyText(g_SceneFile, file); return 0; }
 int Filename_InsertPathSymbols(S path, S symbolPath) { CopyText(symbolPath, path); return 0; }
 int Filename_RemovePathSymbols(S symbolPath, S path) { CopyText(path, symbolPath); return 0; }
 int GizmoManager_EnableGizmo(int kind, int iCamera, S mode) { return ++g_nGizmos; }
+
+/* Path helpers: plain text work on a path, in which both '/' and '\\' separate folders. The
+ * directory part has no closing separator; a suffix is the text after the last '.' of the name,
+ * without the dot. The helpers that write a path answer its length. */
+static int IsSep(char c) { return c == '/' || c == '\\'; }
+static char *NameOf(const char *path)
+{
+    const char *name = path;
+    for (; *path; path++) if (IsSep(*path)) name = path + 1;
+    return (char *)name;
+}
+static char *SuffixOf(const char *path) { char *dot = strrchr(NameOf(path), '.'); return dot ? dot : (char *)path + strlen(path); }
+static int IsAbsolute(const char *path) { return IsSep(path[0]) || (path[0] && path[1] == ':'); }
+static void Absolute(const char *path, char *out)
+{
+    out[0] = 0;
+    if (!IsAbsolute(path) && getcwd(out, TEXT_MAX - 1)) strcat(out, "/");
+    strncat(out, path, TEXT_MAX - 1 - strlen(out));
+}
+/* Length of dir when path lies inside it (separators alike), else 0. */
+static int InsideOf(const char *path, const char *dir)
+{
+    int n = strlen(dir);
+    if (n && IsSep(dir[n - 1])) n--;
+    for (int i = 0; i < n; i++) if (path[i] != dir[i] && !(IsSep(path[i]) && IsSep(dir[i]))) return 0;
+    return n && IsSep(path[n]) ? n : 0;
+}
+static int FileExists(const char *path)
+{
+    char name[TEXT_MAX];
+    CopyText(name, path);
+    for (char *c = name; *c; c++) if (*c == '\\') *c = '/';
+    return name[0] && access(name, F_OK) == 0;
+}
+
+int Filename_GetDirectory(S path, S dir)
+{
+    int n = NameOf(path) - path;
+    if (n > 1 && IsSep(path[n - 1])) n--;
+    memmove(dir, path, n);
+    dir[n] = 0;
+    return n;
+}
+int Filename_GetName(S path, S name) { memmove(name, NameOf(path), strlen(NameOf(path)) + 1); return strlen(name); }
+int Filename_GetSuffix(S path, S suffix) { char *dot = SuffixOf(path); CopyText(suffix, *dot ? dot + 1 : dot); return strlen(suffix); }
+int Filename_RemoveSuffix(S path) { *SuffixOf(path) = 0; return strlen(path); }
+int Filename_ReplaceSuffix(S path, S suffix)
+{
+    char *dot = SuffixOf(path);
+    snprintf(dot, TEXT_MAX - (dot - path), ".%s", suffix);
+    return strlen(path);
+}
+int Filename_MakeAbsolute(S path) { char full[TEXT_MAX]; Absolute(path, full); strcpy(path, full); return strlen(path); }
+int Filename_MakeRelativeTo(S path, S dir)
+{
+    int n = InsideOf(path, dir);
+    if (n) memmove(path, path + n + 1, strlen(path + n + 1) + 1);
+    return strlen(path);
+}
+int Filename_MakeRelative(S path) { char cwd[TEXT_MAX]; return Filename_MakeRelativeTo(path, getcwd(cwd, TEXT_MAX) ? cwd : ""); }
+int Filename_IsSamePath(S a, S b)
+{
+    char fa[TEXT_MAX], fb[TEXT_MAX];
+    Absolute(a, fa);
+    Absolute(b, fb);
+    for (int i = 0; fa[i] || fb[i]; i++) if (fa[i] != fb[i] && !(IsSep(fa[i]) && IsSep(fb[i]))) return 0;
+    return 1;
+}
+/* A file is local when it lies in the current directory itself. */
+int Filename_IsLocal(S path)
+{
+    char full[TEXT_MAX], cwd[TEXT_MAX];
+    Absolute(path, full);
+    Filename_GetDirectory(full, full);
+    return getcwd(cwd, TEXT_MAX) && Filename_IsSamePath(full, cwd);
+}
+int Filename_Exists(S path) { return FileExists(path); }
+/* A video-capture name may end in ".vc", standing for its first part ".vc1". */
+int Filename_Exists_VC(S path)
+{
+    char first[TEXT_MAX];
+    snprintf(first, TEXT_MAX, "%s1", path);
+    return FileExists(path) || FileExists(first);
+}
