@@ -1,0 +1,119 @@
+''' <summary>
+''' The Tools and Help menus' jobs, all in one start of the program: each test reads what one job
+''' showed.
+''' </summary>
+Public Class ToolsJobsTests
+    Implements IClassFixture(Of ToolsJobsStart)
+
+    Private ReadOnly seen As Dictionary(Of String, String)
+
+    Public Sub New(start As ToolsJobsStart)
+        seen = start.Seen
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+    End Sub
+
+    <Fact>
+    Public Sub MassModelEditorOffersToCreateAModelThenOpensUnlicensed()
+        Assert.Equal("Your MarkerSet doesn't have a mass model. Create one now?", seen("MassModelAsk"))
+        Assert.Equal("Mass Model Editor (Unlicensed)", seen("MassModel"))
+    End Sub
+
+    <Fact>
+    Public Sub EventDefinerOpensUnlicensedAndEventEditorShowsTheGraphs()
+        Assert.Equal("Event Def (Unlicensed For Live Mode)", seen("EventDefiner"))
+        Assert.Equal("Event Graphs", seen("EventEditor"))
+    End Sub
+
+    <Fact>
+    Public Sub LoadEventDefinitionsAsksForASetupFile()
+        Assert.Equal("Load Event Definitions|Setup Files|*.cal", seen("LoadEventDefinitions"))
+    End Sub
+
+    <Fact>
+    Public Sub TimeLinesOpens()
+        Assert.Equal("Time Lines", seen("TimeLines"))
+    End Sub
+
+    <Fact>
+    Public Sub ColorsHotKeysAndSoundsOpenTheirEditors()
+        Assert.Equal("Colors", seen("Colors"))
+        Assert.Equal("Custom hot keys and tips.", seen("HotKeys"))
+        Assert.Equal("Sound Manager", seen("Sounds"))
+    End Sub
+
+    <Fact>
+    Public Sub StatusBarHistoryShowsTheLogAndRenderDelayOpens()
+        Assert.StartsWith("Status Bar Log|", seen("StatusBarLog"))
+        Assert.Equal("Live Mode 3 D Render Delay", seen("RenderDelay"))
+    End Sub
+
+    <Fact>
+    Public Sub LicencesListEveryProductNotLicensed()
+        Assert.Equal("10|Cortex 9", seen("Licenses"))
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsMouseHelpAndPanelHelp()
+        Assert.Equal("Mouse Controls", seen("MouseHelp"))
+        Assert.StartsWith("Panel help for ", seen("PanelHelp"))
+    End Sub
+
+End Class
+
+Public Class ToolsJobsStart
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("ToolsJobs")
+End Class
+
+Partial Friend Class DriverSteps
+
+    Public Shared Sub ToolsJobs(main As coRTex.MainForm, seen As List(Of String))
+        WhenMessageShown(seen, "MassModelAsk")
+        Opens(main.ToolStripMenuItem_Tools_MassModelEditor, seen, "MassModel")
+        Opens(Item(main, "mnuEventDefiner"), seen, "EventDefiner")
+        Opens(main.mnuEventEditor, seen, "EventEditor")
+        WhenFileDialogShown(seen, "LoadEventDefinitions")
+        main.LoadEventDefinitionsToolStripMenuItem.PerformClick()
+        Opens(main.ToolStripMenuItem_Tools_TimeLines, seen, "TimeLines")
+        Opens(main.ToolStripMenuItem_Tools_Colors, seen, "Colors")
+        Opens(main.ToolStripMenuItem_Tools_HotKeys, seen, "HotKeys")
+        Opens(main.ToolStripMenuItem_Tools_SoundManager, seen, "Sounds")
+        Dim log As Form = Opens(Item(main, "ToolStripMenuItemViewStatusBarHistory"), Nothing, Nothing)
+        seen.Add("StatusBarLog=" & log.Text & "|" & CType(log, coRTex.StatusBarLogPopup).RichTextBox1.Text.Replace(vbLf, " "))
+        log.Close()
+        Opens(main.CamTrakRenderingDelayToolStripMenuItem, seen, "RenderDelay")
+        Dim licences As DataGridView = CType(Opens(main.mnuLicenses, Nothing, Nothing), coRTex.LicenseInfoForm).DataGridView1
+        seen.Add("Licenses=" & licences.RowCount & "|" & CStr(licences.Item(0, 0).Value))
+        licences.FindForm().Close()
+        Opens(main.ToolStripMenuItem_Help_Mouse, seen, "MouseHelp")
+        Opens(main.ToolStripMenuItem_Tools_PanelHelp, seen, "PanelHelp")
+    End Sub
+
+    ' Clicks item and returns the window it opened, first adding key=its title to seen and closing
+    ' it when a key is given.
+    Friend Shared Function Opens(item As ToolStripItem, seen As List(Of String), key As String) As Form
+        Dim before As Form() = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToArray()
+        item.PerformClick()
+        Dim opened As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f))
+        If key IsNot Nothing Then
+            seen.Add(key & "=" & If(opened Is Nothing, "(none)", opened.Text))
+            If opened IsNot Nothing Then opened.Close()
+        End If
+        Return opened
+    End Function
+
+    ' A menu item the main window keeps private.
+    Friend Shared Function Item(main As coRTex.MainForm, name As String) As ToolStripItem
+        Return CType(GetType(coRTex.MainForm).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main), ToolStripItem)
+    End Function
+
+    ' Records the next file dialog as key=title|filter and cancels it.
+    Friend Shared Sub WhenFileDialogShown(seen As List(Of String), key As String)
+        WhenShown(Function(f) f.GetType().Name = "DialogForm",
+                  Sub(box)
+                      Dim dialog As FileDialog = CType(box.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box), FileDialog)
+                      seen.Add(key & "=" & dialog.Title & "|" & dialog.Filter)
+                      box.Close()
+                  End Sub)
+    End Sub
+
+End Class
