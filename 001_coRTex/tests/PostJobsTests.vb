@@ -1,0 +1,103 @@
+''' <summary>
+''' The post-processing, view and graph-page jobs and the Solutions menu, all in one start of the
+''' program (the Solutions item in live mode, the rest after the switch to post mode): each test
+''' reads what one job showed.
+''' </summary>
+Public Class PostJobsTests
+    Implements IClassFixture(Of PostJobsStart)
+
+    Private ReadOnly seen As Dictionary(Of String, String)
+
+    Public Sub New(start As PostJobsStart)
+        seen = start.Seen
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+    End Sub
+
+    <Fact>
+    Public Sub ASolutionStandsBehindItsLicence()
+        Assert.StartsWith("This feature requires a license: GaitTrak", seen("Gait"))
+    End Sub
+
+    <Fact>
+    Public Sub PlayForwardShowsPlayingAndAgainStops()
+        Assert.Equal("1,0,0", seen("Play"))
+    End Sub
+
+    <Fact>
+    Public Sub TrackEditsCheckTheSelectionAndOpenTheIdentifyPopup()
+        Assert.Equal("You must select two markers to exchange.", seen("Exchange"))
+        Assert.Equal("Marker ID", seen("MarkerID"))
+    End Sub
+
+    <Fact>
+    Public Sub AnalyseTemplateShowsItsReport()
+        Assert.Equal("Analyze Template", seen("AnalyzeTemplate"))
+    End Sub
+
+    <Fact>
+    Public Sub ViewOptionsOpenThe3DPopupStoreTheXyzFlagAndCheckTheGridSize()
+        Assert.Equal("Three D", seen("ThreeD"))
+        Assert.Equal("True", seen("AutoScale"))
+        Assert.Equal("Invalid Value. Enter an integer in the range [1,100].", seen("GridSize"))
+    End Sub
+
+    <Fact>
+    Public Sub GraphPagesOpenTheirEditors()
+        Assert.Equal("Analog", seen("AnalogPage"))
+        Assert.Equal("Analog User Sync Dialog", seen("ShiftChannels"))
+        Assert.Equal("ADD Graphs Editor", seen("AsyncPage"))
+    End Sub
+
+    <Fact>
+    Public Sub UserGraphsPrintAsksForAPrinterAndDrawCyclesStoresItsFlag()
+        Assert.Equal("Print", seen("Print"))
+        Assert.Equal("True", seen("DrawCycles"))
+    End Sub
+
+End Class
+
+Public Class PostJobsStart
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("PostJobs")
+End Class
+
+Partial Friend Class DriverSteps
+
+    Public Shared Sub PostJobs(main As coRTex.MainForm, seen As List(Of String))
+        WhenMessageShown(seen, "Gait")
+        main.GaitToolStripMenuItem.PerformClick()
+        ClickModeSwitch(main, "btnPostMode")
+
+        Dim board As coRTex.PostProcessDashBoard = main.ctlPostProcessDashBoard
+        Dim press = Sub(label As Label) GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(label, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        press(board.lbl_PlayForward)
+        Dim playing As Integer = board.lbl_PlayForward.ImageIndex
+        press(board.lbl_PlayForward)
+        seen.Add("Play=" & playing & "," & board.lbl_PlayForward.ImageIndex & "," & board.lbl_PlayBackward.ImageIndex)
+
+        WhenMessageShown(seen, "Exchange")
+        main.ToolStripMenuItem_PostEdit_Exchange.PerformClick()
+        Opens(main.ToolStripMenuItem_PostEdit_MarkerID, seen, "MarkerID")
+        Opens(main.mnuAnalyzeTemplate, seen, "AnalyzeTemplate")
+
+        Opens(main.ToolStripMenuItem_PostEdit_Show, seen, "ThreeD")
+        main.ToolStripMenuItem_XYZ_AutoScale.PerformClick()
+        seen.Add("AutoScale=" & coRTex.GlobalScope.m_LayoutManager.CloneCurrentLayout().GetFlagForViewType("AutoScale", coRTex.GlobalScope.TYPE_XYZ_GRAPHS).ToString())
+        WhenMessageShown(seen, "GridSize")
+        main.GridSizeToolStripTextBox.Text = "abc"
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main.GridSizeToolStripTextBox.TextBox, {New KeyEventArgs(Keys.Enter)})
+
+        Opens(main.EditPageToolStripMenuItem, seen, "AnalogPage")
+        Opens(main.ShiftChannelsToolStripMenuItem, seen, "ShiftChannels")
+        Opens(Item(main, "mnuADDGraphsEditPage"), seen, "AsyncPage")
+
+        WhenShown(Function(f) f.GetType().Name = "DialogForm",
+                  Sub(box)
+                      seen.Add("Print=" & box.Text)
+                      box.Close()
+                  End Sub)
+        main.mnuUserGraphs_Print.PerformClick()
+        main.mnuUserGraphs_DrawCycles.PerformClick()
+        seen.Add("DrawCycles=" & coRTex.GlobalScope.m_LayoutManager.CloneCurrentLayout().GetFlagForViewType("DrawCycles", 8).ToString())
+    End Sub
+
+End Class
