@@ -35,9 +35,9 @@ Public Class PostJobsTests
     End Sub
 
     <Fact>
-    Public Sub ViewOptionsOpenThe3DPopupStoreTheXyzFlagAndCheckTheGridSize()
+    Public Sub ViewOptionsOpenThe3DPopupToggleTheXyzFlagAndCheckTheGridSize()
         Assert.Equal("Three D", seen("ThreeD"))
-        Assert.Equal("True", seen("AutoScale"))
+        AssertToggled(seen("AutoScale"))
         Assert.Equal("Invalid Value. Enter an integer in the range [1,100].", seen("GridSize"))
     End Sub
 
@@ -49,9 +49,16 @@ Public Class PostJobsTests
     End Sub
 
     <Fact>
-    Public Sub UserGraphsPrintAsksForAPrinterAndDrawCyclesStoresItsFlag()
+    Public Sub UserGraphsPrintAsksForAPrinterAndDrawCyclesTogglesItsFlag()
         Assert.Equal("Print", seen("Print"))
-        Assert.Equal("True", seen("DrawCycles"))
+        AssertToggled(seen("DrawCycles"))
+    End Sub
+
+    ' The flag changed and now matches the item's check mark.
+    Private Shared Sub AssertToggled(states As String)
+        Dim flag As String() = states.Split(","c)
+        Assert.NotEqual(flag(0), flag(1))
+        Assert.Equal(flag(2), flag(1))
     End Sub
 
 End Class
@@ -80,8 +87,7 @@ Partial Friend Class DriverSteps
         Opens(main.mnuAnalyzeTemplate, seen, "AnalyzeTemplate")
 
         Opens(main.ToolStripMenuItem_PostEdit_Show, seen, "ThreeD")
-        main.ToolStripMenuItem_XYZ_AutoScale.PerformClick()
-        seen.Add("AutoScale=" & coRTex.GlobalScope.m_LayoutManager.CloneCurrentLayout().GetFlagForViewType("AutoScale", coRTex.GlobalScope.TYPE_XYZ_GRAPHS).ToString())
+        seen.Add("AutoScale=" & Toggles(main.ToolStripMenuItem_XYZ_AutoScale, "AutoScale", coRTex.GlobalScope.TYPE_XYZ_GRAPHS))
         WhenMessageShown(seen, "GridSize")
         main.GridSizeToolStripTextBox.Text = "abc"
         GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main.GridSizeToolStripTextBox.TextBox, {New KeyEventArgs(Keys.Enter)})
@@ -96,8 +102,15 @@ Partial Friend Class DriverSteps
                       box.Close()
                   End Sub)
         main.mnuUserGraphs_Print.PerformClick()
-        main.mnuUserGraphs_DrawCycles.PerformClick()
-        seen.Add("DrawCycles=" & coRTex.GlobalScope.m_LayoutManager.CloneCurrentLayout().GetFlagForViewType("DrawCycles", 8).ToString())
+        seen.Add("DrawCycles=" & Toggles(main.mnuUserGraphs_DrawCycles, "DrawCycles", 8))
     End Sub
+
+    ' Clicks a view option's item and gives back "flag before,flag after,item checked" (the layout
+    ' keeps the flag from one start to the next).
+    Private Shared Function Toggles(item As ToolStripMenuItem, flag As String, viewType As Integer) As String
+        Dim before As Object = coRTex.GlobalScope.m_LayoutManager.CloneCurrentLayout().GetFlagForViewType(flag, viewType)
+        item.PerformClick()
+        Return before & "," & coRTex.GlobalScope.m_LayoutManager.CloneCurrentLayout().GetFlagForViewType(flag, viewType) & "," & item.Checked
+    End Function
 
 End Class
