@@ -107,13 +107,14 @@ Partial Friend Class SmartForm        : Inherits System.Windows.Forms.Form
 #Region "State Save"
     ''' <summary>
     ''' A user close only hides the form, so the instance and its remembered bounds survive for the
-    ''' next LoadOrPop. Closes for any other reason, such as application exit, go ahead. Bounds are
-    ''' captured first in both cases.
+    ''' next LoadOrPop. Closes for any other reason, such as application exit, go ahead, and so does
+    ''' a user close of a modal dialog, which only hides it anyway (hidden instead, under Mono it
+    ''' leaves the main window disabled). Bounds are captured first in all cases.
     ''' </summary>
     Private Sub Me_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         RememberState()
         If m_bHandleClosing Then
-            If e.CloseReason = CloseReason.UserClosing Then
+            If e.CloseReason = CloseReason.UserClosing AndAlso Not Modal Then
                 e.Cancel = True
                 Visible = False
             End If

@@ -49,13 +49,20 @@ Public Class ToolsJobsTests
 
     <Fact>
     Public Sub LicencesListEveryProductNotLicensed()
-        Assert.Equal("10|Cortex 9", seen("Licenses"))
+        Assert.Equal("10|Cortex 9|Expired", seen("Licenses"))
     End Sub
 
     <Fact>
-    Public Sub HelpShowsMouseHelpAndPanelHelp()
+    Public Sub HelpShowsMouseHelpPanelHelpAboutAndBugReporter()
         Assert.Equal("Mouse Controls", seen("MouseHelp"))
         Assert.StartsWith("Panel help for ", seen("PanelHelp"))
+        Assert.Equal("About Cortex", seen("About"))
+        Assert.Equal("Bug Reporter", seen("BugReport"))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAModalDialogGivesTheMainWindowBack()
+        Assert.Equal("True", seen("MainEnabledAfterAbout"))
     End Sub
 
 End Class
@@ -82,10 +89,21 @@ Partial Friend Class DriverSteps
         log.Close()
         Opens(main.CamTrakRenderingDelayToolStripMenuItem, seen, "RenderDelay")
         Dim licences As DataGridView = CType(Opens(main.mnuLicenses, Nothing, Nothing), coRTex.LicenseInfoForm).DataGridView1
-        seen.Add("Licenses=" & licences.RowCount & "|" & CStr(licences.Item(0, 0).Value))
+        seen.Add("Licenses=" & licences.RowCount & "|" & CStr(licences.Item(0, 0).Value) & "|" & CStr(licences.Item(1, 0).Value))
         licences.FindForm().Close()
         Opens(main.ToolStripMenuItem_Help_Mouse, seen, "MouseHelp")
         Opens(main.ToolStripMenuItem_Tools_PanelHelp, seen, "PanelHelp")
+        WhenShown(Function(f) TypeOf f Is coRTex.frmAbout, Sub(f)
+                                                               seen.Add("About=" & f.Text)
+                                                               CType(f, coRTex.frmAbout).cmdOK.PerformClick()
+                                                           End Sub)
+        main.ToolStripMenuItem_Help_AboutMACFS.PerformClick()
+        seen.Add("MainEnabledAfterAbout=" & main.Enabled)
+        WhenShown(Function(f) TypeOf f Is coRTex.BugReporter, Sub(f)
+                                                                  seen.Add("BugReport=" & f.Text)
+                                                                  f.Close()
+                                                              End Sub)
+        main.mnuReportABug.PerformClick()
     End Sub
 
     ' Clicks item and returns the window it opened, first adding key=its title to seen and closing
