@@ -19,6 +19,11 @@ Public Class FileJobsTests
     End Sub
 
     <Fact>
+    Public Sub C3DImportMakesTheCaptureFolderBesideTheFile()
+        Assert.Equal("True", seen("ImportC3DFolder"))
+    End Sub
+
+    <Fact>
     Public Sub ForcesSimmAnalogAndFbxExportsAskWhereToWrite()
         Assert.Equal("Export Forces File|Forces Files (*.forces)|*.forces", seen("ExportForces"))
         Assert.Equal("Export SIMM Motion File|SIMM Motion Files|*.mot", seen("ExportSIMM"))
@@ -69,6 +74,7 @@ End Class
 Partial Friend Class DriverSteps
 
     Public Shared Sub FileJobs(main As coRTex.MainForm, seen As List(Of String))
+        ClickModeSwitch(main, "btnLiveMode")
         Dim asks As New Dictionary(Of String, ToolStripItem) From {
             {"ImportC3D", main.ToolStripMenuItem_File_Import_c3d_file},
             {"ExportForces", main.ToolStripMenuItem_File_Export_Forces_file},
@@ -101,6 +107,28 @@ Partial Friend Class DriverSteps
                   End Sub)
         main.ToolStripMenuItem_File_ImportSkeleton_mod_file.PerformClick()
         Opens(main.SkinDebuggingToolStripMenuItem, seen, "SkinDebug")
+
+        ' Last, as the import moves the current folder: a C3D file chosen, its options confirmed.
+        Dim c3d As String = Path.Combine(Path.GetTempPath(), "jobs_walk.c3d")
+        File.WriteAllText(c3d, "")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "jobs_walk_" & Application.ProductName)
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, c3d))
+        WhenShown(Function(f) TypeOf f Is coRTex.C3DImportDialog, Sub(f) CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick())
+        ' Until the engine stand-in fills the template link-stretch values, refreshing the post
+        ' settings after the import reports a failed conversion: that box is closed here.
+        WhenMessageShown(seen, "ImportC3DMessage")
+        main.ToolStripMenuItem_File_Import_c3d_file.PerformClick()
+        seen.Add("ImportC3DFolder=" & Directory.Exists(folder))
+        File.Delete(c3d)
+        Directory.Delete(folder, True)
+    End Sub
+
+    ' Types name into a file dialog's name box and presses its Open/Save button, as the user does.
+    Friend Shared Sub ChooseFile(box As Form, name As String)
+        Dim dialog As Object = box.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)
+        CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Control).Text = name
+        CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Button).PerformClick()
     End Sub
 
 End Class

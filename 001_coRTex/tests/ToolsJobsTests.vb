@@ -74,6 +74,7 @@ End Class
 Partial Friend Class DriverSteps
 
     Public Shared Sub ToolsJobs(main As coRTex.MainForm, seen As List(Of String))
+        ClickModeSwitch(main, "btnLiveMode")
         WhenMessageShown(seen, "MassModelAsk")
         Opens(main.ToolStripMenuItem_Tools_MassModelEditor, seen, "MassModel")
         Opens(Item(main, "mnuEventDefiner"), seen, "EventDefiner")
