@@ -121,7 +121,6 @@ Partial Friend Class DriverSteps
         main.ToolStripMenuItem_File_Import_c3d_file.PerformClick()
         seen.Add("ImportC3DFolder=" & Directory.Exists(folder))
         File.Delete(c3d)
-        Directory.Delete(folder, True)
     End Sub
 
     ' Types name into a file dialog's name box and presses its Open/Save button, as the user does.
