@@ -108,11 +108,15 @@ Partial Friend Class DriverSteps
         main.ToolStripMenuItem_File_ImportSkeleton_mod_file.PerformClick()
         Opens(main.SkinDebuggingToolStripMenuItem, seen, "SkinDebug")
 
-        ' Last, as the import moves the current folder: a C3D file chosen, its options confirmed.
-        Dim c3d As String = Path.Combine(Path.GetTempPath(), "jobs_walk.c3d")
+        ' Last, as the import moves the current folder (kept for the next start too, so the folders
+        ' of earlier runs go but that one): a C3D file chosen, its options confirmed.
+        Dim c3dDir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "jobs_c3d")).FullName
+        For Each stale As String In Directory.GetDirectories(c3dDir).Where(Function(d) d <> Directory.GetCurrentDirectory())
+            Directory.Delete(stale, True)
+        Next
+        Dim c3d As String = Path.Combine(c3dDir, Guid.NewGuid().ToString("N") & ".c3d")
         File.WriteAllText(c3d, "")
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "jobs_walk_" & Application.ProductName)
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Dim folder As String = Path.ChangeExtension(c3d, Nothing) & "_" & Application.ProductName
         WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, c3d))
         WhenShown(Function(f) TypeOf f Is coRTex.C3DImportDialog, Sub(f) CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick())
         ' Until the engine stand-in fills the template link-stretch values, refreshing the post

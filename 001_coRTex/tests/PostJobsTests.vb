@@ -35,6 +35,11 @@ Public Class PostJobsTests
     End Sub
 
     <Fact>
+    Public Sub ComposerSaveStandsBehindItsLicence()
+        Assert.StartsWith("Save disabled in unlicensed version.", seen("ComposerSave"))
+    End Sub
+
+    <Fact>
     Public Sub ViewOptionsOpenThe3DPopupToggleTheXyzFlagAndCheckTheGridSize()
         Assert.Equal("Three D", seen("ThreeD"))
         AssertToggled(seen("AutoScale"))
@@ -103,6 +108,10 @@ Partial Friend Class DriverSteps
                   End Sub)
         main.mnuUserGraphs_Print.PerformClick()
         seen.Add("DrawCycles=" & Toggles(main.mnuUserGraphs_DrawCycles, "DrawCycles", 8))
+
+        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, Path.Combine(Path.GetTempPath(), "jobs_talk")))
+        WhenMessageShown(seen, "ComposerSave")
+        Item(main.ctlMotionComposer, "SaveAsButton").PerformClick()
     End Sub
 
     ' Clicks a view option's item and gives back "flag before,flag after,item checked" (the layout

@@ -35,10 +35,11 @@ Public Class ToolsJobsTests
     End Sub
 
     <Fact>
-    Public Sub ColorsHotKeysAndSoundsOpenTheirEditors()
+    Public Sub ColorsHotKeysAndSoundsOpenTheirEditorsAndANewSoundIsListed()
         Assert.Equal("Colors", seen("Colors"))
         Assert.Equal("Custom hot keys and tips.", seen("HotKeys"))
         Assert.Equal("Sound Manager", seen("Sounds"))
+        Assert.Equal("Beep", seen("SoundList"))
     End Sub
 
     <Fact>
@@ -84,7 +85,21 @@ Partial Friend Class DriverSteps
         Opens(main.ToolStripMenuItem_Tools_TimeLines, seen, "TimeLines")
         Opens(main.ToolStripMenuItem_Tools_Colors, seen, "Colors")
         Opens(main.ToolStripMenuItem_Tools_HotKeys, seen, "HotKeys")
-        Opens(main.ToolStripMenuItem_Tools_SoundManager, seen, "Sounds")
+        Dim sounds As coRTex.SoundManager = CType(Opens(main.ToolStripMenuItem_Tools_SoundManager, Nothing, Nothing), coRTex.SoundManager)
+        seen.Add("Sounds=" & sounds.Text)
+        ' A new sound from a wave file, named in the box the program asks with, joins the list.
+        Dim wav As String = Path.Combine(Path.GetTempPath(), "jobs_beep.wav")
+        File.WriteAllText(wav, "")
+        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, wav))
+        WhenShown(Function(f) f.Text = "Create a new sound",
+                  Sub(box)
+                      box.Controls.OfType(Of TextBox)().First().Text = "Beep"
+                      CType(box.AcceptButton, Button).PerformClick()
+                  End Sub)
+        sounds.btnAdd.PerformClick()
+        seen.Add("SoundList=" & String.Join("|", sounds.ComboBox1.Items.Cast(Of String)()))
+        sounds.Close()
+        File.Delete(wav)
         Dim log As Form = Opens(Item(main, "ToolStripMenuItemViewStatusBarHistory"), Nothing, Nothing)
         seen.Add("StatusBarLog=" & log.Text & "|" & CType(log, coRTex.StatusBarLogPopup).RichTextBox1.Text.Replace(vbLf, " "))
         log.Close()
@@ -120,9 +135,9 @@ Partial Friend Class DriverSteps
         Return opened
     End Function
 
-    ' A menu item the main window keeps private.
-    Friend Shared Function Item(main As coRTex.MainForm, name As String) As ToolStripItem
-        Return CType(GetType(coRTex.MainForm).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main), ToolStripItem)
+    ' A menu item or tool button its window or control keeps private.
+    Friend Shared Function Item(owner As Object, name As String) As ToolStripItem
+        Return CType(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner), ToolStripItem)
     End Function
 
     ' Records the next file dialog as key=title|filter and cancels it.
