@@ -39,7 +39,7 @@ Public Class ToolsJobsTests
         Assert.Equal("Colors", seen("Colors"))
         Assert.Equal("Custom hot keys and tips.", seen("HotKeys"))
         Assert.Equal("Sound Manager", seen("Sounds"))
-        Assert.Equal("Beep", seen("SoundList"))
+        Assert.Equal("False,True", seen("SoundListed"))
     End Sub
 
     <Fact>
@@ -87,7 +87,10 @@ Partial Friend Class DriverSteps
         Opens(main.ToolStripMenuItem_Tools_HotKeys, seen, "HotKeys")
         Dim sounds As coRTex.SoundManager = CType(Opens(main.ToolStripMenuItem_Tools_SoundManager, Nothing, Nothing), coRTex.SoundManager)
         seen.Add("Sounds=" & sounds.Text)
-        ' A new sound from a wave file, named in the box the program asks with, joins the list.
+        ' A new sound from a wave file, named in the box the program asks with, joins the list (the
+        ' program keeps its sounds between starts: the new one is deleted again).
+        Dim listed As Func(Of Boolean) = Function() sounds.ComboBox1.Items.Contains("Beep")
+        Dim before As Boolean = listed()
         Dim wav As String = Path.Combine(Path.GetTempPath(), "jobs_beep.wav")
         File.WriteAllText(wav, "")
         WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, wav))
@@ -97,7 +100,8 @@ Partial Friend Class DriverSteps
                       CType(box.AcceptButton, Button).PerformClick()
                   End Sub)
         sounds.btnAdd.PerformClick()
-        seen.Add("SoundList=" & String.Join("|", sounds.ComboBox1.Items.Cast(Of String)()))
+        seen.Add("SoundListed=" & before & "," & listed())
+        sounds.btnDelete.PerformClick()
         sounds.Close()
         File.Delete(wav)
         Dim log As Form = Opens(Item(main, "ToolStripMenuItemViewStatusBarHistory"), Nothing, Nothing)
