@@ -35,8 +35,8 @@ Public Class ToolsJobsTests
     End Sub
 
     <Fact>
-    Public Sub ColorsHotKeysAndSoundsOpenTheirEditorsAndANewSoundIsListed()
-        Assert.Equal("Colors", seen("Colors"))
+    Public Sub DarkModeRecoloursHotKeysOpenAndANewSoundIsListed()
+        Assert.Equal("Colors|True|True", seen("Colors"))
         Assert.Equal("Custom hot keys and tips.", seen("HotKeys"))
         Assert.Equal("Sound Manager", seen("Sounds"))
         Assert.Equal("False,True", seen("SoundListed"))
@@ -83,7 +83,15 @@ Partial Friend Class DriverSteps
         WhenFileDialogShown(seen, "LoadEventDefinitions")
         main.LoadEventDefinitionsToolStripMenuItem.PerformClick()
         Opens(main.ToolStripMenuItem_Tools_TimeLines, seen, "TimeLines")
-        Opens(main.ToolStripMenuItem_Tools_Colors, seen, "Colors")
+        ' The dark-mode box recolours the main window, and back (the program keeps the choice).
+        Dim colours As coRTex.ColorsForm = CType(Opens(main.ToolStripMenuItem_Tools_Colors, Nothing, Nothing), coRTex.ColorsForm)
+        Dim shades As New List(Of Color) From {main.BackColor}
+        For i As Integer = 1 To 2
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(colours.CheckBoxDarkMode, {EventArgs.Empty})
+            shades.Add(main.BackColor)
+        Next
+        seen.Add("Colors=" & colours.Text & "|" & (shades(1) <> shades(0)) & "|" & (shades(2) = shades(0)))
+        colours.Close()
         Opens(main.ToolStripMenuItem_Tools_HotKeys, seen, "HotKeys")
         Dim sounds As coRTex.SoundManager = CType(Opens(main.ToolStripMenuItem_Tools_SoundManager, Nothing, Nothing), coRTex.SoundManager)
         seen.Add("Sounds=" & sounds.Text)
