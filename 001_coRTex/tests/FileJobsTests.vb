@@ -24,11 +24,10 @@ Public Class FileJobsTests
     End Sub
 
     <Fact>
-    Public Sub ForcesSimmAnalogAndFbxExportsAskWhereToWrite()
+    Public Sub ForcesSimmAndAnalogExportsAskWhereToWrite()
         Assert.Equal("Export Forces File|Forces Files (*.forces)|*.forces", seen("ExportForces"))
         Assert.Equal("Export SIMM Motion File|SIMM Motion Files|*.mot", seen("ExportSIMM"))
         Assert.Equal("Save Analog Data|Analog Data (*.anb)|*.anb", seen("ExportANB"))
-        Assert.Equal("Select existing FBX file to append data to.|FBX File (*.fbx)|*.fbx", seen("AppendFBX"))
     End Sub
 
     <Fact>
@@ -49,10 +48,11 @@ Public Class FileJobsTests
     End Sub
 
     <Fact>
-    Public Sub ModImportWarnsThenNeedsAMarkerSetAndModExportNeedsCalcium()
+    Public Sub ModImportWarnsThenNeedsAMarkerSetAndModExportAndFbxAppendNeedOne()
         Assert.Equal("This will replace your current skeleton definition. Do you wish to continue?", seen("ImportMODAsk"))
         Assert.Equal("No Marker Set Selected", seen("ImportMOD"))
-        Assert.Equal("Skeleton type is not Calcium", seen("ExportMOD"))
+        Assert.Equal("No Marker Set Selected", seen("ExportMOD"))
+        Assert.Equal("No Marker Set Selected", seen("AppendFBX"))
     End Sub
 
     <Fact>
@@ -80,7 +80,6 @@ Partial Friend Class DriverSteps
             {"ExportForces", main.ToolStripMenuItem_File_Export_Forces_file},
             {"ExportSIMM", main.ExportSIMMMotionFileToolStripMenuItem},
             {"ExportANB", main.SaveAnalogDataAsToolStripMenuItem},
-            {"AppendFBX", Item(main, "ToolStripMenuItem_File_AppendToFBX")},
             {"ImportANC", main.mnuFile_ImportAncFile},
             {"SkeletonFromHTR", main.ToolStripMenuItem_File_CreateSkeletonFromHtrFile}}
         For Each ask In asks
@@ -93,6 +92,7 @@ Partial Friend Class DriverSteps
             {"ExportCRC", main.ToolStripMenuItem_File_Export_crc_file},
             {"ExportAsync", main.ToolStripMenuItem_ExportAsyncDeviceData},
             {"ExportMOD", main.ToolStripMenuItem_File_ExportSkeletonmodFile},
+            {"AppendFBX", Item(main, "ToolStripMenuItem_File_AppendToFBX")},
             {"MakeSlide", main.MakeSlideToolStripMenuItem}}
         For Each check In checks
             WhenMessageShown(seen, check.Key)
@@ -119,9 +119,6 @@ Partial Friend Class DriverSteps
         Dim folder As String = Path.ChangeExtension(c3d, Nothing) & "_" & Application.ProductName
         WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, c3d))
         WhenShown(Function(f) TypeOf f Is coRTex.C3DImportDialog, Sub(f) CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick())
-        ' Until the engine stand-in fills the template link-stretch values, refreshing the post
-        ' settings after the import reports a failed conversion: that box is closed here.
-        WhenMessageShown(seen, "ImportC3DMessage")
         main.ToolStripMenuItem_File_Import_c3d_file.PerformClick()
         seen.Add("ImportC3DFolder=" & Directory.Exists(folder))
         File.Delete(c3d)

@@ -94,9 +94,6 @@ Partial Friend Class DriverSteps
                       CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Button).PerformClick()
                       WhenShown(Function(f) f.Controls.OfType(Of coRTex.LoadCaptureEx)().Any(), Sub(host) host.AcceptButton.PerformClick())
                   End Sub)
-        ' This branch's engine stand-in answers empty link-stretch text, which the post settings'
-        ' refresh after the load reports in a message box.
-        WhenMessageShown(seen, "LoadCaptureBox")
         main.mnuLoadCapture.PerformClick()
         seen.Add("LoadCapture=" & (CurDir() = folder) & "," & (main.DirHistory(0) = folder))
         seen.Add("CaptureFolder=" & folder)
