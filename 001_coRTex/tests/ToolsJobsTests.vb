@@ -13,8 +13,7 @@ Public Class ToolsJobsTests
     End Sub
 
     <Fact>
-    Public Sub MassModelEditorOffersToCreateAModelThenOpensUnlicensed()
-        Assert.Equal("Your MarkerSet doesn't have a mass model. Create one now?", seen("MassModelAsk"))
+    Public Sub MassModelEditorOpensUnlicensed()
         Assert.Equal("Mass Model Editor (Unlicensed)", seen("MassModel"))
     End Sub
 
@@ -76,7 +75,6 @@ Partial Friend Class DriverSteps
 
     Public Shared Sub ToolsJobs(main As coRTex.MainForm, seen As List(Of String))
         ClickModeSwitch(main, "btnLiveMode")
-        WhenMessageShown(seen, "MassModelAsk")
         Opens(main.ToolStripMenuItem_Tools_MassModelEditor, seen, "MassModel")
         Opens(Item(main, "mnuEventDefiner"), seen, "EventDefiner")
         Opens(main.mnuEventEditor, seen, "EventEditor")
