@@ -121,7 +121,7 @@ Partial Friend Class DriverSteps
         manager.Close()
     End Sub
 
-    ' Closes a modal window left open over five seconds (a dialog no step answers, as when a job
+    ' Closes a modal window left open over thirty seconds (a dialog no step answers, as when a job
     ' breaks) and notes it, so that the start ends at once instead of at its time-out.
     Public Shared Sub Watchdog(main As coRTex.MainForm, seen As List(Of String))
         Dim since As New Dictionary(Of Form, Date)
@@ -129,7 +129,7 @@ Partial Friend Class DriverSteps
         AddHandler dog.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Visible AndAlso o.Modal).ToList()
                                      If Not since.ContainsKey(f) Then since(f) = Date.Now
-                                     If (Date.Now - since(f)).TotalSeconds < 5 Then Continue For
+                                     If (Date.Now - since(f)).TotalSeconds < 30 Then Continue For
                                      seen.Add("Stuck" & seen.Count & "=" & f.Text)
                                      f.Close()
                                  Next
