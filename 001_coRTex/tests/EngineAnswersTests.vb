@@ -107,23 +107,6 @@ Partial Friend Class DriverSteps
         Application.DoEvents()
     End Sub
 
-    ' Answers the next file dialog as the user does: types file into its name box and clicks Open.
-    Private Shared Sub WhenFileDialogShown(ByVal file As String)
-        WhenShown(Function(f) f.GetType().Name = "DialogForm",
-                  Sub(form)
-                      Dim dialog As Object = form.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
-                      CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Control).Text = file
-                      CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Button).PerformClick()
-                  End Sub)
-    End Sub
-
-    ' Answers Load Capture's options window and the file dialog it opens with capture.
-    Private Shared Sub ChooseCapture(ByVal capture As String)
-        WhenFileDialogShown(capture)
-        WhenShown(Function(f) f.Controls.OfType(Of coRTex.LoadCaptureEx)().Any() AndAlso Not Application.OpenForms.Cast(Of Form)().Any(Function(d) d.GetType().Name = "DialogForm"),
-                  Sub(host) host.AcceptButton.PerformClick())
-    End Sub
-
     ' Clicks a menu item of the main window that the form keeps to itself.
     Private Shared Sub ClickMenu(ByVal main As coRTex.MainForm, ByVal name As String)
         CType(GetType(coRTex.MainForm).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main), ToolStripMenuItem).PerformClick()
@@ -159,13 +142,13 @@ Partial Friend Class DriverSteps
         ' its Open button loads it. Post: the capture the program records as last loaded; live:
         ' the working folder.
         Job(seen, "LoadCapture", Sub()
-                                     ChooseCapture(Path.Combine(FolderWith(root, "post", "walk.cap"), "walk.cap"))
+                                     WhenCaptureChosen(Path.Combine(FolderWith(root, "post", "walk.cap"), "walk.cap"))
                                      main.mnuLoadCapture.PerformClick()
                                      Dim loaded As String = CStr(GetType(coRTex.MainForm).GetField("m_LastLoadedCapture", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main))
                                      seen.Add("LoadCapture=" & Path.GetFileName(Path.GetDirectoryName(loaded)))
                                  End Sub)
         Job(seen, "LoadCaptureLive", Sub()
-                                         ChooseCapture(Path.Combine(FolderWith(root, "live", "walk.cap"), "walk.cap"))
+                                         WhenCaptureChosen(Path.Combine(FolderWith(root, "live", "walk.cap"), "walk.cap"))
                                          ClickMenu(main, "mnuLoadCaptureLive")
                                          seen.Add("LoadCaptureLive=" & Path.GetFileName(CurDir()))
                                      End Sub)

@@ -117,18 +117,11 @@ Partial Friend Class DriverSteps
         Dim c3d As String = Path.Combine(c3dDir, Guid.NewGuid().ToString("N") & ".c3d")
         File.WriteAllText(c3d, "")
         Dim folder As String = Path.ChangeExtension(c3d, Nothing) & "_" & Application.ProductName
-        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, c3d))
+        WhenFileDialogShown(c3d)
         WhenShown(Function(f) TypeOf f Is coRTex.C3DImportDialog, Sub(f) CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick())
         main.ToolStripMenuItem_File_Import_c3d_file.PerformClick()
         seen.Add("ImportC3DFolder=" & Directory.Exists(folder))
         File.Delete(c3d)
-    End Sub
-
-    ' Types name into a file dialog's name box and presses its Open/Save button, as the user does.
-    Friend Shared Sub ChooseFile(box As Form, name As String)
-        Dim dialog As Object = box.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)
-        CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Control).Text = name
-        CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), Button).PerformClick()
     End Sub
 
 End Class

@@ -109,7 +109,7 @@ Partial Friend Class DriverSteps
         main.mnuUserGraphs_Print.PerformClick()
         seen.Add("DrawCycles=" & Toggles(main.mnuUserGraphs_DrawCycles, "DrawCycles", 8))
 
-        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, Path.Combine(Path.GetTempPath(), "jobs_talk")))
+        WhenFileDialogShown(Path.Combine(Path.GetTempPath(), "jobs_talk"))
         WhenMessageShown(seen, "ComposerSave")
         Item(main.ctlMotionComposer, "SaveAsButton").PerformClick()
     End Sub

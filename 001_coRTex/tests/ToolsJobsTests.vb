@@ -99,7 +99,7 @@ Partial Friend Class DriverSteps
         Dim before As Boolean = listed()
         Dim wav As String = Path.Combine(Path.GetTempPath(), "jobs_beep.wav")
         File.WriteAllText(wav, "")
-        WhenShown(Function(f) f.GetType().Name = "DialogForm", Sub(box) ChooseFile(box, wav))
+        WhenFileDialogShown(wav)
         WhenShown(Function(f) f.Text = "Create a new sound",
                   Sub(box)
                       box.Controls.OfType(Of TextBox)().First().Text = "Beep"
