@@ -4,9 +4,9 @@
  * It exports every entry point those declare, with the same parameter and return types. Each one
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
  * programs' own code runs with no cameras, capture or model loaded; the few commented below keep
- * what the programs set and read back (values, the live devices and additional captures they add),
- * answer bounds and "none" where a zero would stop the callers, or do the plain text work on paths
- * that their names say.
+ * what the programs set and read back (values, the live devices, additional captures and virtual
+ * markers they add), answer bounds and "none" where a zero would stop the callers, or do the plain
+ * text work on paths that their names say.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
@@ -1030,14 +1030,48 @@ I(MocapDevices_StartCalibration, (int a0))
 I(MocapDevices_StartDeviceDriver, (int a0))
 I(MocapDevices_StopCalibration, (int a0))
 I(Model_AddLink, (int a0, int a1, int a2))
-I(Model_AddVMdefinition, (int a0, S a1, int a2, int a3, int a4, int a5, double a6, double a7, double a8, int a9))
+/* The virtual-marker definitions the program adds and edits (Tools, Virtual Marker Definitions):
+ * name, type, the three markers it is built from and its offsets, read back by the same index. */
+#define MAX_VMARKERS 64
+static struct VMarker { char name[TEXT_MAX]; int type, markers[3]; double offsets[3]; } g_VMarkers[MAX_VMARKERS];
+static int g_nVMarkers;
+static int VMarkerOk(int i) { return i >= 0 && i < g_nVMarkers; }
+int Model_EditVMdefinition(short i, S name, int type, int m1, int m2, int m3, double sx, double sy, double sz, int segment)
+{
+    if (!VMarkerOk(i)) return -1;
+    struct VMarker *v = &g_VMarkers[i];
+    CopyText(v->name, name);
+    v->type = type; v->markers[0] = m1; v->markers[1] = m2; v->markers[2] = m3;
+    v->offsets[0] = sx; v->offsets[1] = sy; v->offsets[2] = sz;
+    return i;
+}
+int Model_AddVMdefinition(int i, S name, int type, int m1, int m2, int m3, double sx, double sy, double sz, int segment)
+{
+    if (g_nVMarkers == MAX_VMARKERS) return -1;
+    i = i < 0 || i > g_nVMarkers ? g_nVMarkers : i;
+    memmove(&g_VMarkers[i + 1], &g_VMarkers[i], (g_nVMarkers - i) * sizeof g_VMarkers[0]);
+    g_nVMarkers++;
+    return Model_EditVMdefinition(i, name, type, m1, m2, m3, sx, sy, sz, segment);
+}
+int Model_GetNumberOfVMarkers(void) { return g_nVMarkers; }
+int Model_GetVMarkerName(int i, S name) { CopyText(name, VMarkerOk(i) ? g_VMarkers[i].name : ""); return 0; }
+int Model_GetVMarkerType(int i) { return VMarkerOk(i) ? g_VMarkers[i].type : 0; }
+int Model_GetVMarkerMarkers(int i, int *m1, int *m2, int *m3)
+{
+    if (VMarkerOk(i)) { *m1 = g_VMarkers[i].markers[0]; *m2 = g_VMarkers[i].markers[1]; *m3 = g_VMarkers[i].markers[2]; }
+    return 0;
+}
+int Model_GetVMarkerOffsets(int i, float *sx, float *sy, float *sz)
+{
+    if (VMarkerOk(i)) { *sx = g_VMarkers[i].offsets[0]; *sy = g_VMarkers[i].offsets[1]; *sz = g_VMarkers[i].offsets[2]; }
+    return 0;
+}
 I(Model_ClearAll, (void))
 I(Model_CreateOrthotrakSkeleton, (S a0, S a1))
 I(Model_DeleteAllLinks, (void))
 I(Model_DeleteLink, (int a0))
 I(Model_DeleteMarker, (int a0))
 I(Model_DeleteVMarker, (int a0))
-I(Model_EditVMdefinition, (short a0, S a1, int a2, int a3, int a4, int a5, double a6, double a7, double a8, int a9))
 I(Model_GetCurrentMarker, (void))
 D(Model_GetFilteringDelay, (void))
 I(Model_GetLink, (int a0, P a1, P a2, P a3, P a4))
@@ -1054,7 +1088,6 @@ I(Model_GetModelPoseMarker, (int a0, float a1, float a2, float a3))
 I(Model_GetName, (S a0))
 I(Model_GetNumberOfLinks, (void))
 I(Model_GetNumberOfMarkers, (void))
-I(Model_GetNumberOfVMarkers, (void))
 I(Model_GetRBFiltering, (void))
 I(Model_GetSegmentIndex, (S a0))
 I(Model_GetSkeletonAngleOrder, (void))
@@ -1068,10 +1101,6 @@ I(Model_GetStationaryLock, (void))
 I(Model_GetStationaryLock_AutoOnSettings, (P a0, P a1))
 I(Model_GetStationaryLock_nFramesBack, (void))
 I(Model_GetTemplateType, (void))
-I(Model_GetVMarkerMarkers, (int a0, P a1, P a2, P a3))
-I(Model_GetVMarkerName, (int a0, S a1))
-I(Model_GetVMarkerOffsets, (int a0, P a1, P a2, P a3))
-I(Model_GetVMarkerType, (int a0))
 I(Model_GetVMJoinDef, (int a0, int a1, P a2, P a3, P a4, P a5))
 I(Model_ImportProp, (S a0))
 I(Model_InsertMarker, (int a0))

@@ -1,0 +1,136 @@
+''' <summary>
+''' More jobs in one start: the data views, the graph pages, virtual-marker definitions, HTR and
+''' project export with nothing loaded, and a workflow run.
+''' </summary>
+Public Class MoreJobsStart
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,GraphPages,VirtualMarkers,ExportHtrPrj,Workflow")
+End Class
+
+Public Class MoreJobsTests
+    Implements IClassFixture(Of MoreJobsStart)
+
+    Private ReadOnly m_Seen As Dictionary(Of String, String)
+
+    Public Sub New(start As MoreJobsStart)
+        m_Seen = start.Seen
+        DriverSteps.AssertRanClean(m_Seen)
+    End Sub
+
+    <Fact>
+    Public Sub EachDataViewBindsTheSelectedPaneWithNoErrorBox()
+        Assert.Equal("2,1,9,10,11,8,0,13,14,15,5", m_Seen("DataViews"))
+        Assert.Equal("Analysis", m_Seen("AnalysisForm"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAnalogPageIsAddedAndRemovedAndTheDeviceGraphsEditorOpens()
+        Assert.Equal("ADD Graphs Editor", m_Seen("ADDGraphsEditor"))
+    End Sub
+
+    <Fact>
+    Public Sub AnAddedVirtualMarkerIsCountedAndAnEditChangesIt()
+        Assert.Equal("V_1|V_2|Knee,3|Hip,4", m_Seen("VirtualMarkers"))
+    End Sub
+
+    <Fact>
+    Public Sub HtrExportNeedsAMarkerSetAndPrjExportAsksWhereToSave()
+        Assert.Equal("Mo MarkerSet to export HTR for", m_Seen("ExportHtr"))
+        Assert.Equal("Export Project File|Project Files (*.prj)|*.prj", m_Seen("ExportPrj"))
+    End Sub
+
+    <Fact>
+    Public Sub AWorkflowRunsItsTaskAndSaysSo()
+        Assert.Equal("Tasks completed", m_Seen("WorkflowDone"))
+        Assert.Equal(CStr(coRTex.GlobalScope.TYPE_3D_PERSPECTIVE), m_Seen("Workflow"))
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    ' Binds the selected pane to each view of the Data View menu in turn: the pane types in order
+    ' (an error box is left to the watchdog, which notes it). The web view is left out: Mono's
+    ' WebBrowser has no engine here, so it gives the view no document to write into.
+    Public Shared Sub DataViews(main As coRTex.MainForm, seen As List(Of String))
+        Dim types As New List(Of Integer)
+        For Each view As ToolStripItem In {main.ToolStripMenuItem_DataViews_2D_Display, main.ToolStripMenuItem_Dataviews_ColorVideo, main.ToolStripMenuItem_DataViews_SkeletonGraphs,
+                                           main.ToolStripMenuItem_DataViews_AnalysisGraphs, Item(main, "ToolStripMenuItem_DataViews_DocView"),
+                                           main.ToolStripMenuItem_DataViews_PresentationGraphs, main.ToolStripMenuItem_DataViews_EmptyView, main.ToolStripMenuItem_DataViews_SolverStats,
+                                           main.SkyFeedbackToolStripMenuItem, main.AsyncDeviceGraphsToolStripMenuItem, main.ToolStripMenuItem_DataViews_AnalogDisplay}
+            view.PerformClick()
+            Application.DoEvents()
+            types.Add(main.GraphicsControl.GetPaneDataType(main.GraphicsControl.GetSelectedPaneIndex()))
+        Next
+        seen.Add("DataViews=" & String.Join(",", types))
+        Dim analysis As Form = Shown(Of coRTex.AnalysisForm)()
+        seen.Add("AnalysisForm=" & If(analysis Is Nothing, "(none)", analysis.Text))
+        If analysis IsNot Nothing Then analysis.Hide()
+    End Sub
+
+    ' On the analog display (bound last above): add a page, remove it; then the async-device
+    ' graphs' Edit Page.
+    Public Shared Sub GraphPages(main As coRTex.MainForm, seen As List(Of String))
+        main.AddPageToolStripMenuItem.PerformClick()
+        main.RemovePageToolStripMenuItem.PerformClick()
+        Opens(Item(main, "mnuADDGraphsEditPage"), seen, "ADDGraphsEditor")
+    End Sub
+
+    ' Tools, Virtual Marker Definitions: the name offered, OK adds "Knee" (type 3), the name offered
+    ' next; then editing marker 0 shows it and OK changes it to "Hip" (type 4).
+    Public Shared Sub VirtualMarkers(main As coRTex.MainForm, seen As List(Of String))
+        Dim names As New List(Of String)
+        main.ToolStripMenuItem_Tools_VirtualMarkerDefinitions.PerformClick()
+        Dim form As Form = Shown(Of coRTex.VMdefnForm)()
+        Dim name As Control = form.Controls.OfType(Of TextBox)().First()
+        Dim type As NumericUpDown = form.Controls.OfType(Of NumericUpDown)().First()
+        names.Add(name.Text)
+        name.Text = "Knee"
+        type.Value = 3
+        form.AcceptButton.PerformClick()
+        main.ToolStripMenuItem_Tools_VirtualMarkerDefinitions.PerformClick()
+        names.Add(name.Text)
+        form.CancelButton.PerformClick()
+        coRTex.ModelEditTools.EditVMarker(0)
+        names.Add(name.Text & "," & type.Value)
+        name.Text = "Hip"
+        type.Value = 4
+        form.AcceptButton.PerformClick()
+        coRTex.ModelEditTools.EditVMarker(0)
+        names.Add(name.Text & "," & type.Value)
+        form.CancelButton.PerformClick()
+        seen.Add("VirtualMarkers=" & String.Join("|", names))
+    End Sub
+
+    ' File, Export HTR, Save As with no marker set; Import Legacy Data's Export PRJ, cancelled.
+    Public Shared Sub ExportHtrPrj(main As coRTex.MainForm, seen As List(Of String))
+        main.ToolStripMenuItem_File_Export_Htr_file.PerformClick()
+        Dim popup As Form = Shown(Of coRTex.SkeletonOptionsPopup)()
+        WhenMessageShown(seen, "ExportHtr")
+        Press(Find(popup, "SaveHtrAs"))
+        popup.Close()
+        main.ImportLegacyDataToolStripMenuItem.PerformClick()
+        Dim legacy As Form = Shown(Of coRTex.LegacyDataDialog)()
+        WhenFileDialogShown(seen, "ExportPrj")
+        Press(Find(legacy, "m_btnExportPrj"))
+        legacy.Close()
+    End Sub
+
+    ' Workflow tab: adds the 3D Perspective View task, Go, and waits for the run's message; then
+    ' the selected pane's type.
+    Public Shared Sub Workflow(main As coRTex.MainForm, seen As List(Of String))
+        Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
+        flow.PopulateCategoryPicker()
+        CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = "Data Views"
+        CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.HotKeyTask.ThreeDData
+        Press(Find(flow, "m_btnAdd"))
+        WhenMessageShown(seen, "WorkflowDone")
+        Item(flow, "GoButton").PerformClick()
+        Dim deadline As Date = Date.Now.AddSeconds(20)
+        Do Until seen.Any(Function(l) l.StartsWith("WorkflowDone=")) OrElse Date.Now > deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        seen.Add("Workflow=" & main.GraphicsControl.GetPaneDataType(main.GraphicsControl.GetSelectedPaneIndex()))
+    End Sub
+
+End Class
