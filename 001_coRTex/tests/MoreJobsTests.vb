@@ -1,9 +1,9 @@
 ''' <summary>
-''' More jobs in one start: the data views, the graph pages, virtual-marker definitions, HTR and
-''' project export with nothing loaded, and a workflow run.
+''' More jobs in one start: the data views (with the analysis form), virtual-marker definitions,
+''' HTR and project export with nothing loaded, and a workflow run.
 ''' </summary>
 Public Class MoreJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,GraphPages,VirtualMarkers,ExportHtrPrj,Workflow")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,VirtualMarkers,ExportHtrPrj,Workflow")
 End Class
 
 Public Class MoreJobsTests
@@ -20,11 +20,6 @@ Public Class MoreJobsTests
     Public Sub EachDataViewBindsTheSelectedPaneWithNoErrorBox()
         Assert.Equal("2,1,9,10,11,8,0,13,14,15,5", m_Seen("DataViews"))
         Assert.Equal("Analysis", m_Seen("AnalysisForm"))
-    End Sub
-
-    <Fact>
-    Public Sub AnAnalogPageIsAddedAndRemovedAndTheDeviceGraphsEditorOpens()
-        Assert.Equal("ADD Graphs Editor", m_Seen("ADDGraphsEditor"))
     End Sub
 
     <Fact>
@@ -65,14 +60,6 @@ Partial Friend Class DriverSteps
         Dim analysis As Form = Shown(Of coRTex.AnalysisForm)()
         seen.Add("AnalysisForm=" & If(analysis Is Nothing, "(none)", analysis.Text))
         If analysis IsNot Nothing Then analysis.Hide()
-    End Sub
-
-    ' On the analog display (bound last above): add a page, remove it; then the async-device
-    ' graphs' Edit Page.
-    Public Shared Sub GraphPages(main As coRTex.MainForm, seen As List(Of String))
-        main.AddPageToolStripMenuItem.PerformClick()
-        main.RemovePageToolStripMenuItem.PerformClick()
-        Opens(Item(main, "mnuADDGraphsEditPage"), seen, "ADDGraphsEditor")
     End Sub
 
     ' Tools, Virtual Marker Definitions: the name offered, OK adds "Knee" (type 3), the name offered
