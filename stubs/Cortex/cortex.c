@@ -357,7 +357,9 @@ I(DEV_GetActionCount, (P a0))
 I(DEV_GetActionName, (P a0, int a1, S a2))
 H(DEV_GetChild, (P a0, int a1))
 I(DEV_GetChildCount, (P a0))
-I(DEV_GetChildType, (P a0))
+/* No device here has child devices (DEV_GetChildCount answers 0): the child type is
+ * GenericDevice (14), which the device editor takes for none. */
+int DEV_GetChildType(P dev) { return 14; }
 I(DEV_GetEnabled, (P a0))
 I(DEV_GetPropertiesCount, (P a0))
 I(DEV_GetPropertyIsReadonly, (P a0, S a1))
