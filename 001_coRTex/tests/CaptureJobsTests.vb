@@ -90,7 +90,7 @@ Partial Friend Class DriverSteps
     Public Shared Sub ReplaceTracks(main As coRTex.MainForm, seen As List(Of String))
         WhenShown(Function(f) f.GetType().Name = "MessageBoxForm",
                   Sub(box)
-                      seen.Add("ReplaceTracks=" & CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                      seen.Add("ReplaceTracks=" & MessageText(box))
                       FindButton(box, "OK").PerformClick()
                   End Sub)
         WhenShown(Function(f) f.Controls.OfType(Of coRTex.LoadCaptureEx)().Any(),

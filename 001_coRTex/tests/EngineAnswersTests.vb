@@ -87,7 +87,7 @@ Partial Friend Class DriverSteps
         Dim poll As New Timer With {.Interval = 200}
         AddHandler poll.Tick, Sub()
                                   For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm").ToList()
-                                      Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)).Replace(vbCr, " ").Replace(vbLf, " ")
+                                      Dim text As String = MessageText(box)
                                       Dim i As Integer = seen.FindIndex(Function(l) l.StartsWith(s_Job & "Box="))
                                       If i < 0 Then seen.Add(s_Job & "Box=" & text) Else seen(i) &= " | " & text
                                       box.Close()
@@ -105,16 +105,6 @@ Partial Friend Class DriverSteps
             seen.Add(name & "Error=" & ex.ToString().Replace(vbLf, " "))
         End Try
         Application.DoEvents()
-    End Sub
-
-    ' Clicks a menu item of the main window that the form keeps to itself.
-    Private Shared Sub ClickMenu(ByVal main As coRTex.MainForm, ByVal name As String)
-        CType(GetType(coRTex.MainForm).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main), ToolStripMenuItem).PerformClick()
-    End Sub
-
-    ' Clicks a control as the user does (a check box changes its check first).
-    Private Shared Sub ClickControl(ByVal control As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
     End Sub
 
     ' Makes a folder of the given name with the named files in it (a line of text each: the
@@ -149,13 +139,13 @@ Partial Friend Class DriverSteps
                                  End Sub)
         Job(seen, "LoadCaptureLive", Sub()
                                          WhenCaptureChosen(Path.Combine(FolderWith(root, "live", "walk.cap"), "walk.cap"))
-                                         ClickMenu(main, "mnuLoadCaptureLive")
+                                         Click(main, "mnuLoadCaptureLive")
                                          seen.Add("LoadCaptureLive=" & Path.GetFileName(CurDir()))
                                      End Sub)
 
         Job(seen, "AdditionalCaptures", Sub()
                                             Dim folder As String = FolderWith(root, "more", "walk.cap", "more.cap")
-                                            ClickMenu(main, "ManageAdditionalCapturesToolStripMenuItem")
+                                            Click(main, "ManageAdditionalCapturesToolStripMenuItem")
                                             Dim dialog As Form = Application.OpenForms.OfType(Of coRTex.AdditionalCapturesDialog)().First()
                                             For Each capture As String In {"walk.cap", "more.cap"}
                                                 WhenFileDialogShown(Path.Combine(folder, capture))
@@ -185,7 +175,7 @@ Partial Friend Class DriverSteps
                                        Dim quick As Form = Application.OpenForms.OfType(Of coRTex.frmQuickFiles1)().First()
                                        Dim tree As Object = quick.Controls.Find("DirTree", True)(0)
                                        tree.SelectedDirectory = New DirectoryInfo(folder)
-                                       ClickControl(quick.Controls.Find("CheckBoxCal", True)(0))
+                                       Press(Find(quick, "CheckBoxCal"))
                                        Dim list As DataGridView = CType(quick.Controls.Find("FileList", True)(0), DataGridView)
                                        Dim row As Integer = list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "walk.cal").Index
                                        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {New DataGridViewCellEventArgs(0, row)})

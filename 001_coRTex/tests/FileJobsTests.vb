@@ -101,7 +101,7 @@ Partial Friend Class DriverSteps
         ' The import asks first; answered, it goes on to its own check.
         WhenShown(Function(f) f.GetType().Name = "MessageBoxForm",
                   Sub(box)
-                      seen.Add("ImportMODAsk=" & CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)))
+                      seen.Add("ImportMODAsk=" & MessageText(box))
                       box.Close()
                       WhenMessageShown(seen, "ImportMOD")
                   End Sub)

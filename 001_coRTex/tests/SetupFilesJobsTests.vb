@@ -143,16 +143,6 @@ Partial Friend Class DriverSteps
         Assert.True(wrong = "", wrong)
     End Sub
 
-    ' The control named name inside parent.
-    Friend Shared Function Find(parent As Control, name As String) As Control
-        Return parent.Controls.Find(name, True)(0)
-    End Function
-
-    ' Clicks a button or any other control as the user does.
-    Friend Shared Sub Press(target As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {EventArgs.Empty})
-    End Sub
-
     ' Clicks the menu item, tool-strip button or control that owner keeps under name (the forms keep
     ' some of them private).
     Friend Shared Sub Click(owner As Control, name As String)

@@ -161,8 +161,17 @@ Partial Friend Class DriverSteps
 
     ' Clicks one of the two buttons of the Live/Post switch, as the user does.
     Private Shared Sub ClickModeSwitch(main As coRTex.MainForm, buttonName As String)
-        Dim button As Control = main.m_ProgramModeSwitch.Controls.Find(buttonName, True)(0)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+        Press(Find(main.m_ProgramModeSwitch, buttonName))
+    End Sub
+
+    ' The control named name inside parent.
+    Friend Shared Function Find(parent As Control, name As String) As Control
+        Return parent.Controls.Find(name, True)(0)
+    End Function
+
+    ' Clicks a button or any other control as the user does (a check box changes its check first).
+    Friend Shared Sub Press(target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {EventArgs.Empty})
     End Sub
 
     ' Runs act on the newest shown form that matches, as soon as it shows: for a modal dialog or a
@@ -179,14 +188,18 @@ Partial Friend Class DriverSteps
         poll.Start()
     End Sub
 
-    ' Records the text of the next message box under key (one line) and closes it with its first
-    ' button's answer (Mono's message box form keeps its text in a private field).
+    ' Records the text of the next message box under key and closes it.
     Friend Shared Sub WhenMessageShown(seen As List(Of String), key As String)
         WhenShown(Function(f) f.GetType().Name = "MessageBoxForm",
                   Sub(box)
-                      seen.Add(key & "=" & CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)).Replace(vbCr, " ").Replace(vbLf, " "))
+                      seen.Add(key & "=" & MessageText(box))
                       box.Close()
                   End Sub)
     End Sub
+
+    ' A message box's text on one line (Mono's message box form keeps it in a private field).
+    Friend Shared Function MessageText(box As Form) As String
+        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box)).Replace(vbCr, " ").Replace(vbLf, " ")
+    End Function
 
 End Class

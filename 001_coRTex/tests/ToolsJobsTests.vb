@@ -85,7 +85,7 @@ Partial Friend Class DriverSteps
         Dim colours As coRTex.ColorsForm = CType(Opens(main.ToolStripMenuItem_Tools_Colors, Nothing, Nothing), coRTex.ColorsForm)
         Dim shades As New List(Of Color) From {main.BackColor}
         For i As Integer = 1 To 2
-            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(colours.CheckBoxDarkMode, {EventArgs.Empty})
+            Press(colours.CheckBoxDarkMode)
             shades.Add(main.BackColor)
         Next
         seen.Add("Colors=" & colours.Text & "|" & (shades(1) <> shades(0)) & "|" & (shades(2) = shades(0)))

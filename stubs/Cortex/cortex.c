@@ -1913,13 +1913,6 @@ static int InsideOf(const char *path, const char *dir)
     for (int i = 0; i < n; i++) if (path[i] != dir[i] && !(IsSep(path[i]) && IsSep(dir[i]))) return 0;
     return n && IsSep(path[n]) ? n : 0;
 }
-static int FileExists(const char *path)
-{
-    char name[TEXT_MAX];
-    CopyText(name, path);
-    for (char *c = name; *c; c++) if (*c == '\\') *c = '/';
-    return name[0] && access(name, F_OK) == 0;
-}
 
 int Filename_GetDirectory(S path, S dir)
 {
@@ -1962,11 +1955,17 @@ int Filename_IsLocal(S path)
     Filename_GetDirectory(full, full);
     return getcwd(cwd, TEXT_MAX) && Filename_IsSamePath(full, cwd);
 }
-int Filename_Exists(S path) { return FileExists(path); }
+int Filename_Exists(S path)
+{
+    char name[TEXT_MAX];
+    CopyText(name, path);
+    for (char *c = name; *c; c++) if (*c == '\\') *c = '/';
+    return name[0] && access(name, F_OK) == 0;
+}
 /* A video-capture name may end in ".vc", standing for its first part ".vc1". */
 int Filename_Exists_VC(S path)
 {
     char first[TEXT_MAX];
     snprintf(first, TEXT_MAX, "%s1", path);
-    return FileExists(path) || FileExists(first);
+    return Filename_Exists(path) || Filename_Exists(first);
 }
