@@ -246,14 +246,13 @@ namespace VolumeBuilder {
 
         public void OpenConfiguration(String FileName) {
             // Both the local list and the DLL are emptied before reading. A failing Read leaves
-            // the project with no cameras.
+            // the project with no cameras and no file name, so Save asks where to write.
             int[] selection = GetSelectedRows();
             m_CamerasGrid.ClearSelection();
             m_DataSource.Clear();
             CortexDLL.Project_RemoveAllCameras();
             ApplicationConfiguration appConfig = new ApplicationConfiguration();
-            if (appConfig.Read(FileName))
-                m_LoadedFileName = FileName;
+            m_LoadedFileName = appConfig.Read(FileName) ? FileName : null;
             int ncams = appConfig.GetNumberOfCameras();
             for (int icam = 0; icam < ncams; ++icam) {
                 // The camera is added to the DLL before CameraProperties is built for it, so the

@@ -354,4 +354,20 @@ public class MainFormTests : IDisposable
         Assert.Equal("not a configuration", File.ReadAllText(file));
         Assert.True(File.Exists(named));
     }
+
+    [Fact]
+    public void SaveAfterAFailedOpenLeavesThePreviousFileAsItWas()
+    {
+        string layout = Path.Combine(m_Dir, "layout.mvb"), file = Path.Combine(m_Dir, "notes.mvb");
+        File.WriteAllText(file, "not a configuration");
+        AddCameras(1);
+        m_Form.SaveConfiguration(layout);
+        string saved = File.ReadAllText(layout);
+        AnswerDialogs(Path.Combine(m_Dir, "named.mvb"));
+
+        m_Form.OpenConfiguration(file);
+        Click("mnuSaveConfig");
+
+        Assert.Equal(saved, File.ReadAllText(layout));
+    }
 }
