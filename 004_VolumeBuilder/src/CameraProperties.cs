@@ -130,6 +130,8 @@ namespace VolumeBuilder
                 }
 
                 CortexDLL.Camera_SetPosition(Index, six);
+                // Marked here, as the property grid reports no edit that it shows rounded.
+                Program.g_Main.m_bIsDirty = true;
             }
 
         }
@@ -166,6 +168,7 @@ namespace VolumeBuilder
                 }
 
                 CortexDLL.Camera_SetPosition(Index, six);
+                Program.g_Main.m_bIsDirty = true;
             }
 
         }

@@ -10,7 +10,7 @@ namespace VolumeBuilder {
         private List<CameraProperties> m_Cameras;
         private BindingSource m_DataSource;
         private int m_iGizmoIndex;
-        private bool m_bIsDirty;
+        internal bool m_bIsDirty;
         private String m_LoadedFileName;
 
         public MainForm() {

@@ -156,6 +156,21 @@ public class MainFormTests : IDisposable
     }
 
     [Fact]
+    public void APositionEditShownRoundedMakesNewAsk()
+    {
+        AddCameras(1);
+        m_Form.SaveConfiguration(Path.Combine(m_Dir, "layout.mvb"));
+        SelectRow(0);
+        Edit("Position", "(1, 2, 3.25)");
+        List<string> dialogs = AnswerDialogs(null, "Cancel");
+
+        Click("mnuNewConfig");
+
+        Assert.Equal(new[] { "MessageBoxForm: Save?" }, dialogs);
+        Assert.Single(Rows());
+    }
+
+    [Fact]
     public void AddAndRemoveButtonsChangeTheCameras()
     {
         AddCameras(3);
