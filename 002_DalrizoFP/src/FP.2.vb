@@ -256,10 +256,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).A = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).A = value Then
+                    Return
+                End If
                 SetFPA(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -280,10 +280,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).B = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).B = value Then
+                    Return
+                End If
                 SetFPB(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -305,10 +305,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).Az0 = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).Az0 = value Then
+                    Return
+                End If
                 SetFPAz0(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -334,10 +334,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Boolean)
-            If DirectCast(devices(deviceIndex), Device).IsAz0Enable = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).IsAz0Enable = value Then
+                    Return
+                End If
                 SetFPAz0Enable(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -359,10 +359,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Boolean)
-            If DirectCast(devices(deviceIndex), Device).IsOutLimited = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).IsOutLimited = value Then
+                    Return
+                End If
                 SetFPOutLimit(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -383,10 +383,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Integer)
-            If DirectCast(devices(deviceIndex), Device).PosLimit = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).PosLimit = value Then
+                    Return
+                End If
                 SetFPPosLimit(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -407,10 +407,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Integer)
-            If DirectCast(devices(deviceIndex), Device).NegLimit = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).NegLimit = value Then
+                    Return
+                End If
                 SetFPNegLimit(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -449,10 +449,10 @@ Partial Public Class FP
         End Get
         Set(ByVal value As Boolean)
             ' This setter does not check Is8x8Available. Any change is passed to SetFP8x8Enable.
-            If DirectCast(devices(deviceIndex), Device).Is8x8 = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).Is8x8 = value Then
+                    Return
+                End If
                 SetFP8x8Enable(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -491,10 +491,10 @@ Partial Public Class FP
             ' If the device has no current output, the assignment is dropped without logging an
             ' error. Because the capability test comes first, the stored mode is not compared in
             ' that case.
-            If DirectCast(devices(deviceIndex), Device).IsCurrentAvailable = False OrElse DirectCast(devices(deviceIndex), Device).OutMode = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).IsCurrentAvailable = False OrElse DirectCast(devices(deviceIndex), Device).OutMode = value Then
+                    Return
+                End If
                 SetFPOutMode(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -532,10 +532,10 @@ Partial Public Class FP
         Set(ByVal value As STARTUP)
             ' If the device reports IsStartupAvailable as False, the assignment is ignored
             ' silently.
-            If DirectCast(devices(deviceIndex), Device).IsStartupAvailable = False OrElse DirectCast(devices(deviceIndex), Device).Startup = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).IsStartupAvailable = False OrElse DirectCast(devices(deviceIndex), Device).Startup = value Then
+                    Return
+                End If
                 SetFPStartup(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -572,10 +572,10 @@ Partial Public Class FP
         Set(ByVal value As Boolean)
             ' If the device reports IsOldAvailable as False, the assignment is ignored silently,
             ' even when the value differs from Old.
-            If DirectCast(devices(deviceIndex), Device).IsOldAvailable = False OrElse DirectCast(devices(deviceIndex), Device).Old = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).IsOldAvailable = False OrElse DirectCast(devices(deviceIndex), Device).Old = value Then
+                    Return
+                End If
                 SetFPOld(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -599,10 +599,10 @@ Partial Public Class FP
         Set(ByVal value As CALC_MODE)
             ' The mode changes only on devices that report IsCalcModeAvailable. On other devices
             ' the assignment is dropped silently.
-            If DirectCast(devices(deviceIndex), Device).IsCalcModeAvailable = False OrElse DirectCast(devices(deviceIndex), Device).CalcMode = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).IsCalcModeAvailable = False OrElse DirectCast(devices(deviceIndex), Device).CalcMode = value Then
+                    Return
+                End If
                 SetFPCalcMode(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -653,10 +653,10 @@ Partial Public Class FP
         Set(ByVal value As Boolean)
             ' This setter does not check Is12chInAvailable. Any change is passed to
             ' SetFP12chEnable.
-            If DirectCast(devices(deviceIndex), Device).Is12chIn = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).Is12chIn = value Then
+                    Return
+                End If
                 SetFP12chEnable(DirectCast(devices(deviceIndex), Device), value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -681,10 +681,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).Itf_3x3_1(range, pos) = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).Itf_3x3_1(range, pos) = value Then
+                    Return
+                End If
                 SetFPItf_3x3_1(DirectCast(devices(deviceIndex), Device), range, pos, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)

@@ -148,6 +148,17 @@ Public Class FPTests
     End Sub
 
     <Fact>
+    Public Sub PlateSetters_WithABadIndex_RecordIndexError()
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      driver.IsFPAz0Enable(5) = True
+                      driver.FPA(5) = 2
+                      Assert.Equal(FP.ERR.INDEX_ERROR, driver.SystemError)
+                      Assert.Equal(FP.ERR.INDEX_ERROR, driver.SystemError)
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Disconnect_DropsThePlatesUntilConnectedAgain()
         Run(True, Sub(driver)
                       Assert.True(Connected(driver))
