@@ -156,6 +156,21 @@ public class MainFormTests : IDisposable
     }
 
     [Fact]
+    public void APositionEditShownRoundedMakesNewAsk()
+    {
+        AddCameras(1);
+        m_Form.SaveConfiguration(Path.Combine(m_Dir, "layout.mvb"));
+        SelectRow(0);
+        Edit("Position", "(1, 2, 3.25)");
+        List<string> dialogs = AnswerDialogs(null, "Cancel");
+
+        Click("mnuNewConfig");
+
+        Assert.Equal(new[] { "MessageBoxForm: Save?" }, dialogs);
+        Assert.Single(Rows());
+    }
+
+    [Fact]
     public void AddAndRemoveButtonsChangeTheCameras()
     {
         AddCameras(3);
@@ -353,5 +368,21 @@ public class MainFormTests : IDisposable
         Assert.Equal(2, dialogs.Count);
         Assert.Equal("not a configuration", File.ReadAllText(file));
         Assert.True(File.Exists(named));
+    }
+
+    [Fact]
+    public void SaveAfterAFailedOpenLeavesThePreviousFileAsItWas()
+    {
+        string layout = Path.Combine(m_Dir, "layout.mvb"), file = Path.Combine(m_Dir, "notes.mvb");
+        File.WriteAllText(file, "not a configuration");
+        AddCameras(1);
+        m_Form.SaveConfiguration(layout);
+        string saved = File.ReadAllText(layout);
+        AnswerDialogs(Path.Combine(m_Dir, "named.mvb"));
+
+        m_Form.OpenConfiguration(file);
+        Click("mnuSaveConfig");
+
+        Assert.Equal(saved, File.ReadAllText(layout));
     }
 }
