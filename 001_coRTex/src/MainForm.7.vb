@@ -453,6 +453,10 @@ Partial Friend Class MainForm
         End If
     End Sub
 
+    ' The folder the program was started in, kept before the settings change the current folder:
+    ' a relative name on the command line is taken from there.
+    Private ReadOnly m_StartFolder As String = CurDir()
+
     Private Sub HandleCommandLineArguments()
         Dim cmdLineArgs = My.Application.CommandLineArgs
 
@@ -460,7 +464,7 @@ Partial Friend Class MainForm
         ' is ignored. The command match is case-insensitive under Option Compare Text.
         If cmdLineArgs.Count = 2 Then
             Dim argCmd As String = cmdLineArgs(0) ' the command specifier
-            Dim argParam As String = cmdLineArgs(1) ' the script or capture, etc.
+            Dim argParam As String = Path.Combine(m_StartFolder, cmdLineArgs(1)) ' the script or capture, etc.
 
             If argCmd = "\RunSkyScript" Then
                 SetStatusBarText("CommandLine request to run Sky Script, " + argParam, True)
@@ -476,11 +480,11 @@ Partial Friend Class MainForm
                 Else
                     SetStatusBarText("Sky Script, " + argParam + " does not exist", True)
                 End If
-                ' The application closes whether the script ran, failed or was missing, once Load
-                ' has returned.
+                ' The application closes whether the script ran, failed or was missing, once the
+                ' form has been shown.
                 SetStatusBarText("Closing " + My.Application.Info.ProductName, True)
                 PLAYER_MODE_STANDALONE = True
-                BeginInvoke(New MethodInvoker(AddressOf Close))
+                AddHandler Shown, Sub() Close()
             End If
         End If
     End Sub

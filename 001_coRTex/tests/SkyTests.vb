@@ -27,6 +27,11 @@ Public Class SkyTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub RunSkyScriptOnTheCommandLineExitsForAMissingScript()
+        StartTests.Start("", """\RunSkyScript"" missing.sky")
+    End Sub
+
 End Class
 
 Partial Friend Class DriverSteps

@@ -17,9 +17,9 @@ Public Class StartDriverPanel
         m_Lines.Add("SplashShown=" & (coRTex.My.MyProject.Application.SplashScreen IsNot Nothing AndAlso coRTex.My.MyProject.Application.SplashScreen.Visible))
         m_Timer = New Timer With {.Interval = 500}
         m_Timer.Start()
-        ' A start that closes the program before its main window shows (a command-line job) gets
-        ' what was seen up to then.
-        AddHandler Application.ApplicationExit, Sub() If Not m_Shown Then File.WriteAllLines(Environment.GetEnvironmentVariable("COR_START_RESULT"), m_Lines)
+        ' A start that closes the program before the steps run (a command-line job) gets what was
+        ' seen up to then.
+        AddHandler Application.ApplicationExit, Sub() If m_Timer.Enabled Then File.WriteAllLines(Environment.GetEnvironmentVariable("COR_START_RESULT"), m_Lines)
     End Sub
 
     Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
