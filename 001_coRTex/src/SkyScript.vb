@@ -45,6 +45,8 @@ Partial Friend Class SkyScript
     Private SkyProvider As CodeDom.Compiler.CodeDomProvider
     Private SkyCompilerParameters As CodeDom.Compiler.CompilerParameters
     Private SkyCompilerResults As CodeDom.Compiler.CompilerResults
+    ' The code last sent to the compiler, whose lines the compiler's errors name.
+    Private SkyCompiledCode As String
 
     Private SkyEntryPointMethod As CodeDom.CodeEntryPointMethod
     Private SkyCreateObjectsMethod As CodeDom.CodeMemberMethod
@@ -1013,8 +1015,11 @@ Partial Friend Class SkyScript
             If cResults.Output.Count > 0 Then
                 Return CleanupErrorDetail(cResults.Output)
             End If
-            ' Mono's compiler leaves Output empty: the text is taken from Errors.
-            Return String.Join(vbCrLf, cResults.Errors.Cast(Of CodeDom.Compiler.CompilerError)().Select(Function(e) e.ToString()))
+            ' Mono's compiler leaves Output empty: the text is taken from Errors, each error
+            ' followed by the line of code it names and a blank line, the block CleanupScriptError
+            ' maps back to the script's own line by that line's marker.
+            Dim codeLines() As String = SkyCompiledCode.Split({vbCrLf, vbLf}, StringSplitOptions.None)
+            Return String.Join(vbCrLf, cResults.Errors.Cast(Of CodeDom.Compiler.CompilerError)().Select(Function(e) e.ToString() & vbCrLf & If(e.Line > 0 AndAlso e.Line <= codeLines.Length, codeLines(e.Line - 1), "") & vbCrLf))
         Catch ex As Exception
             Console.WriteLine(ex)
         End Try
@@ -1042,6 +1047,7 @@ Partial Friend Class SkyScript
             ' overrides the /optionexplicit- switch. It is flipped here so scripts may use
             ' undeclared variables.
             strCodeResult = strCodeResult.Replace("Option Explicit On", "Option Explicit Off")
+            SkyCompiledCode = strCodeResult
 
             Compile = SkyProvider.CompileAssemblyFromSource(SkyCompilerParameters, strCodeResult)
 

@@ -12,6 +12,12 @@ Public Class SkyTests
     End Sub
 
     <Fact>
+    Public Sub ACompileErrorInTheSkyWindowNamesTheScriptLine()
+        Dim seen = StartTests.Start("SkyCompileError")
+        Assert.Contains("jobs_sky_error.sky(2) : error", seen("SkyOutput"))
+    End Sub
+
+    <Fact>
     Public Sub RunSkyScriptOnTheCommandLineRunsTheScriptAndExits()
         Dim script As String = Path.GetTempFileName()
         Dim written As String = script & ".out"
@@ -45,6 +51,20 @@ Partial Friend Class DriverSteps
         sky.mnuRun.PerformClick()
         seen.Add("SkyOutput=" & sky.OutputText.Text.Replace(vbCr, " ").Replace(vbLf, " "))
         sky.Close()
+    End Sub
+
+    ' Tools, Sky; Open a script whose second line names an unknown type; Run: the output box's text.
+    Public Shared Sub SkyCompileError(main As coRTex.MainForm, seen As List(Of String))
+        Dim script As String = Path.Combine(Path.GetTempPath(), "jobs_sky_error.sky")
+        File.WriteAllText(script, "Sub SkyMain()" & vbLf & "    Dim x As NoSuchType" & vbLf & "End Sub" & vbLf)
+        main.ToolStripMenuItem_Tools_Sky.PerformClick()
+        Dim sky As coRTex.SkyForm = coRTex.GlobalScope.frmSky
+        WhenFileDialogShown(script)
+        sky.mnuOpen.PerformClick()
+        sky.mnuRun.PerformClick()
+        seen.Add("SkyOutput=" & sky.OutputText.Text.Replace(vbCr, " ").Replace(vbLf, " "))
+        sky.Close()
+        File.Delete(script)
     End Sub
 
 End Class
