@@ -1,6 +1,6 @@
 ''' <summary>
-''' Post-processing jobs on capture files in one start. The engine stand-in loads no capture, so the
-''' jobs that need one answer with the program's own "no capture" checks.
+''' Post-processing jobs on capture files in one start. The jobs that need a loaded capture come
+''' before the unnamed one is saved, so they answer with the program's own "no capture" checks.
 ''' </summary>
 Public Class CaptureJobsStart
     Public Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "jobs_caps")
@@ -9,7 +9,7 @@ Public Class CaptureJobsStart
     Public Sub New()
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "a.cap"), "")
-        Seen = JobStarts.StartKeepingSettings("Watchdog,Post,SaveCapture,PackageCapture,TrimCapture,MergeCaptures,ReplaceTracks")
+        Seen = JobStarts.StartKeepingSettings("Watchdog,Post,PackageCapture,TrimCapture,SaveCapture,MergeCaptures,ReplaceTracks")
     End Sub
 End Class
 

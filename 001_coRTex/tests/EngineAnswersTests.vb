@@ -20,7 +20,7 @@ Public Class EngineAnswersTests
     End Sub
 
     ' Asserts that the job ran with no message box or exception and left result behind.
-    Private Shared Sub AssertJob(ByVal seen As Dictionary(Of String, String), ByVal job As String, ByVal result As String)
+    Friend Shared Sub AssertJob(ByVal seen As Dictionary(Of String, String), ByVal job As String, ByVal result As String)
         Assert.False(seen.ContainsKey(job & "Box"), If(seen.ContainsKey(job & "Box"), seen(job & "Box"), ""))
         Assert.False(seen.ContainsKey(job & "Error"), If(seen.ContainsKey(job & "Error"), seen(job & "Error"), ""))
         Assert.Equal(result, seen(job))

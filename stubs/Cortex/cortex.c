@@ -3,18 +3,21 @@
  * CaptureManifest.vb) and by 004_VolumeBuilder (class CortexDLL).
  * It exports every entry point those declare, with the same parameter and return types. Each one
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
- * programs' own code runs with no cameras, capture or model loaded; the few commented below keep
- * what the programs set and read back (values, the live devices, additional captures and virtual
- * markers they add), answer bounds and "none" where a zero would stop the callers, or do the plain
+ * programs' own code runs with no cameras, capture data or model; the few commented below keep
+ * what the programs set and read back (values, the names of the captures loaded, the marker sets,
+ * live devices with their properties, additional captures, virtual markers and events they add),
+ * answer bounds, "none" and device types where a zero would stop the callers, or do the plain
  * text work on paths that their names say.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
+#include <stdlib.h>
 #include <string.h>
 #include <unistd.h>
 
 typedef void *P; /* handle, ByRef value (a ByRef Object is a VARIANT *), array */
-typedef struct { unsigned short vt, reserved[3]; long long value[2]; } VARIANT; /* ByVal Object */
+typedef struct { unsigned short vt, reserved[3];
+    union { long long bytes[2]; short i2; int i4; float r4; double r8; unsigned char ui1; unsigned short *bstr; } value; } VARIANT; /* ByVal Object */
 typedef char *S; /* ANSI text: String in, StringBuilder buffer out */
 
 #define I(name, params) int name params { return 0; }
@@ -27,6 +30,9 @@ typedef char *S; /* ANSI text: String in, StringBuilder buffer out */
 #define TEXT_MAX 260
 static void CopyText(S dst, const char *src) { snprintf(dst, TEXT_MAX, "%s", src); }
 int Filename_Exists(S path);
+int Filename_GetName(S path, S name);
+int Filename_RemoveSuffix(S path);
+int Filename_IsSamePath(S a, S b);
 
 int IsLicensed(S szLicence) { return -1; }
 
@@ -35,15 +41,57 @@ int IsLicensed(S szLicence) { return -1; }
  * Mono, WinForms itself sends 1025, WM_MOUSE_ENTER, whose lParam is no text) gives an empty text. */
 int ConvertToString(P pSource, S sbText) { if (sbText) sbText[0] = 0; return 0; }
 
+/* A named property (of a device or an event) that the program sets and reads back as an Object,
+ * given back as a VARIANT of its type vt: a text (VT_BSTR, 8), a whole number (VT_I4, 3), a real
+ * (VT_R4, 4) or a yes/no (VT_BOOL, 11). A value set as any number type is kept as its number. A
+ * text comes and goes as a BSTR laid out as Mono lays it out off Windows: UTF-16 in a malloc'd
+ * block, its byte length in the 4 bytes before it; Mono frees the ones given back. */
+struct Property { char name[32]; unsigned short vt; double number; char text[TEXT_MAX]; };
+static struct Property *FindProperty(struct Property *p, int n, const char *name)
+{
+    for (int i = 0; i < n; i++) if (!strcmp(p[i].name, name)) return &p[i];
+    return 0;
+}
+static void KeepValue(struct Property *p, const VARIANT *v)
+{
+    switch (v->vt) {
+    case 8: {
+        int i = 0;
+        for (; v->value.bstr && v->value.bstr[i] && i < TEXT_MAX - 1; i++) p->text[i] = v->value.bstr[i] < 256 ? v->value.bstr[i] : '?';
+        p->text[i] = 0;
+        return;
+    }
+    case 2: case 11: p->number = v->value.i2; return;
+    case 3: p->number = v->value.i4; return;
+    case 4: p->number = v->value.r4; return;
+    case 5: p->number = v->value.r8; return;
+    case 17: p->number = v->value.ui1; return;
+    }
+}
+static void GiveValue(const struct Property *p, VARIANT *v)
+{
+    int n = strlen(p->text);
+    unsigned int *block;
+    memset(&v->value, 0, sizeof v->value);
+    switch (v->vt = p->vt) {
+    case 8:
+        if (!(block = malloc(4 + 2 * (n + 1)))) { v->vt = 0; return; }
+        block[0] = 2 * n;
+        v->value.bstr = (unsigned short *)(block + 1);
+        for (int i = 0; i <= n; i++) v->value.bstr[i] = (unsigned char)p->text[i];
+        return;
+    case 3: v->value.i4 = p->number; return;
+    case 4: v->value.r4 = p->number; return;
+    case 11: v->value.i2 = p->number ? -1 : 0; return;
+    }
+}
+
 I(ADD_ExportAsyncDataFilesForCapture, (S a0))
 I(ADD_GetChannelCount, (int a0))
 I(ADD_GetChannelDevice, (int a0, int a1))
 I(ADD_GetChannelName, (int a0, int a1, S a2))
 I(ADD_GetDeviceChannelCount, (int a0, int a1))
 I(ADD_GetDeviceChannelName, (int a0, int a1, int a2, S a3))
-I(ADD_GetDeviceCount, (int a0))
-I(ADD_GetDeviceName, (int a0, int a1, S a2))
-I(ADD_GetDeviceType, (int a0, int a1))
 I(ADDGraphs_AddADDChannelToCurrentPage, (int a0, S a1, S a2))
 I(ADDGraphs_AddPage, (void))
 I(ADDGraphs_GetRectangle, (int a0, P a1, P a2, P a3, P a4))
@@ -361,25 +409,20 @@ I(DEV_GetChildCount, (P a0))
  * GenericDevice (14), which the device editor takes for none. */
 int DEV_GetChildType(P dev) { return 14; }
 I(DEV_GetEnabled, (P a0))
-I(DEV_GetPropertiesCount, (P a0))
-I(DEV_GetPropertyIsReadonly, (P a0, S a1))
-I(DEV_GetPropertyName, (P a0, int a1, S a2))
-I(DEV_GetPropertyNumberOfStandardValues, (P a0, S a1))
-I(DEV_GetPropertyStandardValue, (P a0, S a1, int a2, S a3, P a4))
-I(DEV_GetPropertyType, (P a0, S a1))
-I(DEV_GetPropertyValue, (P a0, S a1, P a2, int a3))
 I(DEV_GetReceivingStatus, (P a0))
 I(DEV_IsConnected, (P a0))
 I(DEV_RefreshStateProperties, (P a0))
 I(DEV_SetEnabled, (P a0, int a1))
-I(DEV_SetPropertyValue, (P a0, S a1, VARIANT a2, int a3))
-I(DEV_TypeIsEyeTracker, (int a0))
-I(DEV_TypeIsPlate, (int a0))
 /* The live devices the program creates (Devices tab): each is a slot of this table, its address
- * the handle, holding its type and a number (0: free slot) that with the type makes its name;
- * destroying one frees its slot. A device type of 13 (Unknown) asks for devices of every type. */
+ * the handle, holding its type, a number (0: free slot) that with the type makes its name, and
+ * the values of its properties (those of g_DeviceProperties, which every device has: a text, a
+ * whole number, a yes/no and a choice of three); destroying one frees its slot. A device type of
+ * 13 (Unknown) asks for devices of every type. */
 #define MAX_DEVICES 64
-static struct Device { int type, number; } g_Devices[MAX_DEVICES];
+#define DEVICE_PROPERTIES 4
+static const struct Property g_DeviceProperties[DEVICE_PROPERTIES] = { { "ComPort", 8 }, { "FramesToAverage", 3 }, { "BoolBoth", 11 }, { "Parity", 3 } };
+static const char *const g_Parities[] = { "None", "Odd", "Even" }; /* Parity's standard values, 0 to 2 */
+static struct Device { int type, number; struct Property properties[DEVICE_PROPERTIES]; } g_Devices[MAX_DEVICES];
 static int g_nDevicesMade;
 static const char *const g_DeviceTypes[] = { "Encoder", "AMTI Plate", "Kistler Controller", "Kistler Plate",
     "3Space Sensor Array", "3Space Sensor", "Tobii Eye Tracker", "Delsys Trigno Base", "Delsys Trigno Sensor",
@@ -396,6 +439,7 @@ P DEV_CreateLiveDevice(int type, P parent)
         if (!g_Devices[i].number) {
             g_Devices[i].type = type;
             g_Devices[i].number = ++g_nDevicesMade;
+            memcpy(g_Devices[i].properties, g_DeviceProperties, sizeof g_DeviceProperties);
             return &g_Devices[i];
         }
     return 0;
@@ -418,6 +462,41 @@ int DEV_GetName(P dev, S name)
     if (d) snprintf(name, TEXT_MAX, "%s %d", d->type >= 0 && d->type < DEVICE_TYPES ? g_DeviceTypes[d->type] : "Device", d->number);
     return 0;
 }
+static struct Property *DevicePropertyOf(P dev, const char *name) { return DeviceOf(dev) ? FindProperty(DeviceOf(dev)->properties, DEVICE_PROPERTIES, name) : 0; }
+int DEV_GetPropertiesCount(P dev) { return DeviceOf(dev) ? DEVICE_PROPERTIES : 0; }
+int DEV_GetPropertyName(P dev, int i, S name) { CopyText(name, DeviceOf(dev) && i >= 0 && i < DEVICE_PROPERTIES ? g_DeviceProperties[i].name : ""); return 0; }
+int DEV_GetPropertyType(P dev, S name) { return DevicePropertyOf(dev, name) ? DevicePropertyOf(dev, name)->vt : 0; }
+/* Every property can be written (1; 0 would be read-only). */
+int DEV_GetPropertyIsReadonly(P dev, S name) { return DevicePropertyOf(dev, name) != 0; }
+int DEV_GetPropertyValue(P dev, S name, VARIANT *value, int verbosity)
+{
+    if (!DevicePropertyOf(dev, name)) return -1;
+    GiveValue(DevicePropertyOf(dev, name), value);
+    return 0;
+}
+int DEV_SetPropertyValue(P dev, S name, VARIANT value, int verbosity)
+{
+    if (!DevicePropertyOf(dev, name)) return -1;
+    KeepValue(DevicePropertyOf(dev, name), &value);
+    return 0;
+}
+int DEV_GetPropertyNumberOfStandardValues(P dev, S name) { return DevicePropertyOf(dev, name) && !strcmp(name, "Parity") ? 3 : 0; }
+int DEV_GetPropertyStandardValue(P dev, S name, int i, S text, VARIANT *value)
+{
+    if (i < 0 || i >= DEV_GetPropertyNumberOfStandardValues(dev, name)) return -1;
+    struct Property choice = { "", 3, i };
+    CopyText(text, g_Parities[i]);
+    GiveValue(&choice, value);
+    return 0;
+}
+/* The type questions, from the table of device types: the AMTI, Kistler and force plates are
+ * plates, the Tobii is an eye tracker. */
+int DEV_TypeIsPlate(int type) { return type == 1 || type == 3 || type == 10; }
+int DEV_TypeIsEyeTracker(int type) { return type == 6; }
+/* The devices of a capture's data (any context) are the live devices. */
+int ADD_GetDeviceCount(int context) { return DEV_GetDeviceCount(13); }
+int ADD_GetDeviceType(int context, int i) { return DEV_GetType(DEV_GetDevice(i, 13)); }
+int ADD_GetDeviceName(int context, int i, S name) { return DEV_GetName(DEV_GetDevice(i, 13), name); }
 I(Device_Add, (S a0))
 I(Device_GetProperty, (S a0, int a1, S a2, P a3))
 I(Device_Remove, (S a0, int a1))
@@ -499,35 +578,93 @@ I(Encoder_SetProtocol, (int a0, P a1))
 I(Encoder_SetStopBits, (int a0, P a1))
 I(Encoder_SetZoomsPerFocus, (P a0, int a1))
 I(Encoder_ToggleMonitoring, (int a0, P a1))
+/* The events the program defines (Event Definer): each keeps its type, gait type and the values
+ * of the properties every event has (g_EventProperties: empty texts and zeros to begin with);
+ * destroying one moves the later ones down a place. The groups list events by index and follow
+ * that move. The selected event and instance are kept as set (-1: none). */
+#define MAX_EVENTS 64
+#define EVENT_PROPERTIES 11
+#define MAX_GROUPS 16
+static const struct Property g_EventProperties[EVENT_PROPERTIES] = { { "Name", 8 }, { "Description", 8 }, { "MarkerSet", 8 },
+    { "Script", 8 }, { "ColorR", 3 }, { "ColorG", 3 }, { "ColorB", 3 }, { "EnabledInLive", 11 }, { "EnabledInPost", 11 },
+    { "Threshold", 4 }, { "Trigger", 3 } };
+static struct Event { int type, gaitType; struct Property properties[EVENT_PROPERTIES]; } g_Events[MAX_EVENTS];
+static struct Group { int n, events[MAX_EVENTS]; } g_Groups[MAX_GROUPS];
+static int g_nEvents, g_nGroups, g_SelectedEvent = -1, g_SelectedInstance = -1;
+static int EventOk(int i) { return i >= 0 && i < g_nEvents; }
+static int GroupOk(int g) { return g >= 0 && g < g_nGroups; }
+int Events_CreateNewEvent(int type, int gaitType)
+{
+    if (g_nEvents == MAX_EVENTS) return -1;
+    g_Events[g_nEvents] = (struct Event) { type, gaitType };
+    memcpy(g_Events[g_nEvents].properties, g_EventProperties, sizeof g_EventProperties);
+    return g_nEvents++;
+}
+int Events_DestroyEvent(int i)
+{
+    if (!EventOk(i)) return -1;
+    memmove(&g_Events[i], &g_Events[i + 1], (--g_nEvents - i) * sizeof g_Events[0]);
+    for (struct Group *g = g_Groups; g < g_Groups + g_nGroups; g++) {
+        int n = 0;
+        for (int k = 0; k < g->n; k++) if (g->events[k] != i) g->events[n++] = g->events[k] - (g->events[k] > i);
+        g->n = n;
+    }
+    return 0;
+}
+int Events_GetNumberOfEvents(void) { return g_nEvents; }
+int Events_GetEventType(int i) { return EventOk(i) ? g_Events[i].type : -1; }
+int Events_GetEventGaitType(int i) { return EventOk(i) ? g_Events[i].gaitType : -1; }
+static struct Property *EventPropertyOf(int i, const char *name) { return EventOk(i) ? FindProperty(g_Events[i].properties, EVENT_PROPERTIES, name) : 0; }
+int Events_SetEventProperty(int i, S name, VARIANT value)
+{
+    if (!EventPropertyOf(i, name)) return -1;
+    KeepValue(EventPropertyOf(i, name), &value);
+    return 0;
+}
+int Events_GetEventProperty(int i, S name, VARIANT *value)
+{
+    if (!EventPropertyOf(i, name)) return -1;
+    GiveValue(EventPropertyOf(i, name), value);
+    return 0;
+}
+int Events_CreateNewGroup(void) { if (g_nGroups == MAX_GROUPS) return -1; g_Groups[g_nGroups].n = 0; return g_nGroups++; }
+int Events_DestroyGroup(int g)
+{
+    if (!GroupOk(g)) return -1;
+    memmove(&g_Groups[g], &g_Groups[g + 1], (--g_nGroups - g) * sizeof g_Groups[0]);
+    return 0;
+}
+int Events_GetNumberOfGroups(void) { return g_nGroups; }
+int Events_GetNumberOfEventsInGroup(int g) { return GroupOk(g) ? g_Groups[g].n : 0; }
+int Events_GetEventInGroup(int g, int k) { return GroupOk(g) && k >= 0 && k < g_Groups[g].n ? g_Groups[g].events[k] : -1; }
+int Events_GroupContainsEvent(int g, int i)
+{
+    for (int k = 0; GroupOk(g) && k < g_Groups[g].n; k++) if (g_Groups[g].events[k] == i) return 1;
+    return 0;
+}
+int Events_AddEventToGroup(int g, int i)
+{
+    if (!GroupOk(g) || !EventOk(i) || Events_GroupContainsEvent(g, i)) return -1;
+    g_Groups[g].events[g_Groups[g].n++] = i;
+    return 0;
+}
+int Events_SetEventSelection(int event, int instance) { g_SelectedEvent = event; g_SelectedInstance = instance; return 0; }
+int Events_GetEventSelection(int *event, int *instance) { *event = g_SelectedEvent; *instance = g_SelectedInstance; return 0; }
 I(Events_AddEventInstance, (int a0, int a1))
 I(Events_AddEventInstance_Context, (int a0, int a1))
-I(Events_AddEventToGroup, (int a0, int a1))
 I(Events_ClearAllEventInstances, (void))
 I(Events_CreateNewCycle, (void))
-I(Events_CreateNewEvent, (int a0, int a1))
-I(Events_CreateNewGroup, (void))
 I(Events_DestroyCycle, (int a0))
-I(Events_DestroyEvent, (int a0))
-I(Events_DestroyGroup, (int a0))
 I(Events_GetCycleInstance, (int a0, int a1, P a2, P a3))
 I(Events_GetCycleIntsanceSelection, (int a0, int a1))
 I(Events_GetCycleProperty, (int a0, S a1, P a2))
-I(Events_GetEventGaitType, (int a0))
-I(Events_GetEventInGroup, (int a0, int a1))
 I(Events_GetEventInstance, (int a0, int a1))
 I(Events_GetEventInstance_Context, (int a0, int a1))
-I(Events_GetEventProperty, (int a0, S a1, P a2))
-I(Events_GetEventSelection, (P a0, P a1))
-I(Events_GetEventType, (int a0))
 I(Events_GetNumberOfCycleInstances, (int a0))
 I(Events_GetNumberOfCycles, (void))
 I(Events_GetNumberOfEventInstances, (int a0))
 I(Events_GetNumberOfEventInstances_Context, (int a0))
-I(Events_GetNumberOfEvents, (void))
-I(Events_GetNumberOfEventsInGroup, (int a0))
-I(Events_GetNumberOfGroups, (void))
 H(Events_GetThresholdEventDataVariableHandle, (int a0))
-I(Events_GroupContainsEvent, (int a0, int a1))
 I(Events_InitializeThresholdEventDataVariable, (int a0, int a1))
 I(Events_LoadDefinitions, (S a0))
 I(Events_Post_AutoDiscoverEvents, (void))
@@ -536,8 +673,6 @@ I(Events_RemoveEventInstance_Context, (int a0, int a1))
 I(Events_SetCycleIntsanceSelection, (int a0, int a1, int a2))
 I(Events_SetCycleProperty, (int a0, S a1, VARIANT a2))
 I(Events_SetEventInstance, (int a0, int a1, int a2))
-I(Events_SetEventProperty, (int a0, S a1, VARIANT a2))
-I(Events_SetEventSelection, (int a0, int a1))
 I(Events_UnloadDefinitions, (void))
 I(Export_AnalysisFile, (S a0, int a1, int a2))
 I(Export_C3D_File, (S a0, int a1, int a2, int a3, P a4, int a5, int a6, int a7))
@@ -928,6 +1063,51 @@ I(Marker_ToggleSelected, (int a0))
 I(Markers_CountSelected, (void))
 I(Markers_SelectAll, (void))
 I(Markers_SelectNone, (void))
+/* The marker sets the program adds (File, Add MarkerSet): their files, one list for every
+ * capture context, and whether each is shown (as it is when added); each is named after its file.
+ * None of them is made the main one. */
+#define MAX_MARKER_SETS 64
+static struct MarkerSet { char file[TEXT_MAX]; int hidden; } g_MarkerSets[MAX_MARKER_SETS];
+static int g_nMarkerSets;
+static int MarkerSetOk(int i) { return i >= 0 && i < g_nMarkerSets; }
+int MarkerSet_GetVisible(int i) { return MarkerSetOk(i) && !g_MarkerSets[i].hidden; }
+int MarkerSet_SetVisible(int i, int visible) { if (!MarkerSetOk(i)) return -1; g_MarkerSets[i].hidden = !visible; return 0; }
+int Orion_AddMarkerSet(int context, S file)
+{
+    if (g_nMarkerSets == MAX_MARKER_SETS) return -1;
+    g_MarkerSets[g_nMarkerSets] = (struct MarkerSet) { "" };
+    CopyText(g_MarkerSets[g_nMarkerSets++].file, file);
+    return 0;
+}
+int Orion_ReplaceMarkerSet(int context, int i, S file, int reload) { if (!MarkerSetOk(i)) return -1; CopyText(g_MarkerSets[i].file, file); return 0; }
+int Orion_RemoveMarkerSet(int context, int i)
+{
+    if (!MarkerSetOk(i)) return -1;
+    memmove(&g_MarkerSets[i], &g_MarkerSets[i + 1], (--g_nMarkerSets - i) * sizeof g_MarkerSets[0]);
+    return 0;
+}
+int Orion_RemoveAllMarkerSets(int context) { g_nMarkerSets = 0; return 0; }
+int Orion_GetNumberOfMarkerSets(int context) { return g_nMarkerSets; }
+/* The getters answer the length of what they give, 0 for no such marker set. */
+int Orion_GetMarkerSetFileName(int context, int i, S file) { CopyText(file, MarkerSetOk(i) ? g_MarkerSets[i].file : ""); return strlen(file); }
+int Orion_GetMarkerSetName(int context, int i, S name)
+{
+    CopyText(name, MarkerSetOk(i) ? g_MarkerSets[i].file : "");
+    Filename_GetName(name, name);
+    return Filename_RemoveSuffix(name);
+}
+/* The index of the marker set held, or -1: not loaded. */
+int Orion_FindMarkerSetIndexByFileName(int context, S file)
+{
+    for (int i = 0; i < g_nMarkerSets; i++) if (Filename_IsSamePath(g_MarkerSets[i].file, file)) return i;
+    return -1;
+}
+int Orion_FindMarkerSetIndexByName(int context, S name)
+{
+    char held[TEXT_MAX];
+    for (int i = 0; i < g_nMarkerSets; i++) if (Orion_GetMarkerSetName(context, i, held) && !strcmp(held, name)) return i;
+    return -1;
+}
 I(MarkerSet_ApplyPropTransform, (int a0, double a1, double a2, double a3, double a4, double a5, double a6))
 I(MarkerSet_AssignToTalonGlove, (int a0, int a1, int a2, int a3))
 I(MarkerSet_GetAssignedGloveID, (int a0))
@@ -948,7 +1128,6 @@ I(MarkerSet_GetPropRotation, (int a0, P a1))
 I(MarkerSet_GetPropRotationOrder, (int a0))
 I(MarkerSet_GetPropTranslation, (int a0, P a1))
 I(MarkerSet_GetSkeletonType, (int a0))
-I(MarkerSet_GetVisible, (int a0))
 I(MarkerSet_IsCalcium, (int a0))
 I(MarkerSet_IsCamTrak, (int a0))
 I(MarkerSet_IsLoaded, (int a0))
@@ -973,7 +1152,6 @@ I(MarkerSet_SetPropMarkerMeasuredOffset, (int a0, int a1, double a2, double a3, 
 I(MarkerSet_SetPropRotation, (int a0, P a1))
 I(MarkerSet_SetPropRotationOrder, (int a0, int a1))
 I(MarkerSet_SetPropTranslation, (int a0, P a1))
-I(MarkerSet_SetVisible, (int a0, int a1))
 I(MarkerSet_Unload, (int a0))
 F(Midas_GetCameraCaptureRateAsFloat, (void))
 I(Midas_GetThreshold, (int a0))
@@ -1222,31 +1400,34 @@ I(Orion_AdditionalCapture_SetShadeColor, (P a0, float a1, float a2, float a3))
 I(Orion_AdditionalCapture_SetShadeColorEnabled, (P a0, int a1))
 I(Orion_AdditionalCapture_SetTriggerMode, (P a0, int a1))
 I(Orion_AdditionalCapture_SetVisible3d, (P a0, int a1, int a2))
-I(Orion_AddMarkerSet, (int a0, S a1))
 /* No capture is known: the manifest the caller passes (CaptureManifest.vb's CaptureManifestInterop,
  * 176820 bytes laid out as ANSI) comes back empty. */
 int Orion_CaptureManifest_Get(int a0, P a1) { memset(a1, 0, 176820); return 0; }
 I(Orion_CaptureManifest_Set, (int a0, P a1))
-I(Orion_ClearCaptureFilename, (int a0))
+/* The captures loaded in live and in post-processing: their file names (empty: none), set by the
+ * loads and Save As, cleared by closing; the current one (-1) is the post one while it is loaded.
+ * Getting a name answers its length. */
+static char g_LiveCapture[TEXT_MAX], g_PostCapture[TEXT_MAX];
+static char *CaptureOf(int context) { return context == -3 || (context != -4 && !g_PostCapture[0]) ? g_LiveCapture : g_PostCapture; }
+int Orion_GetCaptureFilename(int context, S file) { CopyText(file, CaptureOf(context)); return strlen(file); }
+int Orion_ClearCaptureFilename(int context) { CaptureOf(context)[0] = 0; return 0; }
+int Orion_Live_LoadCapture(S file, int loadCal) { CopyText(g_LiveCapture, file); return 0; }
+int Orion_Post_LoadCapture(S file, int loadCal) { CopyText(g_PostCapture, file); return 0; }
+int Orion_Post_SaveCaptureAs(S file) { CopyText(g_PostCapture, file); return 0; }
+int Orion_Live_CloseCapture(int a0) { g_LiveCapture[0] = 0; return 0; }
+int Orion_Post_CloseCapture(int a0) { g_PostCapture[0] = 0; return 0; }
+int Orion_Live_CaptureIsLoaded(void) { return g_LiveCapture[0] != 0; }
+int Orion_Post_CaptureIsLoaded(void) { return g_PostCapture[0] != 0; }
 I(Orion_ClearLoadedSetupFileName, (void))
-I(Orion_FindMarkerSetIndexByFileName, (int a0, S a1))
-I(Orion_FindMarkerSetIndexByName, (int a0, S a1))
 I(Orion_GetAddHtrEnabled, (void))
-I(Orion_GetCaptureFilename, (int a0, S a1))
 I(Orion_GetLoadedSetupFileName, (S a0))
-/* No marker set is ever loaded here: -1 is the callers' "no main marker set". */
+/* None of the marker sets held is the main one: -1 is the callers' "no main marker set". */
 int Orion_GetMainMarkerSet(int context, int group) { return -1; }
-I(Orion_GetMarkerSetFileName, (int a0, int a1, S a2))
-I(Orion_GetMarkerSetName, (int a0, int a1, S a2))
 I(Orion_GetMetaData, (S a0, S a1, S a2))
 I(Orion_GetMetaDataLength, (S a0, S a1))
-I(Orion_GetNumberOfMarkerSets, (int a0))
 I(Orion_GetRelativeFolder, (int a0, S a1))
 I(Orion_GetSingleMSLegacyNamingEnabled, (void))
 I(Orion_GetSystemSetupFileName, (S a0, int a1))
-I(Orion_Live_CaptureIsLoaded, (void))
-I(Orion_Live_CloseCapture, (int a0))
-I(Orion_Live_LoadCapture, (S a0, int a1))
 I(Orion_LoadSetup, (S a0, int a1, int a2))
 I(Orion_MarkerSetIsEdited, (int a0, int a1))
 I(Orion_MarkerSetIsLoaded, (int a0, S a1))
@@ -1257,10 +1438,7 @@ I(Orion_MoveMarkerSet, (int a0, int a1, int a2))
 I(Orion_NewMarkerSet, (int a0, S a1, int a2))
 I(Orion_PickNearestMarkerSet, (int a0, int a1, int a2))
 I(Orion_Post_CaptureIsEdited, (int a0, int a1, int a2))
-I(Orion_Post_CaptureIsLoaded, (void))
-I(Orion_Post_CloseCapture, (int a0))
 I(Orion_Post_HaveMarkerSetData, (int a0))
-I(Orion_Post_LoadCapture, (S a0, int a1))
 I(Orion_Post_MarkerSetHasSkeletonData, (int a0))
 I(Orion_Post_Package_GetOptions, (P a0))
 I(Orion_Post_Package_PopOptions, (void))
@@ -1269,14 +1447,10 @@ I(Orion_Post_Package_SetOptions, (P a0))
 I(Orion_Post_PackageCapture, (S a0))
 I(Orion_Post_ReplaceTracks, (S a0, P a1))
 I(Orion_Post_SaveCapture, (void))
-I(Orion_Post_SaveCaptureAs, (S a0))
 I(Orion_Post_TrimCapture, (S a0, P a1))
 I(Orion_QuickProp, (int a0, int a1, S a2))
-I(Orion_RemoveAllMarkerSets, (int a0))
 I(Orion_RemoveMainMarkerSet, (int a0))
-I(Orion_RemoveMarkerSet, (int a0, int a1))
 I(Orion_RemoveMarkerSetByFileName, (int a0, S a1))
-I(Orion_ReplaceMarkerSet, (int a0, int a1, S a2, int a3))
 I(Orion_SaveMarkerSet, (int a0, int a1, S a2))
 I(Orion_SaveSetup, (S a0, int a1))
 I(Orion_SetAddHtrEnabled, (int a0))

@@ -1,0 +1,88 @@
+''' <summary>
+''' Jobs that go on from what the engine keeps of what the program gave it (the capture loaded, the
+''' marker sets and events added): each test reads what one job of one shared start did.
+''' </summary>
+Public Class EngineStateTests
+    Implements IClassFixture(Of EngineStateTests.Start)
+
+    Public Class Start
+        Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("EngineStateJobs")
+    End Class
+
+    Private ReadOnly m_Seen As Dictionary(Of String, String)
+
+    Public Sub New(ByVal start As Start)
+        m_Seen = start.Seen
+    End Sub
+
+    <Fact>
+    Public Sub ACaptureLoadedCanBePackagedAsAZip()
+        EngineAnswersTests.AssertJob(m_Seen, "Package", "True")
+    End Sub
+
+    <Fact>
+    Public Sub AddingASecondMarkerSetKeepsTheFirst()
+        EngineAnswersTests.AssertJob(m_Seen, "AddMarkerSets", "walk,ball")
+    End Sub
+
+    <Fact>
+    Public Sub TheEventDefinerListsTheEventsAddedAndRemovesOne()
+        EngineAnswersTests.AssertJob(m_Seen, "EventDefiner", "User,Threshold,Gait <LHS>,Gait <LTO>,Gait <LHSFP>,Gait <RHS>,Gait <RTO>,Gait <RHSFP>")
+        Assert.Equal("Threshold,Gait <LHS>,Gait <LTO>,Gait <LHSFP>,Gait <RHS>,Gait <RTO>,Gait <RHSFP>", m_Seen("EventRemoved"))
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    Public Shared Sub EngineStateJobs(main As coRTex.MainForm, seen As List(Of String))
+        Dim root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        MessageBoxes(seen)
+
+        ' File, Load Capture, then Package Capture as a zip: whether the zip was made.
+        Job(seen, "Package", Sub()
+                                 Dim zip As String = Path.Combine(root, "walk.zip")
+                                 WhenCaptureChosen(Path.Combine(FolderWith(root, "walk", "walk.cap"), "walk.cap"))
+                                 main.mnuLoadCapture.PerformClick()
+                                 WhenShown(Function(f) TypeOf f Is coRTex.PackageCaptureDialog,
+                                           Sub(dialog)
+                                               CType(Find(dialog, "rbZip"), RadioButton).Checked = True
+                                               Press(Find(dialog, "btnOk"))
+                                               WhenFileDialogShown(zip)
+                                           End Sub)
+                                 Click(main, "mnuPackageCapture")
+                                 seen.Add("Package=" & File.Exists(zip))
+                             End Sub)
+
+        ' File, Add MarkerSet, once for each of two files: the marker-set tabs.
+        Job(seen, "AddMarkerSets", Sub()
+                                       Dim folder As String = FolderWith(root, "sets", "walk.mars", "ball.mars")
+                                       For Each name As String In {"walk.mars", "ball.mars"}
+                                           WhenFileDialogShown(Path.Combine(folder, name))
+                                           Click(main, "mnuAddMarkerSet")
+                                       Next
+                                       Dim tabs As TabControl = main.ctlMainMarkerSetSelector.MarkerSetTabs
+                                       seen.Add("AddMarkerSets=" & String.Join(",", tabs.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text)))
+                                   End Sub)
+
+        ' Event Definer: a user, a threshold and the gait events added, then the first row selected
+        ' and removed: the type column of the rows each time.
+        Job(seen, "EventDefiner", Sub()
+                                      Dim definer As Form = Opens(Item(main, "mnuEventDefiner"), Nothing, Nothing)
+                                      For Each add As String In {"btnAddUserEvent", "btnAddThresholdEvent", "btnAddGaitEvents"}
+                                          Dim button As Object = definer.GetType().GetProperty(add, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(definer)
+                                          button.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+                                      Next
+                                      Dim grid As DataGridView = CType(Find(Find(definer, "m_EventGrid"), "Grid"), DataGridView)
+                                      Dim rows As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Tag.TypeString)))
+                                      seen.Add("EventDefiner=" & rows())
+                                      grid.ClearSelection()
+                                      grid.Rows(0).Selected = True
+                                      Press(Find(definer, "btnRemove"))
+                                      seen.Add("EventRemoved=" & rows())
+                                      definer.Close()
+                                  End Sub)
+        s_Job = "After"
+    End Sub
+
+End Class
