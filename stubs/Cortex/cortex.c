@@ -416,12 +416,13 @@ I(DEV_SetEnabled, (P a0, int a1))
 /* The live devices the program creates (Devices tab): each is a slot of this table, its address
  * the handle, holding its type, a number (0: free slot) that with the type makes its name, and
  * the values of its properties (those of g_DeviceProperties, which every device has: a text, a
- * whole number, a yes/no and a choice of three); destroying one frees its slot. A device type of
+ * whole number, a yes/no and a choice of three texts); destroying one frees its slot. A device type of
  * 13 (Unknown) asks for devices of every type. */
 #define MAX_DEVICES 64
 #define DEVICE_PROPERTIES 4
-static const struct Property g_DeviceProperties[DEVICE_PROPERTIES] = { { "ComPort", 8 }, { "FramesToAverage", 3 }, { "BoolBoth", 11 }, { "Parity", 3 } };
-static const char *const g_Parities[] = { "None", "Odd", "Even" }; /* Parity's standard values, 0 to 2 */
+static const struct Property g_DeviceProperties[DEVICE_PROPERTIES] = { { "ComPort", 8 }, { "FramesToAverage", 3 }, { "BoolBoth", 11 },
+    { "Parity", 8, 0, "None" } };
+static const char *const g_Parities[] = { "None", "Odd", "Even" }; /* Parity's standard values, texts as named */
 static struct Device { int type, number; struct Property properties[DEVICE_PROPERTIES]; } g_Devices[MAX_DEVICES];
 static int g_nDevicesMade;
 static const char *const g_DeviceTypes[] = { "Encoder", "AMTI Plate", "Kistler Controller", "Kistler Plate",
@@ -484,7 +485,8 @@ int DEV_GetPropertyNumberOfStandardValues(P dev, S name) { return DeviceProperty
 int DEV_GetPropertyStandardValue(P dev, S name, int i, S text, VARIANT *value)
 {
     if (i < 0 || i >= DEV_GetPropertyNumberOfStandardValues(dev, name)) return -1;
-    struct Property choice = { "", 3, i };
+    struct Property choice = { "", 8 };
+    CopyText(choice.text, g_Parities[i]);
     CopyText(text, g_Parities[i]);
     GiveValue(&choice, value);
     return 0;
