@@ -83,9 +83,9 @@ Friend Class DefGrid
 
         Grid.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         Grid.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-        ' Rows are sized to the font with 4 pixels of padding.
+        ' Rows are sized to the font with 5 pixels of padding (with 4, Mono draws no cell text).
         Grid.RowTemplate.MinimumHeight = 12
-        Grid.RowTemplate.Height = Grid.Font.Height + 4
+        Grid.RowTemplate.Height = Grid.Font.Height + 5
     End Sub
 
     Private Sub RebuildGrid()

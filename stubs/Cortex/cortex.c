@@ -4,7 +4,7 @@
  * It exports every entry point those declare, with the same parameter and return types. Each one
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
  * programs' own code runs with no cameras, capture data or model; the few commented below keep
- * what the programs set and read back (values, the names of the captures loaded, the marker sets,
+ * what the programs set and read back (values, colours, the names of the captures loaded, the marker sets,
  * live devices with their properties, additional captures, virtual markers and events they add),
  * answer bounds, "none" and device types where a zero would stop the callers, or do the plain
  * text work on paths that their names say.
@@ -361,10 +361,20 @@ I(CamTrackCalTableRender_SetFromMouse, (int a0, int a1))
 I(CamTrackCalTableRender_SetHeatMapResolution, (int a0))
 I(CamTrackCalTableRender_SetHeatMapValue, (int a0))
 I(CamTrackCalTableRender_SetPointSource, (int a0))
-I(Colors_SetColor, (int a0, int a1))
+/* The colour slots the program sets (ColorsForm: 0-15 markers, 16 background, 17 foreground,
+ * 18 RT floor, 19 post floor, 21 3D background, ...) as OLE colours, read back by LookupColor and
+ * the named getters. */
+#define COLOR_SLOTS 32
+static int g_Colors[COLOR_SLOTS];
+int Colors_SetColor(int i, int color) { if (i < 0 || i >= COLOR_SLOTS) return -1; g_Colors[i] = color; return 0; }
+int LookupColor(int i) { return i >= 0 && i < COLOR_SLOTS ? g_Colors[i] : 0; }
+int GetBackgroundColor0(void) { return g_Colors[16]; }
+int GetForegroundColor(void) { return g_Colors[17]; }
+int GetRTFloorColor(void) { return g_Colors[18]; }
+int GetPostFloorColor(void) { return g_Colors[19]; }
+int GetThreeDBackground(void) { return g_Colors[21]; }
 I(Colors_SetDarkTheme, (void))
 I(Colors_SetLightTheme, (void))
-I(LookupColor, (int a0))
 I(Condor_AdjustLensAperture, (int a0, int a1))
 I(Condor_AdjustLensFocus, (int a0, int a1))
 I(Condor_GetLensInfo, (int a0, P a1, P a2, P a3, P a4, P a5, P a6))
@@ -726,7 +736,6 @@ I(Gait_SetWalkAxis, (int a0))
 int GetAbsoluteMaxNumberOfMarkers(void) { return 10000; }
 int GetAbsoluteMinNumberOfMarkers(void) { return 1; }
 I(GetAnalogIndex, (S a0))
-I(GetBackgroundColor0, (void))
 F(GetData_3dResidual, (void))
 F(GetData_AnalogVoltage, (int a0))
 F(GetData_AnalogVoltageSubsample, (int a0, int a1))
@@ -787,12 +796,9 @@ I(GetData_VMarker, (int a0, P a1))
 I(GetData_VMarkerIndex, (S a0))
 I(GetData_VMarkerName, (int a0, S a1))
 I(GetFlirReferenceVideo, (void))
-I(GetForegroundColor, (void))
 I(GetMaxNumberOfMarkers, (void))
 I(GetMaxNumberOfSegments, (void))
 I(GetMySkyScriptsDir, (S a0))
-I(GetPostFloorColor, (void))
-I(GetRTFloorColor, (void))
 I(GetSave_ADD, (void))
 I(GetSave_ANB, (void))
 I(GetSave_AVI, (void))
@@ -805,7 +811,6 @@ I(GetSave_TRC, (void))
 I(GetSave_UseExternalTrigger, (void))
 I(GetSave_VCX, (void))
 I(GetSave_WAV, (void))
-I(GetThreeDBackground, (void))
 I(GetVideoFilename, (S a0))
 I(GizmoManager_DisableAllGizmos, (void))
 I(GizmoManager_DisableGizmo, (int a0))
