@@ -254,11 +254,11 @@ Friend Class HTRForm
 			If bHighlighted Then
 				' The foreground is the same in both branches; only the background marks
 				' selection.
-				.Item(row).Cells(0).Style.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+				.Item(row).Cells(0).Style.ForeColor = System.Drawing.SystemColors.Window
 				.Item(row).Cells(0).Style.BackColor = System.Drawing.ColorTranslator.FromOle(GetBackgroundColor0())
 			Else
-				.Item(row).Cells(0).Style.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-				.Item(row).Cells(0).Style.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000007)
+				.Item(row).Cells(0).Style.ForeColor = System.Drawing.SystemColors.Window
+				.Item(row).Cells(0).Style.BackColor = System.Drawing.SystemColors.MenuText
 			End If
 		End With
 

@@ -130,7 +130,8 @@ Friend Class MyTextEdit
             BackColorOle = System.Drawing.ColorTranslator.ToOle(TextBox.BackColor)
         End Get
         Set(ByVal Value As Integer)
-            TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(Value)
+            ' The OLE code of the Window system colour is that colour (Mono's FromOle reads it as RGB).
+            TextBox.BackColor = If(Value = &H80000005, SystemColors.Window, System.Drawing.ColorTranslator.FromOle(Value))
             ' Keeps the control's own background matching the text box.
             BackColor = TextBox.BackColor
         End Set
