@@ -560,7 +560,11 @@ Partial Friend Class MainForm
                     m_bWaitingForRedraw(CInt(m.WParam), CInt(m.LParam)) = False
 
                 Case 1025  ' Takes the status text and writes it into the status bar
-                    If (m_bDisableStatusBarMessages = False) Then
+                    If (Type.GetType("Mono.Runtime") IsNot Nothing) Then
+                        ' Under Mono, 1025 is WinForms's own mouse-enter message, whose parameters
+                        ' hold no text (no engine message reaches Mono's queue): the base class has it.
+                        MyBase.WndProc(m)
+                    ElseIf (m_bDisableStatusBarMessages = False) Then
                         Dim sMsgText As New StringBuilder(WM_KEYDOWN)
                         ConvertToString(m.LParam, sMsgText)
 
