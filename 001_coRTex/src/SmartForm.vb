@@ -261,7 +261,17 @@ Partial Friend Class SmartForm        : Inherits System.Windows.Forms.Form
     End Sub
     Function HasKeyboardFocus() As Boolean
         Try
-            Dim h As IntPtr = GetFocus()
+            Dim h As IntPtr
+            Try
+                h = GetFocus()
+            Catch
+                ' Where user32 can't answer (Mono), the focus is found from the open forms down.
+                Dim f As Control = Application.OpenForms.Cast(Of Control).FirstOrDefault(Function(o) o.ContainsFocus)
+                While Not f.Focused
+                    f = f.Controls.Cast(Of Control).FirstOrDefault(Function(o) o.ContainsFocus)
+                End While
+                h = f.Handle
+            End Try
             If IsNothing(h) Then
                 Return False
             End If
