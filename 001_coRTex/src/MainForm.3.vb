@@ -381,8 +381,9 @@ Partial Friend Class MainForm
 
             ' Makes the next Post or Edit redraw rerun the user graph data script.
             bDisplayedDataInvalid = True
-            ' Any other mode is switched to post-processing mode.
-            If g_ProgramMode <> POSTPROCESSMODE Then
+            ' Live mode is switched to post-processing mode; presentation mode, which loads its
+            ' slides' captures, is kept.
+            If g_ProgramMode <> POSTPROCESSMODE AndAlso g_ProgramMode <> PRESENTATIONMODE Then
                 SetProgramMode(POSTPROCESSMODE)
             End If
 
