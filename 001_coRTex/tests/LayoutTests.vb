@@ -27,6 +27,14 @@ Public Class LayoutTests
         Assert.Equal("True", seen("Settings"))
     End Sub
 
+    <Fact>
+    Public Sub EveryInputOfTheSystemTrackingAndPluginsSettingsPagesShows()
+        Dim seen = StartTests.Start("SettingsInputs")
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        Assert.All(seen("SettingsInputs").Split(","c), Sub(count) Assert.NotEqual("0", count))
+        Assert.Equal("", seen("HiddenInputs"))
+    End Sub
+
 End Class
 
 Partial Friend Class DriverSteps
@@ -66,6 +74,46 @@ Partial Friend Class DriverSteps
         Dim popup As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().FirstOrDefault()
         seen.Add("Settings=" & (popup IsNot Nothing AndAlso popup.Visible))
         If popup IsNot Nothing Then popup.Close()
+    End Sub
+
+    ' Tools, Settings: on the System, Tracking and Plugins pages, records how many inputs each page
+    ' has and the names of those not wholly inside the dialog's visible area.
+    Public Shared Sub SettingsInputs(main As coRTex.MainForm, seen As List(Of String))
+        main.SettingsToolStripMenuItem.PerformClick()
+        Dim popup As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().First()
+        Dim tabs As TabControl = popup.Controls.OfType(Of TabControl)().First()
+        Dim counts As New List(Of Integer)
+        Dim hidden As New List(Of String)
+        For Each name As String In {"Settings_System", "Settings_Tracking", "Settings_Plugins"}
+            tabs.SelectedTab = tabs.TabPages(name)
+            Application.DoEvents()
+            Dim inputs As New List(Of Control)
+            Dim visit As Action(Of Control) = Nothing
+            visit = Sub(c)
+                        For Each child As Control In c.Controls
+                            If Not child.Visible Then Continue For
+                            ' The program's own text box counts as one input.
+                            If TypeOf child Is coRTex.MyTextEdit OrElse TypeOf child Is TextBoxBase OrElse TypeOf child Is ComboBox OrElse TypeOf child Is ButtonBase OrElse TypeOf child Is UpDownBase Then
+                                inputs.Add(child)
+                            Else
+                                visit(child)
+                            End If
+                        Next
+                    End Sub
+            visit(tabs.SelectedTab)
+            counts.Add(inputs.Count)
+            For Each input As Control In inputs
+                Dim box As Rectangle = input.Parent.RectangleToScreen(input.Bounds)
+                Dim outer As Control = input.Parent
+                Do While outer IsNot popup.Parent AndAlso outer.RectangleToScreen(outer.ClientRectangle).Contains(box)
+                    outer = outer.Parent
+                Loop
+                If outer IsNot popup.Parent Then hidden.Add(input.Name & "(" & input.Text & ")")
+            Next
+        Next
+        seen.Add("SettingsInputs=" & String.Join(",", counts))
+        seen.Add("HiddenInputs=" & String.Join(",", hidden))
+        popup.Close()
     End Sub
 
     ' File, Import/Export, Export TRB and Export TRC: records the title of the save dialog each opens.
