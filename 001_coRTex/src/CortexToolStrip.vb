@@ -411,8 +411,8 @@ Public Class CortexToolStrip
     End Function
 
     Public Overridable Sub RefreshMe()
-        ' Does nothing before global init or before InitToolStrip has set the strip.
-        If (Not g_bInit) OrElse m_ButtonStrip Is Nothing Then Return
+        ' Does nothing before InitToolStrip has set the strip.
+        If m_ButtonStrip Is Nothing Then Return
 
         If Me.m_bMultiline Then
             m_ButtonStrip.LayoutStyle = ToolStripLayoutStyle.Flow
@@ -435,8 +435,9 @@ Public Class CortexToolStrip
             Me.Height = m_defHeight
         End If
 
-        ' Lays out the main middle panel again so its neighbours take up the new height.
-        MainForm.PanelMainMiddle.LayoutEngine.Layout(MainForm.PanelMainMiddle, New LayoutEventArgs(MainForm.PanelMainMiddle, "Size"))
+        ' Lays out the main middle panel again so its neighbours take up the new height; before
+        ' global init the main window lays it out when it shows.
+        If g_bInit Then MainForm.PanelMainMiddle.LayoutEngine.Layout(MainForm.PanelMainMiddle, New LayoutEventArgs(MainForm.PanelMainMiddle, "Size"))
     End Sub
 
     Private Sub btnSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettings.Click

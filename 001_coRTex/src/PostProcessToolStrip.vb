@@ -229,8 +229,8 @@ Friend Class PostProcessToolStrip
 
 
     Public Overrides Sub RefreshMe()
-        ' While g_bInit is false, nothing is refreshed, including the base class refresh.
-        If Not g_bInit Then Return
+        ' While g_bInit is false, only the base class lays out the strip.
+        If Not g_bInit Then MyBase.RefreshMe() : Return
 
         ' Undo stays enabled only while at least one undo step is available. A count of zero greys
         ' it out.
