@@ -90,6 +90,7 @@ namespace VolumeBuilder
             set
             {
                 CortexDLL.Camera_SetFocalLength(Index, value);
+                Program.g_Main.m_bIsDirty = true;
             }
         }
 
