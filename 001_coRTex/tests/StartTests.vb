@@ -69,6 +69,9 @@ Public Class StartTests
         For Each folder As String In {"Temp", "SkyFiles/CopyPerProject", "SkyFiles/SkyDocs/SkyFunctions"}
             Directory.CreateDirectory(Path.Combine(SystemDir, "..", folder))
         Next
+        ' Mono's file dialog falls back to the desktop folder when the last folder it showed is gone
+        ' (a test's temporary folder), and stops with a message box where there is none.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Dim result As String = Path.GetTempFileName()
         File.Delete(result)
         Try
