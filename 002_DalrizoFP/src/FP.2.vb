@@ -32,10 +32,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Integer)
-            If CInt(DirectCast(devices(deviceIndex), Device).DACZero(mode, ch)) = value Then
-                Return
-            End If
             Try
+                If CInt(DirectCast(devices(deviceIndex), Device).DACZero(mode, ch)) = value Then
+                    Return
+                End If
                 SetFPDACZero(DirectCast(devices(deviceIndex), Device), mode, ch, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -100,10 +100,10 @@ Partial Public Class FP
         Set(ByVal value As Single)
             ' This is an exact Single comparison. A value that differs only in its last bit still
             ' counts as a change and is written, as it is for the other Single properties below.
-            If DirectCast(devices(deviceIndex), Device).Itf(range, pos) = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).Itf(range, pos) = value Then
+                    Return
+                End If
                 SetFPItf(DirectCast(devices(deviceIndex), Device), range, pos, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -124,10 +124,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).TrigLevel(ch) = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).TrigLevel(ch) = value Then
+                    Return
+                End If
                 SetFPTrigLevel(DirectCast(devices(deviceIndex), Device), ch, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -152,10 +152,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).FullScale(range, ch) = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).FullScale(range, ch) = value Then
+                    Return
+                End If
                 SetFPFs(DirectCast(devices(deviceIndex), Device), range, ch, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -180,10 +180,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).Prf(range, ch) = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).Prf(range, ch) = value Then
+                    Return
+                End If
                 SetFPPrf(DirectCast(devices(deviceIndex), Device), range, ch, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -204,10 +204,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Single)
-            If DirectCast(devices(deviceIndex), Device).Npu(ch) = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).Npu(ch) = value Then
+                    Return
+                End If
                 SetFPNpu(DirectCast(devices(deviceIndex), Device), ch, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
@@ -231,10 +231,10 @@ Partial Public Class FP
             End Try
         End Get
         Set(ByVal value As Integer)
-            If DirectCast(devices(deviceIndex), Device).TimePrf(freq) = value Then
-                Return
-            End If
             Try
+                If DirectCast(devices(deviceIndex), Device).TimePrf(freq) = value Then
+                    Return
+                End If
                 SetFPTimePrf(DirectCast(devices(deviceIndex), Device), freq, value)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)

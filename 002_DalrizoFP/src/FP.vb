@@ -696,11 +696,13 @@ Partial Public Class FP
             Return serial
         End Get
         Set(ByVal value As Integer)
-            ' deviceIndex must be valid here; the comparison runs outside any Try, so a bad index
-            ' reaches the caller as an exception.
-            If CType(devices(deviceIndex), Device).Serial <> value Then
-                SetFPSerial(deviceIndex, value)
-            End If
+            Try
+                If CType(devices(deviceIndex), Device).Serial <> value Then
+                    SetFPSerial(deviceIndex, value)
+                End If
+            Catch exp As Exception
+                AddSystemError(ERR.INDEX_ERROR)
+            End Try
         End Set
     End Property
 
@@ -754,15 +756,13 @@ Partial Public Class FP
             Return rev
         End Get
         Set(ByVal value As String)
-            ' The comparison runs before the Try, so a bad deviceIndex throws to the caller
-            ' instead of adding INDEX_ERROR.
-            If CType(devices(deviceIndex), Device).Revision <> value Then
-                Try
+            Try
+                If CType(devices(deviceIndex), Device).Revision <> value Then
                     SetFPRevision(CType(devices(deviceIndex), Device), value)
-                Catch exp As Exception
-                    AddSystemError(ERR.INDEX_ERROR)
-                End Try
-            End If
+                End If
+            Catch exp As Exception
+                AddSystemError(ERR.INDEX_ERROR)
+            End Try
         End Set
     End Property
 
@@ -778,15 +778,13 @@ Partial Public Class FP
             Return typeName
         End Get
         Set(ByVal value As String)
-            ' The comparison runs before the Try, so a bad deviceIndex throws to the caller
-            ' instead of adding INDEX_ERROR.
-            If CType(devices(deviceIndex), Device).Type <> value Then
-                Try
+            Try
+                If CType(devices(deviceIndex), Device).Type <> value Then
                     SetFPType(CType(devices(deviceIndex), Device), value)
-                Catch exp As Exception
-                    AddSystemError(ERR.INDEX_ERROR)
-                End Try
-            End If
+                End If
+            Catch exp As Exception
+                AddSystemError(ERR.INDEX_ERROR)
+            End Try
         End Set
     End Property
 
@@ -803,13 +801,13 @@ Partial Public Class FP
             Return gain
         End Get
         Set(ByVal value As Integer)
-            If CType(devices(deviceIndex), Device)(range, stage, ch) <> value Then
-                Try
+            Try
+                If CType(devices(deviceIndex), Device)(range, stage, ch) <> value Then
                     SetFPGain(CType(devices(deviceIndex), Device), range, stage, ch, value)
-                Catch exp As Exception
-                    AddSystemError(ERR.INDEX_ERROR)
-                End Try
-            End If
+                End If
+            Catch exp As Exception
+                AddSystemError(ERR.INDEX_ERROR)
+            End Try
         End Set
     End Property
 
@@ -837,13 +835,13 @@ Partial Public Class FP
             Return offset
         End Get
         Set(ByVal value As Integer)
-            If CType(devices(deviceIndex), Device).DACOffset(mode, ch) <> value Then
-                Try
+            Try
+                If CType(devices(deviceIndex), Device).DACOffset(mode, ch) <> value Then
                     SetFPDACOffset(CType(devices(deviceIndex), Device), mode, ch, value)
-                Catch exp As Exception
-                    AddSystemError(ERR.INDEX_ERROR)
-                End Try
-            End If
+                End If
+            Catch exp As Exception
+                AddSystemError(ERR.INDEX_ERROR)
+            End Try
         End Set
     End Property
 
@@ -870,13 +868,13 @@ Partial Public Class FP
             Return gain
         End Get
         Set(ByVal value As Integer)
-            If CType(devices(deviceIndex), Device).DACGain(mode, ch) <> value Then
-                Try
+            Try
+                If CType(devices(deviceIndex), Device).DACGain(mode, ch) <> value Then
                     SetFPDACGain(CType(devices(deviceIndex), Device), mode, ch, value)
-                Catch exp As Exception
-                    AddSystemError(ERR.INDEX_ERROR)
-                End Try
-            End If
+                End If
+            Catch exp As Exception
+                AddSystemError(ERR.INDEX_ERROR)
+            End Try
         End Set
     End Property
 

@@ -151,10 +151,39 @@ Public Class FPTests
     Public Sub PlateSetters_WithABadIndex_RecordIndexError()
         Run(True, Sub(driver)
                       Assert.True(Connected(driver))
-                      driver.IsFPAz0Enable(5) = True
-                      driver.FPA(5) = 2
-                      Assert.Equal(FP.ERR.INDEX_ERROR, driver.SystemError)
-                      Assert.Equal(FP.ERR.INDEX_ERROR, driver.SystemError)
+                      For Each bad As Integer In {5, -1}
+                          driver.IsFPAz0Enable(bad) = True
+                          driver.FPA(bad) = 2
+                          driver(bad) = 103
+                          driver.FPRevision(bad) = "B"
+                          driver.FPType(bad) = "X"
+                          driver.FPGain(bad, FP.RNG.RANGE_1, FP.AMP_STAGE.STAGE1, FP.CH_IN.Z1) = 2
+                          driver.FPDACOffset(bad, FP.CH_OUT.Fx) = 2
+                          driver.FPDACGain(bad, FP.CH_OUT.Fx) = 2
+                          driver.FPDACZero(bad, FP.CH_OUT.Fx) = 2
+                          driver.FPItf(bad, FP.RNG.RANGE_1, 0) = 2
+                          driver.FPTrigLevel(bad, FP.CH_OUT.Fx) = 2
+                          driver.FPFullScale(bad, FP.RNG.RANGE_1, FP.CH_OUT.Fx) = 2
+                          driver.FPPrf(bad, FP.RNG.RANGE_1, FP.CH_IN.Z1) = 2
+                          driver.FPNpu(bad, FP.CH_IN.Z1) = 2
+                          driver.FPTimePrf(bad, FP.SPS.SPS_1K) = 2
+                      Next
+                      Assert.Equal(30, driver.SystemErrorCount)
+                      Do While driver.SystemErrorCount > 0
+                          Assert.Equal(FP.ERR.INDEX_ERROR, driver.SystemError)
+                      Loop
+                      ' A good index still sets and reads back (gains, DAC offset and gain, Itf, trigger level: Calibration_WritesAndReadsBack).
+                      driver.FPDACZero(1, FP.CH_OUT.Fy) = 12
+                      driver.FPFullScale(1, FP.RNG.RANGE_2, FP.CH_OUT.Mz) = 2500
+                      driver.FPPrf(1, FP.RNG.RANGE_1, FP.CH_IN.Z3) = 1.5
+                      driver.FPNpu(1, FP.CH_IN.Z2) = 0.5
+                      driver.FPTimePrf(1, FP.SPS.SPS_1K) = 3
+                      Assert.Equal(12, driver.FPDACZero(1, FP.CH_OUT.Fy))
+                      Assert.Equal(2500.0F, driver.FPFullScale(1, FP.RNG.RANGE_2, FP.CH_OUT.Mz))
+                      Assert.Equal(1.5F, driver.FPPrf(1, FP.RNG.RANGE_1, FP.CH_IN.Z3))
+                      Assert.Equal(0.5F, driver.FPNpu(1, FP.CH_IN.Z2))
+                      Assert.Equal(3, driver.FPTimePrf(1, FP.SPS.SPS_1K))
+                      Assert.Equal(0, driver.SystemErrorCount)
                   End Sub)
     End Sub
 
