@@ -7,13 +7,13 @@ Partial Public Class FP
     Public Sub set_FPItf_3x3_2(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal pos As Integer, ByVal value As Single)
         ' A write is sent only when the value differs from the cached one, so repeating the same
         ' value sends nothing.
-        If CType(devices(deviceIndex), Device).Itf_3x3_2(range, pos) <> value Then
-            Try
+        Try
+            If CType(devices(deviceIndex), Device).Itf_3x3_2(range, pos) <> value Then
                 SetFPItf_3x3_2(CType(devices(deviceIndex), Device), range, pos, value)
-            Catch ex As Exception
-                AddSystemError(ERR.INDEX_ERROR)
-            End Try
-        End If
+            End If
+        Catch ex As Exception
+            AddSystemError(ERR.INDEX_ERROR)
+        End Try
     End Sub
     Public Function get_FPItf_3x3_3(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal pos As Integer) As Single
         Dim value As Single
@@ -27,13 +27,13 @@ Partial Public Class FP
         Return value
     End Function
     Public Sub set_FPItf_3x3_3(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal pos As Integer, ByVal value As Single)
-        If CType(devices(deviceIndex), Device).Itf_3x3_3(range, pos) <> value Then
-            Try
+        Try
+            If CType(devices(deviceIndex), Device).Itf_3x3_3(range, pos) <> value Then
                 SetFPItf_3x3_3(CType(devices(deviceIndex), Device), range, pos, value)
-            Catch ex As Exception
-                AddSystemError(ERR.INDEX_ERROR)
-            End Try
-        End If
+            End If
+        Catch ex As Exception
+            AddSystemError(ERR.INDEX_ERROR)
+        End Try
     End Sub
     Public Function get_FPItf_3x3_4(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal pos As Integer) As Single
         Dim value As Single
@@ -46,13 +46,13 @@ Partial Public Class FP
         Return value
     End Function
     Public Sub set_FPItf_3x3_4(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal pos As Integer, ByVal value As Single)
-        If CType(devices(deviceIndex), Device).Itf_3x3_4(range, pos) <> value Then
-            Try
+        Try
+            If CType(devices(deviceIndex), Device).Itf_3x3_4(range, pos) <> value Then
                 SetFPItf_3x3_4(CType(devices(deviceIndex), Device), range, pos, value)
-            Catch ex As Exception
-                AddSystemError(ERR.INDEX_ERROR)
-            End Try
-        End If
+            End If
+        Catch ex As Exception
+            AddSystemError(ERR.INDEX_ERROR)
+        End Try
     End Sub
     Public Function get_Is6x12Available(ByVal deviceIndex As Integer) As Boolean
         Dim value As Boolean
@@ -75,13 +75,13 @@ Partial Public Class FP
         Return value
     End Function
     Public Sub set_Is6x12Enable(ByVal deviceIndex As Integer, ByVal value As Boolean)
-        If CType(devices(deviceIndex), Device).Is6x12 <> value Then
-            Try
+        Try
+            If CType(devices(deviceIndex), Device).Is6x12 <> value Then
                 SetFP6x12Enable(CType(devices(deviceIndex), Device), value)
-            Catch ex As Exception
-                AddSystemError(ERR.INDEX_ERROR)
-            End Try
-        End If
+            End If
+        Catch ex As Exception
+            AddSystemError(ERR.INDEX_ERROR)
+        End Try
     End Sub
     Public Function get_FPItf_6x12(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal pos As Integer) As Single
         Dim value As Single
@@ -94,13 +94,13 @@ Partial Public Class FP
         Return value
     End Function
     Public Sub set_FPItf_6x12(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal pos As Integer, ByVal value As Single)
-        If CType(devices(deviceIndex), Device).Itf_6x12(range, pos) <> value Then
-            Try
+        Try
+            If CType(devices(deviceIndex), Device).Itf_6x12(range, pos) <> value Then
                 SetFPItf_6x12(CType(devices(deviceIndex), Device), range, pos, value)
-            Catch ex As Exception
-                AddSystemError(ERR.INDEX_ERROR)
-            End Try
-        End If
+            End If
+        Catch ex As Exception
+            AddSystemError(ERR.INDEX_ERROR)
+        End Try
     End Sub
     Public Function get_FPZeroTuning(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal ch As CH_IN) As Integer
         Dim value As Integer
@@ -113,13 +113,13 @@ Partial Public Class FP
         Return value
     End Function
     Public Sub set_FPZeroTuning(ByVal deviceIndex As Integer, ByVal range As RNG, ByVal ch As CH_IN, ByVal value As Integer)
-        If CType(devices(deviceIndex), Device).ZeroTuning(range, ch) <> value Then
-            Try
+        Try
+            If CType(devices(deviceIndex), Device).ZeroTuning(range, ch) <> value Then
                 SetFPZeroTuning(CType(devices(deviceIndex), Device), range, ch, value)
-            Catch ex As Exception
-                AddSystemError(ERR.INDEX_ERROR)
-            End Try
-        End If
+            End If
+        Catch ex As Exception
+            AddSystemError(ERR.INDEX_ERROR)
+        End Try
     End Sub
 
     Public Function get_NowDataBuffer(ByVal i As Integer) As Byte
@@ -192,7 +192,11 @@ Partial Public Class FP
     End Property
 
     Public Sub set_IsFPTrigTest(ByVal deviceIndex As Integer, ByVal value As Boolean)
-        SetFPTrigTest(CType(devices(deviceIndex), Device), value)
+        Try
+            SetFPTrigTest(CType(devices(deviceIndex), Device), value)
+        Catch ex As Exception
+            AddSystemError(ERR.INDEX_ERROR)
+        End Try
     End Sub
 
     ''' <summary>

@@ -167,8 +167,15 @@ Public Class FPTests
                           driver.FPPrf(bad, FP.RNG.RANGE_1, FP.CH_IN.Z1) = 2
                           driver.FPNpu(bad, FP.CH_IN.Z1) = 2
                           driver.FPTimePrf(bad, FP.SPS.SPS_1K) = 2
+                          driver.set_FPItf_3x3_2(bad, FP.RNG.RANGE_1, 0, 2)
+                          driver.set_FPItf_3x3_3(bad, FP.RNG.RANGE_1, 0, 2)
+                          driver.set_FPItf_3x3_4(bad, FP.RNG.RANGE_1, 0, 2)
+                          driver.set_Is6x12Enable(bad, True)
+                          driver.set_FPItf_6x12(bad, FP.RNG.RANGE_1, 0, 2)
+                          driver.set_FPZeroTuning(bad, FP.RNG.RANGE_1, FP.CH_IN.Z1, 2)
+                          driver.set_IsFPTrigTest(bad, True)
                       Next
-                      Assert.Equal(30, driver.SystemErrorCount)
+                      Assert.Equal(44, driver.SystemErrorCount)
                       Do While driver.SystemErrorCount > 0
                           Assert.Equal(FP.ERR.INDEX_ERROR, driver.SystemError)
                       Loop
