@@ -16,8 +16,8 @@ Public Class EngineStateTests
     End Sub
 
     <Fact>
-    Public Sub ACaptureLoadedCanBePackagedAsAZip()
-        EngineAnswersTests.AssertJob(m_Seen, "Package", "True")
+    Public Sub ACaptureLoadedPackagedAsAZipHoldsTheCapture()
+        EngineAnswersTests.AssertJob(m_Seen, "Package", "walk.cap")
     End Sub
 
     <Fact>
@@ -39,7 +39,7 @@ Partial Friend Class DriverSteps
         Dim root As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         MessageBoxes(seen)
 
-        ' File, Load Capture, then Package Capture as a zip: whether the zip was made.
+        ' File, Load Capture, then Package Capture as a zip: the entries of the zip made.
         Job(seen, "Package", Sub()
                                  Dim zip As String = Path.Combine(root, "walk.zip")
                                  WhenCaptureChosen(Path.Combine(FolderWith(root, "walk", "walk.cap"), "walk.cap"))
@@ -51,7 +51,9 @@ Partial Friend Class DriverSteps
                                                WhenFileDialogShown(zip)
                                            End Sub)
                                  Click(main, "mnuPackageCapture")
-                                 seen.Add("Package=" & File.Exists(zip))
+                                 Using entries As New ICSharpCode.SharpZipLib.Zip.ZipFile(zip)
+                                     seen.Add("Package=" & String.Join(",", entries.Cast(Of ICSharpCode.SharpZipLib.Zip.ZipEntry)().Select(Function(e) e.Name)))
+                                 End Using
                              End Sub)
 
         ' File, Add MarkerSet, once for each of two files: the marker-set tabs.

@@ -4,10 +4,11 @@
  * It exports every entry point those declare, with the same parameter and return types. Each one
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
  * programs' own code runs with no cameras, capture data or model; the few commented below keep
- * what the programs set and read back (values, colours, the names of the captures loaded, the marker sets,
- * live devices with their properties, additional captures, virtual markers and events they add),
- * answer bounds, "none" and device types where a zero would stop the callers, or do the plain
- * text work on paths that their names say.
+ * what the programs set and read back (values, colours, the names of the captures loaded and the
+ * mode shown, the package options, the marker sets, live devices with their properties, additional
+ * captures, virtual markers and events they add), write a copy of the loaded capture's file where
+ * it is packaged or trimmed, answer bounds, "none" and device types where a zero would stop the
+ * callers, or do the plain text work on paths that their names say.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
@@ -33,6 +34,7 @@ int Filename_Exists(S path);
 int Filename_GetName(S path, S name);
 int Filename_RemoveSuffix(S path);
 int Filename_IsSamePath(S a, S b);
+static void UnixPath(const char *path, char *name);
 
 int IsLicensed(S szLicence) { return -1; }
 
@@ -1040,8 +1042,11 @@ I(MainDisplay_ShowForceplateNumbers, (int a0))
 I(MainDisplay_ShowForces, (int a0))
 I(MainDisplay_ShowHtrData, (int a0))
 I(MainDisplay_ShowIdentifiedData, (int a0))
-I(MainDisplay_ShowingLiveData, (void))
-I(MainDisplay_ShowingLoadedTracks, (void))
+/* The mode the program shows (live data, or loaded tracks in post-processing and presentation):
+ * the capture getters' current capture is the one of this mode. */
+static int g_ShowingPost;
+int MainDisplay_ShowingLiveData(void) { g_ShowingPost = 0; return 0; }
+int MainDisplay_ShowingLoadedTracks(void) { g_ShowingPost = 1; return 0; }
 I(MainDisplay_ShowLatency, (int a0))
 I(MainDisplay_ShowLinks, (int a0))
 I(MainDisplay_ShowMarkerNames, (int a0))
@@ -1070,23 +1075,36 @@ I(Marker_ToggleSelected, (int a0))
 I(Markers_CountSelected, (void))
 I(Markers_SelectAll, (void))
 I(Markers_SelectNone, (void))
-/* The marker sets the program adds (File, Add MarkerSet): their files, one list for every
- * capture context, and whether each is shown (as it is when added); each is named after its file.
- * None of them is made the main one. */
+/* The marker sets the program adds (File, Add MarkerSet, or New MarkerSet by name, with no file
+ * yet): their files, one list for every capture context, their names and whether each is shown (as
+ * it is when added); a set from a file is named after it. None of them is made the main one. */
 #define MAX_MARKER_SETS 64
-static struct MarkerSet { char file[TEXT_MAX]; int hidden; } g_MarkerSets[MAX_MARKER_SETS];
+static struct MarkerSet { char file[TEXT_MAX], name[TEXT_MAX]; int hidden; } g_MarkerSets[MAX_MARKER_SETS];
 static int g_nMarkerSets;
 static int MarkerSetOk(int i) { return i >= 0 && i < g_nMarkerSets; }
+static void KeepMarkerSetFile(struct MarkerSet *set, S file)
+{
+    CopyText(set->file, file);
+    Filename_GetName(set->file, set->name);
+    Filename_RemoveSuffix(set->name);
+}
 int MarkerSet_GetVisible(int i) { return MarkerSetOk(i) && !g_MarkerSets[i].hidden; }
 int MarkerSet_SetVisible(int i, int visible) { if (!MarkerSetOk(i)) return -1; g_MarkerSets[i].hidden = !visible; return 0; }
+int Orion_NewMarkerSet(int context, S name, int kind)
+{
+    if (g_nMarkerSets == MAX_MARKER_SETS) return -1;
+    g_MarkerSets[g_nMarkerSets] = (struct MarkerSet) { "" };
+    CopyText(g_MarkerSets[g_nMarkerSets++].name, name);
+    return 0;
+}
 int Orion_AddMarkerSet(int context, S file)
 {
     if (g_nMarkerSets == MAX_MARKER_SETS) return -1;
     g_MarkerSets[g_nMarkerSets] = (struct MarkerSet) { "" };
-    CopyText(g_MarkerSets[g_nMarkerSets++].file, file);
+    KeepMarkerSetFile(&g_MarkerSets[g_nMarkerSets++], file);
     return 0;
 }
-int Orion_ReplaceMarkerSet(int context, int i, S file, int reload) { if (!MarkerSetOk(i)) return -1; CopyText(g_MarkerSets[i].file, file); return 0; }
+int Orion_ReplaceMarkerSet(int context, int i, S file, int reload) { if (!MarkerSetOk(i)) return -1; KeepMarkerSetFile(&g_MarkerSets[i], file); return 0; }
 int Orion_RemoveMarkerSet(int context, int i)
 {
     if (!MarkerSetOk(i)) return -1;
@@ -1097,12 +1115,7 @@ int Orion_RemoveAllMarkerSets(int context) { g_nMarkerSets = 0; return 0; }
 int Orion_GetNumberOfMarkerSets(int context) { return g_nMarkerSets; }
 /* The getters answer the length of what they give, 0 for no such marker set. */
 int Orion_GetMarkerSetFileName(int context, int i, S file) { CopyText(file, MarkerSetOk(i) ? g_MarkerSets[i].file : ""); return strlen(file); }
-int Orion_GetMarkerSetName(int context, int i, S name)
-{
-    CopyText(name, MarkerSetOk(i) ? g_MarkerSets[i].file : "");
-    Filename_GetName(name, name);
-    return Filename_RemoveSuffix(name);
-}
+int Orion_GetMarkerSetName(int context, int i, S name) { CopyText(name, MarkerSetOk(i) ? g_MarkerSets[i].name : ""); return strlen(name); }
 /* The index of the marker set held, or -1: not loaded. */
 int Orion_FindMarkerSetIndexByFileName(int context, S file)
 {
@@ -1407,15 +1420,27 @@ I(Orion_AdditionalCapture_SetShadeColor, (P a0, float a1, float a2, float a3))
 I(Orion_AdditionalCapture_SetShadeColorEnabled, (P a0, int a1))
 I(Orion_AdditionalCapture_SetTriggerMode, (P a0, int a1))
 I(Orion_AdditionalCapture_SetVisible3d, (P a0, int a1, int a2))
-/* No capture is known: the manifest the caller passes (CaptureManifest.vb's CaptureManifestInterop,
- * 176820 bytes laid out as ANSI) comes back empty. */
-int Orion_CaptureManifest_Get(int a0, P a1) { memset(a1, 0, 176820); return 0; }
-I(Orion_CaptureManifest_Set, (int a0, P a1))
 /* The captures loaded in live and in post-processing: their file names (empty: none), set by the
- * loads and Save As, cleared by closing; the current one (-1) is the post one while it is loaded.
- * Getting a name answers its length. */
+ * loads and Save As, cleared by closing. -3 is the live one, -4 the post one, -1 the one of the mode
+ * the program shows and -2 the other. Getting a name answers its length. */
 static char g_LiveCapture[TEXT_MAX], g_PostCapture[TEXT_MAX];
-static char *CaptureOf(int context) { return context == -3 || (context != -4 && !g_PostCapture[0]) ? g_LiveCapture : g_PostCapture; }
+static char *CaptureOf(int context)
+{
+    int post = context == -4 || (context != -3 && (context == -2 ? !g_ShowingPost : g_ShowingPost));
+    return post ? g_PostCapture : g_LiveCapture;
+}
+/* The manifest the caller passes (CaptureManifest.vb's CaptureManifestInterop, 176820 bytes laid
+ * out as ANSI, the capture's file name first) names the capture loaded in the mode asked: live (0),
+ * post (1), the mode shown (5) or the other (6). No capture data is held, so it lists no other file,
+ * and one read from a file or a preview (2-4) comes back empty. */
+int Orion_CaptureManifest_Get(int source, P manifest)
+{
+    static const int contexts[] = { -3, -4, 0, 0, 0, -1, -2 };
+    memset(manifest, 0, 176820);
+    if (source >= 0 && source < 7 && contexts[source]) CopyText(manifest, CaptureOf(contexts[source]));
+    return 0;
+}
+I(Orion_CaptureManifest_Set, (int a0, P a1))
 int Orion_GetCaptureFilename(int context, S file) { CopyText(file, CaptureOf(context)); return strlen(file); }
 int Orion_ClearCaptureFilename(int context) { CaptureOf(context)[0] = 0; return 0; }
 int Orion_Live_LoadCapture(S file, int loadCal) { CopyText(g_LiveCapture, file); return 0; }
@@ -1425,6 +1450,37 @@ int Orion_Live_CloseCapture(int a0) { g_LiveCapture[0] = 0; return 0; }
 int Orion_Post_CloseCapture(int a0) { g_PostCapture[0] = 0; return 0; }
 int Orion_Live_CaptureIsLoaded(void) { return g_LiveCapture[0] != 0; }
 int Orion_Post_CaptureIsLoaded(void) { return g_PostCapture[0] != 0; }
+/* Packaging and trimming write the capture at the path given as a copy of the post capture's file
+ * (nothing to write when the path is that file); -1 when none is loaded or it can't be copied. */
+int Orion_Post_PackageCapture(S file)
+{
+    char from[TEXT_MAX], to[TEXT_MAX], block[4096];
+    FILE *in, *out;
+    size_t n;
+    int failed;
+    if (!g_PostCapture[0]) return -1;
+    if (Filename_IsSamePath(g_PostCapture, file)) return 0;
+    UnixPath(g_PostCapture, from);
+    UnixPath(file, to);
+    if (!(in = fopen(from, "rb"))) return -1;
+    if (!(out = fopen(to, "wb"))) { fclose(in); return -1; }
+    while ((n = fread(block, 1, sizeof block, in)) && fwrite(block, 1, n, out) == n) { }
+    failed = ferror(in) || ferror(out);
+    fclose(in);
+    return fclose(out) || failed ? -1 : 0;
+}
+int Orion_Post_TrimCapture(S file, P options) { return Orion_Post_PackageCapture(file); }
+/* The package options (sPackageCaptureOptions: 15 yes/no flags, each a 4-byte BOOL), all on at
+ * first, and the ones Push saved for Pop to put back. */
+#define PACKAGE_OPTIONS 15
+#define MAX_PUSHED 16
+typedef struct { int flags[PACKAGE_OPTIONS]; } PackageOptions;
+static PackageOptions g_PackageOptions = { { 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1 } }, g_Pushed[MAX_PUSHED];
+static int g_nPushed;
+int Orion_Post_Package_GetOptions(P options) { *(PackageOptions *)options = g_PackageOptions; return 0; }
+int Orion_Post_Package_SetOptions(P options) { g_PackageOptions = *(PackageOptions *)options; return 0; }
+int Orion_Post_Package_PushOptions(void) { if (g_nPushed == MAX_PUSHED) return -1; g_Pushed[g_nPushed++] = g_PackageOptions; return 0; }
+int Orion_Post_Package_PopOptions(void) { if (!g_nPushed) return -1; g_PackageOptions = g_Pushed[--g_nPushed]; return 0; }
 I(Orion_ClearLoadedSetupFileName, (void))
 I(Orion_GetAddHtrEnabled, (void))
 I(Orion_GetLoadedSetupFileName, (S a0))
@@ -1442,19 +1498,12 @@ I(Orion_MergeCapture_Add, (S a0, int a1))
 I(Orion_MergeCapture_Clear, (void))
 I(Orion_MergeCapture_Merge, (S a0, int a1))
 I(Orion_MoveMarkerSet, (int a0, int a1, int a2))
-I(Orion_NewMarkerSet, (int a0, S a1, int a2))
 I(Orion_PickNearestMarkerSet, (int a0, int a1, int a2))
 I(Orion_Post_CaptureIsEdited, (int a0, int a1, int a2))
 I(Orion_Post_HaveMarkerSetData, (int a0))
 I(Orion_Post_MarkerSetHasSkeletonData, (int a0))
-I(Orion_Post_Package_GetOptions, (P a0))
-I(Orion_Post_Package_PopOptions, (void))
-I(Orion_Post_Package_PushOptions, (void))
-I(Orion_Post_Package_SetOptions, (P a0))
-I(Orion_Post_PackageCapture, (S a0))
 I(Orion_Post_ReplaceTracks, (S a0, P a1))
 I(Orion_Post_SaveCapture, (void))
-I(Orion_Post_TrimCapture, (S a0, P a1))
 I(Orion_QuickProp, (int a0, int a1, S a2))
 I(Orion_RemoveMainMarkerSet, (int a0))
 I(Orion_RemoveMarkerSetByFileName, (int a0, S a1))
@@ -2136,11 +2185,15 @@ int Filename_IsLocal(S path)
     Filename_GetDirectory(full, full);
     return getcwd(cwd, TEXT_MAX) && Filename_IsSamePath(full, cwd);
 }
+static void UnixPath(const char *path, char *name)
+{
+    CopyText(name, path);
+    for (char *c = name; *c; c++) if (*c == '\\') *c = '/';
+}
 int Filename_Exists(S path)
 {
     char name[TEXT_MAX];
-    CopyText(name, path);
-    for (char *c = name; *c; c++) if (*c == '\\') *c = '/';
+    UnixPath(path, name);
     return name[0] && access(name, F_OK) == 0;
 }
 /* A video-capture name may end in ".vc", standing for its first part ".vc1". */
