@@ -63,6 +63,9 @@ Public Class CortexToolStrip
         m_bVisibleByDefault = VisibleByDefault
 
         m_ButtonStrip.ContextMenuStrip = mnuToolStrip
+        ' An item's width follows its parent's image size: with the strip's own size in the overflow
+        ' menu too, each item keeps one width wherever it stands, so every layout places it alike.
+        m_ButtonStrip.OverflowButton.DropDown.ImageScalingSize = m_ButtonStrip.ImageScalingSize
 
         AddHandler m_ButtonStrip.ItemAdded, AddressOf ToolStripPostProcessTools_ItemAdded
         AddHandler m_ButtonStrip.ItemRemoved, AddressOf ToolStripPostProcessTools_ItemRemoved
