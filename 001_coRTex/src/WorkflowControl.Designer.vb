@@ -113,7 +113,7 @@ Partial Class WorkflowControl
         'TableLayoutPanel1
         '
         resources.ApplyResources(Me.TableLayoutPanel1, "TableLayoutPanel1")
-        Me.TableLayoutPanel1.Controls.Add(Me.m_btnAdd, 1, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.m_btnAdd, 0, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2, 0, 0)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         '

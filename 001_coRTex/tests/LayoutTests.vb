@@ -1,13 +1,19 @@
 ''' <summary>
 ''' The main window's layout at its default size: the graphics area between the tool strips and the
-''' dashboard, its panes under the Layouts menu, and the windows that menu items open.
+''' dashboard, its panes under the Layouts menu, the Workflow tab and the post tool strip, and the
+''' windows that menu items open.
 ''' </summary>
 Public Class LayoutTests
 
     <Fact>
-    Public Sub TheGraphicsAreaShowsAtStartAndFourPanesDivideIt()
-        Dim seen = StartTests.Start("Live,GraphicsArea")
+    Public Sub TheGraphicsAreaFourPanesWorkflowTasksAndPostToolsShowWhole()
+        Dim seen = StartTests.Start("Live,GraphicsArea,WorkflowTasks,Post,PostTools")
         Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        ' Workflow tab after four tasks are added, and the post tool strip before and after one more
+        ' layout: nothing cut or out of reach.
+        Assert.Equal("", seen("WorkflowHidden"))
+        Assert.Equal("", seen("PostTools"))
+        Assert.Equal("", seen("PostToolsAgain"))
         ' Height of the graphics area, then the share of it (in %) that the shown panes cover.
         Dim start() As Integer = Array.ConvertAll(seen("GraphicsArea").Split(","c), AddressOf Integer.Parse)
         Assert.True(start(0) >= 200, seen("GraphicsArea"))
@@ -47,6 +53,63 @@ Partial Friend Class DriverSteps
         main.ToolStripMenuItem_Layouts_4Panes.PerformClick()
         Application.DoEvents()
         seen.Add("FourPanes=" & String.Join(",", ShownPanes(area)))
+    End Sub
+
+    ' Workflow tab: picks 3D Perspective View and clicks Add four times; then scrolls each picker, Add
+    ' and each task's name, Skip and buttons into view and records those still not whole in view or
+    ' whose text does not fit, and the strip's buttons that are not whole on the strip.
+    Public Shared Sub WorkflowTasks(main As coRTex.MainForm, seen As List(Of String))
+        Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
+        Dim tabs As Object = flow.Parent
+        For Each tab As Object In tabs.Tabs
+            If tab.AttachedControl Is flow Then tabs.SelectedTab = tab
+        Next
+        CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = "Data Views"
+        CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.HotKeyTask.ThreeDData
+        For i As Integer = 1 To 4
+            Press(Find(flow, "m_btnAdd"))
+        Next
+        Application.DoEvents()
+        Dim hidden As New List(Of String)
+        Dim names() As String = {"m_cboCategory", "m_cboTask", "m_btnAdd", "m_lblName", "CheckBoxSkip", "m_btnUp", "m_btnDown", "m_btnDelete"}
+        For Each found As Control In names.SelectMany(Function(n) flow.Controls.Find(n, True))
+            ' As a user drags each scroll bar, innermost first, to bring its top left corner into view.
+            Dim outer As Control = found.Parent
+            Do While outer IsNot flow.Parent
+                Dim pane = TryCast(outer, ScrollableControl)
+                Dim at As Rectangle = outer.RectangleToClient(found.RectangleToScreen(found.ClientRectangle))
+                If pane IsNot Nothing AndAlso pane.AutoScroll Then pane.AutoScrollPosition = New Point(at.X - pane.AutoScrollPosition.X, at.Y - pane.AutoScrollPosition.Y)
+                outer = outer.Parent
+            Loop
+            Application.DoEvents()
+            Dim box As Rectangle = found.RectangleToScreen(found.ClientRectangle)
+            outer = found.Parent
+            Do While outer IsNot flow.Parent AndAlso outer.RectangleToScreen(outer.ClientRectangle).Contains(box)
+                outer = outer.Parent
+            Loop
+            Dim fits As Boolean = TextRenderer.MeasureText(found.Text, found.Font, New Size(found.Width - If(TypeOf found Is ComboBox, 20, 0), 0), TextFormatFlags.WordBreak).Height <= found.Height
+            If outer IsNot flow.Parent OrElse Not fits Then hidden.Add(found.Name & "(" & found.Text & ")")
+        Next
+        Dim strip As ToolStrip = CType(Find(flow, "tools"), ToolStrip)
+        hidden.AddRange(From item As ToolStripItem In strip.Items Where item.Placement <> ToolStripItemPlacement.Main OrElse item.Bounds.Right > strip.Width Select item.Name)
+        seen.Add("WorkflowHidden=" & String.Join(",", hidden))
+    End Sub
+
+    ' Post mode: records the post tool strip's items that lie on the strip but not beside the item
+    ' before them and inside the strip, then does so again after one more layout of the strip.
+    Public Shared Sub PostTools(main As coRTex.MainForm, seen As List(Of String))
+        Dim strip As ToolStrip = main.PPToolStrip.Controls.OfType(Of ToolStrip)().First()
+        For Each key As String In {"PostTools", "PostToolsAgain"}
+            Dim right As Integer = 0
+            Dim cut As New List(Of String)
+            For Each item As ToolStripItem In strip.Items
+                If item.Placement <> ToolStripItemPlacement.Main OrElse Not item.Visible Then Continue For
+                If item.Bounds.Left < right OrElse item.Bounds.Right > strip.Width Then cut.Add(item.Name)
+                right = item.Bounds.Right
+            Next
+            seen.Add(key & "=" & String.Join(",", cut))
+            strip.PerformLayout()
+        Next
     End Sub
 
     ' The share (in %) of area that each shown pane covers, clipped to what its containers show.
