@@ -25,6 +25,9 @@ Friend Class EventDefPopup
         End If
         m_EventGrid.AddAdditionalProperty(My.Resources.strPost, GetType(BFTDef).GetProperty("EnabledForPost_String", GetType(String)))
         m_EventGrid.ColHeaderText1 = My.Resources.strType
+        ' The type cells get their text only while painting, too late for sizing the column to them.
+        m_EventGrid.Index.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        m_EventGrid.Index.Width = 95
 
         ' If not licensed, indicate this in the window title
         If Not GlobalScope.IsBioFeedTrakLicensed() Then
