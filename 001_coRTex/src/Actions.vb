@@ -1665,6 +1665,7 @@ Module Actions
 
         ' bring up "New Session" dialog              
         iRetVal = NewSession_Popup.ShowDialog(MainForm)
+        MainForm.TakeFocus()
         If (iRetVal = DialogResult.Cancel) Then
             ' fill have to leave LIVE mode so that
             ' we don't screw up OK/Cancel in following dialog

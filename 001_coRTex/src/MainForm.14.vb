@@ -358,6 +358,7 @@ Partial Friend Class MainForm
     Private Sub mnuNewSession_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNewSession.Click
         Dim UserDialogResult As System.Windows.Forms.DialogResult
         UserDialogResult = NewSession_Popup.ShowDialog(Me)
+        TakeFocus()
         If UserDialogResult = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
 
         ' Cancel in the save prompt aborts before anything is closed, so the live capture stays

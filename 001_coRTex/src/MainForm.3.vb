@@ -632,6 +632,8 @@ Partial Friend Class MainForm
     Public Sub TakeFocus()
         MyBase.Select()
         BringToFront()
+        Activate()
+        Focus()
     End Sub
 
     ''' <summary>

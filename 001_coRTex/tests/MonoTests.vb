@@ -1,5 +1,6 @@
 ''' <summary>
-''' Jobs that Mono's WinForms broke: typing into the Sky editor, and a presentation of two slides.
+''' Jobs that Mono's WinForms broke: typing into the Sky editor, hot keys after a dialog closes, and
+''' a presentation of two slides.
 ''' </summary>
 Public Class MonoTests
 
@@ -8,6 +9,14 @@ Public Class MonoTests
         Dim seen = StartTests.Start("Watchdog,SkyTyping")
         DriverSteps.AssertRanClean(seen)
         Assert.Equal("dim abc", seen("SkyTyping"))
+    End Sub
+
+    <Fact>
+    Public Sub HotKeysRunAfterADialogClosesWithFocusInItsTextBox()
+        Dim seen = StartTests.Start("Watchdog,HotKeyAfterDialogs")
+        DriverSteps.AssertRanClean(seen)
+        ' h opens Panel Help after Settings is closed and after File, New Session is cancelled.
+        Assert.Equal("True,True", seen("HotKeyAfterDialogs"))
     End Sub
 
     <Fact>
@@ -40,6 +49,39 @@ Partial Friend Class DriverSteps
         ' The typed script is dropped unsaved.
         box.Modified = False
         sky.Close()
+    End Sub
+
+    ' Settings closed, then File, New Session cancelled, each with focus in a text box; after each,
+    ' h as the window system hands it to the control holding the keyboard focus: Panel Help shown?
+    Public Shared Sub HotKeyAfterDialogs(main As coRTex.MainForm, seen As List(Of String))
+        Dim helped As New List(Of Boolean)
+        Dim typeH = Sub()
+                        Dim f As Control = Application.OpenForms.Cast(Of Control).FirstOrDefault(Function(o) o.ContainsFocus)
+                        While f IsNot Nothing AndAlso Not f.Focused
+                            f = f.Controls.Cast(Of Control).FirstOrDefault(Function(o) o.ContainsFocus)
+                        End While
+                        For Each msg As Integer In If(f Is Nothing, {}, {&H100, &H102, &H101})
+                            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Message.Create(f.Handle, msg, New IntPtr(If(msg = &H102, AscW("h"c), AscW("H"c))), IntPtr.Zero)})
+                        Next
+                        Dim help As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Visible AndAlso o.Text.StartsWith("Panel help"))
+                        helped.Add(help IsNot Nothing)
+                        If help IsNot Nothing Then help.Close()
+                    End Sub
+        ' The New Session dialog the start may have opened is cancelled first.
+        Application.OpenForms.OfType(Of coRTex.NewSession_Popup)().FirstOrDefault(Function(f) f.Visible)?.Cancel_Button.PerformClick()
+        main.SettingsToolStripMenuItem.PerformClick()
+        Dim settings As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().First()
+        Find(Find(settings, "CamerasTB"), "TextBox").Focus()
+        settings.Close()
+        typeH()
+        WhenShown(Function(f) TypeOf f Is coRTex.NewSession_Popup,
+                  Sub(f)
+                      Find(Find(f, "NewDirectoryName"), "TextBox").Focus()
+                      CType(f, coRTex.NewSession_Popup).Cancel_Button.PerformClick()
+                  End Sub)
+        main.mnuNewSession.PerformClick()
+        typeH()
+        seen.Add("HotKeyAfterDialogs=" & String.Join(",", helped))
     End Sub
 
     ' Post mode; two slides made; the composer's Preview, then Next and Prev: the mode after each.
