@@ -250,8 +250,7 @@ namespace Alternet.Editor
         {
             m_completionItems = provider.ToList();
             m_completion.Items.Clear();
-            foreach (IListMember item in m_completionItems)
-                m_completion.Items.Add(Regex.Replace(item.DisplayText ?? item.Name ?? "", "<[^>]*>", ""));
+            m_completion.Items.AddRange(m_completionItems.Select(item => (object)Regex.Replace(item.DisplayText ?? item.Name ?? "", "<[^>]*>", "")).ToArray());
             m_completion.SelectedIndex = 0;
             Point caret = m_text.GetPositionFromCharIndex(Math.Max(m_text.SelectionStart - 1, 0));
             m_completion.Location = new Point(
