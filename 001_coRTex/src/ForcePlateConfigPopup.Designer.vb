@@ -250,7 +250,7 @@ Partial Class ForcePlateConfigPopup
         resources.ApplyResources(Me.m_txtMergeDistance, "m_txtMergeDistance")
         Me.m_txtMergeDistance.Input = "0"
         Me.m_txtMergeDistance.InputType = coRTex.MyTextEdit.DataType.Type_String
-        Me.m_txtMergeDistance.LabelMargin = 105
+        Me.m_txtMergeDistance.LabelMargin = 128
         Me.m_txtMergeDistance.LabelText = "Distance (Cal Units)"
         Me.m_txtMergeDistance.Name = "m_txtMergeDistance"
         Me.m_txtMergeDistance.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -266,7 +266,7 @@ Partial Class ForcePlateConfigPopup
         resources.ApplyResources(Me.m_txtForceThreshold, "m_txtForceThreshold")
         Me.m_txtForceThreshold.Input = "5"
         Me.m_txtForceThreshold.InputType = coRTex.MyTextEdit.DataType.Type_Single
-        Me.m_txtForceThreshold.LabelMargin = 105
+        Me.m_txtForceThreshold.LabelMargin = 128
         Me.m_txtForceThreshold.LabelText = "Force Threshold (N)"
         Me.m_txtForceThreshold.Name = "m_txtForceThreshold"
         Me.m_txtForceThreshold.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -276,7 +276,7 @@ Partial Class ForcePlateConfigPopup
         resources.ApplyResources(Me.m_txtCOPMargin, "m_txtCOPMargin")
         Me.m_txtCOPMargin.Input = "0"
         Me.m_txtCOPMargin.InputType = coRTex.MyTextEdit.DataType.Type_String
-        Me.m_txtCOPMargin.LabelMargin = 105
+        Me.m_txtCOPMargin.LabelMargin = 128
         Me.m_txtCOPMargin.LabelText = "Margin (Cal Units)"
         Me.m_txtCOPMargin.Name = "m_txtCOPMargin"
         Me.m_txtCOPMargin.TextAlign = System.Windows.Forms.HorizontalAlignment.Center

@@ -56,7 +56,7 @@ Partial Class NewSession_Popup
     resources.ApplyResources(Me.ParentDirectory, "ParentDirectory")
     Me.ParentDirectory.Input = ""
     Me.ParentDirectory.InputType = coRTex.MyTextEdit.DataType.Type_String
-    Me.ParentDirectory.LabelMargin = 110
+    Me.ParentDirectory.LabelMargin = 122
     Me.ParentDirectory.LabelText = "in Parent Directory:"
     Me.ParentDirectory.Name = "ParentDirectory"
     Me.ParentDirectory.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
@@ -66,7 +66,7 @@ Partial Class NewSession_Popup
     resources.ApplyResources(Me.NewDirectoryName, "NewDirectoryName")
     Me.NewDirectoryName.Input = ""
     Me.NewDirectoryName.InputType = coRTex.MyTextEdit.DataType.Type_String
-    Me.NewDirectoryName.LabelMargin = 110
+    Me.NewDirectoryName.LabelMargin = 122
     Me.NewDirectoryName.LabelText = "New Directory Name:"
     Me.NewDirectoryName.Name = "NewDirectoryName"
     Me.NewDirectoryName.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
