@@ -133,7 +133,6 @@ namespace DevComponents.AdvTree
 
         readonly List<Row> m_Rows = new List<Row>();
         readonly List<Node> m_Selected = new List<Node>();
-        readonly HashSet<Control> m_HiddenByTree = new HashSet<Control>();
         TextBox m_Editor;
         Node m_EditNode;
         int m_Update;
@@ -254,25 +253,19 @@ namespace DevComponents.AdvTree
                 var row = new Row { Node = node, Y = y, X = x };
                 if (hosted != null)
                 {
-                    if (m_HiddenByTree.Remove(hosted)) hosted.Visible = true;
-                    if (hosted.Visible)
-                    {
-                        int textH = string.IsNullOrEmpty(node.Text) ? 0 : RowHeight;
-                        hosted.Location = new Point(x + AutoScrollPosition.X, y + textH + 2 + AutoScrollPosition.Y);
-                        h = textH + hosted.Height + 4;
-                        width = Math.Max(width, x + hosted.Width + 4);
-                    }
+                    // A node in view shows its control, also one the program hid while its node was collapsed.
+                    hosted.Visible = true;
+                    int textH = string.IsNullOrEmpty(node.Text) ? 0 : RowHeight;
+                    hosted.Location = new Point(x + AutoScrollPosition.X, y + textH + 2 + AutoScrollPosition.Y);
+                    h = textH + hosted.Height + 4;
+                    width = Math.Max(width, x + hosted.Width + 4);
                 }
                 width = Math.Max(width, x + TextRenderer.MeasureText(node.Text, Font).Width + 8);
                 row.Height = h;
                 m_Rows.Add(row);
                 y += h;
             }
-            else if (hosted != null && hosted.Visible)
-            {
-                hosted.Visible = false;
-                m_HiddenByTree.Add(hosted);
-            }
+            else if (hosted != null) hosted.Visible = false;
             foreach (Node child in node.Nodes) y = LayoutNode(child, y, rowShown && node.Expanded, ref width);
             return y;
         }
