@@ -1026,6 +1026,8 @@ Partial Class MainForm
         '
         'LiveModeTabs_TearoffPanel
         '
+        ' The panel's width before it is docked, so the help button keeps its place at its right.
+        Me.LiveModeTabs_TearoffPanel.Width = 300
         Me.LiveModeTabs_TearoffPanel.Controls.Add(Me.LiveModeTabsHelpButton)
         Me.LiveModeTabs_TearoffPanel.Controls.Add(Me.LiveModeTabs)
         Me.LiveModeTabs_TearoffPanel.Controls.Add(Me.lblTitle_LiveModeTools)
@@ -1043,6 +1045,8 @@ Partial Class MainForm
         '
         'PPTabs_TearoffPanel
         '
+        ' The panel's width before it is docked, so the help button keeps its place at its right.
+        Me.PPTabs_TearoffPanel.Width = 300
         Me.PPTabs_TearoffPanel.Controls.Add(Me.PanelHelp_Post_Button)
         Me.PPTabs_TearoffPanel.Controls.Add(Me.PPTabs)
         Me.PPTabs_TearoffPanel.Controls.Add(Me.lblTitle_PPTools)
