@@ -444,7 +444,7 @@ Partial Public Class FP
         Dim reply As String = ""
         Dim ch As Integer = 0
         For range As RNG = RNG.RANGE_1 To RNG.RANGE_3
-            For chIn As CH_IN = CH_IN.X1 To CH_IN.Z4
+            For chIn As CH_IN = CH_IN.X12 To CH_IN.X3
                 Select Case chIn
                     Case CH_IN.X1
                         ch = 0
@@ -471,7 +471,7 @@ Partial Public Class FP
                     Case CH_IN.Z4
                         ch = 11
                     Case Else
-                        ' The For loop steps through every integer from X1 to Z4. Any value in
+                        ' The For loop steps through every integer from X12 to X3. Any value in
                         ' that span without a case here throws instead of returning False.
                         Throw New ApplicationException("設定もれ")
                 End Select

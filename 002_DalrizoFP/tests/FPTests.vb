@@ -59,7 +59,7 @@ Public Class FPTests
                       Assert.Equal(FP.MEASURE_MODE.MEASURE_MODE_8CH, driver.MeasureMode)
                       Assert.Equal(FP.SPS.SPS_500, driver.Freq)
                       Assert.Equal(FP.RNG.RANGE_3, driver.Range)
-                      ' 240 Hz needs plates of firmware 4.1.0; these are 2.0.0, so the rate stays.
+                      ' 240 Hz needs every plate at firmware 4.1.0; plate 102 is 2.0.0, so the rate stays.
                       driver.Freq = FP.SPS.SPS_240
                       Assert.Equal(FP.SPS.SPS_500, driver.Freq)
                       Assert.Equal(100, driver.Matome)
@@ -190,6 +190,43 @@ Public Class FPTests
                       Assert.Equal(1.5F, driver.FPPrf(1, FP.RNG.RANGE_1, FP.CH_IN.Z3))
                       Assert.Equal(0.5F, driver.FPNpu(1, FP.CH_IN.Z2))
                       Assert.Equal(3, driver.FPTimePrf(1, FP.SPS.SPS_1K))
+                      Assert.Equal(0, driver.SystemErrorCount)
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlateOptions_AreSetAndReadBack()
+        ' Plate 101 (index 0) has the later firmware: 12 inputs, current output, 6x12 and zero tuning.
+        Run(True, Sub(driver)
+                      Assert.True(Connected(driver))
+                      driver(0) = 103
+                      driver.FPRevision(0) = "B"
+                      driver.FPType(0) = "X"
+                      driver.set_FPItf_3x3_2(0, FP.RNG.RANGE_2, 4, 0.5)
+                      driver.set_FPItf_3x3_3(0, FP.RNG.RANGE_2, 4, 1.5)
+                      driver.set_FPItf_3x3_4(0, FP.RNG.RANGE_2, 4, 2.5)
+                      driver.set_Is6x12Enable(0, True)
+                      driver.set_FPItf_6x12(0, FP.RNG.RANGE_3, 71, 3.5)
+                      driver.set_IsFPTrigTest(0, True)
+                      driver.set_IsFPTrigTest(0, False)
+                      driver.FPDACOffset(0, FP.CH_OUT.Mz, FP.OUT_MODE.OUT_MODE_CURRENT) = 100
+                      driver.FPDACGain(0, FP.CH_OUT.Mz, FP.OUT_MODE.OUT_MODE_CURRENT) = 200
+                      driver.FPDACZero(0, FP.CH_OUT.Mz, FP.OUT_MODE.OUT_MODE_CURRENT) = 300
+                      driver.set_FPZeroTuning(0, FP.RNG.RANGE_2, FP.CH_IN.Y1, 30)
+                      Dim serial As Integer = driver(0)
+                      driver(0) = 101
+                      Assert.Equal(103, serial)
+                      Assert.Equal("B", driver.FPRevision(0))
+                      Assert.Equal("X", driver.FPType(0))
+                      Assert.Equal(0.5F, driver.FPItf_3x3_2(0, FP.RNG.RANGE_2, 4))
+                      Assert.Equal(1.5F, driver.get_FPItf_3x3_3(0, FP.RNG.RANGE_2, 4))
+                      Assert.Equal(2.5F, driver.get_FPItf_3x3_4(0, FP.RNG.RANGE_2, 4))
+                      Assert.True(driver.get_Is6x12Enable(0))
+                      Assert.Equal(3.5F, driver.get_FPItf_6x12(0, FP.RNG.RANGE_3, 71))
+                      Assert.Equal(100, driver.FPDACOffset(0, FP.CH_OUT.Mz, FP.OUT_MODE.OUT_MODE_CURRENT))
+                      Assert.Equal(200, driver.FPDACGain(0, FP.CH_OUT.Mz, FP.OUT_MODE.OUT_MODE_CURRENT))
+                      Assert.Equal(300, driver.FPDACZero(0, FP.CH_OUT.Mz, FP.OUT_MODE.OUT_MODE_CURRENT))
+                      Assert.Equal(30, driver.get_FPZeroTuning(0, FP.RNG.RANGE_2, FP.CH_IN.Y1))
                       Assert.Equal(0, driver.SystemErrorCount)
                   End Sub)
     End Sub

@@ -1,7 +1,9 @@
 // Stand-in for the force-plate controller on the far side of the FTDI USB link (part of the
 // FTD2XX_NET stand-in): it answers the ASCII command lines 002_DalrizoFP sends, in the form 002
-// reads, and streams the binary data blocks 002 takes while measuring. Two plates (firmware 2.0.0,
-// 8 input channels), each with a simulated load; ZERO tares it.
+// reads, and streams the binary data blocks 002 takes while measuring. Two plates, each with a
+// simulated load that ZERO tares: 101 of firmware 4.4.0 (12 input channels, current output, 6x12
+// and zero tuning; its modes read as off, but 6x12, which it switches) and 102 of firmware 2.0.0
+// (8 input channels).
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
@@ -15,7 +17,7 @@ namespace FTD2XX_NET
         string state = "IDLE";
         readonly Stopwatch clock = new Stopwatch();
         readonly List<string> errors = new List<string>();
-        readonly List<Plate> plates = new List<Plate> { new Plate(101, 1000), new Plate(102, 2000) };
+        readonly List<Plate> plates = new List<Plate> { new Plate(101, 1000, "4.4.0"), new Plate(102, 2000, "2.0.0") };
         // Settable controller values: "NAME" reads NAME_value, "NAME_value" sets it.
         static readonly string[] names = { "SERIAL", "REV", "SPS", "RANGE", "FPSTART", "FPEND", "FPMAX", "ND_FROM", "ND_TO", "TIMER" };
         readonly Dictionary<string, string> values = new Dictionary<string, string>
@@ -25,7 +27,7 @@ namespace FTD2XX_NET
         };
 
         // Measuring: channels per sample, blocks asked for and sent. Each block holds 100 samples
-        // per plate: the plates (firmware 2.0.0) take no 120/240 Hz rates.
+        // per plate: 120/240 Hz need every plate at firmware 4.1.0, and plate 102 is 2.0.0.
         const int Samples = 100;
         int channels, requested, sent;
         double blockMs;
@@ -112,10 +114,18 @@ namespace FTD2XX_NET
             cmd = cmd.Substring(8);
             switch (cmd)
             {
-                case "VERSION": return "Ver.2.0.0";
-                case "GETREV": return "REV_A";
-                case "TYPE": return "TYPE_STANDARD";
+                case "VERSION": return "Ver." + p.Version;
                 case "ERROR": return Pop(p.Errors);
+                // Modes 002 reads from plates of later firmware: off, but 6x12, which switches.
+                case "GET_8X8ENABLE": return "8X8_DISABLE";
+                case "GET_12CH_ENABLE": return "12CH_DISABLE";
+                case "GET_OUTMODE": return "OUTMODE_VOLTAGE";
+                case "GET_STARTUP": return "SUP_SLEEP";
+                case "GET_OLD": return "OLD_0";
+                case "GET_CALCMODE": return "CALCMODE_0";
+                case "GET_6X12ENABLE": return p.Is6x12 ? "6X12_ENABLE" : "6X12_DISABLE";
+                case "SET_6X12ENABLE_ON": case "SET_6X12ENABLE_OFF": p.Is6x12 = cmd.EndsWith("_ON"); return "SET_6X12ENABLE_OK";
+                case "TRIG_TEST_ON": case "TRIG_TEST_OFF": return cmd + "_OK";
                 case "GET_AZ0ENABLE": return p.Az0Enable ? "AZ0_ENABLE" : "AZ0_DISABLE";
                 case "SET_AZ0ENABLE_ON": case "SET_AZ0ENABLE_OFF": p.Az0Enable = cmd.EndsWith("_ON"); return "SET_AZ0ENABLE_OK";
                 case "LIMIT": return p.Limited ? "LIMIT_ON" : "LIMIT_OFF";
@@ -123,6 +133,11 @@ namespace FTD2XX_NET
                 // Storing to flash: this unit keeps its values while the process runs.
                 case "IA_GAIN_REC": return "GAIN_REC_OK";
                 case "DAC_RECDATA": case "RECCOEF": return cmd + "_OK";
+            }
+            if (cmd.StartsWith("SERIAL_") && int.TryParse(cmd.Substring(7), out int n))
+            {
+                p.Serial = n;
+                return "SERIAL_OK";
             }
             // Amplifier gains: GET_IA_GAIN_r gives range r's 12 first- then 12 second-stage gains;
             // IA_GAIN_1ST_ch_v / IA_GAIN_2ND_ch_v set one channel of the current range.
@@ -159,22 +174,21 @@ namespace FTD2XX_NET
 
     class Plate
     {
-        public readonly int Serial, Load;
-        public int Tare;
-        public bool Az0Enable, Limited;
+        public int Serial, Tare;
+        public readonly int Load;
+        public readonly string Version;
+        public bool Az0Enable, Limited, Is6x12;
         public readonly string[] Gain = Enumerable.Repeat("1", 3 * 24).ToArray();
         public readonly List<string> Errors = new List<string>();
-        public readonly Table[] Tables =
+        public readonly List<Table> Tables = new List<Table>
         {
+            new Table("GETREV", "REV_", "SETREV_", "REV_OK", 1, 0, 0, "A"),
+            new Table("TYPE", "TYPE_", "TYPE_", "TYPE_OK", 1, 0, 0, "STANDARD"),
             new Table("DAC_OFFSET", "DAC_OFFSET_", "DAC_OFFSET_", "DAC_OFFSET_OK", 12, 0, 1, "4096"),
             new Table("DAC_GAIN", "DAC_GAIN_", "DAC_GAIN_", "DAC_GAIN_OK", 12, 0, 1, "32768"),
-            new Table("GETZERO", "ZERO_", "SETZERO_", "SETZERO_OK", 6, 0, 1, "0"),
-            new Table("GETCOEF_", "COEF_", "SETCOEF_", "SETCOEF_OK", 3 * 36, 36, 0, "0"),
             new Table("GETTRIG", "TRIG_", "SETTRIG_", "SETTRIG_OK", 6, 0, 1, "10"),
             new Table("GETFS", "FS_", "SETFS_", "SETFS_OK", 18, 6, 1, "3000"),
-            new Table("GETPRF", "PRF_", "SETPRF_", "SETPRF_OK", 24, 8, 1, "1"),
             new Table("GETTPRF", "TPRF_", "SETTPRF_", "SETTPRF_OK", 6, 0, 1, "1"),
-            new Table("GETNPU", "NPU_", "SETNPU_", "SETNPU_OK", 8, 0, 1, "0"),
             new Table("GET_A", "A_", "SET_A_", "SET_A_OK", 1, 0, 0, "1"),
             new Table("GET_B", "B_", "SET_B_", "SET_B_OK", 1, 0, 0, "0"),
             new Table("GET_AZ0", "AZ0_", "SET_AZ0_", "SET_AZ0_OK", 1, 0, 0, "0"),
@@ -183,10 +197,30 @@ namespace FTD2XX_NET
             new Table("GETAVE", "AVE_", "SETAVE_", "SETAVE_OK", 1, 0, 0, "1"),
         };
 
-        public Plate(int serial, int load)
+        public Plate(int serial, int load, string version)
         {
             Serial = serial;
             Load = load;
+            Version = version;
+            // Firmware 4.4.0 has 12 inputs, 64 coefficients a range (8x8) and 6 more DAC zeros for
+            // current output; Prf comes a range at a time. It adds the four 3x3 tables, the 6x12 one
+            // and zero tuning by range and input 0-11.
+            bool v4 = version == "4.4.0";
+            int coef = v4 ? 64 : 36;
+            Tables.Add(new Table("GETZERO", "ZERO_", "SETZERO_", "SETZERO_OK", v4 ? 12 : 6, 0, 1, "0"));
+            Tables.Add(new Table("GETCOEF_", "COEF_", "SETCOEF_", "SETCOEF_OK", 3 * coef, coef, 0, "0"));
+            Tables.Add(new Table("GETNPU", "NPU_", "SETNPU_", "SETNPU_OK", v4 ? 12 : 8, 0, 1, "0"));
+            if (!v4)
+            {
+                Tables.Add(new Table("GETPRF", "PRF_", "SETPRF_", "SETPRF_OK", 24, 8, 1, "1"));
+                return;
+            }
+            for (int r = 1; r <= 3; r++)
+                Tables.Add(new Table("GETPRF_R" + r, "PRF_R" + r + "_", "SETPRF_" + r + "_", "SETPRF_OK", 12, 0, 1, "1"));
+            for (int k = 1; k <= 4; k++)
+                Tables.Add(new Table("GETITF_" + k + "_", "ITF_" + k + "_", "SETITF_" + k + "_", "SETITF_" + k + "_OK", 3 * 9, 9, 0, "0"));
+            Tables.Add(new Table("GETITF_6X12_", "ITF_6X12_", "SETITF_6X12_", "SETITF_6X12_OK", 3 * 72, 72, 0, "0"));
+            Tables.Add(new Table("GET_ZEROTUNING_", "ZEROTUNING_", "SET_ZEROTUNING_", "SET_ZEROTUNING_OK", 3 * 12, 12, 0, "0"));
         }
 
         // The load sits on Fz, or spread over Z1..Z4 (inputs 4 to 7) when raw inputs are sent.
