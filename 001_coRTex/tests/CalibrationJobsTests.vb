@@ -42,8 +42,9 @@ Public Class CalibrationJobsTests
     End Sub
 
     <Fact>
-    Public Sub AnAddedForcePlateIsListedAsAdded()
-        Assert.Equal("1|(+)", m_Seen("ForcePlates"))
+    Public Sub AddedForcePlatesAreListedAsAddedAndKeptThroughOkAndReopening()
+        Assert.Equal("2|(+)", m_Seen("ForcePlates"))
+        Assert.Equal("2|400,500|True,25", m_Seen("ForcePlatesKept"))
     End Sub
 
 End Class
@@ -97,12 +98,32 @@ Partial Friend Class DriverSteps
         Click(main, "ToolStripMenuItemExportGloveConfig")
     End Sub
 
+    ' Force Plate Configuration: two plates added in its editor, 400 and 500 wide, and the force
+    ' threshold used at 25; OK, and opened again, each plate's editor opened from its row.
     Public Shared Sub ForcePlates(main As coRTex.MainForm, seen As List(Of String))
         Click(main, "ForcePlateConfigurationToolStripMenuItem")
         Dim popup As Form = Shown(Of coRTex.ForcePlateConfigPopup)()
-        Press(Find(popup, "m_AddButton"))
+        For Each width As String In {"400", "500"}
+            Press(Find(popup, "m_AddButton"))
+            Find(Shown(Of coRTex.ForcePlateEditor)(), "m_WidthInput").Text = width
+        Next
         Dim grid As DataGridView = Find(popup, "m_PlateGrid")
         seen.Add("ForcePlates=" & grid.Rows.Count & "|" & CStr(grid.Rows(0).Cells(0).Value))
+        Press(Find(popup, "m_cbUseThreshold"))
+        Dim threshold As Object = Find(popup, "m_txtForceThreshold")
+        threshold.Input = "25"
+        Press(Find(popup, "m_OKButton"))
+
+        Click(main, "ForcePlateConfigurationToolStripMenuItem")
+        popup = Shown(Of coRTex.ForcePlateConfigPopup)()
+        grid = Find(popup, "m_PlateGrid")
+        Dim widths As New List(Of String)
+        For Each row As DataGridViewRow In grid.Rows
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(3, row.Index)})
+            widths.Add(Find(Shown(Of coRTex.ForcePlateEditor)(), "m_WidthInput").Text)
+        Next
+        threshold = Find(popup, "m_txtForceThreshold")
+        seen.Add("ForcePlatesKept=" & grid.Rows.Count & "|" & String.Join(",", widths) & "|" & CType(Find(popup, "m_cbUseThreshold"), CheckBox).Checked & "," & threshold.Input)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Owner Is popup).ToList()
             f.Hide()
         Next

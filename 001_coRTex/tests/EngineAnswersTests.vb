@@ -57,8 +57,8 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
-    Public Sub SettingsOpenTwiceOnEveryPageAndKeepAChangedMarkerSlotCount()
-        AssertJob(m_Seen.Others, "Settings", "9,9,300")
+    Public Sub SettingsOpenTwiceOnEveryPageAndKeepTheValuesChanged()
+        AssertJob(m_Seen.Others, "Settings", "9,9,300,7,True")
     End Sub
 
     <Fact>
@@ -185,8 +185,9 @@ Partial Friend Class DriverSteps
         s_Job = "After"
     End Sub
 
-    ' Opens Tools, Settings and shows each page, sets the marker-slot count, closes it, and opens it
-    ' again on each page: "<pages>,<pages again>,<marker slots shown>".
+    ' Opens Tools, Settings and shows each page, sets the marker-slot count, the tracking's max
+    ' residual and post's V Join, closes it, and opens it again on each page: "<pages>,<pages
+    ' again>,<marker slots>,<max residual>,<V Join>" shown.
     Public Shared Sub EngineSettingsJobs(main As coRTex.MainForm, seen As List(Of String))
         MessageBoxes(seen)
         Job(seen, "Settings", Sub()
@@ -201,7 +202,11 @@ Partial Friend Class DriverSteps
                                       Next
                                       pages.Add(tabs.TabCount)
                                       Dim slots As Control = settings.Controls.Find("MarkerSlotsTB", True)(0)
+                                      Dim residual As Control = Find(settings, "TrackMaxResidualsText")
+                                      Dim vJoin As CheckBox = CType(Find(settings, "ValidateJoinsOption"), CheckBox)
                                       If opening = 1 Then
+                                          residual.Text = "7"
+                                          Press(vJoin)
                                           ' The count takes effect after a restart: the message saying so is
                                           ' not an error.
                                           s_Job = "SettingsRestart"
@@ -210,7 +215,7 @@ Partial Friend Class DriverSteps
                                           s_Job = "Settings"
                                           settings.Close()
                                       Else
-                                          seen.Add("Settings=" & String.Join(",", pages) & "," & slots.Text)
+                                          seen.Add("Settings=" & String.Join(",", pages) & "," & slots.Text & "," & residual.Text & "," & vJoin.Checked)
                                           settings.Close()
                                       End If
                                   Next

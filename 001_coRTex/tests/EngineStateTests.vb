@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Jobs that go on from what the engine keeps of what the program gave it (the capture loaded, the
-''' marker sets and events added): each test reads what one job of one shared start did.
+''' marker sets and events added, the main marker set selected): each test reads what one job of one
+''' shared start did.
 ''' </summary>
 Public Class EngineStateTests
     Implements IClassFixture(Of EngineStateTests.Start)
@@ -23,6 +24,11 @@ Public Class EngineStateTests
     <Fact>
     Public Sub AddingASecondMarkerSetKeepsTheFirst()
         EngineAnswersTests.AssertJob(m_Seen, "AddMarkerSets", "walk,ball")
+    End Sub
+
+    <Fact>
+    Public Sub CreateTemplateOpensForTheMarkerSetSelected()
+        EngineAnswersTests.AssertJob(m_Seen, "CreateTemplate", "True,walk")
     End Sub
 
     <Fact>
@@ -66,6 +72,19 @@ Partial Friend Class DriverSteps
                                        Dim tabs As TabControl = main.ctlMainMarkerSetSelector.MarkerSetTabs
                                        seen.Add("AddMarkerSets=" & String.Join(",", tabs.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text)))
                                    End Sub)
+
+        ' In post mode, ball's tab then walk's tab clicked, then the post tool strip's Create
+        ' Template: "<its dialog shown>,<the marker-set name it shows>".
+        Job(seen, "CreateTemplate", Sub()
+                                        ClickModeSwitch(main, "btnPostMode")
+                                        Dim tabs As TabControl = main.ctlMainMarkerSetSelector.MarkerSetTabs
+                                        tabs.SelectedIndex = 1
+                                        tabs.SelectedIndex = 0
+                                        Click(main.PPToolStrip, "tsbCreateTemplate")
+                                        Dim popup As Form = Shown(Of coRTex.CreateTemplatePopup)()
+                                        seen.Add("CreateTemplate=" & (popup IsNot Nothing) & "," & If(popup Is Nothing, "", Find(popup, "Name_MyTextEdit").Text))
+                                        If popup IsNot Nothing Then popup.Hide()
+                                    End Sub)
 
         ' Event Definer: a user, a threshold and the gait events added, then the first row selected
         ' and removed: the type column of the rows each time.

@@ -5,16 +5,19 @@
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
  * programs' own code runs with no cameras, capture data or model; the few commented below keep
  * what the programs set and read back (values, colours, the names of the captures loaded and the
- * mode shown, the package options, the marker sets, live devices with their properties, additional
- * captures, virtual markers and events they add), write a copy of the loaded capture's file where
- * it is packaged or trimmed, answer bounds, "none" and device types where a zero would stop the
- * callers, or do the plain text work on paths that their names say.
+ * mode shown, the package options, the marker sets and the main one, live devices with their
+ * properties, additional captures, virtual markers and events they add, the force-plate
+ * configuration, and one value for each Set/Get pair of the settings pages, per camera where the
+ * call takes one), write a copy of the loaded capture's file where it is packaged or trimmed,
+ * answer bounds, "none" and device types where a zero would stop the callers, or do the plain text
+ * work on paths and addresses that their names say.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
 #include <unistd.h>
+#include <arpa/inet.h>
 
 typedef void *P; /* handle, ByRef value (a ByRef Object is a VARIANT *), array */
 typedef struct { unsigned short vt, reserved[3];
@@ -28,6 +31,20 @@ typedef char *S; /* ANSI text: String in, StringBuilder buffer out */
 #define V(name, params) void name params { }
 
 #define MAX_CAMERAS 64 /* the cameras a project holds */
+/* A value the program sets and reads back (its settings pages, the force-plate configuration):
+ * <prefix>Set<item> keeps it, <prefix>Get<item> answers it (0 before any set). Per camera: the
+ * value kept for each camera slot, set for one camera or, with camera -1, for every one. */
+#define KEEP(prefix, item, get, set) static set g_##prefix##item; \
+    get prefix##Get##item(void) { return (get)g_##prefix##item; } \
+    int prefix##Set##item(set value) { g_##prefix##item = value; return 0; }
+#define KEEP_PER_CAMERA(prefix, item) static int g_##prefix##item[MAX_CAMERAS]; \
+    int prefix##Get##item(int camera) { return camera >= 0 && camera < MAX_CAMERAS ? g_##prefix##item[camera] : 0; } \
+    int prefix##Set##item(int value, int camera) \
+    { \
+        if (camera < -1 || camera >= MAX_CAMERAS) return -1; \
+        for (int i = 0; i < MAX_CAMERAS; i++) if (camera == -1 || i == camera) g_##prefix##item[i] = value; \
+        return 0; \
+    }
 #define TEXT_MAX 260
 static void CopyText(S dst, const char *src) { snprintf(dst, TEXT_MAX, "%s", src); }
 int Filename_Exists(S path);
@@ -197,28 +214,35 @@ I(CalFloor_DoCalibration, (S a0))
 I(Calibration_ActiveRefinement, (int a0))
 I(Calibration_AdjustViaFloorMarkers, (void))
 I(Calibration_EstablishOrigin, (S a0))
-I(Calibration_GetAlternatePositionFlag, (int a0))
+/* The calibration's values per camera: what is set for a camera is answered for it. */
+static int g_AlternatePositionFlags[MAX_CAMERAS];
+static double g_FocalLengths[MAX_CAMERAS];
+static int CameraSlotOk(int i) { return i >= 0 && i < MAX_CAMERAS; }
+int Calibration_GetAlternatePositionFlag(int i) { return CameraSlotOk(i) ? g_AlternatePositionFlags[i] : 0; }
+int Calibration_SetAlternatePositionFlag(int i, int flag) { if (!CameraSlotOk(i)) return -1; g_AlternatePositionFlags[i] = flag; return 0; }
+double Calibration_GetFocalLength(int i) { return CameraSlotOk(i) ? g_FocalLengths[i] : 0; }
+int Calibration_SetFocalLength(int i, double focal) { if (!CameraSlotOk(i)) return -1; g_FocalLengths[i] = focal; return 0; }
 I(Calibration_GetFilename, (S a0, S a1))
 F(Calibration_GetFloorMarkerDistance, (void))
 F(Calibration_GetFloorMarkerSize, (void))
-D(Calibration_GetFocalLength, (int a0))
-I(Calibration_GetOffsets, (P a0))
-I(Calibration_GetUnits, (S a0))
+/* The L-frame offsets (6 values), the calibration units (text; empty before any set) and the
+ * L-frame measurements (4 markers, x y z each), as set. */
+static float g_Offsets[6], g_Measurements[4][3];
+static char g_Units[TEXT_MAX];
+int Calibration_GetOffsets(P offsets) { memcpy(offsets, g_Offsets, sizeof g_Offsets); return 0; }
+int Calibration_SetOffsets(P offsets) { memcpy(g_Offsets, offsets, sizeof g_Offsets); return 0; }
+int Calibration_GetUnits(S units) { CopyText(units, g_Units); return strlen(units); }
+int Calibration_SetUnits(S units) { CopyText(g_Units, units); return 0; }
 /* No calibration is loaded: lengths are in the engine's base unit, millimetres (factor 1). */
 int Calibration_GetUnitsFactor(S sbUnits) { if (sbUnits) strcpy(sbUnits, "mm"); return 1; }
-I(Calibration_GetUpAxis, (void))
+KEEP(Calibration_, UpAxis, int, int)
 I(Calibration_Load, (S a0, int a1))
 I(Calibration_LoadCustomSettings, (S a0))
 I(Calibration_ProtectLensCorrection, (int a0))
 I(Calibration_Save, (S a0))
-I(Calibration_SetAlternatePositionFlag, (int a0, int a1))
 I(Calibration_SetFloorMarkerDistance, (float a0))
 I(Calibration_SetFloorMarkerSize, (float a0))
-I(Calibration_SetFocalLength, (int a0, double a1))
 I(Calibration_SetForSelectedCamerasOnly, (int a0))
-I(Calibration_SetOffsets, (P a0))
-I(Calibration_SetUnits, (S a0))
-I(Calibration_SetUpAxis, (int a0))
 I(Calibration_SnapToProp, (void))
 I(Calibration_StoreFilename, (S a0, S a1))
 I(Calibration_TransferFocalLengths, (void))
@@ -227,9 +251,9 @@ I(CalRefine_StartCollecting, (S a0))
 I(CalRefine_StopCollecting, (void))
 I(CalSeed_DoCalibration, (S a0))
 I(CalSeed_GetDeviceType, (S a0))
-I(CalSeed_GetMeasurements, (P a0))
+int CalSeed_GetMeasurements(P measurements) { memcpy(measurements, g_Measurements, sizeof g_Measurements); return 0; }
+int CalSeed_SetMeasurements(P measurements) { memcpy(g_Measurements, measurements, sizeof g_Measurements); return 0; }
 I(CalSeed_SetActivation, (int a0))
-I(CalSeed_SetMeasurements, (P a0))
 I(CalWand_Cleanup, (void))
 I(CalWand_Completed, (void))
 I(CalWand_DataAnalysis_CameraCoverage, (S a0, int a1))
@@ -237,11 +261,11 @@ I(CalWand_DataAnalysis_ExtraCentroids, (S a0, int a1))
 I(CalWand_DataAnalysis_SufficientData, (S a0, int a1))
 I(CalWand_GetCaptureDuration, (void))
 I(CalWand_GetCaptureProgress, (void))
-I(CalWand_GetMetricRefinementEnabled, (void))
+KEEP(CalWand_, MetricRefinementEnabled, int, int)
 I(CalWand_GetResidualAvg, (void))
 I(CalWand_GetResidualDev, (void))
-D(CalWand_GetUnconstrainedIterations, (void))
-I(CalWand_GetUpdateUpdatesLensCorrection, (void))
+KEEP(CalWand_, UnconstrainedIterations, double, int)
+KEEP(CalWand_, UpdateUpdatesLensCorrection, int, int)
 F(CalWand_GetUResidualAvg, (int a0))
 F(CalWand_GetVResidualAvg, (int a0))
 F(CalWand_GetWandLength, (void))
@@ -253,9 +277,6 @@ I(CalWand_IsProcessing, (void))
 I(CalWand_Reset, (void))
 I(CalWand_SetActivation, (int a0))
 I(CalWand_SetCaptureDuration, (int a0))
-I(CalWand_SetMetricRefinementEnabled, (int a0))
-I(CalWand_SetUnconstrainedIterations, (int a0))
-I(CalWand_SetUpdateUpdatesLensCorrection, (int a0))
 I(CalWand_SetWandLength, (float a0))
 I(CalWand_StartCollecting, (S a0))
 I(CalWand_StartProcessing, (void))
@@ -529,12 +550,12 @@ I(Eagle_GetCameraModel, (int a0, S a1))
 I(Eagle_GetCameraSerialNumber, (int a0, S a1))
 I(Eagle_GetFPGADate, (int a0, S a1))
 F(Eagle_GetFrameRate, (void))
-I(Eagle_GetHardwareSyncOption, (void))
+KEEP(Eagle_, HardwareSyncOption, int, int)
 I(Eagle_GetMasterCameraIndex, (void))
 I(Eagle_GetRingLightType, (int a0))
 I(Eagle_GetShutterSpeed, (void))
 I(Eagle_GetSoftwareMasksOnly, (void))
-I(Eagle_GetStudioSyncOption, (void))
+KEEP(Eagle_, StudioSyncOption, int, int)
 I(Eagle_GetStudioSyncStatus, (void))
 I(Eagle_GetVersionString, (int a0, S a1))
 I(Eagle_HasLanded, (void))
@@ -546,12 +567,10 @@ I(Eagle_SetBrightness, (int a0))
 I(Eagle_SetBrightness2, (int a0, int a1))
 I(Eagle_SetCameraAddress, (S a0))
 F(Eagle_SetFrameRate, (float a0))
-I(Eagle_SetHardwareSyncOption, (int a0))
 I(Eagle_SetHostAddress, (S a0))
 I(Eagle_SetMasterCamera, (void))
 I(Eagle_SetShutterSpeed, (int a0))
 I(Eagle_SetSoftwareMasksOnly, (int a0))
-I(Eagle_SetStudioSyncOption, (int a0))
 I(Eagle_SetSunlightFilter, (int a0))
 I(Eagle_ShowImage, (int a0))
 I(Eagle_TellCamerasTheNetwork, (void))
@@ -705,34 +724,40 @@ I(FIFO_GetFrameNumber, (void))
 I(FIFO_SetFrameNumber, (int a0))
 I(ForcePlates_AutozeroMultipleFrames, (float a0))
 I(ForcePlates_GetAutozero, (void))
-I(ForcePlates_GetCheckOnPlate, (void))
-F(ForcePlates_GetCheckOnPlateMargin, (void))
-I(ForcePlates_GetCompatibilityScaleMode, (void))
-I(ForcePlates_GetCurrentConfiguration, (P a0, P a1))
-I(ForcePlates_GetDigitalPlatesEnabled, (void))
-I(ForcePlates_GetMergeDistance, (void))
-I(ForcePlates_GetMergeIsEnabled, (void))
-I(ForcePlates_GetNumberOfPlates, (void))
-F(ForcePlates_GetThreshold, (void))
-I(ForcePlates_GetUseThreshold, (void))
-I(ForcePlates_GetUsingSteps, (void))
+KEEP(ForcePlates_, CheckOnPlate, int, int)
+KEEP(ForcePlates_, CheckOnPlateMargin, float, float)
+KEEP(ForcePlates_, CompatibilityScaleMode, int, int)
+/* The force plates the program configures (Force Plate Configuration): up to the 50 its buffers
+ * hold, each laid out as 001's sForcePlate; the whole buffer is given back, the slots past the
+ * count empty. */
+#define MAX_PLATES 50
+typedef struct { unsigned type; float width, length, scale, position[3], orientation[9], electricalOrigin[3], calibration[144];
+    char serial[16]; unsigned char attached; int attachedObject, attachedSegment; float attachedPosition[3], attachedOrientation[9];
+    int asyncType; char asyncDevice[256]; } ForcePlate;
+static ForcePlate g_Plates[MAX_PLATES];
+static int g_nPlates;
+int ForcePlates_GetCurrentConfiguration(P plates, int *n) { memcpy(plates, g_Plates, sizeof g_Plates); *n = g_nPlates; return 0; }
+int ForcePlates_SetCurrentConfiguration(P plates, int n)
+{
+    if (n < 0 || n > MAX_PLATES) return -1;
+    memset(g_Plates, 0, sizeof g_Plates);
+    memcpy(g_Plates, plates, n * sizeof g_Plates[0]);
+    g_nPlates = n;
+    return 0;
+}
+int ForcePlates_GetNumberOfPlates(void) { return g_nPlates; }
+KEEP(ForcePlates_, DigitalPlatesEnabled, int, int)
+KEEP(ForcePlates_, MergeDistance, int, float)
+KEEP(ForcePlates_, MergeIsEnabled, int, int)
+KEEP(ForcePlates_, Threshold, float, float)
+KEEP(ForcePlates_, UseThreshold, int, int)
+KEEP(ForcePlates_, UsingSteps, int, int)
 I(ForcePlates_ReadForceplaCalFile, (S a0, P a1, int a2))
 I(ForcePlates_ReadOriginFromDevice, (int a0, P a1, P a2, P a3))
 I(ForcePlates_SetAutozero, (int a0))
-I(ForcePlates_SetCheckOnPlate, (int a0))
-I(ForcePlates_SetCheckOnPlateMargin, (float a0))
-I(ForcePlates_SetCompatibilityScaleMode, (int a0))
-I(ForcePlates_SetCurrentConfiguration, (P a0, int a1))
-I(ForcePlates_SetDigitalPlatesEnabled, (int a0))
-I(ForcePlates_SetMergeDistance, (float a0))
-I(ForcePlates_SetMergeIsEnabled, (int a0))
-I(ForcePlates_SetThreshold, (float a0))
-I(ForcePlates_SetUseThreshold, (int a0))
-I(ForcePlates_SetUsingSteps, (int a0))
 I(ForcePlates_StoreForcePlateOffsets, (int a0))
 I(ForcePlates_WriteForceplaCalFile, (S a0, P a1, int a2))
-I(Gait_GetWalkAxis, (void))
-I(Gait_SetWalkAxis, (int a0))
+KEEP(Gait_, WalkAxis, int, int)
 /* The bounds of the marker slots and cameras the system settings take (the settings file's
  * defaults are 192 slots and 32 cameras). */
 int GetAbsoluteMaxNumberOfMarkers(void) { return 10000; }
@@ -797,7 +822,7 @@ D(GetData_UserGraphSeries, (int a0, int a1))
 I(GetData_VMarker, (int a0, P a1))
 I(GetData_VMarkerIndex, (S a0))
 I(GetData_VMarkerName, (int a0, S a1))
-I(GetFlirReferenceVideo, (void))
+KEEP(, FlirReferenceVideo, int, int)
 I(GetMaxNumberOfMarkers, (void))
 I(GetMaxNumberOfSegments, (void))
 I(GetMySkyScriptsDir, (S a0))
@@ -823,13 +848,17 @@ I(GizmoManager_SelectionChanged, (void))
 V(GizmoManager_SetGizmoMaxSizeEnabled, (int a0))
 I(Hybrid_RefitSegmentLengths, (void))
 I(Hybrid_RefitZeroPose, (void))
-I(Identifying_GetMissingAllowed, (void))
-I(Identifying_SetMissingAllowed, (int a0))
+KEEP(Identifying_, MissingAllowed, int, int)
 I(InitializeEverything, (void))
 I(InsightFocus_Start, (void))
 I(InsightFocus_Stop, (void))
 I(InsightFocus_UpdateCameraDisplayBoards, (void))
-I(IPAddress_ConvertLongToString, (int a0, S a1))
+int IPAddress_ConvertLongToString(int address, S text)
+{
+    struct in_addr a = { address };
+    inet_ntop(AF_INET, &a, text, INET_ADDRSTRLEN);
+    return strlen(text);
+}
 I(IPAddress_GetAllOfMine, (P a0, int a1))
 I(IsRealTime, (void))
 I(Kinetics_Calculate, (int a0))
@@ -948,14 +977,14 @@ I(MainDisplay_AutoRotate, (int a0))
 I(MainDisplay_CenterSelection, (void))
 I(MainDisplay_DefaultView, (void))
 I(MainDisplay_DrawFrame3D, (int a0))
-I(MainDisplay_GetButterflyForces, (void))
-I(MainDisplay_GetButterflyForcesInterval, (void))
-I(MainDisplay_GetButterflyLinks, (void))
-I(MainDisplay_GetButterflyLinksInterval, (void))
-I(MainDisplay_GetButterflyMarkers, (void))
-I(MainDisplay_GetButterflyMarkersInterval, (void))
-I(MainDisplay_GetButterflySegments, (void))
-I(MainDisplay_GetButterflySegmentsInterval, (void))
+KEEP(MainDisplay_, ButterflyForces, int, int)
+KEEP(MainDisplay_, ButterflyForcesInterval, int, int)
+KEEP(MainDisplay_, ButterflyLinks, int, int)
+KEEP(MainDisplay_, ButterflyLinksInterval, int, int)
+KEEP(MainDisplay_, ButterflyMarkers, int, int)
+KEEP(MainDisplay_, ButterflyMarkersInterval, int, int)
+KEEP(MainDisplay_, ButterflySegments, int, int)
+KEEP(MainDisplay_, ButterflySegmentsInterval, int, int)
 I(MainDisplay_GetCamTrakDelayEnabled, (void))
 I(MainDisplay_GetCamTrakDelayFrames, (void))
 /* The 3-D view's clip planes: the near plane keeps what is set; both start inside the settings
@@ -969,15 +998,19 @@ I(MainDisplay_GetDebugSkinRenderOptions_Joints, (void))
 I(MainDisplay_GetDebugSkinRenderOptions_Objects, (void))
 I(MainDisplay_GetDebugSkinRenderOptions_Skins, (void))
 I(MainDisplay_GetDebugSkinRenderOptions_Wireframe, (void))
-I(MainDisplay_GetDistortionOption, (void))
+KEEP(MainDisplay_, DistortionOption, int, int)
 F(MainDisplay_GetForceFactor, (void))
 I(MainDisplay_GetFrameNumber, (void))
 I(MainDisplay_GetKeepCentered, (void))
 I(MainDisplay_GetSelectedIndex, (void))
-I(MainDisplay_GetShowLatency, (void))
-I(MainDisplay_GetShowRigidObjectsInSkins, (void))
+static int g_ShowLatency, g_ShowRigidObjectsInSkins, g_WormBefore, g_WormAfter;
+int MainDisplay_GetShowLatency(void) { return g_ShowLatency; }
+int MainDisplay_ShowLatency(int on) { g_ShowLatency = on; return 0; }
+int MainDisplay_GetShowRigidObjectsInSkins(void) { return g_ShowRigidObjectsInSkins; }
+int MainDisplay_ShowRigidObjectsInSkins(int on) { g_ShowRigidObjectsInSkins = on; return 0; }
 I(MainDisplay_GetStudioCamDrawingFieldOfViewDepth, (void))
-I(MainDisplay_GetTimeWormFeathering, (P a0, P a1))
+int MainDisplay_GetTimeWormFeathering(int *before, int *after) { *before = g_WormBefore; *after = g_WormAfter; return 0; }
+int MainDisplay_SetTimeWormFeathering(int before, int after) { g_WormBefore = before; g_WormAfter = after; return 0; }
 I(MainDisplay_GetUnselectedMarsOpacity, (void))
 I(MainDisplay_GetViewParams, (int a0, P a1, P a2, P a3, P a4, P a5, P a6))
 I(MainDisplay_Init, (P a0, P a1, P a2, P a3))
@@ -1000,14 +1033,6 @@ I(MainDisplay_Reset, (void))
 I(MainDisplay_ResetViewingParameters, (void))
 I(MainDisplay_RotateByMouse, (float a0, float a1))
 I(MainDisplay_SetButterflyEnabled, (int a0))
-I(MainDisplay_SetButterflyForces, (int a0))
-I(MainDisplay_SetButterflyForcesInterval, (int a0))
-I(MainDisplay_SetButterflyLinks, (int a0))
-I(MainDisplay_SetButterflyLinksInterval, (int a0))
-I(MainDisplay_SetButterflyMarkers, (int a0))
-I(MainDisplay_SetButterflyMarkersInterval, (int a0))
-I(MainDisplay_SetButterflySegments, (int a0))
-I(MainDisplay_SetButterflySegmentsInterval, (int a0))
 I(MainDisplay_SetCameraPerspective, (int a0))
 I(MainDisplay_SetCamTrakDelayEnabled, (int a0))
 I(MainDisplay_SetCamTrakDelayFrames, (int a0))
@@ -1018,7 +1043,6 @@ I(MainDisplay_SetDebugSkinRenderOptions_Joints, (int a0))
 I(MainDisplay_SetDebugSkinRenderOptions_Objects, (int a0))
 I(MainDisplay_SetDebugSkinRenderOptions_Skins, (int a0))
 I(MainDisplay_SetDebugSkinRenderOptions_Wireframe, (int a0))
-I(MainDisplay_SetDistortionOption, (int a0))
 I(MainDisplay_SetDrawingCameraRays, (int a0))
 I(MainDisplay_SetDrawingCameras, (int a0))
 I(MainDisplay_SetDrawingFloor, (int a0))
@@ -1031,7 +1055,6 @@ I(MainDisplay_SetPane, (int a0))
 I(MainDisplay_SetRelativeViewing, (int a0))
 I(MainDisplay_SetStudioCamDrawingFieldOfView, (int a0))
 I(MainDisplay_SetStudioCamDrawingFieldOfViewDepth, (int a0))
-I(MainDisplay_SetTimeWormFeathering, (int a0, int a1))
 I(MainDisplay_SetUnselectedMarsOpacity, (float a0))
 I(MainDisplay_SetUseCameraConeForCoverage, (int a0))
 I(MainDisplay_SetUsingDebugSkinRenderOptions, (int a0))
@@ -1047,14 +1070,12 @@ I(MainDisplay_ShowIdentifiedData, (int a0))
 static int g_ShowingPost;
 int MainDisplay_ShowingLiveData(void) { g_ShowingPost = 0; return 0; }
 int MainDisplay_ShowingLoadedTracks(void) { g_ShowingPost = 1; return 0; }
-I(MainDisplay_ShowLatency, (int a0))
 I(MainDisplay_ShowLinks, (int a0))
 I(MainDisplay_ShowMarkerNames, (int a0))
 I(MainDisplay_ShowMarkerNumbers, (int a0))
 I(MainDisplay_ShowMarkerSetNames, (int a0))
 I(MainDisplay_ShowModelPose, (int a0, int a1))
 I(MainDisplay_ShowResidual, (int a0))
-I(MainDisplay_ShowRigidObjectsInSkins, (int a0))
 I(MainDisplay_ShowScene, (int a0))
 I(MainDisplay_ShowSkeletonAxes, (int a0))
 I(MainDisplay_ShowSkeletonShadow, (int a0))
@@ -1077,10 +1098,10 @@ I(Markers_SelectAll, (void))
 I(Markers_SelectNone, (void))
 /* The marker sets the program adds (File, Add MarkerSet, or New MarkerSet by name, with no file
  * yet): their files, one list for every capture context, their names and whether each is shown (as
- * it is when added); a set from a file is named after it. None of them is made the main one. */
+ * it is when added); a set from a file is named after it. */
 #define MAX_MARKER_SETS 64
 static struct MarkerSet { char file[TEXT_MAX], name[TEXT_MAX]; int hidden; } g_MarkerSets[MAX_MARKER_SETS];
-static int g_nMarkerSets;
+static int g_nMarkerSets, g_MainMarkerSet = -1;
 static int MarkerSetOk(int i) { return i >= 0 && i < g_nMarkerSets; }
 static void KeepMarkerSetFile(struct MarkerSet *set, S file)
 {
@@ -1109,9 +1130,10 @@ int Orion_RemoveMarkerSet(int context, int i)
 {
     if (!MarkerSetOk(i)) return -1;
     memmove(&g_MarkerSets[i], &g_MarkerSets[i + 1], (--g_nMarkerSets - i) * sizeof g_MarkerSets[0]);
+    if (g_MainMarkerSet >= i) g_MainMarkerSet = g_MainMarkerSet == i ? -1 : g_MainMarkerSet - 1;
     return 0;
 }
-int Orion_RemoveAllMarkerSets(int context) { g_nMarkerSets = 0; return 0; }
+int Orion_RemoveAllMarkerSets(int context) { g_nMarkerSets = 0; g_MainMarkerSet = -1; return 0; }
 int Orion_GetNumberOfMarkerSets(int context) { return g_nMarkerSets; }
 /* The getters answer the length of what they give, 0 for no such marker set. */
 int Orion_GetMarkerSetFileName(int context, int i, S file) { CopyText(file, MarkerSetOk(i) ? g_MarkerSets[i].file : ""); return strlen(file); }
@@ -1128,6 +1150,14 @@ int Orion_FindMarkerSetIndexByName(int context, S name)
     for (int i = 0; i < g_nMarkerSets; i++) if (Orion_GetMarkerSetName(context, i, held) && !strcmp(held, name)) return i;
     return -1;
 }
+/* The main marker set: the index the program sets (any context and group, as the sets are one
+ * list), -1 for none (callers' "no main marker set"); cleared when it is released or removed. Its
+ * model is named as the set: Model_GetName answers that name's length, 0 with no main set. */
+int Orion_GetMainMarkerSet(int context, int group) { return g_MainMarkerSet; }
+int Orion_SetMainMarkerSet(int context, int i) { if (i != -1 && !MarkerSetOk(i)) return -1; g_MainMarkerSet = i; return 0; }
+int Orion_RemoveMainMarkerSet(int i) { if (i == g_MainMarkerSet) g_MainMarkerSet = -1; return 0; }
+int Model_GetName(S name) { CopyText(name, MarkerSetOk(g_MainMarkerSet) ? g_MarkerSets[g_MainMarkerSet].name : ""); return strlen(name); }
+int Model_SetName(S name) { if (!MarkerSetOk(g_MainMarkerSet)) return -1; CopyText(g_MarkerSets[g_MainMarkerSet].name, name); return 0; }
 I(MarkerSet_ApplyPropTransform, (int a0, double a1, double a2, double a3, double a4, double a5, double a6))
 I(MarkerSet_AssignToTalonGlove, (int a0, int a1, int a2, int a3))
 I(MarkerSet_GetAssignedGloveID, (int a0))
@@ -1285,7 +1315,6 @@ I(Model_GetMarkerIndex, (S a0))
 I(Model_GetMarkerName, (int a0, S a1))
 I(Model_GetMarkerOptional, (int a0))
 I(Model_GetModelPoseMarker, (int a0, float a1, float a2, float a3))
-I(Model_GetName, (S a0))
 I(Model_GetNumberOfLinks, (void))
 I(Model_GetNumberOfMarkers, (void))
 I(Model_GetRBFiltering, (void))
@@ -1321,7 +1350,6 @@ I(Model_SetMarkerFiltering, (int a0))
 I(Model_SetMarkerName, (int a0, S a1))
 I(Model_SetMarkerOptional, (int a0, int a1))
 I(Model_SetModelPoseMarker, (int a0, float a1, float a2, float a3))
-I(Model_SetName, (S a0))
 I(Model_SetRBFiltering, (int a0))
 I(Model_SetSkeletonAngleOrder, (int a0))
 I(Model_SetSkeletonBoneAxis, (int a0))
@@ -1482,14 +1510,16 @@ int Orion_Post_Package_SetOptions(P options) { g_PackageOptions = *(PackageOptio
 int Orion_Post_Package_PushOptions(void) { if (g_nPushed == MAX_PUSHED) return -1; g_Pushed[g_nPushed++] = g_PackageOptions; return 0; }
 int Orion_Post_Package_PopOptions(void) { if (!g_nPushed) return -1; g_PackageOptions = g_Pushed[--g_nPushed]; return 0; }
 I(Orion_ClearLoadedSetupFileName, (void))
-I(Orion_GetAddHtrEnabled, (void))
+KEEP(Orion_, AddHtrEnabled, int, int)
 I(Orion_GetLoadedSetupFileName, (S a0))
-/* None of the marker sets held is the main one: -1 is the callers' "no main marker set". */
-int Orion_GetMainMarkerSet(int context, int group) { return -1; }
 I(Orion_GetMetaData, (S a0, S a1, S a2))
 I(Orion_GetMetaDataLength, (S a0, S a1))
-I(Orion_GetRelativeFolder, (int a0, S a1))
-I(Orion_GetSingleMSLegacyNamingEnabled, (void))
+/* The output folders, relative to the capture's, by folder number (OutputStructureSettings). */
+#define MAX_FOLDERS 32
+static char g_RelativeFolders[MAX_FOLDERS][TEXT_MAX];
+int Orion_GetRelativeFolder(int i, S folder) { CopyText(folder, i >= 0 && i < MAX_FOLDERS ? g_RelativeFolders[i] : ""); return strlen(folder); }
+int Orion_SetRelativeFolder(int i, S folder) { if (i < 0 || i >= MAX_FOLDERS) return -1; CopyText(g_RelativeFolders[i], folder); return 0; }
+KEEP(Orion_, SingleMSLegacyNamingEnabled, int, int)
 I(Orion_GetSystemSetupFileName, (S a0, int a1))
 I(Orion_LoadSetup, (S a0, int a1, int a2))
 I(Orion_MarkerSetIsEdited, (int a0, int a1))
@@ -1505,16 +1535,11 @@ I(Orion_Post_MarkerSetHasSkeletonData, (int a0))
 I(Orion_Post_ReplaceTracks, (S a0, P a1))
 I(Orion_Post_SaveCapture, (void))
 I(Orion_QuickProp, (int a0, int a1, S a2))
-I(Orion_RemoveMainMarkerSet, (int a0))
 I(Orion_RemoveMarkerSetByFileName, (int a0, S a1))
 I(Orion_SaveMarkerSet, (int a0, int a1, S a2))
 I(Orion_SaveSetup, (S a0, int a1))
-I(Orion_SetAddHtrEnabled, (int a0))
-I(Orion_SetMainMarkerSet, (int a0, int a1))
 I(Orion_SetMarkerSetName, (int a0, int a1, S a2))
 I(Orion_SetMetaData, (S a0, S a1, S a2, int a3))
-I(Orion_SetRelativeFolder, (int a0, S a1))
-I(Orion_SetSingleMSLegacyNamingEnabled, (int a0))
 I(OrVelAndAcc_SetDifference, (int a0))
 I(Popups_GetQuietMode, (void))
 I(Popups_SetParentWindow, (P a0))
@@ -1548,13 +1573,10 @@ I(Post_GetRangeLo, (void))
 I(Post_GetRenderCalciumDuringCalc, (void))
 I(Post_GetSlotName, (int a0, S a1))
 I(Post_GetSnapToOffsets, (int a0, int a1, int a2, int a3, P a4, P a5, P a6))
-I(Post_GetValidateJoins, (void))
-F(Post_GRF_Filter_Butterworth_GetCutoff, (void))
-I(Post_GRF_Filter_Butterworth_SetCutoff, (double a0))
-I(Post_GRF_Filter_GCV_GetSplineOrder, (void))
-I(Post_GRF_Filter_GCV_SetSplineOrder, (int a0))
-I(Post_GRF_Filter_GetMethod, (void))
-I(Post_GRF_Filter_SetMethod, (int a0))
+KEEP(Post_, ValidateJoins, int, int)
+KEEP(Post_GRF_Filter_Butterworth_, Cutoff, float, double)
+KEEP(Post_GRF_Filter_GCV_, SplineOrder, int, int)
+KEEP(Post_GRF_Filter_, Method, int, int)
 I(Post_HideMarkers, (void))
 I(Post_Join_6D, (int a0, int a1))
 I(Post_JoinAll, (int a0, int a1))
@@ -1581,7 +1603,6 @@ I(Post_SetRangeHi, (int a0))
 I(Post_SetRangeLo, (int a0))
 I(Post_SetRenderCalciumDuringCalc, (int a0))
 I(Post_SetStopIt, (int a0))
-I(Post_SetValidateJoins, (int a0))
 I(Post_SmartRectify, (void))
 I(Post_StabalizeSelectedMarkers, (int a0))
 I(Post_Template_UseAllMarkers, (int a0))
@@ -1599,10 +1620,9 @@ I(PostTrigger_GetMaxFileSize, (void))
 I(PostTrigger_GetMaxFrames, (void))
 I(PostTrigger_SetMaxFileSize, (int a0))
 I(PostTrigger_SetMaxFrames, (int a0))
-I(PostUndo_GetActive, (void))
+KEEP(PostUndo_, Active, int, int)
 I(PostUndo_GetNumberAvailable, (void))
 I(PostUndo_Reset, (void))
-I(PostUndo_SetActive, (int a0))
 I(Project_ExportedMergedFile, (S a0))
 I(Project_GetCameraEnabledFlag, (int a0))
 I(Project_GetUnits, (S a0))
@@ -1617,24 +1637,18 @@ I(Raptor12_QC, (int a0))
 F(Raptor4SyncOut_GetCorrection, (void))
 I(Raptor4SyncOut_SetCorrection, (float a0))
 I(Raptor_GetFocusEnable, (void))
-I(Raptor_GetGSMargin, (int a0))
-I(Raptor_GetGSMinPixel, (int a0))
-I(Raptor_GetGSVizMode, (int a0))
-I(Raptor_GetHardwareMode, (int a0))
-I(Raptor_GetOvalLimit, (int a0))
+KEEP_PER_CAMERA(Raptor_, GSMargin)
+KEEP_PER_CAMERA(Raptor_, GSMinPixel)
+KEEP_PER_CAMERA(Raptor_, GSVizMode)
+KEEP_PER_CAMERA(Raptor_, HardwareMode)
+KEEP_PER_CAMERA(Raptor_, OvalLimit)
 I(Raptor_RequestGrayscaleImage, (int a0))
 I(Raptor_SetFocusEnable, (int a0))
 I(Raptor_SetFocusingCamera, (int a0))
-I(Raptor_SetGSMargin, (int a0, int a1))
-I(Raptor_SetGSMinPixel, (int a0, int a1))
-I(Raptor_SetGSVizMode, (int a0, int a1))
-I(Raptor_SetHardwareMode, (int a0, int a1))
-I(Raptor_SetOvalLimit, (int a0, int a1))
 I(Raptor_StartFocusing, (int a0))
 I(RawData_GetSource, (void))
 I(RawData_SetSource, (int a0))
-I(RawFiles_GetSpeedOption, (void))
-I(RawFiles_SetSpeedOption, (int a0))
+KEEP(RawFiles_, SpeedOption, int, int)
 I(Recording_GetFrameCount, (void))
 I(Recording_IsOkayToStart, (void))
 I(Recording_IsStarted, (void))
@@ -1659,22 +1673,24 @@ I(SceneControl_GetOrientation, (double a0, double a1, double a2))
 I(SceneControl_GetOrigin, (double a0, double a1, double a2))
 I(SceneControl_SetOrientation, (double a0, double a1, double a2))
 I(SceneControl_SetOrigin, (double a0, double a1, double a2))
-D(SDK2_GetCamTrakDecimalPlaces, (void))
-I(SDK2_GetCamTrakDecimalPlacesEnabled, (void))
-I(SDK2_GetEnabled, (void))
-I(SDK2_GetFrameReduction, (void))
-I(SDK2_GetGeneralRequestPort, (void))
-I(SDK2_GetMaxHops, (void))
-I(SDK2_GetMulticastPort, (void))
-I(SDK2_GetNicCard, (P a0))
-I(SDK2_SetCamTrakDecimalPlaces, (double a0))
-I(SDK2_SetCamTrakDecimalPlacesEnabled, (int a0))
-I(SDK2_SetEnabled, (int a0))
-I(SDK2_SetFrameReduction, (double a0))
-I(SDK2_SetGeneralRequestPort, (int a0))
-I(SDK2_SetMaxHops, (int a0))
-I(SDK2_SetMulticastPort, (int a0))
-I(SDK2_SetNicCard, (S a0))
+KEEP(SDK2_, CamTrakDecimalPlaces, double, double)
+KEEP(SDK2_, CamTrakDecimalPlacesEnabled, int, int)
+KEEP(SDK2_, Enabled, int, int)
+KEEP(SDK2_, FrameReduction, int, double)
+KEEP(SDK2_, GeneralRequestPort, int, int)
+KEEP(SDK2_, MaxHops, int, int)
+KEEP(SDK2_, MulticastPort, int, int)
+/* The streaming NIC's IPv4 address, set as text and answered as the number that
+ * IPAddress_ConvertLongToString turns back into text; -1 for a text that is no address. */
+static int g_SDK2NicCard;
+int SDK2_GetNicCard(int *address) { *address = g_SDK2NicCard; return 0; }
+int SDK2_SetNicCard(S address)
+{
+    struct in_addr a;
+    if (inet_pton(AF_INET, address, &a) != 1) return -1;
+    g_SDK2NicCard = a.s_addr;
+    return 0;
+}
 I(Segment_GetCurrent, (void))
 I(Segment_IsSelected, (int a0))
 I(Segment_SetAsSelected, (int a0))
@@ -1692,7 +1708,6 @@ I(SendThisMessage, (int a0, int a1, int a2))
 I(SetBlackBackground, (int a0))
 I(SetDebugLooping, (int a0))
 I(SetDisplayedFrame, (int a0))
-I(SetFlirReferenceVideo, (int a0))
 I(SetIdentifyingMode, (int a0))
 I(SetMessageWindow, (P a0))
 I(SetMySkyScriptsDir, (S a0))
@@ -1757,11 +1772,9 @@ I(Solver_SetSegment_Preview, (int a0, P a1))
 I(Solver_SetSegmentLength, (int a0, double a1, int a2))
 I(Solver_WriteModFile, (S a0))
 I(Solver_WriteModFileFromMarkerSetFile, (S a0, S a1))
-I(Sounds_GetQuietMode, (void))
-I(Sounds_SetQuietMode, (int a0))
+KEEP(Sounds_, QuietMode, int, int)
 I(Streaming_GetUseVMFill, (void))
-I(Streaming_GetValidateJoins, (void))
-I(Streaming_SetValidateJoins, (int a0))
+KEEP(Streaming_, ValidateJoins, int, int)
 I(Streaming_UseVMFill, (int a0))
 I(SubRegion_IsSelected, (int a0))
 I(SubRegion_SetSelected, (int a0, int a1))
@@ -1802,23 +1815,16 @@ I(Threads_SetTracking, (int a0))
 I(Threads_StartCollecting, (void))
 I(Threads_StopCollecting, (void))
 I(TimeCode_Frames2String, (int a0, S a1, int a2))
-I(TimeCode_GetLiveModeStandard, (void))
+KEEP(TimeCode_, LiveModeStandard, int, int)
 I(TimeCode_GetOffset, (void))
-I(TimeCode_SetLiveModeStandard, (int a0))
 I(TimeLines_Display, (P a0, int a1, int a2))
 I(TimeLines_Init, (P a0))
-F(TrackControl_GetMaxPredErr, (void))
-F(TrackControl_GetMaxRes, (void))
-F(TrackControl_GetMaxSpeed, (void))
-I(TrackControl_GetMinCameras, (void))
-F(TrackControl_GetMinSeparation, (void))
-I(TrackControl_GetShapeAnalysisFlag, (void))
-I(TrackControl_SetMaxPredErr, (float a0))
-I(TrackControl_SetMaxRes, (float a0))
-I(TrackControl_SetMaxSpeed, (float a0))
-I(TrackControl_SetMinCameras, (int a0))
-I(TrackControl_SetMinSeparation, (float a0))
-I(TrackControl_SetShapeAnalysisFlag, (int a0))
+KEEP(TrackControl_, MaxPredErr, float, float)
+KEEP(TrackControl_, MaxRes, float, float)
+KEEP(TrackControl_, MaxSpeed, float, float)
+KEEP(TrackControl_, MinCameras, int, int)
+KEEP(TrackControl_, MinSeparation, float, float)
+KEEP(TrackControl_, ShapeAnalysisFlag, int, int)
 I(TrackFileOutput_UpdateParams, (int a0, int a1, int a2))
 I(TwoDDisplay_DeleteAllMasks, (int a0))
 I(TwoDDisplay_DeleteMask, (void))
@@ -1983,7 +1989,7 @@ I(ViewVideo_GetEnabled, (P a0))
 I(ViewVideo_GetFilterCount, (int a0))
 I(ViewVideo_GetFilterName, (int a0, S a1))
 I(ViewVideo_GetForceInterlaced, (P a0))
-I(ViewVideo_GetFrameOffset, (void))
+KEEP(ViewVideo_, FrameOffset, int, int)
 I(ViewVideo_GetNumberOfCompressionFilters, (void))
 I(ViewVideo_GetNumberOfReferenceVideoCalibrations, (void))
 I(ViewVideo_GetPreferredFormat, (P a0, P a1))
@@ -1992,7 +1998,7 @@ I(ViewVideo_GetReferenceVideoCalibrationDeviceName, (int a0, S a1))
 I(ViewVideo_GetSaveFilePath, (P a0, S a1))
 I(ViewVideo_GetUsingSaveFilePath, (P a0, P a1))
 I(ViewVideo_GetVideoCompression, (P a0, S a1))
-I(ViewVideo_GetWavFrameOffset, (void))
+KEEP(ViewVideo_, WavFrameOffset, int, short)
 I(ViewVideo_IsEmbeddedAudioSupported, (P a0))
 I(ViewVideo_IsFormatSupported, (P a0, int a1))
 I(ViewVideo_Pan, (int a0, int a1))
@@ -2008,14 +2014,12 @@ I(ViewVideo_SetBackdropDevice, (S a0))
 I(ViewVideo_SetBackdropEnabled, (int a0))
 I(ViewVideo_SetEnabled, (P a0, int a1))
 I(ViewVideo_SetForceInterlaced, (P a0, int a1))
-I(ViewVideo_SetFrameOffset, (int a0))
 I(ViewVideo_SetPreferredFormat, (P a0, int a1))
 I(ViewVideo_SetSaveFilePath, (P a0, S a1))
 I(ViewVideo_SetSelection, (P a0))
 I(ViewVideo_SetTempFolder, (S a0))
 I(ViewVideo_SetUsingSaveFilePath, (P a0, int a1))
 I(ViewVideo_SetVideoCompression, (P a0, S a1))
-I(ViewVideo_SetWavFrameOffset, (short a0))
 I(ViewVideo_SetWindow, (P a0))
 I(ViewVideo_ShowDeviceSettings, (int a0))
 I(ViewVideo_UpdateSelection, (int a0, int a1))
