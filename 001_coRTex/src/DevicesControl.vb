@@ -270,10 +270,10 @@ Friend Class DevicesControl
                 End If
                 SetNodeColor(devNode)
 
-                For j As Integer = 0 To tree.Nodes.Count - 1
-                    If tree.Nodes(j).Text = devTypeBuffer.ToString Then
+                For j As Integer = 0 To tree.Nodes(topNodes.Gloves).Nodes.Count - 1
+                    If tree.Nodes(topNodes.Gloves).Nodes(j).Text = devTypeBuffer.ToString Then
                         'Move the node from the treeview's root nodes to the type-specific node
-                        tree.Nodes(j).Nodes.Add(devNode)
+                        tree.Nodes(topNodes.Gloves).Nodes(j).Nodes.Add(devNode)
                         devNode = Nothing
                     End If
                 Next
@@ -323,10 +323,10 @@ Friend Class DevicesControl
                 End If
                 SetNodeColor(devNode)
 
-                For j As Integer = 0 To tree.Nodes.Count - 1
-                    If tree.Nodes(j).Text = devTypeBuffer.ToString Then
+                For j As Integer = 0 To tree.Nodes(topNodes.Gloves).Nodes.Count - 1
+                    If tree.Nodes(topNodes.Gloves).Nodes(j).Text = devTypeBuffer.ToString Then
                         'Move the node from the treeview's root nodes to the type-specific node
-                        tree.Nodes(j).Nodes.Add(devNode)
+                        tree.Nodes(topNodes.Gloves).Nodes(j).Nodes.Add(devNode)
                         devNode = Nothing
                     End If
                 Next
