@@ -117,7 +117,7 @@ Friend Class HotKeyTaskList
                     ' leading one, so the Tag must spell the folder exactly as given. Example: Tag
                     ' "C:\A\Sky\walk\run.sky" with folder "C:\A\Sky" leaves "walk\run.sky", which
                     ' becomes the task name.
-                    strName = strName.Replace(newRemoveString & "\", "")
+                    strName = strName.Replace(newRemoveString & "\", "").Replace(newRemoveString & "/", "")
                     ' Grows the array by one slot per script and keeps earlier entries.
                     ' m_SkyFilesList must not be Nothing here, which UpdateSkyScriptLists ensures
                     ' by resetting it to an empty array first.

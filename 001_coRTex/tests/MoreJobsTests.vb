@@ -37,6 +37,7 @@ Public Class MoreJobsTests
     Public Sub AWorkflowRunsItsTaskAndSaysSo()
         Assert.Equal("Tasks completed", m_Seen("WorkflowDone"))
         Assert.Equal(CStr(coRTex.GlobalScope.TYPE_3D_PERSPECTIVE), m_Seen("Workflow"))
+        Assert.Equal("jobs_task.sky,ran", m_Seen("WorkflowSky"))
     End Sub
 
 End Class
@@ -102,11 +103,20 @@ Partial Friend Class DriverSteps
         legacy.Close()
     End Sub
 
-    ' Workflow tab: adds the 3D Perspective View task, Go, and waits for the run's message; then
-    ' the selected pane's type.
+    ' Workflow tab: in a working folder with a script, adds its Local Sky Scripts task, picked by
+    ' its file name, and the 3D Perspective View task, Go, and waits for the run's message; then the
+    ' selected pane's type, and the script task's label with what its script wrote.
     Public Shared Sub Workflow(main As coRTex.MainForm, seen As List(Of String))
         Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim script As String = Path.Combine(Directory.CreateDirectory(folder).FullName, "jobs_task.sky")
+        File.WriteAllText(script, "Sub SkyMain()" & vbLf & "    System.IO.File.WriteAllText(""" & script & ".out"", ""ran"")" & vbLf & "End Sub" & vbLf)
+        main.SetWorkingDirectory(folder)
         flow.PopulateCategoryPicker()
+        CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = "Local Sky Scripts"
+        Dim tasks As ComboBox = CType(Find(flow, "m_cboTask"), ComboBox)
+        tasks.SelectedItem = tasks.Items.Cast(Of Object)().FirstOrDefault(Function(t) t.ToString() = "jobs_task.sky")
+        Press(Find(flow, "m_btnAdd"))
         CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = "Data Views"
         CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.HotKeyTask.ThreeDData
         Press(Find(flow, "m_btnAdd"))
@@ -118,6 +128,9 @@ Partial Friend Class DriverSteps
             Threading.Thread.Sleep(50)
         Loop
         seen.Add("Workflow=" & main.GraphicsControl.GetPaneDataType(main.GraphicsControl.GetSelectedPaneIndex()))
+        Dim label As Control = Find(flow, "m_lblName")
+        seen.Add("WorkflowSky=" & label.Text & "," & If(File.Exists(script & ".out"), File.ReadAllText(script & ".out"), ""))
+        Directory.Delete(folder, True)
     End Sub
 
 End Class
