@@ -28,6 +28,7 @@ Public Class EngineStateTests
     <Fact>
     Public Sub TheEventDefinerListsTheEventsAddedAndRemovesOne()
         EngineAnswersTests.AssertJob(m_Seen, "EventDefiner", "User,Threshold,Gait <LHS>,Gait <LTO>,Gait <LHSFP>,Gait <RHS>,Gait <RTO>,Gait <RHSFP>")
+        Assert.Equal("Color,Data Variable,Event Script,Marker Set", m_Seen("EventEditors"))
         Assert.Equal("Threshold,Gait <LHS>,Gait <LTO>,Gait <LHSFP>,Gait <RHS>,Gait <RTO>,Gait <RHSFP>", m_Seen("EventRemoved"))
     End Sub
 
@@ -67,8 +68,9 @@ Partial Friend Class DriverSteps
                                        seen.Add("AddMarkerSets=" & String.Join(",", tabs.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text)))
                                    End Sub)
 
-        ' Event Definer: a user, a threshold and the gait events added, then the first row selected
-        ' and removed: the type column of the rows each time.
+        ' Event Definer: a user, a threshold and the gait events added, the threshold row selected (the
+        ' rows of its properties that open an editor), then the first row selected and removed:
+        ' the type column of the rows each time.
         Job(seen, "EventDefiner", Sub()
                                       Dim definer As Form = Opens(Item(main, "mnuEventDefiner"), Nothing, Nothing)
                                       For Each add As String In {"btnAddUserEvent", "btnAddThresholdEvent", "btnAddGaitEvents"}
@@ -78,6 +80,11 @@ Partial Friend Class DriverSteps
                                       Dim grid As DataGridView = CType(Find(Find(definer, "m_EventGrid"), "Grid"), DataGridView)
                                       Dim rows As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Tag.TypeString)))
                                       seen.Add("EventDefiner=" & rows())
+                                      grid.ClearSelection()
+                                      grid.Rows(1).Selected = True
+                                      Dim editor As PropertyGrid = CType(Find(definer, "m_Editor"), PropertyGrid)
+                                      Dim props As IEnumerable(Of GridItem) = editor.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)()
+                                      seen.Add("EventEditors=" & String.Join(",", props.Where(Function(p) p.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)) IsNot Nothing).Select(Function(p) p.Label)))
                                       grid.ClearSelection()
                                       grid.Rows(0).Selected = True
                                       Press(Find(definer, "btnRemove"))

@@ -102,6 +102,9 @@ namespace DevComponents.DotNetBar
         /// <summary>Re-reads the property values of the selected objects.</summary>
         public void RefreshPropertyValues() { Refresh(); }
 
+        /// <summary>Mono's Refresh reselects the bare objects: they are shown again through the settings.</summary>
+        public override void Refresh() { base.Refresh(); RebindObjects(); }
+
         protected override void OnPropertyValueChanged(PropertyValueChangedEventArgs e)
         {
             base.OnPropertyValueChanged(e);
