@@ -49,7 +49,7 @@ Public Class PostJobsTests
     <Fact>
     Public Sub GraphPagesOpenTheirEditors()
         Assert.Equal("Analog", seen("AnalogPage"))
-        Assert.Equal("Analog User Sync Dialog", seen("ShiftChannels"))
+        Assert.Equal("Shift Channels", seen("ShiftChannels"))
         Assert.Equal("ADD Graphs Editor", seen("AsyncPage"))
     End Sub
 
