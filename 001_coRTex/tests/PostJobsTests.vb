@@ -41,7 +41,7 @@ Public Class PostJobsTests
 
     <Fact>
     Public Sub ViewOptionsOpenThe3DPopupToggleTheXyzFlagAndCheckTheGridSize()
-        Assert.Equal("Three D", seen("ThreeD"))
+        Assert.Equal("3D", seen("ThreeD"))
         AssertToggled(seen("AutoScale"))
         Assert.Equal("Invalid Value. Enter an integer in the range [1,100].", seen("GridSize"))
     End Sub

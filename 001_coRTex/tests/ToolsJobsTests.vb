@@ -44,7 +44,7 @@ Public Class ToolsJobsTests
     <Fact>
     Public Sub StatusBarHistoryShowsTheLogAndRenderDelayOpens()
         Assert.Matches("^Status Bar Log\|.*StatusBarLog_.*\(1\) [0-9:]+ - .*Ready", seen("StatusBarLog"))
-        Assert.Equal("Live Mode 3 D Render Delay", seen("RenderDelay"))
+        Assert.Equal("Live Mode 3D Render Delay", seen("RenderDelay"))
     End Sub
 
     <Fact>
