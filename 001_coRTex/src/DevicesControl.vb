@@ -87,7 +87,7 @@ Friend Class DevicesControl
     End Sub
 
     Private Sub DevicesControl_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        DevicesTree.Size = New Size(Me.Width, Me.Height)
+        DevicesTree.Size = New Size(Me.Width, btnAdd.Top - 2)
     End Sub
 
     Public Sub TreeRebuilder(tree As TreeView)

@@ -552,9 +552,10 @@ Friend Class ForcePlateConfigPopup
     Private Sub OpenEditPopup(ByVal iPlate As Integer)
         m_Popup.SetPlate(iPlate, m_ForcePlates(iPlate), (m_PlateStatus(iPlate) = ForcePlateStatus.Changed))
         m_Popup.LoadOrPop(Me)
-        ' Placed 10 pixels below this form, aligned to its left edge.
+        ' Placed 10 pixels below this form, aligned to its left edge, or higher where it would end
+        ' below the screen, but never above the screen's top.
         m_Popup.Left = Me.Left
-        m_Popup.Top = Me.Bottom + 10
+        m_Popup.Top = Math.Max(Screen.FromControl(Me).WorkingArea.Top, Math.Min(Me.Bottom + 10, Screen.FromControl(Me).WorkingArea.Bottom - m_Popup.Height))
     End Sub
 
 #End Region

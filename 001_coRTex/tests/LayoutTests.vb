@@ -34,11 +34,12 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
-    Public Sub EveryInputOfTheSystemTrackingAndPluginsSettingsPagesShows()
+    Public Sub EveryInputOfTheSystemTrackingAndPluginsSettingsPagesShowsAndLinkStretchBoxesHaveTheirLabels()
         Dim seen = StartTests.Start("SettingsInputs")
         Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
         Assert.All(seen("SettingsInputs").Split(","c), Sub(count) Assert.NotEqual("0", count))
         Assert.Equal("", seen("HiddenInputs"))
+        Assert.Equal("", seen("LinkStretchApart"))
     End Sub
 
 End Class
@@ -55,9 +56,11 @@ Partial Friend Class DriverSteps
         seen.Add("FourPanes=" & String.Join(",", ShownPanes(area)))
     End Sub
 
-    ' Workflow tab: picks 3D Perspective View and clicks Add four times; then scrolls each picker, Add
-    ' and each task's name, Skip and buttons into view and records those still not whole in view or
-    ' whose text does not fit, and the strip's buttons that are not whole on the strip.
+    ' Workflow tab: picks 3D Perspective View and clicks Add four times, then adds Set Event On Frame;
+    ' records the pickers' entries that do not fit their open list on one line; then scrolls each
+    ' picker, Add and each task's name, Skip, buttons and parameter inputs into view and records those
+    ' still not whole in view or whose text does not fit, and the strip's buttons that are not whole
+    ' on the strip.
     Public Shared Sub WorkflowTasks(main As coRTex.MainForm, seen As List(Of String))
         Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
         Dim tabs As Object = flow.Parent
@@ -69,10 +72,24 @@ Partial Friend Class DriverSteps
         For i As Integer = 1 To 4
             Press(Find(flow, "m_btnAdd"))
         Next
+        ' A task with two parameters: its input rows count among the controls checked below.
+        Dim category As ComboBox = CType(Find(flow, "m_cboCategory"), ComboBox)
+        category.SelectedItem = coRTex.My.Resources.Resources.strBioFeedTrakControl
+        CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.WorkflowTask.SetEventOnFrame
+        Press(Find(flow, "m_btnAdd"))
         Application.DoEvents()
         Dim hidden As New List(Of String)
+        ' Each picker's open list is wide enough for every entry on one line (beside a scroll bar).
+        For Each entry As Object In category.Items
+            category.SelectedItem = entry
+            For Each picker As ComboBox In {category, CType(Find(flow, "m_cboTask"), ComboBox)}
+                Dim room As Integer = Math.Max(picker.Width, picker.DropDownWidth) - SystemInformation.VerticalScrollBarWidth - 4
+                hidden.AddRange(From item As Object In picker.Items Where TextRenderer.MeasureText(item.ToString(), picker.Font).Width > room Select picker.Name & ":" & item.ToString())
+            Next
+        Next
         Dim names() As String = {"m_cboCategory", "m_cboTask", "m_btnAdd", "m_lblName", "CheckBoxSkip", "m_btnUp", "m_btnDown", "m_btnDelete"}
-        For Each found As Control In names.SelectMany(Function(n) flow.Controls.Find(n, True))
+        Dim inputs = From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From input As Control In row.Controls Select input
+        For Each found As Control In names.SelectMany(Function(n) flow.Controls.Find(n, True)).Concat(inputs)
             ' As a user drags each scroll bar, innermost first, to bring its top left corner into view.
             Dim outer As Control = found.Parent
             Do While outer IsNot flow.Parent
@@ -140,7 +157,8 @@ Partial Friend Class DriverSteps
     End Sub
 
     ' Tools, Settings: on the System, Tracking and Plugins pages, records how many inputs each page
-    ' has and the names of those not wholly inside the dialog's visible area.
+    ' has and the names of those not wholly inside the dialog's visible area; on the Post page, the
+    ' Link Stretch labels not level with their spin boxes.
     Public Shared Sub SettingsInputs(main As coRTex.MainForm, seen As List(Of String))
         main.SettingsToolStripMenuItem.PerformClick()
         Dim popup As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().First()
@@ -176,6 +194,17 @@ Partial Friend Class DriverSteps
         Next
         seen.Add("SettingsInputs=" & String.Join(",", counts))
         seen.Add("HiddenInputs=" & String.Join(",", hidden))
+        ' Post page: each Link Stretch label stands level with its spin box, left of it.
+        tabs.SelectedTab = tabs.TabPages("Settings_Post")
+        Application.DoEvents()
+        Dim apart As New List(Of String)
+        For Each pair As String() In {New String() {"LinkStrectchNewIdLabel", "LinkStretchNewIDUpDown"}, New String() {"LinkStrechBadLabel", "LinkStretchBadUpDown"}}
+            Dim label As Control = Find(popup, pair(0))
+            Dim box As Control = Find(popup, pair(1))
+            Dim middle As Integer = label.Top + label.Height \ 2
+            If label.Right > box.Left OrElse middle < box.Top OrElse middle > box.Bottom Then apart.Add(pair(0))
+        Next
+        seen.Add("LinkStretchApart=" & String.Join(",", apart))
         popup.Close()
     End Sub
 
