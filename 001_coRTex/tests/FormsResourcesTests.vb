@@ -66,6 +66,9 @@ Public Class FormsResourcesTests
                 handlerError = Nothing
                 Try
                     Dim made As Control = CType(Activator.CreateInstance(t, True), Control)
+                    ' A fix dialog starts its first stage's worker thread when it is shown, and that
+                    ' thread calls back into the form after this test has closed it: made only.
+                    If TypeOf made Is coRTex.FixDialog Then made.Dispose() : Continue For
                     shown = TryCast(made, Form)
                     If shown Is Nothing Then
                         shown = New Form With {.ClientSize = made.Size}
