@@ -74,6 +74,14 @@ Public Class EngineAnswersTests
         AssertJob(m_Seen.Others, "AddDelsys", "EMGs and IMUs/Delsys Trigno Base 2,True")
     End Sub
 
+    <Fact>
+    Public Sub TheEnginesGlovesShowUnderGlovesAndEachOpensItsCalibration()
+        Assert.False(m_Seen.Others.ContainsKey("GlovesError"), If(m_Seen.Others.ContainsKey("GlovesError"), m_Seen.Others("GlovesError"), ""))
+        Assert.Equal("Cybergloves/Cyberglove 1=Glove Calibration - Cyberglove 1,ShapeHand Gloves/Shapehand Glove 1=Glove Calibration - Shapehand Glove 1", m_Seen.Others("Gloves"))
+        ' Closing the Shapehand glove's calibration asks whether to save it.
+        Assert.Equal("Save Calibration?", m_Seen.Others("GlovesBox"))
+    End Sub
+
 End Class
 
 Partial Friend Class DriverSteps
@@ -236,8 +244,10 @@ Partial Friend Class DriverSteps
     End Sub
 
     ' Devices tab (live mode), Add, then Encoder / Delsys: "<group node>/<device node>,<grid shows
-    ' the device>".
+    ' the device>". The engine's simulated gloves are plugged in before the tab is built; Gloves:
+    ' "<type node>/<glove node>=<title of the calibration its Calibrate button opens>" for each.
     Public Shared Sub EngineDeviceJobs(main As coRTex.MainForm, seen As List(Of String))
+        Environment.SetEnvironmentVariable("CORTEX_STANDIN_GLOVES", "1")
         MessageBoxes(seen)
         Live(main, seen)
         Dim tabs As Object = main.ctlDevicesPanel.Parent
@@ -255,6 +265,25 @@ Partial Friend Class DriverSteps
                                    seen.Add(add.Job & "=" & If(node Is Nothing, "", node.Parent.Text & "/" & node.Text) & "," & (node IsNot Nothing AndAlso grid.SelectedObject Is node.Tag AndAlso TypeOf node.Tag Is coRTex.GenericDevice))
                                End Sub)
         Next
+        Job(seen, "Gloves", Sub()
+                                Dim gloves As New List(Of String)
+                                For Each typeNode As TreeNode In main.ctlDevicesPanel.DevicesTree.Controls.Find("Tree", True).OfType(Of TreeView)().First().Nodes(4).Nodes
+                                    For Each glove As TreeNode In typeNode.Nodes
+                                        glove.TreeView.SelectedNode = glove
+                                        Application.DoEvents()
+                                        Dim dialog As Form = Nothing
+                                        WhenShown(Function(f) f.Modal, Sub(f)
+                                                                           dialog = f
+                                                                           f.Close()
+                                                                       End Sub)
+                                        Press(main.ctlDevicesPanel.DevicesTree.Controls.Find("btnCalibrate", True)(0))
+                                        gloves.Add(typeNode.Text & "/" & glove.Text & "=" & dialog.Text)
+                                        ' Mono would finalize the closed dialog at exit, after its owner's fonts, and crash.
+                                        dialog.Dispose()
+                                    Next
+                                Next
+                                seen.Add("Gloves=" & String.Join(",", gloves))
+                            End Sub)
         s_Job = "After"
     End Sub
 

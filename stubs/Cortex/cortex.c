@@ -10,7 +10,8 @@
  * configuration, and one value for each Set/Get pair of the settings pages, per camera where the
  * call takes one), write a copy of the loaded capture's file where it is packaged or trimmed,
  * answer bounds, "none" and device types where a zero would stop the callers, or do the plain text
- * work on paths and addresses that their names say.
+ * work on paths and addresses that their names say. While the environment variable
+ * CORTEX_STANDIN_GLOVES is set, it presents one simulated Cyberglove and one Shapehand glove.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
@@ -1213,14 +1214,23 @@ I(MMS_GetName, (S a0))
 I(MMS_HasCamTrakCal, (void))
 I(MMS_HasTracksData, (void))
 I(MMS_IsSet, (void))
+/* The simulated gloves, plugged in only while the environment variable CORTEX_STANDIN_GLOVES is
+ * set: device 0 a Cyberglove, device 1 a Shapehand glove, each with its type and name (answered 1:
+ * found), run here (managed locally) and keeping the enabled flag set; their sensors read zero. */
+static const char *g_gloveType[] = { "Cybergloves", "Shapehand Gloves" }, *g_gloveName[] = { "Cyberglove 1", "Shapehand Glove 1" };
+static int g_gloveEnabled[2];
+int MocapDevices_GetNumberOfDevices(int all) { return getenv("CORTEX_STANDIN_GLOVES") ? 2 : 0; }
+static int Glove(int id) { return id >= 0 && id < MocapDevices_GetNumberOfDevices(1); }
+int MocapDevices_GetDeviceTypeName(int id, S type) { if (!Glove(id)) return 0; CopyText(type, g_gloveType[id]); return 1; }
+int MocapDevices_GetDeviceName(int id, S name) { if (!Glove(id)) return 0; CopyText(name, g_gloveName[id]); return 1; }
+int MocapDevices_Enable(int id, int enable) { if (Glove(id)) g_gloveEnabled[id] = enable != 0; return 0; }
+int MocapDevices_IsEnabled(int id) { return Glove(id) && g_gloveEnabled[id]; }
+int MocapDevices_ManagedLocally(int id) { return Glove(id); }
 I(MocapDevices_AssignDeviceToMarkerset, (int a0, int a1))
 I(MocapDevices_AssignGloveSensorToModelDof, (int a0, int a1, int a2, int a3))
-I(MocapDevices_Enable, (int a0, int a1))
 I(MocapDevices_GetCalibrationPoseName, (int a0, S a1, int a2))
 D(MocapDevices_GetCalMax, (int a0, int a1, int a2))
 D(MocapDevices_GetCalMin, (int a0, int a1, int a2))
-I(MocapDevices_GetDeviceName, (int a0, S a1))
-I(MocapDevices_GetDeviceTypeName, (int a0, S a1))
 I(MocapDevices_GetFramesPerSecond, (int a0))
 I(MocapDevices_GetGloveDofCount, (int a0))
 I(MocapDevices_GetGloveDriverAddress, (int a0, S a1))
@@ -1231,7 +1241,6 @@ I(MocapDevices_GetModelDofCalOffset, (int a0, int a1, P a2))
 I(MocapDevices_GetModelDofCalScale, (int a0, int a1, P a2))
 I(MocapDevices_GetModelDofValueAtCalMax, (int a0, int a1, P a2))
 I(MocapDevices_GetModelDofValueAtCalMin, (int a0, int a1, P a2))
-I(MocapDevices_GetNumberOfDevices, (int a0))
 I(MocapDevices_GetProperty, (int a0, S a1, S a2))
 I(MocapDevices_GetRootNodeOffset, (int a0, P a1))
 D(MocapDevices_GetSensorCalibrated, (int a0, int a1, int a2, double a3))
@@ -1240,11 +1249,9 @@ D(MocapDevices_GetSensorRaw, (int a0, int a1, int a2, double a3))
 I(MocapDevices_GetSkeletonDofCount, (int a0))
 I(MocapDevices_GetSkeletonDofName, (int a0, int a1, S a2))
 I(MocapDevices_IsConnected, (int a0))
-I(MocapDevices_IsEnabled, (int a0))
 I(MocapDevices_LoadCalibration, (int a0, S a1))
 I(MocapDevices_LoadMapping, (int a0, S a1))
 I(MocapDevices_LoadModel, (int a0, S a1))
-I(MocapDevices_ManagedLocally, (int a0))
 I(MocapDevices_Reset, (int a0))
 I(MocapDevices_SaveCalFile, (int a0, S a1))
 I(MocapDevices_SetCalibrationFromPose, (int a0, int a1))
