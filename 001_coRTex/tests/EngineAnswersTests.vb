@@ -214,6 +214,8 @@ Partial Friend Class DriverSteps
                                       Dim vJoin As CheckBox = CType(Find(settings, "ValidateJoinsOption"), CheckBox)
                                       If opening = 1 Then
                                           residual.Text = "7"
+                                          ' Cleared first, so the click turns it on whatever the settings held.
+                                          vJoin.Checked = False
                                           Press(vJoin)
                                           ' The count takes effect after a restart: the message saying so is
                                           ' not an error.
