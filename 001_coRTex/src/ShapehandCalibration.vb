@@ -141,7 +141,7 @@ Friend Class ShapehandCalibration
     End Sub
 
     Private Sub ButtonDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDone.Click
-        ExitGracefully()
+        Me.Close()
     End Sub
 
     Private Sub cboCurGlove_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -77,8 +77,8 @@ Public Class EngineAnswersTests
     <Fact>
     Public Sub TheEnginesGlovesShowUnderGlovesAndEachOpensItsCalibration()
         Assert.False(m_Seen.Others.ContainsKey("GlovesError"), If(m_Seen.Others.ContainsKey("GlovesError"), m_Seen.Others("GlovesError"), ""))
-        Assert.Equal("Cybergloves/Cyberglove 1=Glove Calibration - Cyberglove 1,ShapeHand Gloves/Shapehand Glove 1=Glove Calibration - Shapehand Glove 1", m_Seen.Others("Gloves"))
-        ' Closing the Shapehand glove's calibration asks whether to save it.
+        Assert.Equal("Cybergloves/Cyberglove 1=Glove Calibration - Cyberglove 1:True,ShapeHand Gloves/Shapehand Glove 1=Glove Calibration - Shapehand Glove 1:True", m_Seen.Others("Gloves"))
+        ' Done in the Shapehand glove's calibration asks whether to save it.
         Assert.Equal("Save Calibration?", m_Seen.Others("GlovesBox"))
     End Sub
 
@@ -247,7 +247,8 @@ Partial Friend Class DriverSteps
 
     ' Devices tab (live mode), Add, then Encoder / Delsys: "<group node>/<device node>,<grid shows
     ' the device>". The engine's simulated gloves are plugged in before the tab is built; Gloves:
-    ' "<type node>/<glove node>=<title of the calibration its Calibrate button opens>" for each.
+    ' "<type node>/<glove node>=<title of the calibration its Calibrate button opens>:<main window
+    ' enabled once it is closed (the Shapehand one by its Done)>" for each.
     Public Shared Sub EngineDeviceJobs(main As coRTex.MainForm, seen As List(Of String))
         Environment.SetEnvironmentVariable("CORTEX_STANDIN_GLOVES", "1")
         MessageBoxes(seen)
@@ -276,11 +277,16 @@ Partial Friend Class DriverSteps
                                         Dim dialog As Form = Nothing
                                         WhenShown(Function(f) f.Modal, Sub(f)
                                                                            dialog = f
-                                                                           f.Close()
+                                                                           Dim done As Control() = f.Controls.Find("ButtonDone", True)
+                                                                           If done.Length > 0 Then Press(done(0)) Else f.Close()
                                                                        End Sub)
                                         Press(main.ctlDevicesPanel.DevicesTree.Controls.Find("btnCalibrate", True)(0))
-                                        gloves.Add(typeNode.Text & "/" & glove.Text & "=" & dialog.Text)
-                                        ' Mono would finalize the closed dialog at exit, after its owner's fonts, and crash.
+                                        gloves.Add(typeNode.Text & "/" & glove.Text & "=" & dialog.Text & ":" & main.Enabled)
+                                        ' A main window left disabled would not take File, Exit at the end of the steps.
+                                        main.Enabled = True
+                                        ' Mono makes the dialog the owner of the question's message box and never disposes
+                                        ' the box; finalized at exit, after the dialog's fonts, it lays the dialog out and
+                                        ' crashes. Disposing the dialog lets the box go.
                                         dialog.Dispose()
                                     Next
                                 Next
