@@ -1236,7 +1236,7 @@ I(MocapDevices_GetGloveDofCount, (int a0))
 I(MocapDevices_GetGloveDriverAddress, (int a0, S a1))
 I(MocapDevices_GetGloveModelSegmentCount, (int a0))
 I(MocapDevices_GetGloveSensorAssignedToModelDof, (int a0, int a1, P a2, P a3))
-I(MocapDevices_GetMarkersetAssignedToDevice, (int a0, int a1))
+int MocapDevices_GetMarkersetAssignedToDevice(int a0, int a1) { return -1; } /* no marker set assigned to a glove */
 I(MocapDevices_GetModelDofCalOffset, (int a0, int a1, P a2))
 I(MocapDevices_GetModelDofCalScale, (int a0, int a1, P a2))
 I(MocapDevices_GetModelDofValueAtCalMax, (int a0, int a1, P a2))
