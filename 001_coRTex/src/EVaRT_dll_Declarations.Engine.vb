@@ -555,7 +555,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function ForcePlates_GetCompatibilityScaleMode Lib "Cortex.dll" () As Integer
     Public Declare Function ForcePlates_GetCurrentConfiguration Lib "Cortex.dll" (ByVal ppData As IntPtr, ByRef NumPlates As Integer) As Integer
     Public Declare Function ForcePlates_GetDigitalPlatesEnabled Lib "Cortex.dll" () As Integer
-    Public Declare Function ForcePlates_GetMergeDistance Lib "Cortex.dll" () As Integer
+    Public Declare Function ForcePlates_GetMergeDistance Lib "Cortex.dll" () As Single
     Public Declare Function ForcePlates_GetMergeIsEnabled Lib "Cortex.dll" () As Integer
     Public Declare Function ForcePlates_GetNumberOfPlates Lib "Cortex.dll" () As Integer
     Public Declare Function ForcePlates_GetThreshold Lib "Cortex.dll" () As Single

@@ -748,7 +748,7 @@ int ForcePlates_SetCurrentConfiguration(P plates, int n)
 }
 int ForcePlates_GetNumberOfPlates(void) { return g_nPlates; }
 KEEP(ForcePlates_, DigitalPlatesEnabled, int, int)
-KEEP(ForcePlates_, MergeDistance, int, float)
+KEEP(ForcePlates_, MergeDistance, float, float)
 KEEP(ForcePlates_, MergeIsEnabled, int, int)
 KEEP(ForcePlates_, Threshold, float, float)
 KEEP(ForcePlates_, UseThreshold, int, int)
