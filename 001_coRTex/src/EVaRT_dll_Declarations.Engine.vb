@@ -111,7 +111,7 @@ Partial Module EVaRT_dll_Declarations
 
     Public Declare Function AutoFocus_Start Lib "Cortex.dll" () As Integer
 
-    Public Declare Function AVI_GetNicCard Lib "Cortex.dll" (ByVal nLength As Integer) As Integer
+    Public Declare Function AVI_GetNicCard Lib "Cortex.dll" (ByRef nLength As Integer) As Integer
     Public Declare Function AVI_SetNicCard Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal address As String) As Integer
 
     Public Declare Function Backdrop_DeleteRect Lib "Cortex.dll" () As Integer

@@ -199,8 +199,6 @@ I(AnalysisGraphs_SetWindow, (P a0))
 I(AnalysisGraphs_Zoom, (int a0, int a1, int a2))
 I(Audio_SetWindow, (P a0))
 I(AutoFocus_Start, (void))
-I(AVI_GetNicCard, (int a0))
-I(AVI_SetNicCard, (S a0))
 I(Backdrop_DeleteRect, (void))
 I(Backdrop_FinishRect, (void))
 I(Backdrop_StartRect, (int a0, int a1))
@@ -1687,17 +1685,20 @@ KEEP(SDK2_, FrameReduction, int, double)
 KEEP(SDK2_, GeneralRequestPort, int, int)
 KEEP(SDK2_, MaxHops, int, int)
 KEEP(SDK2_, MulticastPort, int, int)
-/* The streaming NIC's IPv4 address, set as text and answered as the number that
+/* The streaming and AVI NICs' IPv4 addresses, set as text and answered as the number that
  * IPAddress_ConvertLongToString turns back into text; -1 for a text that is no address. */
-static int g_SDK2NicCard;
-int SDK2_GetNicCard(int *address) { *address = g_SDK2NicCard; return 0; }
-int SDK2_SetNicCard(S address)
+static int KeepAddress(S address, int *kept)
 {
     struct in_addr a;
     if (inet_pton(AF_INET, address, &a) != 1) return -1;
-    g_SDK2NicCard = a.s_addr;
+    *kept = a.s_addr;
     return 0;
 }
+static int g_SDK2NicCard, g_AVINicCard;
+int SDK2_GetNicCard(int *address) { *address = g_SDK2NicCard; return 0; }
+int SDK2_SetNicCard(S address) { return KeepAddress(address, &g_SDK2NicCard); }
+int AVI_GetNicCard(int *address) { *address = g_AVINicCard; return 0; }
+int AVI_SetNicCard(S address) { return KeepAddress(address, &g_AVINicCard); }
 I(Segment_GetCurrent, (void))
 I(Segment_IsSelected, (int a0))
 I(Segment_SetAsSelected, (int a0))
