@@ -272,7 +272,7 @@ Friend Class DevicesControl
 
                 For j As Integer = 0 To tree.Nodes(topNodes.Gloves).Nodes.Count - 1
                     If tree.Nodes(topNodes.Gloves).Nodes(j).Text = devTypeBuffer.ToString Then
-                        'Move the node from the treeview's root nodes to the type-specific node
+                        'Add the node under its type node in Gloves
                         tree.Nodes(topNodes.Gloves).Nodes(j).Nodes.Add(devNode)
                         devNode = Nothing
                     End If
@@ -325,7 +325,7 @@ Friend Class DevicesControl
 
                 For j As Integer = 0 To tree.Nodes(topNodes.Gloves).Nodes.Count - 1
                     If tree.Nodes(topNodes.Gloves).Nodes(j).Text = devTypeBuffer.ToString Then
-                        'Move the node from the treeview's root nodes to the type-specific node
+                        'Add the node under its type node in Gloves
                         tree.Nodes(topNodes.Gloves).Nodes(j).Nodes.Add(devNode)
                         devNode = Nothing
                     End If
