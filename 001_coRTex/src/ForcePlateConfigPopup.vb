@@ -550,6 +550,8 @@ Friend Class ForcePlateConfigPopup
     End Sub
 
     Private Sub OpenEditPopup(ByVal iPlate As Integer)
+        ' The grid's current row follows the plate opened, so a click on another row edits that one.
+        m_PlateGrid.CurrentCell = m_PlateGrid.Rows(iPlate).Cells(1)
         m_Popup.SetPlate(iPlate, m_ForcePlates(iPlate), (m_PlateStatus(iPlate) = ForcePlateStatus.Changed))
         m_Popup.LoadOrPop(Me)
         ' Placed 10 pixels below this form, aligned to its left edge, or higher where it would end

@@ -1373,8 +1373,9 @@ Partial Module GlobalScope
     End Function
 
     ''' <summary>
-    ''' Allocates unmanaged, uninitialised memory for nStructs items of T. For example, 10 items of
-    ''' a 24-byte struct need 240 bytes. Every call must be matched by FreeMemory, which keeps
+    ''' Allocates unmanaged memory for nStructs items of T, cleared to zero, so a field marshalled
+    ''' only up to its text's end keeps no old bytes. For example, 10 items of a 24-byte struct
+    ''' need 240 bytes. Every call must be matched by FreeMemory, which keeps
     ''' m_Counter balanced as a count of outstanding blocks.
     ''' </summary>
     Public Function AllocateMemoryForStructArray(Of T)(ByVal nStructs As Integer) As IntPtr
@@ -1385,7 +1386,9 @@ Partial Module GlobalScope
         ' Integer multiplication, so a very large count raises an overflow exception rather than
         ' allocating a short block.
         Dim nBytes As Integer = nStructs * StructSize
-        Return Marshal.AllocHGlobal(nBytes)
+        Dim Memory As IntPtr = Marshal.AllocHGlobal(nBytes)
+        Marshal.Copy(New Byte(nBytes - 1) {}, 0, Memory, nBytes)
+        Return Memory
 
     End Function
 
@@ -1411,7 +1414,7 @@ Partial Module GlobalScope
 
         Dim StructSize As Integer = Marshal.SizeOf(GetType(T))
         For Each Str As T In Structs
-            ' fDeleteOld is False because the target slots hold uninitialised memory, not earlier
+            ' fDeleteOld is False because the target slots hold cleared memory, not earlier
             ' marshalled structures.
             Marshal.StructureToPtr(Str, Memory, False)
             ' The pointer is stepped through Int64 so that the address is not cut to 32 bits in a

@@ -44,7 +44,7 @@ Public Class CalibrationJobsTests
     <Fact>
     Public Sub AddedForcePlatesAreListedAsAddedAndKeptThroughOkAndReopening()
         Assert.Equal("2|(+)", m_Seen("ForcePlates"))
-        Assert.Equal("2|400,500|True,25", m_Seen("ForcePlatesKept"))
+        Assert.Equal("2|400 SN-1,500 SN-2|True,25", m_Seen("ForcePlatesKept"))
     End Sub
 
 End Class
@@ -98,21 +98,35 @@ Partial Friend Class DriverSteps
         Click(main, "ToolStripMenuItemExportGloveConfig")
     End Sub
 
-    ' Force Plate Configuration: two plates added in its editor, 400 and 500 wide, and the force
-    ' threshold used at 25; OK, and opened again, each plate's editor opened from its row.
+    Private Declare Function mallopt Lib "libc.so.6" (param As Integer, value As Integer) As Integer
+
+    ' Force Plate Configuration: two plates added, then each edited through its own row, 400 wide
+    ' with serial SN-1 and 500 with SN-2, and the force threshold used at 25; OK, and opened again,
+    ' each plate's editor opened from its row.
     Public Shared Sub ForcePlates(main As coRTex.MainForm, seen As List(Of String))
         Click(main, "ForcePlateConfigurationToolStripMenuItem")
         Dim popup As Form = Shown(Of coRTex.ForcePlateConfigPopup)()
-        For Each width As String In {"400", "500"}
-            Press(Find(popup, "m_AddButton"))
-            Find(Shown(Of coRTex.ForcePlateEditor)(), "m_WidthInput").Text = width
-        Next
+        Press(Find(popup, "m_AddButton"))
+        Press(Find(popup, "m_AddButton"))
         Dim grid As DataGridView = Find(popup, "m_PlateGrid")
         seen.Add("ForcePlates=" & grid.Rows.Count & "|" & CStr(grid.Rows(0).Cells(0).Value))
+        ' Each row is clicked in its type cell, as the user does, and its plate edited.
+        For Each row As DataGridViewRow In grid.Rows
+            Dim cell As Rectangle = grid.GetCellDisplayRectangle(2, row.Index, False)
+            For Each handler As String In {"OnMouseDown", "OnMouseUp"}
+                GetType(Control).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)})
+            Next
+            Find(Shown(Of coRTex.ForcePlateEditor)(), "m_WidthInput").Text = CStr(400 + 100 * row.Index)
+            Find(Shown(Of coRTex.ForcePlateEditor)(), "m_SerialNumberInput").Text = "SN-" & (row.Index + 1)
+        Next
         Press(Find(popup, "m_cbUseThreshold"))
         Dim threshold As Object = Find(popup, "m_txtForceThreshold")
         threshold.Input = "25"
+        ' While OK sends the plates, the C heap hands out memory filled with "#" (glibc's M_PERTURB,
+        ' -6, fills it with the value's complement), as reused memory holds old bytes.
+        mallopt(-6, &HDC)
         Press(Find(popup, "m_OKButton"))
+        mallopt(-6, 0)
 
         Click(main, "ForcePlateConfigurationToolStripMenuItem")
         popup = Shown(Of coRTex.ForcePlateConfigPopup)()
@@ -120,7 +134,7 @@ Partial Friend Class DriverSteps
         Dim widths As New List(Of String)
         For Each row As DataGridViewRow In grid.Rows
             GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(3, row.Index)})
-            widths.Add(Find(Shown(Of coRTex.ForcePlateEditor)(), "m_WidthInput").Text)
+            widths.Add(Find(Shown(Of coRTex.ForcePlateEditor)(), "m_WidthInput").Text & " " & Find(Shown(Of coRTex.ForcePlateEditor)(), "m_SerialNumberInput").Text)
         Next
         threshold = Find(popup, "m_txtForceThreshold")
         seen.Add("ForcePlatesKept=" & grid.Rows.Count & "|" & String.Join(",", widths) & "|" & CType(Find(popup, "m_cbUseThreshold"), CheckBox).Checked & "," & threshold.Input)
