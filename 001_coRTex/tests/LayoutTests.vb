@@ -34,12 +34,14 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
-    Public Sub EveryInputOfTheSystemTrackingAndPluginsSettingsPagesShowsAndLinkStretchBoxesHaveTheirLabels()
-        Dim seen = StartTests.Start("SettingsInputs")
+    Public Sub EveryInputOfTheSystemTrackingAndPluginsSettingsPagesShowsCaptionsStandByTheirBoxesAndTheQuickFilesListFillsItsPanel()
+        Dim seen = StartTests.Start("SettingsInputs,CaptionPairs,QuickFilesList")
         Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
         Assert.All(seen("SettingsInputs").Split(","c), Sub(count) Assert.NotEqual("0", count))
         Assert.Equal("", seen("HiddenInputs"))
         Assert.Equal("", seen("LinkStretchApart"))
+        Assert.Equal("", seen("CaptionsApart"))
+        Assert.Equal("", seen("QuickFilesList"))
     End Sub
 
 End Class
@@ -206,6 +208,74 @@ Partial Friend Class DriverSteps
         Next
         seen.Add("LinkStretchApart=" & String.Join(",", apart))
         popup.Close()
+    End Sub
+
+    ' Settings' 3D Display page, Recording Settings, Event Graphs, and Measure Prop and the GaitTrak
+    ' subject group (made, as here the engine has no prop and the solution no licence): records the
+    ' captions that stand apart from their own boxes.
+    Public Shared Sub CaptionPairs(main As coRTex.MainForm, seen As List(Of String))
+        Dim apart As New List(Of String)
+        main.SettingsToolStripMenuItem.PerformClick()
+        Dim popup As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().First()
+        Dim tabs As TabControl = popup.Controls.OfType(Of TabControl)().First()
+        tabs.SelectedTab = tabs.TabPages("Settings_3dDisplay")
+        Application.DoEvents()
+        Dim display As Control = coRTex.Show3DSettings.GetRef()
+        apart.AddRange(CaptionsApart(Find(display, "TrajLenGB"), "Label1", "TrajBeforeUpDown", "Label2", "TrajAfterUpDown"))
+        apart.AddRange(CaptionsApart(Find(display, "GroupBox1"), "Label7", "udNearClip", "Label6", "udFarClip"))
+        popup.Close()
+        Press(main.ctlLiveModeDashBoard.SettingsButton)
+        Dim recording As Form = Shown(Of coRTex.RecordingSettingsForm)()
+        apart.AddRange(CaptionsApart(Find(recording, "GroupBox2"), "MinDigits_TrialNumberLabel", "MinDigits_TrialNumberTextBox"))
+        apart.AddRange(CaptionsApart(Find(recording, "GroupBox3"), "Label4", "PostTrigger_MaxFrames_TB", "Label5", "PostTrigger_MaxFilesize_TB"))
+        recording.Close()
+        main.mnuEventEditor.PerformClick()
+        Dim graphs As Form = Shown(Of coRTex.EventGraphsPopup)()
+        apart.AddRange(CaptionsApart(graphs, "Label4", "FrameUpDown", "Label1", "lblName", "Label2", "lblType"))
+        graphs.Close()
+        Using prop As New coRTex.MeasurePropPopup()
+            apart.AddRange(CaptionsApart(Find(prop, "Frame1"), "Label1", "CompleteFramesLabel", "Label2", "TotalFramesLabel"))
+        End Using
+        Using gait As New coRTex.GaitControl(coRTex.GaitControl.eGaitType.Walking)
+            apart.AddRange(CaptionsApart(Find(gait, "gbSubject"), "LabelSubjectWeight", "txtWeight", "SubjectHeghtLabel", "txtHeight", "Label2", "rbMale",
+                                         "Label3", "txtDiagnosis", "Label4", "txtPatientNumber", "Label5", "txtAge", "Label6", "txtTechnician",
+                                         "Label7", "txtLeftFootLen", "Label1", "txtDate", "Label8", "txtRightFootLen", "Label9", "txtSubject"))
+        End Using
+        seen.Add("CaptionsApart=" & String.Join(",", apart))
+    End Sub
+
+    ' The captions of group, given each before its own box, that stand neither left of their box
+    ' and level with it nor above it, or nearer another of these boxes than their own.
+    Private Shared Function CaptionsApart(group As Control, ParamArray pairs As String()) As List(Of String)
+        Dim boxes As New List(Of Rectangle)
+        For i As Integer = 1 To pairs.Length - 1 Step 2
+            boxes.Add(group.Controls(pairs(i)).Bounds)
+        Next
+        Dim gap As Func(Of Rectangle, Rectangle, Integer) = Function(a, b) Math.Max(0, Math.Max(b.Left - a.Right, a.Left - b.Right)) + Math.Max(0, Math.Max(b.Top - a.Bottom, a.Top - b.Bottom))
+        Dim apart As New List(Of String)
+        For i As Integer = 0 To boxes.Count - 1
+            Dim caption As Rectangle = group.Controls(pairs(2 * i)).Bounds
+            Dim box As Rectangle = boxes(i)
+            Dim middle As Integer = caption.Top + caption.Height \ 2
+            Dim beside As Boolean = caption.Right <= box.Left AndAlso middle >= box.Top AndAlso middle <= box.Bottom
+            Dim above As Boolean = caption.Bottom <= box.Top AndAlso caption.Left < box.Right AndAlso caption.Right > box.Left
+            If Not (beside OrElse above) OrElse boxes.Any(Function(other) gap(caption, other) < gap(caption, box)) Then apart.Add(group.Name & "." & pairs(2 * i))
+        Next
+        Return apart
+    End Function
+
+    ' Tools, Quick Files: records the file list's bounds and its panel's size unless the list lies
+    ' whole in its panel and reaches to within 8 pixels of the panel's right and bottom edges.
+    Public Shared Sub QuickFilesList(main As coRTex.MainForm, seen As List(Of String))
+        main.ToolStripMenuItem_Tools_QuickFiles.PerformClick()
+        Dim quick As Form = Shown(Of coRTex.frmQuickFiles1)()
+        Application.DoEvents()
+        Dim list As Control = Find(quick, "FileList")
+        Dim room As Size = list.Parent.ClientSize
+        Dim fills As Boolean = list.Left >= 0 AndAlso list.Top >= 0 AndAlso list.Right <= room.Width AndAlso list.Bottom <= room.Height AndAlso
+            list.Right >= room.Width - 8 AndAlso list.Bottom >= room.Height - 8
+        seen.Add("QuickFilesList=" & If(fills, "", list.Bounds.ToString() & " in " & room.ToString()))
+        quick.Close()
     End Sub
 
     ' File, Import/Export, Export TRB and Export TRC: records the title of the save dialog each opens.
