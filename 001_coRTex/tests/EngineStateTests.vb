@@ -32,10 +32,17 @@ Public Class EngineStateTests
     End Sub
 
     <Fact>
-    Public Sub TheEventDefinerListsTheEventsAddedAndRemovesOne()
-        EngineAnswersTests.AssertJob(m_Seen, "EventDefiner", "User,Threshold,Gait <LHS>,Gait <LTO>,Gait <LHSFP>,Gait <RHS>,Gait <RTO>,Gait <RHSFP>")
+    Public Sub TheEventDefinerListsTheEventsAndCycleAddedAndRemovesAnEventAndTheCycle()
+        EngineAnswersTests.AssertJob(m_Seen, "EventDefiner", "User,Threshold,Gait <LHS>,Gait <LTO>,Gait <LHSFP>,Gait <RHS>,Gait <RTO>,Gait <RHSFP>,Cycle")
+        Assert.Equal("stride", m_Seen("CycleNamed"))
         Assert.Equal("Color,Data Variable,Event Script,Marker Set", m_Seen("EventEditors"))
         Assert.Equal("Threshold,Gait <LHS>,Gait <LTO>,Gait <LHSFP>,Gait <RHS>,Gait <RTO>,Gait <RHSFP>", m_Seen("EventRemoved"))
+    End Sub
+
+    <Fact>
+    Public Sub AThresholdEventsDataVariableChosenShowsInItsRowAndAfterReopening()
+        Dim chosen As String = "Virtual Marker Position: XYZ=0, MarkerSetName=walk"
+        EngineAnswersTests.AssertJob(m_Seen, "EventVariable", chosen & "|" & chosen)
     End Sub
 
 End Class
@@ -87,12 +94,13 @@ Partial Friend Class DriverSteps
                                         If popup IsNot Nothing Then popup.Hide()
                                     End Sub)
 
-        ' Event Definer: a user, a threshold and the gait events added, the threshold row selected (the
-        ' rows of its properties that open an editor), then the first row selected and removed:
-        ' the type column of the rows each time.
+        ' Event Definer: a user, a threshold and the gait events added and a cycle (the type column
+        ' of the rows), the cycle's row selected and named in the editor (its row's name), the
+        ' threshold row selected (the rows of its properties that open an editor), then the first
+        ' row and the cycle's selected and removed (the type column of the rows).
         Job(seen, "EventDefiner", Sub()
                                       Dim definer As Form = Opens(Item(main, "mnuEventDefiner"), Nothing, Nothing)
-                                      For Each add As String In {"btnAddUserEvent", "btnAddThresholdEvent", "btnAddGaitEvents"}
+                                      For Each add As String In {"btnAddUserEvent", "btnAddThresholdEvent", "btnAddGaitEvents", "btnAddCycle"}
                                           Dim button As Object = definer.GetType().GetProperty(add, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(definer)
                                           button.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
                                       Next
@@ -100,17 +108,66 @@ Partial Friend Class DriverSteps
                                       Dim rows As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Tag.TypeString)))
                                       seen.Add("EventDefiner=" & rows())
                                       grid.ClearSelection()
-                                      grid.Rows(1).Selected = True
+                                      grid.Rows(8).Selected = True
                                       Dim editor As PropertyGrid = CType(Find(definer, "m_Editor"), PropertyGrid)
+                                      Dim name As GridItem = editor.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)().First(Function(p) p.Label = "Name")
+                                      name.PropertyDescriptor.SetValue(editor.SelectedObject, "stride")
+                                      seen.Add("CycleNamed=" & grid.Rows(8).Tag.ToString())
+                                      grid.ClearSelection()
+                                      grid.Rows(1).Selected = True
                                       Dim props As IEnumerable(Of GridItem) = editor.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)()
                                       seen.Add("EventEditors=" & String.Join(",", props.Where(Function(p) p.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)) IsNot Nothing).Select(Function(p) p.Label)))
                                       grid.ClearSelection()
                                       grid.Rows(0).Selected = True
+                                      grid.Rows(8).Selected = True
                                       Press(Find(definer, "btnRemove"))
                                       seen.Add("EventRemoved=" & rows())
                                       definer.Close()
                                   End Sub)
+
+        ' Event Definer opened again: the threshold event's Data Variable row, its Edit button, then
+        ' Virtual Markers, Position selected as it comes (the main set, X); the row's value then, and
+        ' after the Event Definer is closed and opened once more.
+        Job(seen, "EventVariable", Sub()
+                                       Dim definer As Form = Opens(Item(main, "mnuEventDefiner"), Nothing, Nothing)
+                                       Dim variable As Func(Of GridItem) = Function()
+                                                                               Dim grid As DataGridView = CType(Find(Find(definer, "m_EventGrid"), "Grid"), DataGridView)
+                                                                               grid.ClearSelection()
+                                                                               grid.Rows(0).Selected = True
+                                                                               Dim editor As PropertyGrid = CType(Find(definer, "m_Editor"), PropertyGrid)
+                                                                               Return editor.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)().First(Function(p) p.Label = "Data Variable")
+                                                                           End Function
+                                       Dim row As GridItem = variable()
+                                       WhenShown(Function(f) TypeOf f Is coRTex.DataVariableEditor, Sub(dialog) Press(Find(Find(dialog, "m_VirtualMarkerPositionSelector"), "btnSelect")))
+                                       CType(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).EditValue(CType(row, ITypeDescriptorContext), New EditButtonDropDown(), row.Value)
+                                       Dim chosen As String = CStr(variable().Value)
+                                       definer.Close()
+                                       definer = Opens(Item(main, "mnuEventDefiner"), Nothing, Nothing)
+                                       seen.Add("EventVariable=" & chosen & "|" & CStr(variable().Value))
+                                       definer.Close()
+                                   End Sub)
         s_Job = "After"
     End Sub
+
+    ' The drop-down a property grid opens on a row with an editor control, as the user opens it
+    ' and clicks the control's Edit button.
+    Private Class EditButtonDropDown
+        Implements IServiceProvider, Windows.Forms.Design.IWindowsFormsEditorService
+
+        Public Function GetService(serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return If(serviceType Is GetType(Windows.Forms.Design.IWindowsFormsEditorService), Me, Nothing)
+        End Function
+
+        Public Sub DropDownControl(control As Control) Implements Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
+            Press(Find(control, "btnEdit"))
+        End Sub
+
+        Public Sub CloseDropDown() Implements Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
+        End Sub
+
+        Public Function ShowDialog(dialog As Form) As DialogResult Implements Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
+            Return dialog.ShowDialog()
+        End Function
+    End Class
 
 End Class

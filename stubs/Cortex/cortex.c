@@ -5,13 +5,15 @@
  * answers the engine's OK (0) or a zero/empty value and leaves its out-values as they are, so the
  * programs' own code runs with no cameras, capture data or model; the few commented below keep
  * what the programs set and read back (values, colours, the names of the captures loaded and the
- * mode shown, the package options, the marker sets and the main one, live devices with their
- * properties, additional captures, virtual markers and events they add, the force-plate
- * configuration, and one value for each Set/Get pair of the settings pages, per camera where the
- * call takes one), write a copy of the loaded capture's file where it is packaged or trimmed,
- * answer bounds, "none" and device types where a zero would stop the callers, or do the plain text
- * work on paths and addresses that their names say. While the environment variable
- * CORTEX_STANDIN_GLOVES is set, it presents one simulated Cyberglove and one Shapehand glove.
+ * mode shown, the package options, the marker sets and the main one, listed in the capture
+ * manifest with their files, live devices with their properties, additional captures, virtual
+ * markers, events and cycles they add, the data variables of threshold events and graph series,
+ * the force-plate configuration, and one value for each Set/Get pair of the settings pages, per
+ * camera where the call takes one), write a copy of the loaded capture's file where it is
+ * packaged or trimmed, answer bounds, "none" and device types where a zero would stop the callers,
+ * or do the plain text work on paths and addresses that their names say. While the environment
+ * variable CORTEX_STANDIN_GLOVES is set, it presents one simulated Cyberglove and one Shapehand
+ * glove.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
@@ -428,10 +430,75 @@ I(ContinuousCal_UpdateSelectedCamerasOnly, (int a0))
 I(Corvid_BuildMarsFilename, (S a0, S a1))
 I(Corvid_MainMarkerSetIs, (void))
 I(Corvid_NewSubject, (S a0))
-I(DataVariable_GetID, (P a0, S a1))
-I(DataVariable_GetProperty, (P a0, S a1, P a2))
-I(DataVariable_GetType, (P a0))
-I(DataVariable_SetProperty, (P a0, S a1, VARIANT a2))
+/* The data variables the program initializes, one for a threshold event or a graph series: each
+ * is a slot of this table, its address the handle (the same while it lives), holding its type as
+ * initialized (DataTypes.DataVariableType), the graph and series it is for (graph -1: an event's)
+ * and the properties the selectors set on it, each kept as the type it is set as; initializing it
+ * again gives it the new type and no properties. Destroying its event frees its slot. */
+#define MAX_DATA_VARIABLES 128
+#define DATA_VARIABLE_PROPERTIES 16
+#define ID_MAX 128 /* the smallest buffer the callers give for an ID */
+static struct DataVariable { int used, type, graph, series, n; struct Property properties[DATA_VARIABLE_PROPERTIES]; } g_DataVariables[MAX_DATA_VARIABLES];
+static const char *const g_DataVariableTypes[] = { "", "Marker Position", "Marker Velocity", "Marker Acceleration",
+    "Marker Residual", "Virtual Marker Position", "Virtual Marker Velocity", "Virtual Marker Acceleration",
+    "Segment Position", "Segment Velocity", "Segment Acceleration", "Segment Rotation", "Segment Angular Velocity",
+    "Segment Angular Acceleration", "Segment Power", "Segment Length", "Segment COM", "Segment Moment", "Segment Force",
+    "Analog Voltage", "Force Plate COP", "Force Plate Force", "Force Plate Free Moment", "User Defined", "Constant",
+    "MarkerSet Template Residual", "MarkerSet Average 3D Residual", "MarkerSet Solve Residual", "SDK2 Latency",
+    "Camera Residual", "Tracking 3D Residual", "Two Marker Distance", "Four Marker Angle", "Encoder Zoom",
+    "Encoder Focus", "Kinetics COP", "Kinetics GRF", "Kinetics Free Moment", "Async Device Data" };
+#define DATA_VARIABLE_TYPES (int)(sizeof g_DataVariableTypes / sizeof g_DataVariableTypes[0])
+static struct DataVariable *DataVariableOf(P handle)
+{
+    struct DataVariable *v = handle;
+    return v >= g_DataVariables && v < g_DataVariables + MAX_DATA_VARIABLES && v->used ? v : 0;
+}
+/* Initializes the variable v (a free slot when there is none yet) to the type given, with no
+ * properties; answers it, 0 when the table is full. */
+static struct DataVariable *InitializeDataVariable(struct DataVariable *v, int type, int graph, int series)
+{
+    for (int i = 0; !v && i < MAX_DATA_VARIABLES; i++) if (!g_DataVariables[i].used) v = &g_DataVariables[i];
+    if (v) *v = (struct DataVariable) { 1, type, graph, series };
+    return v;
+}
+int DataVariable_GetType(P handle) { return DataVariableOf(handle) ? DataVariableOf(handle)->type : 0; }
+int DataVariable_SetProperty(P handle, S name, VARIANT value)
+{
+    struct DataVariable *v = DataVariableOf(handle);
+    struct Property *p = v ? FindProperty(v->properties, v->n, name) : 0;
+    if (v && !p && v->n < DATA_VARIABLE_PROPERTIES) {
+        p = &v->properties[v->n++];
+        snprintf(p->name, sizeof p->name, "%s", name);
+    }
+    if (!p) return -1;
+    p->vt = value.vt == 2 || value.vt == 17 ? 3 : value.vt == 5 ? 4 : value.vt; /* whole numbers as VT_I4, reals as VT_R4 */
+    KeepValue(p, &value);
+    return 0;
+}
+/* Answers 1 when the property is set on the variable (its callers take a nonzero answer for one
+ * read), 0 when it is not. */
+int DataVariable_GetProperty(P handle, S name, VARIANT *value)
+{
+    struct Property *p = DataVariableOf(handle) ? FindProperty(DataVariableOf(handle)->properties, DataVariableOf(handle)->n, name) : 0;
+    if (!p) return 0;
+    GiveValue(p, value);
+    return 1;
+}
+/* The ID: the type's name, then each property set, as name=value (empty for no variable or type
+ * NONE); answers its length. */
+int DataVariable_GetID(P handle, S id)
+{
+    struct DataVariable *v = DataVariableOf(handle);
+    int n = 0;
+    id[0] = 0;
+    if (v && v->type) n = snprintf(id, ID_MAX, "%s", v->type < DATA_VARIABLE_TYPES ? g_DataVariableTypes[v->type] : "Data Variable");
+    for (int i = 0; v && v->type && i < v->n && n < ID_MAX; i++) {
+        struct Property *p = &v->properties[i];
+        n += p->vt == 8 ? snprintf(id + n, ID_MAX - n, "%s%s=%s", i ? ", " : ": ", p->name, p->text)
+                        : snprintf(id + n, ID_MAX - n, "%s%s=%g", i ? ", " : ": ", p->name, p->number);
+    }
+    return strlen(id);
+}
 I(DEV_DoAction, (P a0, int a1))
 I(DEV_GetActionCount, (P a0))
 I(DEV_GetActionName, (P a0, int a1, S a2))
@@ -620,7 +687,7 @@ I(Encoder_ToggleMonitoring, (int a0, P a1))
 static const struct Property g_EventProperties[EVENT_PROPERTIES] = { { "Name", 8 }, { "Description", 8 }, { "MarkerSet", 8 },
     { "Script", 8 }, { "ColorR", 3 }, { "ColorG", 3 }, { "ColorB", 3 }, { "EnabledInLive", 11 }, { "EnabledInPost", 11 },
     { "Threshold", 4 }, { "Trigger", 3 } };
-static struct Event { int type, gaitType; struct Property properties[EVENT_PROPERTIES]; } g_Events[MAX_EVENTS];
+static struct Event { int type, gaitType; struct Property properties[EVENT_PROPERTIES]; struct DataVariable *variable; } g_Events[MAX_EVENTS];
 static struct Group { int n, events[MAX_EVENTS]; } g_Groups[MAX_GROUPS];
 static int g_nEvents, g_nGroups, g_SelectedEvent = -1, g_SelectedInstance = -1;
 static int EventOk(int i) { return i >= 0 && i < g_nEvents; }
@@ -635,6 +702,7 @@ int Events_CreateNewEvent(int type, int gaitType)
 int Events_DestroyEvent(int i)
 {
     if (!EventOk(i)) return -1;
+    if (g_Events[i].variable) g_Events[i].variable->used = 0;
     memmove(&g_Events[i], &g_Events[i + 1], (--g_nEvents - i) * sizeof g_Events[0]);
     for (struct Group *g = g_Groups; g < g_Groups + g_nGroups; g++) {
         int n = 0;
@@ -685,25 +753,62 @@ int Events_GetEventSelection(int *event, int *instance) { *event = g_SelectedEve
 I(Events_AddEventInstance, (int a0, int a1))
 I(Events_AddEventInstance_Context, (int a0, int a1))
 I(Events_ClearAllEventInstances, (void))
-I(Events_CreateNewCycle, (void))
-I(Events_DestroyCycle, (int a0))
+/* The cycles the program defines (Event Definer, Add Cycle): each keeps the values of the
+ * properties every cycle has (g_CycleProperties: empty texts and zeros to begin with); destroying
+ * one moves the later ones down a place. Their instances would come from capture data: none. */
+#define MAX_CYCLES 64
+#define CYCLE_PROPERTIES 8
+static const struct Property g_CycleProperties[CYCLE_PROPERTIES] = { { "Name", 8 }, { "Description", 8 }, { "MarkerSet", 8 },
+    { "ColorR", 3 }, { "ColorG", 3 }, { "ColorB", 3 }, { "StartEvent", 8 }, { "EndEvent", 8 } };
+static struct Property g_Cycles[MAX_CYCLES][CYCLE_PROPERTIES];
+static int g_nCycles;
+static int CycleOk(int i) { return i >= 0 && i < g_nCycles; }
+int Events_CreateNewCycle(void)
+{
+    if (g_nCycles == MAX_CYCLES) return -1;
+    memcpy(g_Cycles[g_nCycles], g_CycleProperties, sizeof g_CycleProperties);
+    return g_nCycles++;
+}
+int Events_DestroyCycle(int i)
+{
+    if (!CycleOk(i)) return -1;
+    memmove(g_Cycles[i], g_Cycles[i + 1], (--g_nCycles - i) * sizeof g_Cycles[0]);
+    return 0;
+}
+int Events_GetNumberOfCycles(void) { return g_nCycles; }
+static struct Property *CyclePropertyOf(int i, const char *name) { return CycleOk(i) ? FindProperty(g_Cycles[i], CYCLE_PROPERTIES, name) : 0; }
+int Events_SetCycleProperty(int i, S name, VARIANT value)
+{
+    if (!CyclePropertyOf(i, name)) return -1;
+    KeepValue(CyclePropertyOf(i, name), &value);
+    return 0;
+}
+int Events_GetCycleProperty(int i, S name, VARIANT *value)
+{
+    if (!CyclePropertyOf(i, name)) return -1;
+    GiveValue(CyclePropertyOf(i, name), value);
+    return 0;
+}
 I(Events_GetCycleInstance, (int a0, int a1, P a2, P a3))
 I(Events_GetCycleIntsanceSelection, (int a0, int a1))
-I(Events_GetCycleProperty, (int a0, S a1, P a2))
 I(Events_GetEventInstance, (int a0, int a1))
 I(Events_GetEventInstance_Context, (int a0, int a1))
 I(Events_GetNumberOfCycleInstances, (int a0))
-I(Events_GetNumberOfCycles, (void))
 I(Events_GetNumberOfEventInstances, (int a0))
 I(Events_GetNumberOfEventInstances_Context, (int a0))
-H(Events_GetThresholdEventDataVariableHandle, (int a0))
-I(Events_InitializeThresholdEventDataVariable, (int a0, int a1))
+/* A threshold event's (type 2) data variable: none until the program initializes one. */
+P Events_GetThresholdEventDataVariableHandle(int i) { return EventOk(i) ? g_Events[i].variable : 0; }
+int Events_InitializeThresholdEventDataVariable(int i, int type)
+{
+    if (!EventOk(i) || g_Events[i].type != 2) return -1;
+    g_Events[i].variable = InitializeDataVariable(g_Events[i].variable, type, -1, -1);
+    return g_Events[i].variable ? 0 : -1;
+}
 I(Events_LoadDefinitions, (S a0))
 I(Events_Post_AutoDiscoverEvents, (void))
 I(Events_RemoveEventInstance, (int a0, int a1))
 I(Events_RemoveEventInstance_Context, (int a0, int a1))
 I(Events_SetCycleIntsanceSelection, (int a0, int a1, int a2))
-I(Events_SetCycleProperty, (int a0, S a1, VARIANT a2))
 I(Events_SetEventInstance, (int a0, int a1, int a2))
 I(Events_UnloadDefinitions, (void))
 I(Export_AnalysisFile, (S a0, int a1, int a2))
@@ -1464,13 +1569,19 @@ static char *CaptureOf(int context)
 }
 /* The manifest the caller passes (CaptureManifest.vb's CaptureManifestInterop, 176820 bytes laid
  * out as ANSI, the capture's file name first) names the capture loaded in the mode asked: live (0),
- * post (1), the mode shown (5) or the other (6). No capture data is held, so it lists no other file,
- * and one read from a file or a preview (2-4) comes back empty. */
+ * post (1), the mode shown (5) or the other (6), and the marker sets held (their count at byte
+ * 10676, then their .mars files in 260-byte slots). No capture data is held, so it lists no other
+ * file (a marker set's track files stay empty), and one read from a file or a preview (2-4) comes
+ * back empty. */
 int Orion_CaptureManifest_Get(int source, P manifest)
 {
     static const int contexts[] = { -3, -4, 0, 0, 0, -1, -2 };
-    memset(manifest, 0, 176820);
-    if (source >= 0 && source < 7 && contexts[source]) CopyText(manifest, CaptureOf(contexts[source]));
+    char *m = manifest;
+    memset(m, 0, 176820);
+    if (source < 0 || source >= 7 || !contexts[source]) return 0;
+    CopyText(m, CaptureOf(contexts[source]));
+    memcpy(m + 10676, &g_nMarkerSets, sizeof g_nMarkerSets);
+    for (int i = 0; i < g_nMarkerSets; i++) CopyText(m + 10680 + i * TEXT_MAX, g_MarkerSets[i].file);
     return 0;
 }
 I(Orion_CaptureManifest_Set, (int a0, P a1))
@@ -1914,7 +2025,19 @@ I(UserGraphs_GetNumberOfSeries, (int a0))
 I(UserGraphs_GetPageIndex, (void))
 I(UserGraphs_GetProperty, (S a0, P a1))
 I(UserGraphs_GetRectangle, (int a0, P a1, P a2, P a3, P a4))
-H(UserGraphs_GetSeriesDataVariableHandle, (int a0, int a1))
+/* A graph series' data variable (graphs and series themselves are not kept): none until the
+ * program initializes one. */
+P UserGraphs_GetSeriesDataVariableHandle(int graph, int series)
+{
+    for (struct DataVariable *v = g_DataVariables; graph >= 0 && v < g_DataVariables + MAX_DATA_VARIABLES; v++)
+        if (v->used && v->graph == graph && v->series == series) return v;
+    return 0;
+}
+int UserGraphs_InitializeSeriesDataVariable(int graph, int series, int type)
+{
+    if (graph < 0) return -1;
+    return InitializeDataVariable(UserGraphs_GetSeriesDataVariableHandle(graph, series), type, graph, series) ? 0 : -1;
+}
 I(UserGraphs_GetSeriesProperty, (int a0, int a1, S a2, P a3))
 F(UserGraphs_GetSeriesStatistics_Maximum, (int a0, int a1, int a2))
 F(UserGraphs_GetSeriesStatistics_Mean, (int a0, int a1, int a2))
@@ -1922,7 +2045,6 @@ F(UserGraphs_GetSeriesStatistics_Minimum, (int a0, int a1, int a2))
 F(UserGraphs_GetSeriesStatistics_StdDev, (int a0, int a1, int a2))
 F(UserGraphs_GetSeriesValue, (int a0, int a1, int a2, int a3))
 D(UserGraphs_GetValueByMouse, (int a0, int a1))
-I(UserGraphs_InitializeSeriesDataVariable, (int a0, int a1, int a2))
 I(UserGraphs_InsertEmptyGraphFrame, (void))
 I(UserGraphs_InsertGraph, (int a0))
 I(UserGraphs_InsertPage, (void))
