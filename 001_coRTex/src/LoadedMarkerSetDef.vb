@@ -42,7 +42,9 @@ Friend Class LoadedMarkerSetDef
             Return False
         End Get
         Set(ByVal value As Boolean)
-            ' When the set is loaded in both modes, both modes are updated.
+            ' Setting False leaves the main set as it is. When the set is loaded in both modes, both
+            ' modes are updated.
+            If Not value Then Return
             If Me.IsLoadedForLive Then
                 EVaRT_dll_Declarations.Orion_SetMainMarkerSet(-3, Me.LiveModeIndex)
             End If

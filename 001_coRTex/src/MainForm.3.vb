@@ -634,6 +634,11 @@ Partial Friend Class MainForm
         BringToFront()
         Activate()
         Focus()
+        ' Focus() can run a field's lost-focus handler whose message box takes the focus away.
+        If Not ContainsFocus Then
+            Activate()
+            Focus()
+        End If
     End Sub
 
     ''' <summary>

@@ -15,6 +15,7 @@ Public Class MonoTests
     Public Sub HotKeysRunAfterADialogClosesWithFocusInItsTextBox()
         Dim seen = StartTests.Start("Watchdog,HotKeyAfterDialogs")
         DriverSteps.AssertRanClean(seen)
+        Assert.Equal("This change will take effect after exiting and restarting", seen("HotKeyCamerasMessage"))
         ' h opens Panel Help after Settings is closed and after File, New Session is cancelled.
         Assert.Equal("True,True", seen("HotKeyAfterDialogs"))
     End Sub
@@ -51,18 +52,22 @@ Partial Friend Class DriverSteps
         sky.Close()
     End Sub
 
-    ' Settings closed, then File, New Session cancelled, each with focus in a text box; after each,
-    ' h as the window system hands it to the control holding the keyboard focus: Panel Help shown?
+    ' Settings closed with its Cameras field edited (7 typed then BackSpace; its message OK'd), then
+    ' File, New Session cancelled, each with focus in a text box; after each, h as the window system
+    ' hands it to the control holding the keyboard focus: Panel Help shown?
     Public Shared Sub HotKeyAfterDialogs(main As coRTex.MainForm, seen As List(Of String))
         Dim helped As New List(Of Boolean)
+        Dim typeKey = Sub(f As Control, c As Char)
+                          For Each msg As Integer In If(f Is Nothing, {}, {&H100, &H102, &H101})
+                              GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Message.Create(f.Handle, msg, New IntPtr(If(msg = &H102, AscW(c), AscW(Char.ToUpper(c)))), IntPtr.Zero)})
+                          Next
+                      End Sub
         Dim typeH = Sub()
                         Dim f As Control = Application.OpenForms.Cast(Of Control).FirstOrDefault(Function(o) o.ContainsFocus)
                         While f IsNot Nothing AndAlso Not f.Focused
                             f = f.Controls.Cast(Of Control).FirstOrDefault(Function(o) o.ContainsFocus)
                         End While
-                        For Each msg As Integer In If(f Is Nothing, {}, {&H100, &H102, &H101})
-                            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Message.Create(f.Handle, msg, New IntPtr(If(msg = &H102, AscW("h"c), AscW("H"c))), IntPtr.Zero)})
-                        Next
+                        typeKey(f, "h"c)
                         Dim help As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Visible AndAlso o.Text.StartsWith("Panel help"))
                         helped.Add(help IsNot Nothing)
                         If help IsNot Nothing Then help.Close()
@@ -71,7 +76,12 @@ Partial Friend Class DriverSteps
         Application.OpenForms.OfType(Of coRTex.NewSession_Popup)().FirstOrDefault(Function(f) f.Visible)?.Cancel_Button.PerformClick()
         main.SettingsToolStripMenuItem.PerformClick()
         Dim settings As Form = Application.OpenForms.OfType(Of coRTex.SettingsPopup)().First()
-        Find(Find(settings, "CamerasTB"), "TextBox").Focus()
+        Dim cameras As TextBox = CType(Find(Find(settings, "CamerasTB"), "TextBox"), TextBox)
+        cameras.Focus()
+        cameras.Select(cameras.TextLength, 0)
+        typeKey(cameras, "7"c)
+        typeKey(cameras, ChrW(Keys.Back))
+        WhenMessageShown(seen, "HotKeyCamerasMessage")
         settings.Close()
         typeH()
         WhenShown(Function(f) TypeOf f Is coRTex.NewSession_Popup,

@@ -33,7 +33,8 @@ Public Class ViewJobsTests
 
     <Fact>
     Public Sub TheMarkerSetOverviewCountsTheLoadedSets()
-        Assert.Equal("0 MarkerSets Loaded. Live (0) Post (0)", m_Seen("MarkerSetOverview"))
+        ' The first set's tab selected stays the main set.
+        Assert.Equal("2 MarkerSets Loaded. Live (2) Post (2)|walk", m_Seen("MarkerSetOverview"))
     End Sub
 
 End Class
@@ -62,10 +63,20 @@ Partial Friend Class DriverSteps
         dialog.Hide()
     End Sub
 
+    ' Two marker sets added and the first one's tab selected, then the overview opened: its title
+    ' and the name on the tab of the main marker set (post mode).
     Public Shared Sub MarkerSetOverview(main As coRTex.MainForm, seen As List(Of String))
+        Dim folder As String = FolderWith(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()), "sets", "walk.mars", "ball.mars")
+        For Each name As String In {"walk.mars", "ball.mars"}
+            WhenFileDialogShown(Path.Combine(folder, name))
+            Click(main, "mnuAddMarkerSet")
+        Next
+        Dim tabs As TabControl = main.ctlMainMarkerSetSelector.MarkerSetTabs
+        tabs.SelectedIndex = 1
+        tabs.SelectedIndex = 0
         Click(main, "MarkerSetOverviewToolStripMenuItem")
         Dim popup As Form = Shown(Of coRTex.LoadedMarkerSetsOverviewPopup)()
-        seen.Add("MarkerSetOverview=" & popup.Text)
+        seen.Add("MarkerSetOverview=" & popup.Text & "|" & tabs.TabPages(coRTex.EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-4, 0)).Text)
         popup.Hide()
     End Sub
 
