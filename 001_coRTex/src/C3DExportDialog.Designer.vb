@@ -70,9 +70,9 @@ Partial Class C3DExportDialog
         '
         'colExport
         '
-        Me.colExport.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.colExport.DataPropertyName = "Export"
         resources.ApplyResources(Me.colExport, "colExport")
+        Me.colExport.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.colExport.Name = "colExport"
         '
         'GroupBox1

@@ -316,6 +316,8 @@ Friend Class DefGrid
                 ' AddAdditionalProperty; the value is read from the def by reflection.
                 Dim oliColumn As System.Reflection.PropertyInfo = CType(dgvr.DataGridView.Columns(col).Tag, System.Reflection.PropertyInfo)
                 dgvr.Cells(col).Value = oliColumn.GetValue(rowDef, Nothing)
+                ' Mono sizes an AllCells column only on layout, not when a value is set.
+                Grid.AutoResizeColumn(col)
             Next col
         End If
 

@@ -171,7 +171,8 @@ namespace DevComponents.DotNetBar
         {
             base.OnPaint(pevent);
             Rectangle r = SelectedColorImageRectangle;
-            if (Image != null) r.Offset((Width - Image.Width) / 2, (Height - Image.Height) / 2);
+            // The swatch is drawn on the image, which ButtonX sets at the left before the text (4 px in).
+            if (Image != null) r.Offset(4, (Height - Image.Height) / 2);
             using (var b = new SolidBrush(m_SelectedColor.IsEmpty ? BackColor : m_SelectedColor)) pevent.Graphics.FillRectangle(b, r);
             pevent.Graphics.DrawRectangle(SystemPens.ControlDark, r);
         }
