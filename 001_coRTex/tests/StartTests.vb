@@ -10,11 +10,14 @@ Public Class StartDriverPanel
 
     Private WithEvents m_Timer As Timer
     Private m_Lines As New List(Of String)
-    Private m_Hooked, m_Shown As Boolean
+    Private m_Shown As Boolean
 
     Public Sub New()
         If Environment.GetEnvironmentVariable("COR_START_RESULT") Is Nothing Then Return
         m_Lines.Add("SplashShown=" & (coRTex.My.MyProject.Application.SplashScreen IsNot Nothing AndAlso coRTex.My.MyProject.Application.SplashScreen.Visible))
+        ' The panel is made while the main window loads: its Shown is hooked now, so that a Shown
+        ' that fires before the first tick is not missed.
+        AddHandler coRTex.My.MyProject.Forms.MainForm.Shown, Sub() m_Shown = True
         m_Timer = New Timer With {.Interval = 500}
         m_Timer.Start()
         ' A start that closes the program before the steps run (a command-line job) gets what was
@@ -23,13 +26,10 @@ Public Class StartDriverPanel
     End Sub
 
     Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
-        ' The timer also ticks inside the message loops of the start (the panel is made while the
-        ' main window loads): the steps begin only once the main window has been shown.
-        Dim main As coRTex.MainForm = Application.OpenForms.OfType(Of coRTex.MainForm)().FirstOrDefault()
-        If main Is Nothing Then Return
-        If Not m_Hooked Then AddHandler main.Shown, Sub() m_Shown = True
-        m_Hooked = True
+        ' The timer also ticks inside the message loops of the start: the steps begin only once the
+        ' main window has been shown.
         If Not m_Shown Then Return
+        Dim main As coRTex.MainForm = coRTex.My.MyProject.Forms.MainForm
         m_Timer.Stop()
         Try
             m_Lines.Add("MainShown=True")
