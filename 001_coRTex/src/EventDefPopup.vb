@@ -171,8 +171,10 @@ Friend Class EventDefPopup
         Dim index As Integer = EVaRT_dll_Declarations.Events_CreateNewCycle()
         RefreshMe()
         EVaRT_dll_Declarations.Events_SetEventSelection(-1, -1)
+        m_EventGrid.SelectionChanged()
         ' The row for a cycle is the event count plus its cycle index, the same layout GetItem
-        ' uses. Event selection is cleared first so only the new cycle stays selected.
+        ' uses. Event selection is cleared first, in the engine and the grid, so only the new
+        ' cycle stays selected.
         m_EventGrid.SetRowSelected(iFirstNewEvent + index, True)
         RefreshPropertyGrid()
         Return index

@@ -95,9 +95,9 @@ Partial Friend Class DriverSteps
                                     End Sub)
 
         ' Event Definer: a user, a threshold and the gait events added and a cycle (the type column
-        ' of the rows), the cycle's row selected and named in the editor (its row's name), the
-        ' threshold row selected (the rows of its properties that open an editor), then the first
-        ' row and the cycle's selected and removed (the type column of the rows).
+        ' of the rows), then named in the editor as Add Cycle leaves it (the names of the rows
+        ' selected), the threshold row selected (the rows of its properties that open an editor),
+        ' then the first row and the cycle's selected and removed (the type column of the rows).
         Job(seen, "EventDefiner", Sub()
                                       Dim definer As Form = Opens(Item(main, "mnuEventDefiner"), Nothing, Nothing)
                                       For Each add As String In {"btnAddUserEvent", "btnAddThresholdEvent", "btnAddGaitEvents", "btnAddCycle"}
@@ -107,12 +107,12 @@ Partial Friend Class DriverSteps
                                       Dim grid As DataGridView = CType(Find(Find(definer, "m_EventGrid"), "Grid"), DataGridView)
                                       Dim rows As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Tag.TypeString)))
                                       seen.Add("EventDefiner=" & rows())
-                                      grid.ClearSelection()
-                                      grid.Rows(8).Selected = True
                                       Dim editor As PropertyGrid = CType(Find(definer, "m_Editor"), PropertyGrid)
-                                      Dim name As GridItem = editor.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)().First(Function(p) p.Label = "Name")
+                                      ' With more than one row selected, the editor selects its category.
+                                      Dim shown As GridItem = If(editor.SelectedGridItem.GridItemType = GridItemType.Category, editor.SelectedGridItem, editor.SelectedGridItem.Parent)
+                                      Dim name As GridItem = shown.GridItems.Cast(Of GridItem)().First(Function(p) p.Label = "Name")
                                       name.PropertyDescriptor.SetValue(editor.SelectedObject, "stride")
-                                      seen.Add("CycleNamed=" & grid.Rows(8).Tag.ToString())
+                                      seen.Add("CycleNamed=" & String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Selected).Select(Function(r) r.Tag.ToString())))
                                       grid.ClearSelection()
                                       grid.Rows(1).Selected = True
                                       Dim props As IEnumerable(Of GridItem) = editor.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)()
