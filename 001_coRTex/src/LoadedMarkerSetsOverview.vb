@@ -68,6 +68,12 @@ Friend Class LoadedMarkerSetsOverview
         MarkerSetsGrid.RefreshMe()
     End Sub
 
+    Private Sub MarkerSetsGrid_GridSelectionUpdated(sender As DefGrid) Handles MarkerSetsGrid.GridSelectionUpdated
+        ' A row click has made its set the main one. Posted, so that the grid ends its click before
+        ' the event rebuilds it.
+        BeginInvoke(New MethodInvoker(AddressOf coRTex.Events.RaiseOnMainMarkerSetChanged))
+    End Sub
+
     Private m_MarkerSets As New List(Of LoadedMarkerSetDef)
 
     Private Function GetNumberOfMarkerSets() As Integer

@@ -32,9 +32,11 @@ Public Class ViewJobsTests
     End Sub
 
     <Fact>
-    Public Sub TheMarkerSetOverviewCountsTheLoadedSets()
+    Public Sub TheMarkerSetOverviewCountsTheLoadedSetsAndMovesWithTheTabStrip()
         ' The first set's tab selected stays the main set.
         Assert.Equal("2 MarkerSets Loaded. Live (2) Post (2)|walk", m_Seen("MarkerSetOverview"))
+        ' A row click moves the tab strip, and a tab click still moves the overview.
+        Assert.Equal("ball,walk,ball", m_Seen("OverviewClicks"))
     End Sub
 
 End Class
@@ -77,6 +79,22 @@ Partial Friend Class DriverSteps
         Click(main, "MarkerSetOverviewToolStripMenuItem")
         Dim popup As Form = Shown(Of coRTex.LoadedMarkerSetsOverviewPopup)()
         seen.Add("MarkerSetOverview=" & popup.Text & "|" & tabs.TabPages(coRTex.EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-4, 0)).Text)
+        ' Ball's row clicked, walk's tab, ball's row again: the tab selected, the overview's row
+        ' selected, the tab selected.
+        Dim grid As DataGridView = CType(Find(Find(popup, "MarkerSetsGrid"), "Grid"), DataGridView)
+        Dim clickBall = Sub()
+                            Dim cell As Rectangle = grid.GetCellDisplayRectangle(1, 1, False)
+                            For Each handler As String In {"OnMouseDown", "OnMouseUp"}
+                                GetType(Control).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)})
+                            Next
+                            Application.DoEvents()
+                        End Sub
+        clickBall()
+        Dim clicks As String = tabs.SelectedTab.Text
+        tabs.SelectedIndex = 0
+        clicks &= "," & CStr(grid.SelectedRows(0).Tag.Name)
+        clickBall()
+        seen.Add("OverviewClicks=" & clicks & "," & tabs.SelectedTab.Text)
         popup.Hide()
     End Sub
 
