@@ -42,8 +42,8 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
-    Public Sub AdditionalCapturesListsTheCapturesAdded()
-        AssertJob(m_Seen.Files, "AdditionalCaptures", "walk.cap,more.cap")
+    Public Sub AdditionalCapturesListsTheCapturesAddedShadesThemAndSavesAndLoadsTheirList()
+        AssertJob(m_Seen.Files, "AdditionalCaptures", "walk.cap,more.cap|0,0,0/255,255,255||walk.cap,more.cap")
     End Sub
 
     <Fact>
@@ -151,6 +151,9 @@ Partial Friend Class DriverSteps
                                          seen.Add("LoadCaptureLive=" & Path.GetFileName(CurDir()))
                                      End Sub)
 
+        ' Additional Captures: two added (the rows), Auto Shade from black to white as the dialog
+        ' comes (each capture's Color Shading row in the grid), the list saved and both removed (the
+        ' rows), the list loaded (the rows).
         Job(seen, "AdditionalCaptures", Sub()
                                             Dim folder As String = FolderWith(root, "more", "walk.cap", "more.cap")
                                             Click(main, "ManageAdditionalCapturesToolStripMenuItem")
@@ -160,7 +163,35 @@ Partial Friend Class DriverSteps
                                                 CType(dialog.Controls.Find("btnAddCapture", True)(0), Button).PerformClick()
                                             Next
                                             Dim grid As DataGridView = CType(dialog.Controls.Find("gridCaptures", True)(0), DataGridView)
-                                            seen.Add("AdditionalCaptures=" & String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value))))
+                                            Dim rows As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                                            Dim shown As New List(Of String) From {rows()}
+                                            Press(Find(dialog, "btnAutoShade"))
+                                            Dim shades As New List(Of String)
+                                            For Each r As DataGridViewRow In grid.Rows
+                                                grid.ClearSelection()
+                                                r.Selected = True
+                                                Dim editor As PropertyGrid = CType(Find(dialog, "gridProperties"), PropertyGrid)
+                                                Dim shade As Drawing.Color = editor.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)().First(Function(p) p.Label = "Color Shading").Value
+                                                shades.Add(shade.R & "," & shade.G & "," & shade.B)
+                                            Next
+                                            shown.Add(String.Join("/", shades))
+                                            Dim list As String = Path.Combine(folder, "both.caps")
+                                            WhenFileDialogShown(list)
+                                            Press(Find(dialog, "btnSaveList"))
+                                            ' Both selected as the user clicks them, the first, then the second.
+                                            grid.ClearSelection()
+                                            grid.Rows(0).Selected = True
+                                            grid.Rows(1).Selected = True
+                                            Press(Find(dialog, "btnRemoveCapture"))
+                                            shown.Add(rows())
+                                            ' With no list written, the file dialog would stay open on its message that
+                                            ' the file is not found.
+                                            If File.Exists(list) Then
+                                                WhenFileDialogShown(list)
+                                                Press(Find(dialog, "btnLoadList"))
+                                            End If
+                                            shown.Add(rows())
+                                            seen.Add("AdditionalCaptures=" & String.Join("|", shown))
                                             dialog.Close()
                                         End Sub)
 

@@ -6,8 +6,9 @@
  * programs' own code runs with no cameras, capture data or model; the few commented below keep
  * what the programs set and read back (values, colours, the names of the captures loaded and the
  * mode shown, the package options, the marker sets and the main one, listed in the capture
- * manifest with their files, live devices with their properties, additional captures, virtual
- * markers, events and cycles they add, the data variables of threshold events and graph series,
+ * manifest with their files, live devices with their properties, additional captures with the
+ * values set on each and their lists (a text file of their files, one a line), virtual markers,
+ * events and cycles they add, the data variables of threshold events and graph series,
  * the force-plate configuration, and one value for each Set/Get pair of the settings pages, per
  * camera where the call takes one), write a copy of the loaded capture's file where it is
  * packaged or trimmed, answer bounds, "none" and device types where a zero would stop the callers,
@@ -1500,15 +1501,24 @@ I(Nail_SetSubRegionName, (int a0, S a1))
 I(Nail_ToggleMarkerInSubRegion, (int a0, int a1))
 H(OGL_CreateBinding, (P a0))
 I(OGL_DestroyBinding, (P a0))
-/* The additional captures the program loads beside the main one: each is a slot of this table,
- * its address the handle, holding the capture's file name (empty: free slot); a capture file that
- * exists can be loaded; unloading frees its slot. */
+/* The additional captures the program loads beside the main one (one set for every context):
+ * each is a slot of this table, its address the handle, holding the capture's file name (empty:
+ * free slot) and the values the program sets on it, each answered as it was set (0 or empty before
+ * any set; shown in 3-D per context); a capture file that exists can be loaded; unloading frees its
+ * slot with its values. A list of the captures is a text file of their file names, one a line. */
 #define MAX_CAPTURES 64
-static char g_AdditionalCaptures[MAX_CAPTURES][TEXT_MAX];
-static char *AdditionalCaptureOf(P capture)
+#define MAX_CONTEXTS 8 /* the graphics panes' contexts, 1 to 4 */
+typedef struct { float x, y, z; } Triple;
+static struct AdditionalCapture {
+    char file[TEXT_MAX], liveStartEvent[TEXT_MAX], postStartEvent[TEXT_MAX], postEndEvent[TEXT_MAX];
+    int visible3d[MAX_CONTEXTS], triggerMode, liveStartFrame, postStartFrame, postEndFrame, shadeColorEnabled;
+    Triple offset3d, shadeColor;
+    float opacity;
+} g_AdditionalCaptures[MAX_CAPTURES];
+static struct AdditionalCapture *AdditionalCaptureOf(P capture)
 {
-    char (*c)[TEXT_MAX] = capture;
-    return c >= g_AdditionalCaptures && c < g_AdditionalCaptures + MAX_CAPTURES && (*c)[0] ? *c : 0;
+    struct AdditionalCapture *c = capture;
+    return c >= g_AdditionalCaptures && c < g_AdditionalCaptures + MAX_CAPTURES && c->file[0] ? c : 0;
 }
 int Orion_AdditionalCapture_CanBeLoaded(int context, S file, S error, int errorSize)
 {
@@ -1519,45 +1529,87 @@ int Orion_AdditionalCapture_CanBeLoaded(int context, S file, S error, int errorS
 P Orion_AdditionalCapture_Load(int context, S file)
 {
     for (int i = 0; i < MAX_CAPTURES; i++)
-        if (!g_AdditionalCaptures[i][0]) { CopyText(g_AdditionalCaptures[i], file); return g_AdditionalCaptures[i]; }
+        if (!g_AdditionalCaptures[i].file[0]) { CopyText(g_AdditionalCaptures[i].file, file); return &g_AdditionalCaptures[i]; }
     return 0;
 }
-int Orion_AdditionalCapture_Unload(int context, P capture) { if (!AdditionalCaptureOf(capture)) return -1; AdditionalCaptureOf(capture)[0] = 0; return 0; }
+int Orion_AdditionalCapture_Unload(int context, P capture)
+{
+    if (!AdditionalCaptureOf(capture)) return -1;
+    *AdditionalCaptureOf(capture) = (struct AdditionalCapture) { "" };
+    return 0;
+}
 P Orion_AdditionalCapture_GetHandle(int context, int index)
 {
     for (int i = 0; i < MAX_CAPTURES; i++)
-        if (g_AdditionalCaptures[i][0] && index-- == 0) return g_AdditionalCaptures[i];
+        if (g_AdditionalCaptures[i].file[0] && index-- == 0) return &g_AdditionalCaptures[i];
     return 0;
 }
 int Orion_AdditionalCapture_Count(int context) { int n = 0; while (Orion_AdditionalCapture_GetHandle(context, n)) n++; return n; }
-int Orion_AdditionalCapture_GetFileName(P capture, S file) { CopyText(file, AdditionalCaptureOf(capture) ? AdditionalCaptureOf(capture) : ""); return 0; }
-I(Orion_AdditionalCapture_GetLiveStartEvent, (P a0, S a1))
-I(Orion_AdditionalCapture_GetLiveStartFrame, (P a0))
-I(Orion_AdditionalCapture_GetOffset3d, (P a0, P a1, P a2, P a3))
-F(Orion_AdditionalCapture_GetOpacity, (P a0))
-I(Orion_AdditionalCapture_GetPostEndEvent, (P a0, S a1))
-I(Orion_AdditionalCapture_GetPostEndFrame, (P a0))
-I(Orion_AdditionalCapture_GetPostStartEvent, (P a0, S a1))
-I(Orion_AdditionalCapture_GetPostStartFrame, (P a0))
-I(Orion_AdditionalCapture_GetShadeColor, (P a0, P a1, P a2, P a3))
-I(Orion_AdditionalCapture_GetShadeColorEnabled, (P a0))
-I(Orion_AdditionalCapture_GetTriggerMode, (P a0))
-I(Orion_AdditionalCapture_GetVisible3d, (P a0, int a1))
-I(Orion_AdditionalCapture_LoadList, (int a0, S a1))
-I(Orion_AdditionalCapture_SaveList, (int a0, S a1))
+int Orion_AdditionalCapture_GetFileName(P capture, S file) { CopyText(file, AdditionalCaptureOf(capture) ? AdditionalCaptureOf(capture)->file : ""); return 0; }
+/* A value kept on a capture: Set<item> keeps it (-1: no such capture), Get<item> answers it (a
+ * triple into the three out-values; no such capture leaves them as they are). */
+#define KEEP_ON_CAPTURE(item, field, type) \
+    type Orion_AdditionalCapture_Get##item(P capture) { struct AdditionalCapture *c = AdditionalCaptureOf(capture); return c ? c->field : 0; } \
+    int Orion_AdditionalCapture_Set##item(P capture, type value) \
+    { struct AdditionalCapture *c = AdditionalCaptureOf(capture); if (!c) return -1; c->field = value; return 0; }
+#define KEEP_TEXT_ON_CAPTURE(item, field) \
+    int Orion_AdditionalCapture_Get##item(P capture, S text) { struct AdditionalCapture *c = AdditionalCaptureOf(capture); CopyText(text, c ? c->field : ""); return 0; } \
+    int Orion_AdditionalCapture_Set##item(P capture, S text) \
+    { struct AdditionalCapture *c = AdditionalCaptureOf(capture); if (!c) return -1; CopyText(c->field, text); return 0; }
+#define KEEP_TRIPLE_ON_CAPTURE(item, field) \
+    int Orion_AdditionalCapture_Get##item(P capture, float *x, float *y, float *z) \
+    { struct AdditionalCapture *c = AdditionalCaptureOf(capture); if (!c) return -1; *x = c->field.x; *y = c->field.y; *z = c->field.z; return 0; } \
+    int Orion_AdditionalCapture_Set##item(P capture, float x, float y, float z) \
+    { struct AdditionalCapture *c = AdditionalCaptureOf(capture); if (!c) return -1; c->field = (Triple) { x, y, z }; return 0; }
+KEEP_TEXT_ON_CAPTURE(LiveStartEvent, liveStartEvent)
+KEEP_TEXT_ON_CAPTURE(PostStartEvent, postStartEvent)
+KEEP_TEXT_ON_CAPTURE(PostEndEvent, postEndEvent)
+KEEP_ON_CAPTURE(LiveStartFrame, liveStartFrame, int)
+KEEP_ON_CAPTURE(PostStartFrame, postStartFrame, int)
+KEEP_ON_CAPTURE(PostEndFrame, postEndFrame, int)
+KEEP_ON_CAPTURE(TriggerMode, triggerMode, int)
+KEEP_ON_CAPTURE(ShadeColorEnabled, shadeColorEnabled, int)
+KEEP_ON_CAPTURE(Opacity, opacity, float)
+KEEP_TRIPLE_ON_CAPTURE(Offset3d, offset3d)
+KEEP_TRIPLE_ON_CAPTURE(ShadeColor, shadeColor)
+int Orion_AdditionalCapture_GetVisible3d(P capture, int context)
+{
+    struct AdditionalCapture *c = AdditionalCaptureOf(capture);
+    return c && context >= 0 && context < MAX_CONTEXTS ? c->visible3d[context] : 0;
+}
+int Orion_AdditionalCapture_SetVisible3d(P capture, int context, int visible)
+{
+    struct AdditionalCapture *c = AdditionalCaptureOf(capture);
+    if (!c || context < 0 || context >= MAX_CONTEXTS) return -1;
+    c->visible3d[context] = visible;
+    return 0;
+}
+/* Saving writes the captures' file names; loading loads each file the list names as Add does (one
+ * that can't be loaded is left out). -1 when the list can't be written or read, or leaves one out. */
+int Orion_AdditionalCapture_SaveList(int context, S file)
+{
+    char name[TEXT_MAX];
+    FILE *out;
+    UnixPath(file, name);
+    if (!(out = fopen(name, "w"))) return -1;
+    for (int i = 0; i < MAX_CAPTURES; i++) if (g_AdditionalCaptures[i].file[0]) fprintf(out, "%s\n", g_AdditionalCaptures[i].file);
+    return fclose(out) ? -1 : 0;
+}
+int Orion_AdditionalCapture_LoadList(int context, S file)
+{
+    char name[TEXT_MAX], line[TEXT_MAX], error[TEXT_MAX];
+    FILE *in;
+    int failed = 0;
+    UnixPath(file, name);
+    if (!(in = fopen(name, "r"))) return -1;
+    while (fgets(line, TEXT_MAX, in)) {
+        line[strcspn(line, "\r\n")] = 0;
+        if (line[0] && !(Orion_AdditionalCapture_CanBeLoaded(context, line, error, TEXT_MAX) && Orion_AdditionalCapture_Load(context, line))) failed = 1;
+    }
+    fclose(in);
+    return failed ? -1 : 0;
+}
 I(Orion_AdditionalCapture_SetAsActive, (P a0))
-I(Orion_AdditionalCapture_SetLiveStartEvent, (P a0, S a1))
-I(Orion_AdditionalCapture_SetLiveStartFrame, (P a0, int a1))
-I(Orion_AdditionalCapture_SetOffset3d, (P a0, float a1, float a2, float a3))
-I(Orion_AdditionalCapture_SetOpacity, (P a0, float a1))
-I(Orion_AdditionalCapture_SetPostEndEvent, (P a0, S a1))
-I(Orion_AdditionalCapture_SetPostEndFrame, (P a0, int a1))
-I(Orion_AdditionalCapture_SetPostStartEvent, (P a0, S a1))
-I(Orion_AdditionalCapture_SetPostStartFrame, (P a0, int a1))
-I(Orion_AdditionalCapture_SetShadeColor, (P a0, float a1, float a2, float a3))
-I(Orion_AdditionalCapture_SetShadeColorEnabled, (P a0, int a1))
-I(Orion_AdditionalCapture_SetTriggerMode, (P a0, int a1))
-I(Orion_AdditionalCapture_SetVisible3d, (P a0, int a1, int a2))
 /* The captures loaded in live and in post-processing: their file names (empty: none), set by the
  * loads and Save As, cleared by closing. -3 is the live one, -4 the post one, -1 the one of the mode
  * the program shows and -2 the other. Getting a name answers its length. */
