@@ -35,6 +35,7 @@ Class frmQuickFiles1
         Dim statusColumn As New CaptureStatusColumn
         statusColumn.HeaderText = "Capture Status (Double-click to edit)"
         statusColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        statusColumn.MinimumWidth = 220
         ' Add returns the new column's index, after the four designer columns. m_iStatusColumn
         ' stays -1 until this runs.
         m_iStatusColumn = FileList.Columns.Add(statusColumn)

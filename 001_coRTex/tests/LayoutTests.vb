@@ -34,7 +34,7 @@ Public Class LayoutTests
     End Sub
 
     <Fact>
-    Public Sub EveryInputOfTheSystemTrackingAndPluginsSettingsPagesShowsCaptionsStandByTheirBoxesAndTheQuickFilesListFillsItsPanel()
+    Public Sub EveryInputOfTheSystemTrackingAndPluginsSettingsPagesShowsCaptionsStandByTheirBoxesAndTheQuickFilesListFillsItsPanelWithItsColumnsWhole()
         Dim seen = StartTests.Start("SettingsInputs,CaptionPairs,QuickFilesList")
         Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
         Assert.All(seen("SettingsInputs").Split(","c), Sub(count) Assert.NotEqual("0", count))
@@ -42,6 +42,7 @@ Public Class LayoutTests
         Assert.Equal("", seen("LinkStretchApart"))
         Assert.Equal("", seen("CaptionsApart"))
         Assert.Equal("", seen("QuickFilesList"))
+        Assert.Equal("", seen("QuickFilesColumns"))
     End Sub
 
 End Class
@@ -212,7 +213,7 @@ Partial Friend Class DriverSteps
 
     ' Settings' 3D Display page, Recording Settings, Event Graphs, and Measure Prop and the GaitTrak
     ' subject group (made, as here the engine has no prop and the solution no licence): records the
-    ' captions that stand apart from their own boxes.
+    ' captions that stand apart from their own boxes, and the GaitTrak name if cut short.
     Public Shared Sub CaptionPairs(main As coRTex.MainForm, seen As List(Of String))
         Dim apart As New List(Of String)
         main.SettingsToolStripMenuItem.PerformClick()
@@ -240,6 +241,8 @@ Partial Friend Class DriverSteps
             apart.AddRange(CaptionsApart(Find(gait, "gbSubject"), "LabelSubjectWeight", "txtWeight", "SubjectHeghtLabel", "txtHeight", "Label2", "rbMale",
                                          "Label3", "txtDiagnosis", "Label4", "txtPatientNumber", "Label5", "txtAge", "Label6", "txtTechnician",
                                          "Label7", "txtLeftFootLen", "Label1", "txtDate", "Label8", "txtRightFootLen", "Label9", "txtSubject"))
+            Dim name As Control = Find(gait, "AppLabel")
+            If name.Width < name.PreferredSize.Width Then apart.Add(name.Text)
         End Using
         seen.Add("CaptionsApart=" & String.Join(",", apart))
     End Sub
@@ -265,7 +268,8 @@ Partial Friend Class DriverSteps
     End Function
 
     ' Tools, Quick Files: records the file list's bounds and its panel's size unless the list lies
-    ' whole in its panel and reaches to within 8 pixels of the panel's right and bottom edges.
+    ' whole in its panel and reaches to within 8 pixels of the panel's right and bottom edges; then
+    ' the headers of its columns narrower than their text.
     Public Shared Sub QuickFilesList(main As coRTex.MainForm, seen As List(Of String))
         main.ToolStripMenuItem_Tools_QuickFiles.PerformClick()
         Dim quick As Form = Shown(Of coRTex.frmQuickFiles1)()
@@ -275,6 +279,8 @@ Partial Friend Class DriverSteps
         Dim fills As Boolean = list.Left >= 0 AndAlso list.Top >= 0 AndAlso list.Right <= room.Width AndAlso list.Bottom <= room.Height AndAlso
             list.Right >= room.Width - 8 AndAlso list.Bottom >= room.Height - 8
         seen.Add("QuickFilesList=" & If(fills, "", list.Bounds.ToString() & " in " & room.ToString()))
+        seen.Add("QuickFilesColumns=" & String.Join(",", From column As DataGridViewColumn In CType(list, DataGridView).Columns
+                                                         Where column.Width < TextRenderer.MeasureText(column.HeaderText, list.Font).Width Select column.HeaderText))
         quick.Close()
     End Sub
 
