@@ -33,6 +33,15 @@ Public Class FPTests
         Return driver.SystemStatus = FP.SYSTEM_STATUS.IDLE
     End Function
 
+    ' Disconnects while the loop runs. Its next idle poll finds the link closed, records
+    ' REPLY_TIMEOUT and reports STATUS_ERROR, which would overwrite a Connect made before it: the
+    ' tests connect again only once that is reported.
+    Private Shared Sub Disconnected(ByVal driver As FP)
+        driver.Disconnect()
+        Assert.True(WaitFor(Function() driver.SystemStatus = FP.SYSTEM_STATUS.STATUS_ERROR))
+        Assert.Equal(FP.ERR.REPLY_TIMEOUT, driver.SystemError)
+    End Sub
+
     <Fact>
     Public Sub Connect_ReadsControllerAndPlates()
         Run(True, Sub(driver)
@@ -133,7 +142,7 @@ Public Class FPTests
                       Assert.True(Connected(driver))
                       driver.IsFPAz0Enable(1) = True
                       driver.IsFPOutLimited(1) = True
-                      driver.Disconnect()
+                      Disconnected(driver)
                       Assert.True(Connected(driver))
                       Assert.True(driver.IsFPAz0Enable(1))
                       Assert.True(driver.IsFPOutLimited(1))
@@ -235,7 +244,7 @@ Public Class FPTests
     Public Sub Disconnect_DropsThePlatesUntilConnectedAgain()
         Run(True, Sub(driver)
                       Assert.True(Connected(driver))
-                      driver.Disconnect()
+                      Disconnected(driver)
                       Assert.Equal(0, driver.Count)
                       Assert.True(Connected(driver))
                       Assert.Equal(2, driver.Count)
