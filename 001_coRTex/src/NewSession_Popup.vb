@@ -82,12 +82,12 @@ Friend Class NewSession_Popup
         m_CurDirInfo = New IO.DirectoryInfo(CurDir())
         m_ParentDirInfo = m_CurDirInfo.Parent
 
-        ' At a drive root there is no parent. A parent of C:\ is also replaced by the current
-        ' folder, and Option Compare Text makes that match case-insensitive.
+        ' At a drive root there is no parent. A parent that is the drive root (C:\, or / under
+        ' Mono) is also replaced by the current folder.
         If m_ParentDirInfo Is Nothing Then
             m_ParentDirInfo = m_CurDirInfo
         Else
-            If m_CurDirInfo.Parent.FullName = "C:\" Then
+            If m_CurDirInfo.Parent.FullName = m_CurDirInfo.Root.FullName Then
                 m_ParentDirInfo = m_CurDirInfo
             End If
         End If

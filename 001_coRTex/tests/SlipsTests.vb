@@ -8,10 +8,12 @@ Public Class SlipsTests
     Private Shared ReadOnly s_Seen As New Lazy(Of Dictionary(Of String, String))(AddressOf StartOnce)
 
     ' One start for the three tests. A first start (no session file) opens the New Session
-    ' dialog by itself; the session file this start writes names the folders made here, which
-    ' are removed after it.
+    ' dialog by itself, and without settings it starts in the data folder; the session file this
+    ' start writes names the folders made here, which are removed after it.
     Private Shared Function StartOnce() As Dictionary(Of String, String)
-        File.Delete(SessionInfoFile)
+        For Each f As String In {SessionInfoFile, StartTests.SettingsFile, StartTests.BackupFile}
+            File.Delete(f)
+        Next
         Dim seen = StartTests.Start("NewSessionSlips,LoadCaptureSlips")
         Directory.Delete(seen("SessionParent"), True)
         Directory.Delete(seen("CaptureFolder"), True)
@@ -22,6 +24,8 @@ Public Class SlipsTests
 
     <Fact>
     Public Sub NewSessionOpensEnabledAndItsOkGoesOnToCloseTheCapture()
+        ' Started in the data folder, the dialog offers it as the parent, not the root above it.
+        Assert.Equal("/Data,/Data", s_Seen.Value("StartParent"))
         ' The dialog the start opened was cancelled; File, New Session opens it again enabled.
         Assert.Equal("True,True", s_Seen.Value("NewSessionEnabled"))
         ' An empty name is refused: the parent folder itself exists.
@@ -51,6 +55,7 @@ Partial Friend Class DriverSteps
     ' name, with the parent "/" and the name "tmp", and with a new name in a folder of its own.
     Public Shared Sub NewSessionSlips(main As coRTex.MainForm, seen As List(Of String))
         Dim atStart As coRTex.NewSession_Popup = Application.OpenForms.OfType(Of coRTex.NewSession_Popup)().FirstOrDefault(Function(f) f.Visible)
+        seen.Add("StartParent=" & CurDir() & "," & atStart?.ParentDirectory.Input)
         If atStart IsNot Nothing Then atStart.Cancel_Button.PerformClick()
         Dim parent As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(parent)

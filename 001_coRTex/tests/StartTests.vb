@@ -55,8 +55,8 @@ Public Class StartTests
 
     Private Shared ReadOnly ExeDir As String = AppDomain.CurrentDomain.BaseDirectory
     Private Shared ReadOnly SystemDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "FenvoLin/Cortex9/UserFiles/System")
-    Private Shared ReadOnly SettingsFile As String = Path.Combine(SystemDir, "Cortex.xml")
-    Private Shared ReadOnly BackupFile As String = SettingsFile & ".bak"
+    Friend Shared ReadOnly SettingsFile As String = Path.Combine(SystemDir, "Cortex.xml")
+    Friend Shared ReadOnly BackupFile As String = SettingsFile & ".bak"
 
     ' Runs the program once with the driver doing steps (names of DriverSteps methods) and the
     ' command-line arguments given; returns what the driver wrote.
