@@ -38,6 +38,8 @@ Partial Class CaptureStatusConfig
                     ' Image.FromFile keeps its file locked until disposed, so the old image is
                     ' released before File.Copy overwrites a file of the same name.
                     If oldImage IsNot Nothing Then oldImage.Dispose()
+                    ' The first image makes the folder; CreateDirectory does nothing once it exists.
+                    Directory.CreateDirectory(GetChoicesImageFolder())
                     File.Copy(m_ImageBrowser.FileName, sNewFile, True)
                     m_Grid.Rows(e.RowIndex).Cells(1).Value = Image.FromFile(sNewFile)
                     m_Grid.Rows(e.RowIndex).Cells(1).Tag = sNewFile
@@ -47,10 +49,12 @@ Partial Class CaptureStatusConfig
     End Sub
 
     ''' <summary>
-    ''' The trailing backslash lets callers append a file name directly.
+    ''' The trailing separator lets callers append a file name directly. GetFullPath turns the
+    ''' backslashes into the system's separator (under MONO_IOMAP), as Mono's Image.FromFile takes
+    ''' no backslash path.
     ''' </summary>
     Private Function GetChoicesImageFolder() As String
-        Return g_UserFilesDir & "\CaptureStatus\"
+        Return Path.GetFullPath(g_UserFilesDir & "\CaptureStatus\")
     End Function
 
     Protected Overrides Sub ReadExtras(reader As ConfigFileReader)
@@ -164,6 +168,12 @@ Partial Class CaptureStatusConfig
 
     Private Sub m_Grid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles m_Grid.CellEndEdit
         If e.ColumnIndex = 0 Then
+            ' Mono ends the edit of the new row before it makes that row a real one; until then
+            ' its cell reads as empty and it cannot be removed, so the check runs once it is real.
+            If m_Grid.Rows(e.RowIndex).IsNewRow Then
+                BeginInvoke(Sub() m_Grid_CellEndEdit(sender, e))
+                Exit Sub
+            End If
             ' Names that differ only in case count as duplicates, since = ignores case here.
             Dim sNewName As String = CType(m_Grid.Rows(e.RowIndex).Cells(0).Value, String)
             Dim bHasDuplicate As Boolean = False

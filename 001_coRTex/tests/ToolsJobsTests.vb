@@ -65,10 +65,16 @@ Public Class ToolsJobsTests
         Assert.Equal("True", seen("MainEnabledAfterAbout"))
     End Sub
 
+    <Fact>
+    Public Sub CaptureStatusConfigRefusesANameThatDiffersOnlyInCase()
+        Assert.Equal("A status with this name already exists", seen("StatusRefused"))
+        Assert.Equal("1", seen("StatusNamed"))
+    End Sub
+
 End Class
 
 Public Class ToolsJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("ToolsJobs")
+    Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("ToolsJobs,StatusNames")
 End Class
 
 Partial Friend Class DriverSteps
@@ -130,6 +136,27 @@ Partial Friend Class DriverSteps
                                                                   f.Close()
                                                               End Sub)
         main.mnuReportABug.PerformClick()
+    End Sub
+
+    ' Capture Status Config, opened as the status editor's Edit button opens it: "Checked", then
+    ' "checked", typed into the grid's new row.
+    Public Shared Sub StatusNames(main As coRTex.MainForm, seen As List(Of String))
+        Dim config As coRTex.CaptureStatusConfig = coRTex.My.MyProject.Forms.CaptureStatusConfig
+        Dim grid As DataGridView = config.Controls.OfType(Of DataGridView)().First()
+        WhenShown(Function(f) f Is config, Sub(f)
+                                               For Each name As String In {"Checked", "checked"}
+                                                   grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
+                                                   grid.BeginEdit(True)
+                                                   grid.EditingControl.Text = name
+                                                   grid.EndEdit()
+                                                   ' The check of a new row waits until the grid has made it a real row.
+                                                   Application.DoEvents()
+                                               Next
+                                               f.Close()
+                                           End Sub)
+        WhenMessageShown(seen, "StatusRefused")
+        config.ShowDialog()
+        seen.Add("StatusNamed=" & Enumerable.Range(0, config.GetStatusCount()).Count(Function(i) String.Equals(config.GetStatusText(i), "Checked", StringComparison.OrdinalIgnoreCase)))
     End Sub
 
     ' Clicks item and returns the window it opened, first adding key=its title to seen and closing
