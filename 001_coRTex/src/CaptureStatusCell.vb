@@ -30,6 +30,23 @@ Public Class CaptureStatusCell
     End Property
 
     ''' <summary>
+    ''' The editor's formatted value is already the image the cell holds, so ending the edit stores
+    ''' it as it is.
+    ''' </summary>
+    Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+        Return formattedValue
+    End Function
+
+    ''' <summary>
+    ''' The grid keeps the editor for the next edit; it is hidden when an edit ends, so the cell's
+    ''' image shows again.
+    ''' </summary>
+    Public Overrides Sub DetachEditingControl()
+        MyBase.DetachEditingControl()
+        DataGridView.EditingControl.Visible = False
+    End Sub
+
+    ''' <summary>
     ''' New rows show the editor's default image instead of an empty cell.
     ''' </summary>
     Public Overrides ReadOnly Property DefaultNewRowValue() As Object

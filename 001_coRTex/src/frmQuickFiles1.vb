@@ -45,14 +45,17 @@ Class frmQuickFiles1
         If e.RowIndex = -1 Then Exit Sub
 
         If e.ColumnIndex = m_iStatusColumn Then
-            If FileList.IsCurrentCellInEditMode Then
+            ' Mono begins the edit on the second press of the double-click, on the cell already
+            ' current, at the row's height; only an editor grown by an earlier double-click is closed.
+            If FileList.IsCurrentCellInEditMode AndAlso FileList.Rows(e.RowIndex).Height <> FileList.RowTemplate.Height Then
                 FileList.EndEdit()
             Else
                 FileList.BeginEdit(False)
                 If FileList.EditingControl IsNot Nothing Then
-                    ' The row grows to the editor's height while editing. FileList_CellEndEdit
-                    ' restores the template height.
+                    ' The row and the editor grow to the editor's height while editing.
+                    ' FileList_CellEndEdit restores the template height.
                     FileList.Rows(e.RowIndex).Height = CType(FileList.EditingControl, CaptureStatusEditor).GetMyHeight
+                    FileList.EditingControl.Height = FileList.Rows(e.RowIndex).Height
                 End If
             End If
         End If

@@ -57,6 +57,11 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
+    Public Sub QuickFilesSetsACapturesStatusThroughItsEditorAndTheCellShowsItsImage()
+        AssertJob(m_Seen.Files, "QuickFilesStatus", "True|False,False,24,24")
+    End Sub
+
+    <Fact>
     Public Sub SettingsOpenTwiceOnEveryPageAndKeepTheValuesChanged()
         AssertJob(m_Seen.Others, "Settings", "9,9,300,7,True")
     End Sub
@@ -221,6 +226,64 @@ Partial Friend Class DriverSteps
                                        seen.Add("QuickFilesCal=" & Path.GetFileName(CurDir()))
                                        quick.Close()
                                    End Sub)
+
+        ' Quick Files' capture status: walk01.cap's status cell double-clicked (its second press
+        ' begins the edit, as Mono's grid does on the current cell), Edit: Capture Status Config
+        ' takes "Reviewed" with its image, the editor's Reviewed box ticked and OK. "<editor whole>|
+        ' <editing after OK>,<editor shown>,<cell image width>,<width after Refresh>" shown.
+        Job(seen, "QuickFilesStatus", Sub()
+                                          Dim folder As String = FolderWith(root, "status", "walk01.cap")
+                                          Dim picture As String = Path.Combine(root, "reviewed.png")
+                                          Using b As New Bitmap(20, 20)
+                                              b.Save(picture, Imaging.ImageFormat.Png)
+                                          End Using
+                                          main.ToolStripMenuItem_Tools_QuickFiles.PerformClick()
+                                          Dim quick As Form = Application.OpenForms.OfType(Of coRTex.frmQuickFiles1)().First()
+                                          Dim tree As Object = quick.Controls.Find("DirTree", True)(0)
+                                          tree.SelectedDirectory = New DirectoryInfo(folder)
+                                          Press(Find(quick, "CheckBoxCap"))
+                                          Dim list As DataGridView = CType(Find(quick, "FileList"), DataGridView)
+                                          Dim column As Integer = list.Columns.OfType(Of coRTex.CaptureStatusColumn)().First().Index
+                                          Dim row As Integer = list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "walk01.cap").Index
+                                          list.FirstDisplayedScrollingColumnIndex = column
+                                          Dim cell As Rectangle = list.GetCellDisplayRectangle(column, row, False)
+                                          Dim mouse As Type = GetType(DataGridView)
+                                          For Each clicks As Integer In {1, 2}
+                                              Dim press As New MouseEventArgs(MouseButtons.Left, clicks, cell.X + 10, cell.Y + 5, 0)
+                                              mouse.GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {press})
+                                              If clicks = 2 Then mouse.GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {New DataGridViewCellEventArgs(column, row)})
+                                              mouse.GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {press})
+                                          Next
+                                          Dim editor As coRTex.CaptureStatusEditor = CType(list.EditingControl, coRTex.CaptureStatusEditor)
+                                          Dim edit As Control = Find(editor, "btnEdit")
+                                          Dim made As String = Nothing
+                                          Dim whole As Boolean = editor.Visible AndAlso editor.ClientRectangle.Contains(editor.RectangleToClient(edit.RectangleToScreen(edit.ClientRectangle)))
+                                          WhenShown(Function(f) TypeOf f Is coRTex.CaptureStatusConfig,
+                                                    Sub(config)
+                                                        Try
+                                                            Dim grid As DataGridView = CType(Find(config, "m_Grid"), DataGridView)
+                                                            grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(0)
+                                                            grid.BeginEdit(True)
+                                                            grid.EditingControl.Text = "Reviewed"
+                                                            grid.EndEdit()
+                                                            WhenFileDialogShown(picture)
+                                                            mouse.GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(1, grid.NewRowIndex - 1)})
+                                                            made = CStr(grid.Rows(grid.NewRowIndex - 1).Cells(1).Tag)
+                                                        Finally
+                                                            config.Close()
+                                                        End Try
+                                                    End Sub)
+                                          Press(edit)
+                                          Press(Find(editor, "m_CB"))
+                                          Press(Find(editor, "btnOK"))
+                                          Dim shown As String = list.IsCurrentCellInEditMode & "," & editor.Visible & "," & CType(list.Rows(row).Cells(column).Value, Image).Width
+                                          Press(Find(quick, "cmdRefresh"))
+                                          row = list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "walk01.cap").Index
+                                          seen.Add("QuickFilesStatus=" & whole & "|" & shown & "," & CType(list.Rows(row).Cells(column).Value, Image).Width)
+                                          quick.Close()
+                                          ' The status image goes, so the next start has no Reviewed status.
+                                          If made IsNot Nothing Then File.Delete(made)
+                                      End Sub)
         s_Job = "After"
     End Sub
 

@@ -9,12 +9,12 @@
  * manifest with their files, live devices with their properties, additional captures with the
  * values set on each and their lists (a text file of their files, one a line), virtual markers,
  * events and cycles they add, the data variables of threshold events and graph series,
- * the force-plate configuration, and one value for each Set/Get pair of the settings pages, per
- * camera where the call takes one), write a copy of the loaded capture's file where it is
- * packaged or trimmed, answer bounds, "none" and device types where a zero would stop the callers,
- * or do the plain text work on paths and addresses that their names say. While the environment
- * variable CORTEX_STANDIN_GLOVES is set, it presents one simulated Cyberglove and one Shapehand
- * glove.
+ * the force-plate configuration, the metadata texts set on capture files, and one value for each
+ * Set/Get pair of the settings pages, per camera where the call takes one), write a copy of the
+ * loaded capture's file where it is packaged or trimmed, answer bounds, "none" and device types
+ * where a zero would stop the callers, or do the plain text work on paths and addresses that their
+ * names say. While the environment variable CORTEX_STANDIN_GLOVES is set, it presents one simulated
+ * Cyberglove and one Shapehand glove.
  * IsLicensed answers "not licensed" (-1) for every licence.
  * Built by stubs/native.targets into libCortex.so; the programs' .config maps Cortex.dll to it. */
 #include <stdio.h>
@@ -1680,8 +1680,27 @@ int Orion_Post_Package_PopOptions(void) { if (!g_nPushed) return -1; g_PackageOp
 I(Orion_ClearLoadedSetupFileName, (void))
 KEEP(Orion_, AddHtrEnabled, int, int)
 I(Orion_GetLoadedSetupFileName, (S a0))
-I(Orion_GetMetaData, (S a0, S a1, S a2))
-I(Orion_GetMetaDataLength, (S a0, S a1))
+/* Capture metadata: the text set under a key for a capture file (by its path), kept while the
+ * program runs; the engine writes it into the capture, the stand-in only holds it. The getters
+ * answer the text's length, 0 (empty) for a file or key with nothing set. */
+#define MAX_METADATA 256
+static struct { char file[TEXT_MAX], key[TEXT_MAX], text[TEXT_MAX]; } g_MetaData[MAX_METADATA];
+static int g_nMetaData;
+static int FindMetaData(S file, S key)
+{
+    for (int i = 0; i < g_nMetaData; i++) if (Filename_IsSamePath(g_MetaData[i].file, file) && !strcmp(g_MetaData[i].key, key)) return i;
+    return -1;
+}
+int Orion_GetMetaData(S file, S key, S text) { int i = FindMetaData(file, key); CopyText(text, i < 0 ? "" : g_MetaData[i].text); return strlen(text); }
+int Orion_GetMetaDataLength(S file, S key) { int i = FindMetaData(file, key); return i < 0 ? 0 : strlen(g_MetaData[i].text); }
+int Orion_SetMetaData(S file, S key, S text, int length)
+{
+    int i = FindMetaData(file, key);
+    if (i < 0 && g_nMetaData == MAX_METADATA) return -1;
+    if (i < 0) { i = g_nMetaData++; CopyText(g_MetaData[i].file, file); CopyText(g_MetaData[i].key, key); }
+    snprintf(g_MetaData[i].text, TEXT_MAX, "%.*s", length, text);
+    return 0;
+}
 /* The output folders, relative to the capture's, by folder number (OutputStructureSettings). */
 #define MAX_FOLDERS 32
 static char g_RelativeFolders[MAX_FOLDERS][TEXT_MAX];
@@ -1707,7 +1726,6 @@ I(Orion_RemoveMarkerSetByFileName, (int a0, S a1))
 I(Orion_SaveMarkerSet, (int a0, int a1, S a2))
 I(Orion_SaveSetup, (S a0, int a1))
 I(Orion_SetMarkerSetName, (int a0, int a1, S a2))
-I(Orion_SetMetaData, (S a0, S a1, S a2, int a3))
 I(OrVelAndAcc_SetDifference, (int a0))
 I(Popups_GetQuietMode, (void))
 I(Popups_SetParentWindow, (P a0))
