@@ -229,8 +229,9 @@ Partial Friend Class DriverSteps
 
         ' Quick Files' capture status: walk01.cap's status cell double-clicked (its second press
         ' begins the edit, as Mono's grid does on the current cell), Edit: Capture Status Config
-        ' takes "Reviewed" with its image, the editor's Reviewed box ticked and OK. "<editor whole>|
-        ' <editing after OK>,<editor shown>,<cell image width>,<width after Refresh>" shown.
+        ' takes "Reviewed" with its image, the editor's Reviewed box ticked and OK. "<editor and the
+        ' box's text whole>|<editing after OK>,<editor shown>,<cell image width>,<width after
+        ' Refresh>" shown.
         Job(seen, "QuickFilesStatus", Sub()
                                           Dim folder As String = FolderWith(root, "status", "walk01.cap")
                                           Dim picture As String = Path.Combine(root, "reviewed.png")
@@ -274,7 +275,9 @@ Partial Friend Class DriverSteps
                                                         End Try
                                                     End Sub)
                                           Press(edit)
-                                          Press(Find(editor, "m_CB"))
+                                          Dim box As Control = Find(editor, "m_CB")
+                                          whole = whole AndAlso box.Width >= TextRenderer.MeasureText(box.Text, box.Font).Width + 16
+                                          Press(box)
                                           Press(Find(editor, "btnOK"))
                                           Dim shown As String = list.IsCurrentCellInEditMode & "," & editor.Visible & "," & CType(list.Rows(row).Cells(column).Value, Image).Width
                                           Press(Find(quick, "cmdRefresh"))
