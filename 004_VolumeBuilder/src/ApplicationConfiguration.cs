@@ -126,8 +126,8 @@ namespace VolumeBuilder
         
         /// <summary>
         /// A missing file leaves all settings unchanged. Otherwise camera settings are cleared, but
-        /// general settings read from the file are appended after any already added, so a name
-        /// loaded on top of an AddSetting entry is shadowed by the earlier entry. Returns whether the
+        /// general settings read from the file set the value of any entry already added with the
+        /// same name, and are appended otherwise. Returns whether the
         /// file was read.
         /// </summary>
         public bool Read(string FileName)
@@ -188,7 +188,9 @@ namespace VolumeBuilder
                         setting.Name = n.Attributes["name"].Value;
                         setting.Value = n.Attributes["value"].Value;
 
-                        m_Settings.Add(setting);
+                        Setting existing = FindSetting(setting.Name);
+                        if (existing != null) existing.Value = setting.Value;
+                        else m_Settings.Add(setting);
                     }
                 }
             }
@@ -230,10 +232,9 @@ namespace VolumeBuilder
                     {
                         writer.WriteStartElement("Setting");
                         writer.WriteAttributeString("name", setting.Name);
-                        // A setting whose value is still null throws here, so every setting must
-                        // have a value before writing. The error is shown to the user and the file
-                        // is left partly written.
-                        writer.WriteAttributeString("value", setting.Value.ToString());
+                        // A setting whose value is still null is written with an empty value, so
+                        // each camera keeps all of its property names.
+                        writer.WriteAttributeString("value", setting.Value ?? string.Empty);
                         writer.WriteEndElement();
                     }
 
@@ -242,6 +243,7 @@ namespace VolumeBuilder
 
                 foreach (Setting setting in m_Settings)
                 {
+                    if (setting.Value == null) continue;
                     writer.WriteStartElement("Setting");
                     writer.WriteAttributeString("name", setting.Name);
                     writer.WriteAttributeString("value", setting.Value.ToString());
