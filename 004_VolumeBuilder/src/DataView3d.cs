@@ -137,8 +137,8 @@ namespace VolumeBuilder
                     {
                         int count = CortexDLL.Project_GetNumberOfCameras();
                         bool flag = false;
-                        // The loop stops at count - 2, so the last camera is never checked here.
-                        for (int i = 0; i < (count - 1); i++)
+                        // The loop checks every camera in the project.
+                        for (int i = 0; i < count; i++)
                         {
                             if (CortexDLL.Camera_IsSelected(i) != 0)
                             {
