@@ -62,8 +62,8 @@ namespace CaptureAssistant
         public void Delete()
         {
             // The selected file is always first in the list, before any numbered parts.
-            List<FileInfo> m_FilesToDelete = new List<FileInfo>();
-            m_FilesToDelete.Add(m_File);
+            List<FileInfo> filesToDelete = new List<FileInfo>();
+            filesToDelete.Add(m_File);
             // Check if this was part of a multi-file clip
             if (m_File.Name.EndsWith("vc1"))
             {
@@ -79,11 +79,11 @@ namespace CaptureAssistant
                     FileInfo nextFile = new FileInfo(lookFor + i);
                     if (!nextFile.Exists)
                         break;
-                    m_FilesToDelete.Add(nextFile);
+                    filesToDelete.Add(nextFile);
                 }
             }
             // Delete the files we found
-            foreach (FileInfo file in m_FilesToDelete)
+            foreach (FileInfo file in filesToDelete)
                 file.Delete();
             // Further delete the directory if they are gone
             if (m_File.Directory.GetFiles().Length == 0)
