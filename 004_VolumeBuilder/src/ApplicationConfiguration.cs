@@ -246,7 +246,7 @@ namespace VolumeBuilder
                     if (setting.Value == null) continue;
                     writer.WriteStartElement("Setting");
                     writer.WriteAttributeString("name", setting.Name);
-                    writer.WriteAttributeString("value", setting.Value.ToString());
+                    writer.WriteAttributeString("value", setting.Value);
                     writer.WriteEndElement();
                 }
 

@@ -42,12 +42,12 @@ namespace VolumeBuilder {
             m_sliderFOVDistance.Value = FovDepth;
             m_cbShowCoverage.Checked = (isCoverage != 0) ? true : false;
             m_udNumCameras.Value = showMinCovCameras;
-            m_MinX.Value = (double)bounds[0];
-            m_MaxX.Value = (double)bounds[1];
-            m_MinY.Value = (double)bounds[2];
-            m_MaxY.Value = (double)bounds[3];
-            m_MinZ.Value = (double)bounds[4];
-            m_MaxZ.Value = (double)bounds[5];
+            m_MinX.Value = bounds[0];
+            m_MaxX.Value = bounds[1];
+            m_MinY.Value = bounds[2];
+            m_MaxY.Value = bounds[3];
+            m_MinZ.Value = bounds[4];
+            m_MaxZ.Value = bounds[5];
         }
 
         private void AddCamera() {
@@ -131,7 +131,7 @@ namespace VolumeBuilder {
                 DataGridViewRow row = m_CamerasGrid.Rows[irow];
                 CortexDLL.Camera_SetSelected(irow, (row.Selected ? 1 : 0));
                 if (row.Selected)
-                    selectedCams[icam++] = row.DataBoundItem as Object;
+                    selectedCams[icam++] = row.DataBoundItem;
             }
             // The property grid edits all selected cameras at once. With no rows selected it gets
             // null.
@@ -495,7 +495,7 @@ namespace VolumeBuilder {
                 m_MinX, m_MaxX, m_MinY, m_MaxY, m_MinZ, m_MaxZ
             };
             for (Int32 i=0;i< boundaryControls.Length;++i)
-                if (sender == (Object)boundaryControls[i])
+                if (sender == boundaryControls[i])
                 {
                     ReplaceBoundsComponent(i, (float)boundaryControls[i].Value);
                     break;
