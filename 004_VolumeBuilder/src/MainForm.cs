@@ -38,9 +38,9 @@ namespace VolumeBuilder {
             System.Text.StringBuilder szFile = new System.Text.StringBuilder(1024);
             CortexDLL.SceneControl_GetFile(szFile);
             cbSceneFile.Text = szFile.ToString();
-            m_cbShowFOV.Checked = (isFieldOfView != 0) ? true : false;
+            m_cbShowFOV.Checked = isFieldOfView != 0;
             m_sliderFOVDistance.Value = FovDepth;
-            m_cbShowCoverage.Checked = (isCoverage != 0) ? true : false;
+            m_cbShowCoverage.Checked = isCoverage != 0;
             m_udNumCameras.Value = showMinCovCameras;
             m_MinX.Value = bounds[0];
             m_MaxX.Value = bounds[1];
