@@ -79,10 +79,10 @@ namespace VolumeBuilder
             for (int i = 0; i < nCameras; ++i)
             {
                 m_CameraSettings.Add(new List<Setting>());
-                foreach (string line in Properties)
+                foreach (string property in Properties)
                 {
                     Setting set = new Setting();
-                    set.Name = line;
+                    set.Name = property;
                     set.Value = null;
                     m_CameraSettings[i].Add(set);
                 }
@@ -153,9 +153,9 @@ namespace VolumeBuilder
 
                 // Reads only the first top-level node, expected to be the Config element that
                 // Write produces.
-                XmlNode dock = xmlDoc.ReadNode(xmlr);
+                XmlNode configNode = xmlDoc.ReadNode(xmlr);
 
-                foreach (XmlNode n in dock.ChildNodes)
+                foreach (XmlNode n in configNode.ChildNodes)
                 {
                     if (n.Name == "Camera")
                     {

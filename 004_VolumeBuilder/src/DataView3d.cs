@@ -102,12 +102,12 @@ namespace VolumeBuilder
         private void DataView3d_MouseDown(object sender, MouseEventArgs e)
         {
             CortexDLL.MainDisplay_SetPane(1);
-            MouseEventInfo Info = new MouseEventInfo(e);
+            MouseEventInfo info = new MouseEventInfo(e);
             // Alt with any button only sets the focus point; a plain left click goes to the gizmos
             // first.
-            if (Info.Left || Info.KeyModifiers.Alt)
+            if (info.Left || info.KeyModifiers.Alt)
             {
-                if (Info.KeyModifiers.Alt)
+                if (info.KeyModifiers.Alt)
                 {
                     CortexDLL.MainDisplay_SetFocusByMouse(e.X, e.Y);
                 }
@@ -117,7 +117,7 @@ namespace VolumeBuilder
                     CortexDLL.GetSelectedCamera();
                     int index = CortexDLL.MainDisplay_GetSelectedIndex();
                     int iCamera = CortexDLL.Camera_GetCurrent();
-                    if (Info.KeyModifiers.Ctrl)
+                    if (info.KeyModifiers.Ctrl)
                     {
                         CortexDLL.Camera_ToggleSelected(index);
                     }
@@ -136,18 +136,18 @@ namespace VolumeBuilder
                     else
                     {
                         int count = CortexDLL.Project_GetNumberOfCameras();
-                        bool flag = false;
+                        bool foundSelected = false;
                         // The loop checks every camera in the project.
                         for (int i = 0; i < count; i++)
                         {
                             if (CortexDLL.Camera_IsSelected(i) != 0)
                             {
                                 CortexDLL.SetSelectedCamera(i);
-                                flag = true;
+                                foundSelected = true;
                                 break;
                             }
                         }
-                        if (!flag)
+                        if (!foundSelected)
                         {
                             CortexDLL.SetSelectedCamera(-1);
                         }
