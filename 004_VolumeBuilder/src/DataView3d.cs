@@ -39,14 +39,14 @@ namespace VolumeBuilder
             CortexDLL.Colors_SetColor(13, 0x6666CC);
             CortexDLL.Colors_SetColor(14, 0x0000FF);
             CortexDLL.Colors_SetColor(15, 0xFF0000);
-            CortexDLL.Colors_SetColor(0x10, 0xFFFFFF);
-            CortexDLL.Colors_SetColor(0x11, 0x010101);
-            CortexDLL.Colors_SetColor(0x12, 0xC0E0C0);
-            CortexDLL.Colors_SetColor(0x13, 0xE0C0C0);
+            CortexDLL.Colors_SetColor(16, 0xFFFFFF);
+            CortexDLL.Colors_SetColor(17, 0x010101);
+            CortexDLL.Colors_SetColor(18, 0xC0E0C0);
+            CortexDLL.Colors_SetColor(19, 0xE0C0C0);
             CortexDLL.Colors_SetColor(20, 0x888888);
-            CortexDLL.Colors_SetColor(0x15, 0xFFFFFF);
-            CortexDLL.Colors_SetColor(0x16, 0xFF0000);
-            CortexDLL.Colors_SetColor(0x17, 0x8F8F8F);
+            CortexDLL.Colors_SetColor(21, 0xFFFFFF);
+            CortexDLL.Colors_SetColor(22, 0xFF0000);
+            CortexDLL.Colors_SetColor(23, 0x8F8F8F);
             // Reading Handle forces the window handle to exist, so MainDisplay_Init receives a
             // live HWND.
             IntPtr handle = this.Handle;
@@ -221,7 +221,7 @@ namespace VolumeBuilder
             base.AutoScaleDimensions = new SizeF(6f, 13f);
             base.AutoScaleMode = AutoScaleMode.Font;
             this.Name = "DataView3d";
-            base.Size = new Size(629, 0x20e);
+            base.Size = new Size(629, 526);
             base.MouseDown += new MouseEventHandler(this.DataView3d_MouseDown);
             base.MouseMove += new MouseEventHandler(this.DataView3d_MouseMove);
             base.MouseUp += new MouseEventHandler(this.DataView3d_MouseUp);
