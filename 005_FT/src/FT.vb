@@ -282,7 +282,7 @@ Public Class FT
 
     ' Ищем и открываем устройство 
     Public Function Search(ByVal name As String) As Boolean
-        Dim openByL As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
         Dim e As Exception
 
         ' An open device is kept as is, even if name differs from the description it was opened
@@ -290,9 +290,9 @@ Public Class FT
         If isFound = True Then Return True
 
         Try
-            openByL = dev.OpenByDescription(name)
+            status = dev.OpenByDescription(name)
 
-            If openByL = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+            If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
                 ' Устройство успешно открыто 
                 isFound = True
             Else
@@ -347,36 +347,36 @@ Public Class FT
 
     ' Устанавливаем настройки последовательного порта 
     Public Function SetUartParameters(ByVal baudrate As UInteger, ByVal bits As BITS, ByVal stopbits As STOP_BITS, ByVal parity As PARITY, ByVal flowControl As FLOW_CONTROL) As Boolean
-        Dim uart As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
         ' Устанавливаем скорость передачи данных
-        uart = dev.SetBaudRate(baudrate)
+        status = dev.SetBaudRate(baudrate)
 
-        If uart <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             ' Обрабатываем ошибку 
-            ErrorHandler(uart)
+            ErrorHandler(status)
 
             Return False
         End If
 
         ' Устанавливаем остальные параметры 
-        uart = dev.SetDataCharacteristics(bits, stopbits, parity)
+        status = dev.SetDataCharacteristics(bits, stopbits, parity)
 
-        If uart <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             ' Обрабатываем ошибку 
-            ErrorHandler(uart)
+            ErrorHandler(status)
 
             Return False
         End If
 
         ' The two zeros are the XON/XOFF characters, which matter only for XON/XOFF flow control,
         ' not for the modes in FLOW_CONTROL.
-        uart = dev.SetFlowControl(flowControl, 0, 0)
-        If uart = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        status = dev.SetFlowControl(flowControl, 0, 0)
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             Return True
         Else
             ' Обрабатываем ошибку 
-            ErrorHandler(uart)
+            ErrorHandler(status)
             Return False
         End If
 
@@ -388,15 +388,15 @@ Public Class FT
     ''' including the one in ReadData.
     ''' </summary>
     Public Function SetTimeouts(ByVal readTimeout As UInt32, ByVal writeTimeout As UInt32) As Boolean
-        Dim timeout As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
-        timeout = dev.SetTimeouts(readTimeout, writeTimeout)
+        status = dev.SetTimeouts(readTimeout, writeTimeout)
 
-        If timeout = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             Return True
         Else
             ' Обрабатываем ошибку 
-            ErrorHandler(timeout)
+            ErrorHandler(status)
 
             Return False
         End If
@@ -406,15 +406,15 @@ Public Class FT
 
     ' Устанавливаем время обновления 
     Public Function SetInterval(ByVal time As Byte) As Boolean
-        Dim interval As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
-        interval = dev.SetLatency(time)
+        status = dev.SetLatency(time)
 
-        If interval = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             Return True
         Else
             ' Обрабатываем ошибку 
-            ErrorHandler(interval)
+            ErrorHandler(status)
 
             Return False
         End If
@@ -424,15 +424,15 @@ Public Class FT
 
     ' Устанавливаем размер входного буфера 
     Public Function SetInTransferSize(ByVal inSize As UInt32) As Boolean
-        Dim tsize As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
-        tsize = dev.InTransferSize(inSize)
+        status = dev.InTransferSize(inSize)
 
-        If tsize = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             Return True
         Else
             ' Обрабатываем ошибку 
-            ErrorHandler(tsize)
+            ErrorHandler(status)
 
             Return False
         End If
@@ -456,17 +456,17 @@ Public Class FT
             ' Добавляем к команде терминальные символы 
             ' Отправление команды
             command += txTermChar
-            Dim stat As FTD2XX_NET.FTDI.FT_STATUS = dev.Write(command, command.Length, bytesWritten)
+            Dim status As FTD2XX_NET.FTDI.FT_STATUS = dev.Write(command, command.Length, bytesWritten)
 
             ' Success needs a full write: the driver status must be OK and the written count must
             ' equal the command length including the terminator.
-            If stat = FTD2XX_NET.FTDI.FT_STATUS.FT_OK AndAlso bytesWritten = command.Length Then
+            If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK AndAlso bytesWritten = command.Length Then
 
                 ' Отправляем команду успешно 
                 Return True
             Else
                 ' Обрабатываем ошибку передачи
-                ErrorHandler(stat)
+                ErrorHandler(status)
 
                 Return False
 
@@ -482,7 +482,7 @@ Public Class FT
         Dim sw As Stopwatch                             ' Секундомер
         Dim res As String                               ' Промежуточный результат
         Dim replyByte As String                         ' Пришедший байт
-        Dim switcher As Integer                         ' обрабатываемое число
+        Dim termIndex As Integer                        ' обрабатываемое число
 
         SyncLock commandLock
 
@@ -518,11 +518,11 @@ Public Class FT
                     End If
 
                     res += replyByte
-                    switcher = res.IndexOf(rxTermChar)
-                    If switcher >= 0 Then
+                    termIndex = res.IndexOf(rxTermChar)
+                    If termIndex >= 0 Then
 
                         ' Получаем ответ
-                        reply = res.Substring(0, switcher)
+                        reply = res.Substring(0, termIndex)
                         Return True
                     End If
 
@@ -549,7 +549,7 @@ Public Class FT
         Dim sw As Stopwatch
         Dim res As String
         Dim replyByte As String                         ' Пришедший байт
-        Dim switcher As Integer                         ' обрабатываемое число
+        Dim termIndex As Integer                        ' обрабатываемое число
 
         SyncLock commandLock
 
@@ -583,11 +583,11 @@ Public Class FT
                     End If
 
                     res += replyByte
-                    switcher = res.IndexOf(rxTermChar)
-                    If switcher >= 0 Then
+                    termIndex = res.IndexOf(rxTermChar)
+                    If termIndex >= 0 Then
 
                         ' Получаем ответ
-                        reply = res.Substring(0, switcher)
+                        reply = res.Substring(0, termIndex)
                         Return True
                     End If
 
@@ -722,17 +722,17 @@ Public Class FT
 
     ' Получаем количество байт в приемном буфере
     Public Function GetRxByteCount(ByRef byteCount As UInteger) As Boolean
-        Dim rx As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
-        rx = dev.GetRxBytesAvailable(byteCount)
+        status = dev.GetRxBytesAvailable(byteCount)
 
-        If rx = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
 
             ' Получаем количество байт в приемном буфере
             Return True
         Else
             ' Обрабатываем ошибку чтения количества байт в буфере
-            ErrorHandler(rx)
+            ErrorHandler(status)
 
             Return False
         End If
@@ -740,27 +740,27 @@ Public Class FT
 
     ' Читаем данные из буфера
     Public Function ReadData(ByRef buffer As Byte(), ByVal dataLength As Integer) As Boolean
-        Dim rd As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
         Dim bytesRead As UInteger
 
-        rd = dev.Read(buffer, dataLength, bytesRead)
+        status = dev.Read(buffer, dataLength, bytesRead)
 
         ' A short read counts as failure, even though the bytes that were read have already been
         ' taken from the driver buffer.
-        If rd = FTD2XX_NET.FTDI.FT_STATUS.FT_OK AndAlso dataLength = bytesRead Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK AndAlso dataLength = bytesRead Then
 
             ' Чтение пакета произошло успешно
             Return True
         Else
             ' Обрабатываем ошибку
-            ErrorHandler(rd)
+            ErrorHandler(status)
             Return False
         End If
     End Function
 
     ' Очищаем буфер 
     Public Function ClearBuffer() As Boolean
-        Dim purge As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
         ' Проверяем надо ли очищать буфер
         If Not clearsBuf Then
@@ -768,14 +768,14 @@ Public Class FT
         End If
 
         ' Очищаем входной и выходной буфер
-        purge = dev.Purge(3)
+        status = dev.Purge(3)
 
-        If purge = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             Return True
         Else
 
             ' Обрабатываем ошибку очистки буфера
-            ErrorHandler(purge)
+            ErrorHandler(status)
 
             Return False
         End If
@@ -786,43 +786,43 @@ Public Class FT
 #Region "Information requests"
 
     Public Function GetDeviceInfo(ByRef type As String, ByRef VID As UShort, ByRef PID As UShort, ByRef serial As String, ByRef description As String) As Boolean
-        Dim info As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
         Dim devtype As FTD2XX_NET.FTDI.FT_DEVICE
         Dim isHS As Boolean
         Dim devID As UInteger
 
-        info = dev.GetDeviceType(devtype)
+        status = dev.GetDeviceType(devtype)
 
-        If info = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             type = devtype.ToString
         Else
-            ErrorHandler(info)
+            ErrorHandler(status)
             Return False
         End If
 
-        info = dev.GetDeviceID(devID)
+        status = dev.GetDeviceID(devID)
 
-        If info = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
 
             ' The high 16 bits are the VID and the low 16 bits are the PID. For example, devID
             ' &H12345678 gives VID &H1234 and PID &H5678.
             VID = CUShort((devID And &HFFFF0000UI) >> 16)
             PID = CUShort(devID And &HFFFFUI)
         Else
-            ErrorHandler(info)
+            ErrorHandler(status)
             Return False
         End If
 
-        info = dev.GetSerialNumber(serial)
-        If info <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
-            ErrorHandler(info)
+        status = dev.GetSerialNumber(serial)
+        If status <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+            ErrorHandler(status)
             Return False
         End If
 
-        info = dev.GetDescription(description)
-        If info <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
-            ErrorHandler(info)
+        status = dev.GetDescription(description)
+        If status <> FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+            ErrorHandler(status)
             Return False
         End If
 
@@ -831,12 +831,12 @@ Public Class FT
     End Function
 
     Public Function GetDriverVersion(ByRef version As String) As Boolean
-        Dim err As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
         Dim ver As UInteger
 
-        err = dev.GetDriverVersion(ver)
+        status = dev.GetDriverVersion(ver)
 
-        If err = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             ' The result is high word . second byte . low byte. For example, ver &H00020C0F gives
             ' "2.12.15".
             version = CStr((ver And &HFFFF0000) >> 16) & "." & _
@@ -844,24 +844,24 @@ Public Class FT
                       CStr(ver And &HFF)
             Return True
         Else
-            ErrorHandler(err)
+            ErrorHandler(status)
             Return False
         End If
 
     End Function
     Public Function GetLibraryVersion(ByRef version As String) As Boolean
-        Dim err As FTD2XX_NET.FTDI.FT_STATUS
+        Dim status As FTD2XX_NET.FTDI.FT_STATUS
         Dim ver As UInteger
 
-        err = dev.GetLibraryVersion(ver)
+        status = dev.GetLibraryVersion(ver)
 
-        If err = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
+        If status = FTD2XX_NET.FTDI.FT_STATUS.FT_OK Then
             version = CStr((ver And &HFFFF0000) >> 16) & "." & _
                       CStr((ver And &HFF00&) >> 8) & "." & _
                       CStr(ver And &HFF)
             Return True
         Else
-            ErrorHandler(err)
+            ErrorHandler(status)
             Return False
         End If
     End Function
