@@ -7,7 +7,7 @@ Public Class FT
 
 #Region "Definitions"
 
-    Private Shared slpTime As Integer = 1
+    Private Shared slpTime As Integer = DEFAULT_SLEEP_TIME
     Private Const DEFAULT_SLEEP_TIME As Integer = 1           ' Время "сна" при ожидании
     Private Const DEFAULT_REPLY_TIMEOUT As Integer = 1000     ' Тайм-аут ответа по умолчанию
     Private Const DEFAULT_TX_WAIT_TIME As Integer = 0         ' Время между передачами по умолчанию
@@ -27,7 +27,7 @@ Public Class FT
     Private rxTermChar As String = Chr(10)                    ' терминальный символ принятной строки 
     Private txTermChar As String = Chr(10)                    ' терминальный символ передаваемой строки 
     Private repTimeout As Integer = DEFAULT_REPLY_TIMEOUT     ' тайм-аут ответа в мс 
-    Private txWait As Integer = 0                             ' время ожидани между передачами 
+    Private txWait As Integer = DEFAULT_TX_WAIT_TIME          ' время ожидани между передачами 
     ''' <summary>
     ''' When this is False, ClearBuffer does nothing, and leftover bytes count toward replies and
     ''' toward WaitData lengths.
