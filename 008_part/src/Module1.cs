@@ -160,37 +160,37 @@ internal class Module1 {
 	/// </summary>
 	internal static unsafe float GetFPFullScale(dalriZoAPIWrapper* wrapper, int iDeviceIdx, eRng eRange, eChOut eChanOut) {
 		Dalrizo.FP.FP.CH_OUT channelOut;
-		Dalrizo.FP.FP.RNG range = (Dalrizo.FP.FP.RNG)0;
+		Dalrizo.FP.FP.RNG range = Dalrizo.FP.FP.RNG.RANGE_1;
 		switch (eRange) {
 			case eRng.eRngAUTO:
-				range = (Dalrizo.FP.FP.RNG)0;
+				range = Dalrizo.FP.FP.RNG.RANGE_1;
 				break;
 			case eRng.eRng1V25:
-				range = (Dalrizo.FP.FP.RNG)1;
+				range = Dalrizo.FP.FP.RNG.RANGE_2;
 				break;
 			case eRng.eRng5V:
-				range = (Dalrizo.FP.FP.RNG)2;
+				range = Dalrizo.FP.FP.RNG.RANGE_3;
 				break;
 		}
-		channelOut = (Dalrizo.FP.FP.CH_OUT)0;
+		channelOut = Dalrizo.FP.FP.CH_OUT.Fx;
 		switch (eChanOut) {
 			case eChOut.eChOut0_20mA:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)0;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fx;
 				break;
 			case eChOut.eChOut4_20mA:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)1;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fy;
 				break;
 			case eChOut.eChOutNeg10_10V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)2;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fz;
 				break;
 			case eChOut.eChOutNeg5_5V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)3;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Mx;
 				break;
 			case eChOut.eChOut0_10V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)4;
+				channelOut = Dalrizo.FP.FP.CH_OUT.My;
 				break;
 			case eChOut.eChOut0_5V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)5;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Mz;
 				break;
 		}
 		return GetTarget(*(GcRootFP**)wrapper).get_FPFullScale(iDeviceIdx, range, channelOut);
@@ -202,31 +202,31 @@ internal class Module1 {
 		// Library status 7 has no case here, so it is reported as emSYSERR together with any other
 		// unlisted value.
 		switch (GetTarget(*(GcRootFP**)wrapper).SystemStatus) {
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)0:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.UNDETERMINED:
 				return eSystemStatus.emNOLINK;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)1:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.NO_RMT:
 				return eSystemStatus.emNORMAL;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)2:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.SEARCH:
 				return eSystemStatus.emMANUAL;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)3:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.IDLE:
 				return eSystemStatus.emDEVICESELECT;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)4:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.MEASURE:
 				return eSystemStatus.emREVCONF;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)5:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.MEASURE_8CH:
 				return eSystemStatus.emITFCONF;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)6:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.MEASURE_12CH:
 				return eSystemStatus.emUSBCONF;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)8:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.EXT:
 				return eSystemStatus.emBIGDATA;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)9:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.LEVEL:
 				return eSystemStatus.emDISPLAY;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)10:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.ZERO:
 				return eSystemStatus.emSCALE;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)11:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.SLEEP:
 				return eSystemStatus.emRUN;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)12:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.UNKNOWN:
 				return eSystemStatus.emSYSEND;
-			case (Dalrizo.FP.FP.SYSTEM_STATUS)13:
+			case Dalrizo.FP.FP.SYSTEM_STATUS.STATUS_ERROR:
 				return eSystemStatus.emEND;
 			default:
 				return eSystemStatus.emSYSERR;
@@ -244,53 +244,53 @@ internal class Module1 {
 	internal static unsafe eErr GetSystemError(dalriZoAPIWrapper* wrapper) {
 		// Any code above 23 is reported as eSystemUnknownError.
 		switch (GetTarget(*(GcRootFP**)wrapper).SystemError) {
-			case (Dalrizo.FP.FP.ERR)0:
+			case Dalrizo.FP.FP.ERR.NO_ERROR:
 				return eErr.eSystemNoError;
-			case (Dalrizo.FP.FP.ERR)1:
+			case Dalrizo.FP.FP.ERR.SEARCH_ERROR:
 				return eErr.eSystemFPInfoMismatch;
-			case (Dalrizo.FP.FP.ERR)2:
+			case Dalrizo.FP.FP.ERR.USB_ERROR:
 				return eErr.eSystemScaleError;
-			case (Dalrizo.FP.FP.ERR)3:
+			case Dalrizo.FP.FP.ERR.GET_RX_BYTECOUNT_ERROR:
 				return eErr.eSystemMeasureError;
-			case (Dalrizo.FP.FP.ERR)4:
+			case Dalrizo.FP.FP.ERR.READ_DATA_ERROR:
 				return eErr.eSystemFPNoConnectError;
-			case (Dalrizo.FP.FP.ERR)5:
+			case Dalrizo.FP.FP.ERR.SEND_COMMAND_ERROR:
 				return eErr.eSystemDecodeError;
-			case (Dalrizo.FP.FP.ERR)6:
+			case Dalrizo.FP.FP.ERR.REPLY_TIMEOUT:
 				return eErr.eSystemConnectError;
-			case (Dalrizo.FP.FP.ERR)7:
+			case Dalrizo.FP.FP.ERR.REPLY_ERROR:
 				return eErr.eSystemMoreUSBError;
-			case (Dalrizo.FP.FP.ERR)8:
+			case Dalrizo.FP.FP.ERR.WAKE_ERROR:
 				return eErr.eSystemPPSError;
-			case (Dalrizo.FP.FP.ERR)9:
+			case Dalrizo.FP.FP.ERR.WAKE_TIMEOUT:
 				return eErr.eSystemMeasureModeNoChangeError;
-			case (Dalrizo.FP.FP.ERR)10:
+			case Dalrizo.FP.FP.ERR.IDLE_ERROR:
 				return eErr.eSystemRemoteChConfirmError;
-			case (Dalrizo.FP.FP.ERR)11:
+			case Dalrizo.FP.FP.ERR.IDLE_TIMEOUT:
 				return eErr.eSystemNotConfirmFPError;
-			case (Dalrizo.FP.FP.ERR)12:
+			case Dalrizo.FP.FP.ERR.EXCEPTION:
 				return eErr.eSystemScaleCapError;
-			case (Dalrizo.FP.FP.ERR)13:
+			case Dalrizo.FP.FP.ERR.NO_FP:
 				return eErr.eSystemGainSettingError;
-			case (Dalrizo.FP.FP.ERR)14:
+			case Dalrizo.FP.FP.ERR.INDEX_ERROR:
 				return eErr.eSystemDACSettingError;
-			case (Dalrizo.FP.FP.ERR)15:
+			case Dalrizo.FP.FP.ERR.START_ERROR:
 				return eErr.eSystemInterfaceSettingError;
-			case (Dalrizo.FP.FP.ERR)16:
+			case Dalrizo.FP.FP.ERR.BUFFER_ERROR:
 				return eErr.eSystemFunctionSettingError;
-			case (Dalrizo.FP.FP.ERR)17:
+			case Dalrizo.FP.FP.ERR.BUFFER_OVERFLOW:
 				return eErr.eSystemDevSetError1;
-			case (Dalrizo.FP.FP.ERR)18:
+			case Dalrizo.FP.FP.ERR.MEASURE_TIMEOUT:
 				return eErr.eSystemDevSetError2;
-			case (Dalrizo.FP.FP.ERR)19:
+			case Dalrizo.FP.FP.ERR.DATA_COUNT_ERROR:
 				return eErr.eSystemDevSetError3;
-			case (Dalrizo.FP.FP.ERR)20:
+			case Dalrizo.FP.FP.ERR.NO_DATA:
 				return eErr.eSystemDevSetError4;
-			case (Dalrizo.FP.FP.ERR)21:
+			case Dalrizo.FP.FP.ERR.ILLEGAL_OPERATION:
 				return eErr.eSystemDevSetError5;
-			case (Dalrizo.FP.FP.ERR)22:
+			case Dalrizo.FP.FP.ERR.MEMORY_ERROR:
 				return eErr.eSystemDevSetError6;
-			case (Dalrizo.FP.FP.ERR)23:
+			case Dalrizo.FP.FP.ERR.ZERO_ERROR:
 				return eErr.eSystemMeasSetError;
 			default:
 				return eErr.eSystemUnknownError;
@@ -303,19 +303,19 @@ internal class Module1 {
 	internal static unsafe int SetMeasureMode(dalriZoAPIWrapper* wrapper, eMeasureMode eMeasMode) {
 		switch (eMeasMode) {
 			case eMeasureMode.eMoveAB:
-				GetTarget(*(GcRootFP**)wrapper).MeasureMode = (Dalrizo.FP.FP.MEASURE_MODE)0;
+				GetTarget(*(GcRootFP**)wrapper).MeasureMode = Dalrizo.FP.FP.MEASURE_MODE.MEASURE_MODE_INT;
 				break;
 			case eMeasureMode.eStatic1:
-				GetTarget(*(GcRootFP**)wrapper).MeasureMode = (Dalrizo.FP.FP.MEASURE_MODE)1;
+				GetTarget(*(GcRootFP**)wrapper).MeasureMode = Dalrizo.FP.FP.MEASURE_MODE.MEASURE_MODE_EXT;
 				break;
 			case eMeasureMode.eStatic2:
-				GetTarget(*(GcRootFP**)wrapper).MeasureMode = (Dalrizo.FP.FP.MEASURE_MODE)2;
+				GetTarget(*(GcRootFP**)wrapper).MeasureMode = Dalrizo.FP.FP.MEASURE_MODE.MEASURE_MODE_LEVEL;
 				break;
 			case eMeasureMode.eStatic3:
-				GetTarget(*(GcRootFP**)wrapper).MeasureMode = (Dalrizo.FP.FP.MEASURE_MODE)3;
+				GetTarget(*(GcRootFP**)wrapper).MeasureMode = Dalrizo.FP.FP.MEASURE_MODE.MEASURE_MODE_8CH;
 				break;
 			case eMeasureMode.eStatic4:
-				GetTarget(*(GcRootFP**)wrapper).MeasureMode = (Dalrizo.FP.FP.MEASURE_MODE)4;
+				GetTarget(*(GcRootFP**)wrapper).MeasureMode = Dalrizo.FP.FP.MEASURE_MODE.MEASURE_MODE_12CH;
 				break;
 			default:
 				return -1;
@@ -332,22 +332,22 @@ internal class Module1 {
 	internal static unsafe int SetFreq(dalriZoAPIWrapper* wrapper, eSps eSampFreq) {
 		switch (eSampFreq) {
 			case eSps.e10000_sps:
-				GetTarget(*(GcRootFP**)wrapper).Freq = (Dalrizo.FP.FP.SPS)10000;
+				GetTarget(*(GcRootFP**)wrapper).Freq = Dalrizo.FP.FP.SPS.SPS_10K;
 				break;
 			case eSps.e5000_sps:
-				GetTarget(*(GcRootFP**)wrapper).Freq = (Dalrizo.FP.FP.SPS)5000;
+				GetTarget(*(GcRootFP**)wrapper).Freq = Dalrizo.FP.FP.SPS.SPS_5K;
 				break;
 			case eSps.e2500_sps:
-				GetTarget(*(GcRootFP**)wrapper).Freq = (Dalrizo.FP.FP.SPS)2500;
+				GetTarget(*(GcRootFP**)wrapper).Freq = Dalrizo.FP.FP.SPS.SPS_2K5;
 				break;
 			case eSps.e1000_sps:
-				GetTarget(*(GcRootFP**)wrapper).Freq = (Dalrizo.FP.FP.SPS)1000;
+				GetTarget(*(GcRootFP**)wrapper).Freq = Dalrizo.FP.FP.SPS.SPS_1K;
 				break;
 			case eSps.e500_sps:
-				GetTarget(*(GcRootFP**)wrapper).Freq = (Dalrizo.FP.FP.SPS)500;
+				GetTarget(*(GcRootFP**)wrapper).Freq = Dalrizo.FP.FP.SPS.SPS_500;
 				break;
 			case eSps.e250_sps:
-				GetTarget(*(GcRootFP**)wrapper).Freq = (Dalrizo.FP.FP.SPS)250;
+				GetTarget(*(GcRootFP**)wrapper).Freq = Dalrizo.FP.FP.SPS.SPS_250;
 				break;
 			default:
 				return -1;
@@ -360,13 +360,13 @@ internal class Module1 {
 	internal static unsafe int SetRange(dalriZoAPIWrapper* wrapper, eRng eRange) {
 		switch (eRange) {
 			case eRng.eRngAUTO:
-				GetTarget(*(GcRootFP**)wrapper).Range = (Dalrizo.FP.FP.RNG)0;
+				GetTarget(*(GcRootFP**)wrapper).Range = Dalrizo.FP.FP.RNG.RANGE_1;
 				break;
 			case eRng.eRng1V25:
-				GetTarget(*(GcRootFP**)wrapper).Range = (Dalrizo.FP.FP.RNG)1;
+				GetTarget(*(GcRootFP**)wrapper).Range = Dalrizo.FP.FP.RNG.RANGE_2;
 				break;
 			case eRng.eRng5V:
-				GetTarget(*(GcRootFP**)wrapper).Range = (Dalrizo.FP.FP.RNG)2;
+				GetTarget(*(GcRootFP**)wrapper).Range = Dalrizo.FP.FP.RNG.RANGE_3;
 				break;
 			default:
 				return -1;
@@ -452,22 +452,22 @@ internal class Module1 {
 		Dalrizo.FP.FP.CH_OUT channelOut;
 		switch (eCh) {
 			case eChOut.eChOut0_20mA:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)0;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fx;
 				break;
 			case eChOut.eChOut4_20mA:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)1;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fy;
 				break;
 			case eChOut.eChOutNeg10_10V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)2;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fz;
 				break;
 			case eChOut.eChOutNeg5_5V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)3;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Mx;
 				break;
 			case eChOut.eChOut0_10V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)4;
+				channelOut = Dalrizo.FP.FP.CH_OUT.My;
 				break;
 			case eChOut.eChOut0_5V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)5;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Mz;
 				break;
 			default:
 				return -1f;
@@ -482,22 +482,22 @@ internal class Module1 {
 		Dalrizo.FP.FP.CH_OUT channelOut;
 		switch (eChanOut) {
 			case eChOut.eChOut0_20mA:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)0;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fx;
 				break;
 			case eChOut.eChOut4_20mA:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)1;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fy;
 				break;
 			case eChOut.eChOutNeg10_10V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)2;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Fz;
 				break;
 			case eChOut.eChOutNeg5_5V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)3;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Mx;
 				break;
 			case eChOut.eChOut0_10V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)4;
+				channelOut = Dalrizo.FP.FP.CH_OUT.My;
 				break;
 			case eChOut.eChOut0_5V:
-				channelOut = (Dalrizo.FP.FP.CH_OUT)5;
+				channelOut = Dalrizo.FP.FP.CH_OUT.Mz;
 				break;
 			default:
 				return -1;
