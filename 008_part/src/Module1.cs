@@ -22,7 +22,7 @@ internal class Module1 {
 				// The handle starts with a null target so that GetTarget and ResetTarget can read
 				// it before any device exists. ResetTarget then sees null and installs the new FP
 				// without disposing anything.
-				System.IntPtr handle = (System.IntPtr)System.Runtime.InteropServices.GCHandle.Alloc((object)(null));
+				System.IntPtr handle = (System.IntPtr)System.Runtime.InteropServices.GCHandle.Alloc(null);
 				*(void**)storage = handle.ToPointer();
 				privateData = storage;
 				constructed = true;
@@ -35,7 +35,7 @@ internal class Module1 {
 			// stored. Once constructed is set, the block belongs to the wrapper and Destroy frees
 			// it.
 			if (!constructed) {
-				delete((void*)storage);
+				delete(storage);
 			}
 		}
 		*(dalriZoWrapperPrivate**)wrapper = privateData;
@@ -58,7 +58,7 @@ internal class Module1 {
 			// FreeHandle sets the slot to zero. Any call through this wrapper after Destroy reads
 			// that zero, and the GCHandle conversion throws instead of reaching a stale object.
 			FreeHandle((GcRootFP*)privateData);
-			delete((void*)privateData);
+			delete(privateData);
 		}
 	}
 	/// <summary>
@@ -138,7 +138,6 @@ internal class Module1 {
 	}
 	[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.U1)]
 	internal static unsafe bool GetData(dalriZoAPIWrapper* wrapper, sbyte* cData, int iSize) {
-		bool expected = true;
 		System.IntPtr destination;
 		bool received;
 		// The managed buffer is sized by the caller, and cData must have room for iSize bytes. On
@@ -147,8 +146,8 @@ internal class Module1 {
 		// The library receives the array by ref and may replace it. If the returned array is
 		// shorter than iSize, Marshal.Copy throws ArgumentException.
 		received = GetTarget(*(GcRootFP**)wrapper).GetData(ref data);
-		if (expected == received) {
-			destination = new System.IntPtr((void*)cData);
+		if (received) {
+			destination = new System.IntPtr(cData);
 			System.Runtime.InteropServices.Marshal.Copy(data, 0, destination, iSize);
 			return true;
 		}
@@ -388,7 +387,7 @@ internal class Module1 {
 		// terminating zero when the text has maxStringLength or more characters. For example,
 		// "1.2" with a limit of 8 gives "1.2" followed by five zero bytes.
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr((void*)source);
+		buffer = new System.IntPtr(source);
 		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
 	}
 	internal static unsafe int GetRemoteSerial(dalriZoAPIWrapper* wrapper) {
@@ -403,7 +402,7 @@ internal class Module1 {
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).RemoteVersion);
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr((void*)source);
+		buffer = new System.IntPtr(source);
 		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
 	}
 	internal static unsafe int GetFPErrorCount(dalriZoAPIWrapper* wrapper, int iDeviceIdx) {
@@ -415,7 +414,7 @@ internal class Module1 {
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPError(iDeviceIdx));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr((void*)source);
+		buffer = new System.IntPtr(source);
 		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
 	}
 	internal static unsafe void GetFPVersion(dalriZoAPIWrapper* wrapper, int iDeviceIdx, sbyte* value, int maxStringLength) {
@@ -424,7 +423,7 @@ internal class Module1 {
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPVersion(iDeviceIdx));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr((void*)source);
+		buffer = new System.IntPtr(source);
 		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
 	}
 	internal static unsafe void GetFPRevision(dalriZoAPIWrapper* wrapper, int iDeviceId, sbyte* value, int maxStringLength) {
@@ -433,7 +432,7 @@ internal class Module1 {
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPRevision(iDeviceId));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr((void*)source);
+		buffer = new System.IntPtr(source);
 		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
 	}
 	internal static unsafe void GetFPType(dalriZoAPIWrapper* wrapper, int iDeviceIdx, sbyte* value, int maxStringLength) {
@@ -442,7 +441,7 @@ internal class Module1 {
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPType(iDeviceIdx));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr((void*)source);
+		buffer = new System.IntPtr(source);
 		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
 	}
 	/// <summary>
@@ -561,7 +560,7 @@ internal class Module1 {
 	internal static unsafe GcRootFP* SetTarget(GcRootFP* root, Dalrizo.FP.FP target) {
 		System.IntPtr pointer = new System.IntPtr(*(long*)root);
 		System.Runtime.InteropServices.GCHandle handle = (System.Runtime.InteropServices.GCHandle)pointer;
-		handle.Target = (object)target;
+		handle.Target = target;
 		return root;
 	}
 	[System.Security.SecuritySafeCritical]
@@ -575,17 +574,17 @@ internal class Module1 {
 	internal static unsafe void ResetTarget(msclr.AutoGcRootFP* root, Dalrizo.FP.FP _new_ptr) {
 		// Reassigning the same object does nothing, so the device that is currently installed is
 		// never disposed.
-		if ((object)GetTarget((GcRootFP*)root) != (object)_new_ptr) {
+		if (GetTarget((GcRootFP*)root) != _new_ptr) {
 			int hasTarget;
-			if ((object)GetTarget((GcRootFP*)root) == null) {
+			if (GetTarget((GcRootFP*)root) == null) {
 				hasTarget = 0;
 			} else {
 				hasTarget = 1;
 			}
 			// The old target is disposed before it is replaced, but only when it implements
 			// IDisposable. A null old target is skipped.
-			if ((byte)hasTarget != 0) {
-				System.IDisposable disposable = (object)GetTarget((GcRootFP*)root) as System.IDisposable;
+			if (hasTarget != 0) {
+				System.IDisposable disposable = GetTarget((GcRootFP*)root) as System.IDisposable;
 				if (disposable != null) {
 					disposable.Dispose();
 				}
