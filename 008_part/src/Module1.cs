@@ -571,10 +571,10 @@ internal class Module1 {
 		// NullReferenceException on the library object.
 		return (Dalrizo.FP.FP)handle.Target;
 	}
-	internal static unsafe void ResetTarget(msclr.AutoGcRootFP* root, Dalrizo.FP.FP _new_ptr) {
+	internal static unsafe void ResetTarget(msclr.AutoGcRootFP* root, Dalrizo.FP.FP newTarget) {
 		// Reassigning the same object does nothing, so the device that is currently installed is
 		// never disposed.
-		if (GetTarget((GcRootFP*)root) != _new_ptr) {
+		if (GetTarget((GcRootFP*)root) != newTarget) {
 			int hasTarget;
 			if (GetTarget((GcRootFP*)root) == null) {
 				hasTarget = 0;
@@ -589,7 +589,7 @@ internal class Module1 {
 					disposable.Dispose();
 				}
 			}
-			SetTarget((GcRootFP*)root, _new_ptr);
+			SetTarget((GcRootFP*)root, newTarget);
 		}
 	}
 }
