@@ -39,14 +39,14 @@ namespace VolumeBuilder
             CortexDLL.Colors_SetColor(13, 0x6666CC);
             CortexDLL.Colors_SetColor(14, 0x0000FF);
             CortexDLL.Colors_SetColor(15, 0xFF0000);
-            CortexDLL.Colors_SetColor(0x10, 0xFFFFFF);
-            CortexDLL.Colors_SetColor(0x11, 0x010101);
-            CortexDLL.Colors_SetColor(0x12, 0xC0E0C0);
-            CortexDLL.Colors_SetColor(0x13, 0xE0C0C0);
+            CortexDLL.Colors_SetColor(16, 0xFFFFFF);
+            CortexDLL.Colors_SetColor(17, 0x010101);
+            CortexDLL.Colors_SetColor(18, 0xC0E0C0);
+            CortexDLL.Colors_SetColor(19, 0xE0C0C0);
             CortexDLL.Colors_SetColor(20, 0x888888);
-            CortexDLL.Colors_SetColor(0x15, 0xFFFFFF);
-            CortexDLL.Colors_SetColor(0x16, 0xFF0000);
-            CortexDLL.Colors_SetColor(0x17, 0x8F8F8F);
+            CortexDLL.Colors_SetColor(21, 0xFFFFFF);
+            CortexDLL.Colors_SetColor(22, 0xFF0000);
+            CortexDLL.Colors_SetColor(23, 0x8F8F8F);
             // Reading Handle forces the window handle to exist, so MainDisplay_Init receives a
             // live HWND.
             IntPtr handle = this.Handle;
@@ -102,12 +102,12 @@ namespace VolumeBuilder
         private void DataView3d_MouseDown(object sender, MouseEventArgs e)
         {
             CortexDLL.MainDisplay_SetPane(1);
-            MouseEventInfo Info = new MouseEventInfo(e);
+            MouseEventInfo info = new MouseEventInfo(e);
             // Alt with any button only sets the focus point; a plain left click goes to the gizmos
             // first.
-            if (Info.Left || Info.KeyModifiers.Alt)
+            if (info.Left || info.KeyModifiers.Alt)
             {
-                if (Info.KeyModifiers.Alt)
+                if (info.KeyModifiers.Alt)
                 {
                     CortexDLL.MainDisplay_SetFocusByMouse(e.X, e.Y);
                 }
@@ -117,7 +117,7 @@ namespace VolumeBuilder
                     CortexDLL.GetSelectedCamera();
                     int index = CortexDLL.MainDisplay_GetSelectedIndex();
                     int iCamera = CortexDLL.Camera_GetCurrent();
-                    if (Info.KeyModifiers.Ctrl)
+                    if (info.KeyModifiers.Ctrl)
                     {
                         CortexDLL.Camera_ToggleSelected(index);
                     }
@@ -136,18 +136,18 @@ namespace VolumeBuilder
                     else
                     {
                         int count = CortexDLL.Project_GetNumberOfCameras();
-                        bool flag = false;
+                        bool foundSelected = false;
                         // The loop checks every camera in the project.
                         for (int i = 0; i < count; i++)
                         {
                             if (CortexDLL.Camera_IsSelected(i) != 0)
                             {
                                 CortexDLL.SetSelectedCamera(i);
-                                flag = true;
+                                foundSelected = true;
                                 break;
                             }
                         }
-                        if (!flag)
+                        if (!foundSelected)
                         {
                             CortexDLL.SetSelectedCamera(-1);
                         }
@@ -221,7 +221,7 @@ namespace VolumeBuilder
             base.AutoScaleDimensions = new SizeF(6f, 13f);
             base.AutoScaleMode = AutoScaleMode.Font;
             this.Name = "DataView3d";
-            base.Size = new Size(629, 0x20e);
+            base.Size = new Size(629, 526);
             base.MouseDown += new MouseEventHandler(this.DataView3d_MouseDown);
             base.MouseMove += new MouseEventHandler(this.DataView3d_MouseMove);
             base.MouseUp += new MouseEventHandler(this.DataView3d_MouseUp);
