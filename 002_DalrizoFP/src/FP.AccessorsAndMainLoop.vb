@@ -217,9 +217,9 @@ Partial Public Class FP
             appBase.DoEvents()
             Select Case SystemStatus
                 Case SYSTEM_STATUS.UNDETERMINED   '初期段階不定
-                    System.Threading.Thread.Sleep(10)
+                    System.Threading.Thread.Sleep(IDLE_SLEEP_TIME)
                 Case SYSTEM_STATUS.IDLE   '待機
-                    System.Threading.Thread.Sleep(10)
+                    System.Threading.Thread.Sleep(IDLE_SLEEP_TIME)
                     If isStarted Then
                         MeasureTask(measureState)
                     Else
@@ -250,7 +250,7 @@ Partial Public Class FP
                     End If
 
                 Case SYSTEM_STATUS.MEASURE, SYSTEM_STATUS.MEASURE_8CH, SYSTEM_STATUS.MEASURE_12CH, SYSTEM_STATUS.MEASURE_NOW, SYSTEM_STATUS.EXT, SYSTEM_STATUS.LEVEL '計測中
-                    System.Threading.Thread.Sleep(1)
+                    System.Threading.Thread.Sleep(MEASURE_SLEEP_TIME)
                     MeasureTask(measureState)
                 Case SYSTEM_STATUS.SEARCH   'サーチ中
                     System.Threading.Thread.Sleep(1)
@@ -258,7 +258,7 @@ Partial Public Class FP
                 ' Error states reset both state machines and drop any pending start. Every 200 ms
                 ' they flush the USB buffer and re-query the status.
                 Case SYSTEM_STATUS.ZERO, SYSTEM_STATUS.SLEEP, SYSTEM_STATUS.UNKNOWN   'その他エラーなど
-                    System.Threading.Thread.Sleep(10)
+                    System.Threading.Thread.Sleep(IDLE_SLEEP_TIME)
                     searchState = 0
                     measureState = MEASURE_STATE.SEND_START
                     isStarted = False
@@ -275,7 +275,7 @@ Partial Public Class FP
 
 
                 Case Else '上記以外
-                    System.Threading.Thread.Sleep(10)
+                    System.Threading.Thread.Sleep(IDLE_SLEEP_TIME)
                     searchState = 0
                     measureState = MEASURE_STATE.SEND_START
                     isStarted = False
@@ -643,26 +643,26 @@ Partial Public Class FP
     ''' </summary>
     Function SetUSBParameters() As Boolean
         'USB Timeout設定
-        If dev.SetTimeouts(10000, 10000) = False Then
+        If dev.SetTimeouts(RX_TIMEOUT, TX_TIMEOUT) = False Then
             AddSystemError(ERR.USB_ERROR)
             Return False
         End If
 
         'USB Bulk In Read インターバル設定
-        If dev.SetInterval(2) = False Then
+        If dev.SetInterval(LATENCY) = False Then
             AddSystemError(ERR.USB_ERROR)
             Return False
         End If
 
         'USB Bulk In Read Size設定
-        If dev.SetInTransferSize(65536) = False Then
+        If dev.SetInTransferSize(IN_BUFFER_SIZE) = False Then
             AddSystemError(ERR.USB_ERROR)
             Return False
         End If
 
         'コマンドレス波発生のため。
         dev.ReplyTimeout = STANDARD_REPLY_TIMEOUT '標準1000
-        dev.TxWaitTime = 0 ' 標準10
+        dev.TxWaitTime = TX_WAIT_TIME ' 標準10
 
         Return True
     End Function

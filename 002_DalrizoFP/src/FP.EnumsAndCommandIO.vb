@@ -334,7 +334,7 @@ Partial Public Class FP
             cnt += 1
             ' cnt passes 10 only after the eleventh failed wait, so a reply is awaited up to 11
             ' times before REPLY_TIMEOUT is recorded.
-            If 10 < cnt Then '最大10回
+            If RETRY_COUNT < cnt Then '最大10回
                 AddSystemError(ERR.REPLY_TIMEOUT)
                 Return False
             End If
