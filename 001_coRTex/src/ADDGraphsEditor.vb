@@ -39,11 +39,11 @@ Friend Class ADDGraphsEditor
                     HideAllChannels()
                 End If
             Else
-                If intColIndex = 4 Then
+                If intColIndex = COL_SHOWN Then
                     ' Change the "Shown" value
                     mType = CType(ADDDeviceGrid.Rows(intRowIndex).Tag, Integer)
-                    strDName = ADDDeviceGrid.Item(2, intRowIndex).Value.ToString
-                    strCName = ADDDeviceGrid.Item(3, intRowIndex).Value.ToString
+                    strDName = ADDDeviceGrid.Item(COL_DNAME, intRowIndex).Value.ToString
+                    strCName = ADDDeviceGrid.Item(COL_CNAME, intRowIndex).Value.ToString
 
                     ' The new state is taken as the inverse of the stored cell value and written
                     ' back, so the tick mark and the channel added or removed below always match.
@@ -81,8 +81,8 @@ Friend Class ADDGraphsEditor
         Dim strCName As String
         For iIndex = 0 To ADDDeviceGrid.Rows.Count - 1
             mType = CType(ADDDeviceGrid.Rows(iIndex).Tag, Integer)
-            strDName = ADDDeviceGrid.Item(2, iIndex).Value.ToString
-            strCName = ADDDeviceGrid.Item(3, iIndex).Value.ToString
+            strDName = ADDDeviceGrid.Item(COL_DNAME, iIndex).Value.ToString
+            strCName = ADDDeviceGrid.Item(COL_CNAME, iIndex).Value.ToString
             EVaRT_dll_Declarations.ADDGraphs_AddADDChannelToCurrentPage(mType, strDName, strCName)
         Next
         RefreshMe()

@@ -718,7 +718,7 @@ Friend Class AnalogControl
         ' RowIndex -1 is a click on the Active column header. If any channel with a name is
         ' disabled, every such channel is enabled. Only when all of them are already enabled are
         ' they all disabled.
-        If e.RowIndex = -1 And e.ColumnIndex = 2 Then
+        If e.RowIndex = -1 And e.ColumnIndex = COL_CHANNEL_ACTIVE Then
             'Find out if we are checking or unchecking all of the active flags.
             'Active column clicked.  Toggle all state
             bSetFlag = False
@@ -765,7 +765,7 @@ Friend Class AnalogControl
     Private Sub ChannelsGrid_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles ChannelsGrid.CurrentCellDirtyStateChanged
         'In order to respond immediate to the click of the CHECKBOX once it was
         'changed we must handle the notification from the gridview.
-        If ChannelsGrid.IsCurrentCellDirty AndAlso ChannelsGrid.CurrentCell.ColumnIndex = 2 Then
+        If ChannelsGrid.IsCurrentCellDirty AndAlso ChannelsGrid.CurrentCell.ColumnIndex = COL_CHANNEL_ACTIVE Then
             ChannelsGrid.CurrentCell = Nothing
         End If
     End Sub

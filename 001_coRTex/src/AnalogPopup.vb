@@ -291,11 +291,11 @@ Partial Friend Class AnalogPopup
         ' Column 2 is the visibility column. All rows ticked hides everything, while a mix or none
         ' ticked shows everything: ticked, ticked, unticked becomes all shown. An empty grid skips
         ' the loop and goes to ShowAllChannels over zero rows.
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = COL_VISIB Then
             For i As Integer = 0 To AnalogGrid.Rows.Count - 1
-                Dim v As Boolean = AnalogGrid.Item(2, i).Value 
+                Dim v As Boolean = AnalogGrid.Item(COL_VISIB, i).Value 
                 If v Then bAllVisible = True
-                Dim first As Boolean = AnalogGrid.Item(2, 0).Value 
+                Dim first As Boolean = AnalogGrid.Item(COL_VISIB, 0).Value 
                 If v <> first Then bAllTheSame = False
             Next
 

@@ -104,20 +104,20 @@ Friend Class CamTrackCalGrid
 
     Property ShowInfoColumn() As Boolean
         Get
-            ' Literal 2 is COL_DETAILS; this must follow the column order set in the designer.
-            Return CalGrid.Columns(2).Visible
+            ' The column constants must follow the column order set in the designer.
+            Return CalGrid.Columns(COL_DETAILS).Visible
         End Get
         Set(value As Boolean)
-            CalGrid.Columns(2).Visible = value
+            CalGrid.Columns(COL_DETAILS).Visible = value
         End Set
     End Property
 
     Property ShowDeleteColumn() As Boolean
         Get
-            Return CalGrid.Columns(3).Visible
+            Return CalGrid.Columns(COL_DELETE).Visible
         End Get
         Set(value As Boolean)
-            CalGrid.Columns(3).Visible = value
+            CalGrid.Columns(COL_DELETE).Visible = value
         End Set
     End Property
 

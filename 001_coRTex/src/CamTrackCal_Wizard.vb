@@ -163,11 +163,11 @@ Class CamTrackCal_Wizard
         pnlOptions.Visible = True
 
         If (m_bStationary = True) Then
-            ' 4 is PAGE_REFVIDEO; stationary mode starts on the reference-video page.
-            m_iPage = 4
+            ' Stationary mode starts on the reference-video page.
+            m_iPage = PAGE_REFVIDEO
         Else
 
-            m_iPage = 0
+            m_iPage = PAGE_INITIALIZE
         End If
 
 
@@ -217,7 +217,7 @@ Class CamTrackCal_Wizard
                     If StrLen(m_EncoderToUseName) > 0 Then
                         ' encoder is attached
 
-                        m_iPage = 1
+                        m_iPage = PAGE_SEL_FOCUS_ZOOM
                     Else
                         ' encoder not attached
                         ret = CamTrackCal_BeginCollectionForTableEntry()
@@ -231,7 +231,7 @@ Class CamTrackCal_Wizard
                             Return False
                         End If
 
-                        m_iPage = 2
+                        m_iPage = PAGE_COLLECT
 
                         StartAutoRecord(True)
                     End If
@@ -253,7 +253,7 @@ Class CamTrackCal_Wizard
                         End If
                         Return False
                     End If
-                    m_iPage = 2
+                    m_iPage = PAGE_COLLECT
 
                     StartAutoRecord(True)
                 Else
@@ -363,23 +363,23 @@ Class CamTrackCal_Wizard
                 ' is cancelled and the wizard goes back to its start page.
                 If m_EncoderToUseName Is Nothing Then
                     If (m_bStationary = True) Then
-                        ' 4 is PAGE_REFVIDEO; stationary mode starts on the reference-video page.
-                        m_iPage = 4
+                        ' Stationary mode starts on the reference-video page.
+                        m_iPage = PAGE_REFVIDEO
                     Else
 
-                        m_iPage = 0
+                        m_iPage = PAGE_INITIALIZE
                     End If
                     CamTrackCal_Cancel()
                 Else
-                    m_iPage = 1
+                    m_iPage = PAGE_SEL_FOCUS_ZOOM
                 End If
 
             Case PAGE_SEL_FOCUS_ZOOM
                 If (m_bStationary = True) Then
-                    m_iPage = 4
+                    m_iPage = PAGE_REFVIDEO
                 Else
 
-                    m_iPage = 0
+                    m_iPage = PAGE_INITIALIZE
                 End If
                 CamTrackCal_Cancel()
         End Select
