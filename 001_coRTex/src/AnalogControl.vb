@@ -845,7 +845,7 @@ Friend Class AnalogControl
                     If szGain = "" Then
                         Analog_SetGain(e.RowIndex, -1)
                         Dim nTempGain As Integer = -1
-                        szGain = CStr(ConvertGainToString(nTempGain))
+                        szGain = ConvertGainToString(nTempGain)
                         ChannelsGrid.Item(COL_CHANNEL_GAIN, e.RowIndex).Value = szGain
                     End If
                 End If

@@ -580,7 +580,7 @@ Friend Class CalWiz
         AutoShowHelp = reader.ReadValue("CalWiz_AutoShowHelp", True)
         CameraTableWidth = reader.ReadValue("CalWiz_CameraTableWidth", 0)
         ' CalWiz_WandProcessing.m_Width is shared state stored with this form's settings.
-        CalWiz_WandProcessing.m_Width = CInt(reader.ReadValue("CalWiz_WandProcessingWidth", 0))
+        CalWiz_WandProcessing.m_Width = reader.ReadValue("CalWiz_WandProcessingWidth", 0)
     End Sub
 
     Protected Overrides Sub WriteExtras(ByVal writer As ConfigFileWriter)

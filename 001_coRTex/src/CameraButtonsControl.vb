@@ -251,7 +251,7 @@ Friend Class CameraButtonsControl
                 ' the whole current selection.
                 If Camera_IsSelected(nIndex) = 0 Then
                     CameraButton.Item(nIndex).CheckState = CheckState.Checked
-                    CameraButton_MouseUp(CType(CameraButton.Item(nIndex), Object), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 0, 0, 0, 0))
+                    CameraButton_MouseUp(CameraButton.Item(nIndex), New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 0, 0, 0, 0))
                 End If
                 ' Enabling or disabling cameras is not offered in real time.
                 If IsRealTime() Then

@@ -618,7 +618,7 @@ Friend Class CameraSettings
 
   Private Sub DedicatedNicAddressCombo_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles DedicatedNicAddressCombo.DrawItem
     Dim SDKIPAddress As String
-    SDKIPAddress = m_Me.DedicatedNicAddressCombo.Items.Item(CInt(e.Index)).ToString
+    SDKIPAddress = m_Me.DedicatedNicAddressCombo.Items.Item(e.Index).ToString
 
     Dim br As New SolidBrush(Drawing.Color.Black)
     Dim ItemColor As Drawing.Color
@@ -632,7 +632,7 @@ Friend Class CameraSettings
         br = New SolidBrush(Drawing.Color.Red)
       End If
     Else
-      If IPAddress_IsOneOfMine(DedicatedNicAddressCombo.Items(CInt(e.Index))) Then
+      If IPAddress_IsOneOfMine(DedicatedNicAddressCombo.Items(e.Index)) Then
         m_Me.DedicatedNicAddressCombo.ForeColor = Drawing.Color.Black
       Else
         br = New SolidBrush(Drawing.Color.Red)

@@ -65,7 +65,7 @@ Public Class CaptureManifest
         ' skip the entry after each removal.
         For i = m_MarkerSetFiles.Count - 1 To 0 Step -1
 
-            Dim ms As MarkerSetManifestFiles = CType(m_MarkerSetFiles(i), MarkerSetManifestFiles)
+            Dim ms As MarkerSetManifestFiles = m_MarkerSetFiles(i)
             ' A match on the Prj name drops the whole marker set with all its files. A match on
             ' any other name clears only that one field.
             If (ms.PrjFileName = fileName) Then
@@ -516,22 +516,22 @@ Public Class CaptureManifest
         cmInterop.nAVIs = Me.NumAviFileNames
         Dim i As Integer
         For i = 0 To m_AviFiles.Count - 1
-            StringToCharArray(CType(m_AviFiles.Item(i), String), cmInterop.AviFileNames, i * 260, ControlChars.NullChar)
+            StringToCharArray(m_AviFiles.Item(i), cmInterop.AviFileNames, i * 260, ControlChars.NullChar)
         Next
 
         cmInterop.nWAVs = Me.NumWavFileNames
         For i = 0 To m_WavFiles.Count - 1
-            StringToCharArray(CType(m_WavFiles.Item(i), String), cmInterop.WavFileNames, (i * 260), ControlChars.NullChar)
+            StringToCharArray(m_WavFiles.Item(i), cmInterop.WavFileNames, (i * 260), ControlChars.NullChar)
         Next
 
         cmInterop.nCtrs = Me.NumCtrFileNames
         For i = 0 To m_CtrFiles.Count - 1
-            StringToCharArray(CType(m_CtrFiles.Item(i), String), cmInterop.CtrFileNames, (i * 260), ControlChars.NullChar)
+            StringToCharArray(m_CtrFiles.Item(i), cmInterop.CtrFileNames, (i * 260), ControlChars.NullChar)
         Next
 
         cmInterop.nADDs = Me.NumADDFileNames
         For i = 0 To m_ADDFiles.Count - 1
-            StringToCharArray(CType(m_ADDFiles.Item(i), String), cmInterop.ADDFileNames, (i * 260), ControlChars.NullChar)
+            StringToCharArray(m_ADDFiles.Item(i), cmInterop.ADDFileNames, (i * 260), ControlChars.NullChar)
         Next
 
 
