@@ -896,7 +896,7 @@ Module Actions
         Dim filedirectory As New System.Text.StringBuilder(256)
         Dim outputdirectory As New System.Text.StringBuilder(256)
         Dim savecrcDlg As New SaveFileDialog
-        Dim fnidx As DialogResult
+        Dim dlgResult As DialogResult
         Dim m_captureManifest As New CaptureManifest()
 
         ' lets try to read manifest, in case it differs
@@ -929,9 +929,9 @@ Module Actions
 
         savecrcDlg.OverwritePrompt = True
         savecrcDlg.RestoreDirectory = False
-        fnidx = savecrcDlg.ShowDialog()
+        dlgResult = savecrcDlg.ShowDialog()
 
-        If fnidx = DialogResult.Cancel Then
+        If dlgResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
@@ -1058,7 +1058,7 @@ Module Actions
     Public Sub Action_ExportAsyncDeviceData()
         ' bring up  EVaRT Export Async Device Data dialog
         Dim savecsvDlg As New SaveFileDialog
-        Dim fnidx As DialogResult
+        Dim dlgResult As DialogResult
         Dim strFilename As New System.Text.StringBuilder(256)
 
 
@@ -1081,9 +1081,9 @@ Module Actions
         savecsvDlg.RestoreDirectory = True
         savecsvDlg.AddExtension = True
 
-        fnidx = savecsvDlg.ShowDialog()
+        dlgResult = savecsvDlg.ShowDialog()
 
-        If (fnidx = DialogResult.Cancel) Then
+        If (dlgResult = DialogResult.Cancel) Then
             Exit Sub
         End If
 
@@ -1136,7 +1136,7 @@ Module Actions
             Try
                 Dim savemodDlg As New SaveFileDialog
                 Dim fnlen As Integer
-                Dim fnidx As DialogResult
+                Dim dlgResult As DialogResult
 
                 ' bring up "Export MOD File" dialog
                 savemodDlg.Title = My.Resources.strExportSkeletonModel
@@ -1176,8 +1176,8 @@ Module Actions
                     savemodDlg.FileName = MakeRelative(sMODFilename.ToString)
                 End If
 
-                fnidx = savemodDlg.ShowDialog()
-                If fnidx = DialogResult.Cancel Then
+                dlgResult = savemodDlg.ShowDialog()
+                If dlgResult = DialogResult.Cancel Then
                     Exit Sub
                 End If
 
@@ -1196,7 +1196,7 @@ Module Actions
     ''' Post_ExportFBX status is reported as failure.
     ''' </summary>
     Public Sub Action_AppendSkeletonDataToFBX()
-        Dim fnidx As DialogResult
+        Dim dlgResult As DialogResult
         Dim exportFBXDlg As New SaveFileDialog
         Dim appendFBXDlg As New OpenFileDialog
         Dim iMSIndex As Integer
@@ -1244,9 +1244,9 @@ Module Actions
                 appendFBXDlg.InitialDirectory = defaultDirectory
                 appendFBXDlg.CheckFileExists = True
 
-                fnidx = appendFBXDlg.ShowDialog()
+                dlgResult = appendFBXDlg.ShowDialog()
 
-                If fnidx <> DialogResult.OK Then
+                If dlgResult <> DialogResult.OK Then
                     Exit Sub
                 End If
 
@@ -1275,9 +1275,9 @@ Module Actions
                 exportFBXDlg.RestoreDirectory = True
                 exportFBXDlg.InitialDirectory = CurDir()
 
-                fnidx = exportFBXDlg.ShowDialog()
+                dlgResult = exportFBXDlg.ShowDialog()
 
-                If fnidx <> DialogResult.OK Then
+                If dlgResult <> DialogResult.OK Then
                     Exit Sub
                 End If
 

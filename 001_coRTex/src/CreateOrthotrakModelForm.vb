@@ -71,17 +71,17 @@ CancelError:
         rData = New CaptureManifest
         Call rData.ReadFromDLLProgModeCurrent()
 
-        Dim ftogLoadFileName As String
+        Dim initPoseFileName As String
 
         ' The binary track file is preferred, and the text one is used only when that name is
         ' Nothing or empty.
-        ftogLoadFileName = rData.MarkerSetFiles(CurrentMarkerSet).TrbFileName
+        initPoseFileName = rData.MarkerSetFiles(CurrentMarkerSet).TrbFileName
 
-        If (ftogLoadFileName Is Nothing OrElse ftogLoadFileName.Length = 0) Then
-            ftogLoadFileName = rData.MarkerSetFiles(CurrentMarkerSet).TrcFileName
+        If (initPoseFileName Is Nothing OrElse initPoseFileName.Length = 0) Then
+            initPoseFileName = rData.MarkerSetFiles(CurrentMarkerSet).TrcFileName
         End If
 
         JointFile.Text = My.Application.Info.DirectoryPath & "\mocap.jnt"
-        InitPoseFile.Text = ftogLoadFileName
+        InitPoseFile.Text = initPoseFileName
     End Sub
 End Class

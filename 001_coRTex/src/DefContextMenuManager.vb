@@ -332,9 +332,9 @@ Friend Class DefContextMenuManager
 
 	Private Shared Sub VMarkerEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles m_VMarkerEdit.Click
 		' Only the first def is read. Edit is single-item only.
-		Dim tOp As Integer = CType(m_defs(0), VMarkerDef).Type
+		Dim vmType As Integer = CType(m_defs(0), VMarkerDef).Type
 		' These virtual marker types are not edited through this dialog.
-		If tOp = 8 Or tOp = 10 Or tOp = 6 Then
+		If vmType = 8 Or vmType = 10 Or vmType = 6 Then
 			MsgBox("For this type, just use the Properties Editor")
 			Exit Sub
 		End If

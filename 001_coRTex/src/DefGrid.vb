@@ -314,8 +314,8 @@ Friend Class DefGrid
             For col As Integer = 2 To dgvr.Cells.Count - 1 Step 1
                 ' Optional columns carry in their Tag the PropertyInfo given to
                 ' AddAdditionalProperty; the value is read from the def by reflection.
-                Dim oliColumn As System.Reflection.PropertyInfo = CType(dgvr.DataGridView.Columns(col).Tag, System.Reflection.PropertyInfo)
-                dgvr.Cells(col).Value = oliColumn.GetValue(rowDef, Nothing)
+                Dim columnProperty As System.Reflection.PropertyInfo = CType(dgvr.DataGridView.Columns(col).Tag, System.Reflection.PropertyInfo)
+                dgvr.Cells(col).Value = columnProperty.GetValue(rowDef, Nothing)
                 ' Mono sizes an AllCells column only on layout, not when a value is set.
                 Grid.AutoResizeColumn(col)
             Next col
