@@ -1954,38 +1954,31 @@ Module Actions
     Public Sub Action_SetSave_ANB(TrueOrFalse As Boolean)
         ' CInt(True) is -1 in Visual Basic, so the Sky setter receives -1 when enabled and 0 when
         ' disabled, never 1. Every SetSave action below converts the same way.
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_ANB(n)   'new
+        SkyFunctions.swSetSave_ANB(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_AVI(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_AVI(n)   'new
+        SkyFunctions.swSetSave_AVI(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_CGV(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_CGV(n)   'new
+        SkyFunctions.swSetSave_CGV(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_EVT(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_EVT(n)   'new
+        SkyFunctions.swSetSave_EVT(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_TRB(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_TRB(n)   'new
+        SkyFunctions.swSetSave_TRB(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_TRC(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_TRC(n)   'new
+        SkyFunctions.swSetSave_TRC(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_WAV(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_WAV(n)   'new
+        SkyFunctions.swSetSave_WAV(CInt(TrueOrFalse))   'new
     End Sub
     ''' <summary>
     ''' Unlike the other SetSave actions, this only sets the dashboard's record-skeleton flag;
