@@ -1014,7 +1014,7 @@ Module Actions
     ''' </summary>
     Public Sub Action_ExportForcesFile()
         Dim strFilename As String
-        Dim strDirectory As New System.Text.StringBuilder(260)
+        Dim strDirectory As New System.Text.StringBuilder(MAX_PATH)
 
         Try
             strFilename = BuildCaptureExportFileName("forces", True)
@@ -1152,7 +1152,7 @@ Module Actions
                 savemodDlg.InitialDirectory = CurDir()
 
                 ' copy .cap filename into download dialog (but use mod suffix)
-                Dim sMODFilename As New System.Text.StringBuilder(260)
+                Dim sMODFilename As New System.Text.StringBuilder(MAX_PATH)
 
                 Dim manifest As New CaptureManifest()
 
@@ -1212,7 +1212,7 @@ Module Actions
                 'fix for NY-698
                 'Bit of an appoach for now, this is a lot more involved
                 'If the main marker set has a retarget applied, disable that that retarget, and re-enable it when done.
-                Dim sFilename As New System.Text.StringBuilder(260)
+                Dim sFilename As New System.Text.StringBuilder(MAX_PATH)
                 Dim bNeedsFixing As Boolean = False
                 If (iMSIndex <> (EVaRT_dll_Declarations.MarkerSet_Max() - 1)) AndAlso (EVaRT_dll_Declarations.Retarget_Exists() <> 0) Then
                     bNeedsFixing = True
@@ -1224,7 +1224,7 @@ Module Actions
                 ' An empty skin filename keeps the current directory as the start folder for the
                 ' append dialog.
                 If sFilename.ToString.Length > 0 Then
-                    Dim skinPath As New System.Text.StringBuilder(260)
+                    Dim skinPath As New System.Text.StringBuilder(MAX_PATH)
                     ' get skin location
                     EVaRT_dll_Declarations.Filename_GetDirectory(sFilename.ToString, skinPath)
                     ' use skin location if it exists
@@ -1252,8 +1252,8 @@ Module Actions
 
                 'suggest a filename
                 Dim sModelName As New System.Text.StringBuilder(260)
-                Dim sCaptureFile As New System.Text.StringBuilder(260)
-                Dim sSuggestedFileName As New System.Text.StringBuilder(260)
+                Dim sCaptureFile As New System.Text.StringBuilder(MAX_PATH)
+                Dim sSuggestedFileName As New System.Text.StringBuilder(MAX_PATH)
 
                 EVaRT_dll_Declarations.Model_GetName(sModelName)
                 EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, sCaptureFile)
@@ -1463,7 +1463,7 @@ Module Actions
             modDialog.RestoreDirectory = True
             modDialog.InitialDirectory = CurDir()
 
-            Dim modFilename As New System.Text.StringBuilder(260)
+            Dim modFilename As New System.Text.StringBuilder(MAX_PATH)
             Dim manifest As New CaptureManifest()
             Dim idx As DialogResult
 

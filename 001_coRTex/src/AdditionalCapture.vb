@@ -39,7 +39,7 @@ Friend Class AdditionalCapture
         Get
             ' The native call writes the full path into this buffer, which has a capacity of 260
             ' characters.
-            Dim strFileName As New Text.StringBuilder(260)
+            Dim strFileName As New Text.StringBuilder(MAX_PATH)
             EVaRT_dll_Declarations.Orion_AdditionalCapture_GetFileName(m_Handle, strFileName)
             Return strFileName.ToString
         End Get

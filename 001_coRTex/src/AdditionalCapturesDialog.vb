@@ -31,7 +31,7 @@ Friend Class AdditionalCapturesDialog
         For i As Integer = 0 To iNumCaptures - 1
             Dim p As IntPtr = Orion_AdditionalCapture_GetHandle(-1, i)
             ' Sized to the Windows MAX_PATH of 260 characters.
-            Dim sFilename As New StringBuilder(260)
+            Dim sFilename As New StringBuilder(MAX_PATH)
             Orion_AdditionalCapture_GetFileName(p, sFilename)
             gridCaptures.Rows.Add(System.IO.Path.GetFileName(sFilename.ToString()))
         Next
@@ -213,7 +213,7 @@ Friend Class AdditionalCapturesDialog
             Dim MarkerPositionThisCapture(2) As Single
             GetData_Marker(iOneMarker, MarkerPositionThisCapture)
             If MarkerPositionThisCapture(0) = 9999999 Then
-                Dim sFilename As New StringBuilder(260)
+                Dim sFilename As New StringBuilder(MAX_PATH)
                 Orion_AdditionalCapture_GetFileName(pCapture, sFilename)
                 MsgBox("The selected marker is not identified in the current frame of " & sFilename.ToString() & ". Skipping this capture.")
             Else

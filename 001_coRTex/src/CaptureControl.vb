@@ -174,7 +174,7 @@ Friend Class CaptureControl
             UMarkersTab.AttachedControl.Controls.Add(UMarkersGrid)
 
             Dim sName As New StringBuilder(256)
-            Dim sFile As New StringBuilder(260)
+            Dim sFile As New StringBuilder(MAX_PATH)
             Orion_GetMarkerSetName(-1, m_iMMS, sName)
             Orion_GetMarkerSetFileName(-1, m_iMMS, sFile)
             Dim sFilename As String = sFile.ToString()

@@ -150,7 +150,7 @@ Friend Class CaptureFileOutline
         ' again under a project, and names under projects are not checked for repeats.
         If FindNodeByTag(file) Is Nothing Then
 
-            Dim sbFilename As New StringBuilder(260)
+            Dim sbFilename As New StringBuilder(MAX_PATH)
 
             sbFilename.Append(file.FullName)
             ' The call rewrites the buffer, so only the text shown in the tree changes. The
