@@ -995,10 +995,10 @@ Module Actions
             ekfile.RestoreDirectory = True
             ekfile.InitialDirectory = CurDir()
 
-            Dim dialogResult0CancelledQ As DialogResult
-            dialogResult0CancelledQ = ekfile.ShowDialog()
+            Dim dlgResult As DialogResult
+            dlgResult = ekfile.ShowDialog()
 
-            If dialogResult0CancelledQ = DialogResult.Cancel Then Exit Sub
+            If dlgResult = DialogResult.Cancel Then Exit Sub
 
             EVaRT_dll_Declarations.Kinetics_ExportKineticsFile(ekfile.FileName)
             frmQuickFiles.RefreshMe()
@@ -1321,9 +1321,9 @@ Module Actions
         c3dDialog.CheckPathExists = True
         c3dDialog.RestoreDirectory = False
 
-        Dim idx As DialogResult = c3dDialog.ShowDialog()
+        Dim dlgResult As DialogResult = c3dDialog.ShowDialog()
 
-        If idx = DialogResult.Cancel Then
+        If dlgResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
@@ -1355,9 +1355,9 @@ Module Actions
         End If
 
         'Display the dialog for options to import the C3D file.
-        idx = C3DImportDialog.LoadOrPopDialog()
+        dlgResult = C3DImportDialog.LoadOrPopDialog()
 
-        If idx = DialogResult.Cancel Then Exit Sub
+        If dlgResult = DialogResult.Cancel Then Exit Sub
 
         ' The import uses the dialog's ImportData after the user has edited the options, not the
         ' values read from the file.
@@ -1380,7 +1380,7 @@ Module Actions
         Try
 
             Dim ancDlg As New OpenFileDialog
-            Dim idx As DialogResult
+            Dim dlgResult As DialogResult
 
             ancDlg.Title = My.Resources.strImportANCFile
             ancDlg.Filter = "Analog Data (*.anc)|*.anc"
@@ -1408,9 +1408,9 @@ Module Actions
             'Not possible for the ANC to be loaded without a CAP file first loaded unless it is a live session.
             'Code no longer supports that, so we are safe.
             'BUT If the capture file is live, it uses the markeset rather than VDF
-            idx = ancDlg.ShowDialog()
+            dlgResult = ancDlg.ShowDialog()
 
-            If idx = DialogResult.Cancel Then
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1465,13 +1465,13 @@ Module Actions
 
             Dim modFilename As New System.Text.StringBuilder(MAX_PATH)
             Dim manifest As New CaptureManifest()
-            Dim idx As DialogResult
+            Dim dlgResult As DialogResult
 
             manifest.ReadFromDLLProgModeCurrent()
 
             modDialog.FileName = ""
-            idx = modDialog.ShowDialog()
-            If idx = DialogResult.Cancel Then
+            dlgResult = modDialog.ShowDialog()
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1495,7 +1495,7 @@ Module Actions
     End Sub
     Public Sub Action_ImportSkeletonFromHTRFile()
         ' bring up "Import HTR File" dialog
-        Dim idx As DialogResult
+        Dim dlgResult As DialogResult
 
         Try
             Dim htrdialog As New OpenFileDialog
@@ -1510,9 +1510,9 @@ Module Actions
             htrdialog.RestoreDirectory = True
             htrdialog.InitialDirectory = CurDir()
 
-            idx = htrdialog.ShowDialog()
+            dlgResult = htrdialog.ShowDialog()
 
-            If idx = DialogResult.Cancel Then
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1526,7 +1526,7 @@ Module Actions
     End Sub
     Public Sub Action_UpdateSkeletonFromHTRFile()
         ' bring up "Import HTR File" dialog
-        Dim idx As DialogResult
+        Dim dlgResult As DialogResult
 
         Try
 
@@ -1543,9 +1543,9 @@ Module Actions
             htrdialog.RestoreDirectory = True
             htrdialog.InitialDirectory = CurDir()
 
-            idx = htrdialog.ShowDialog()
+            dlgResult = htrdialog.ShowDialog()
 
-            If idx = DialogResult.Cancel Then
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1755,8 +1755,8 @@ Module Actions
         End If
         graphsDialog.FileName = savefolder
 
-        Dim idx As DialogResult = graphsDialog.ShowDialog()
-        If idx = DialogResult.Cancel Then
+        Dim dlgResult As DialogResult = graphsDialog.ShowDialog()
+        If dlgResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
