@@ -896,7 +896,7 @@ Module Actions
         Dim filedirectory As New System.Text.StringBuilder(256)
         Dim outputdirectory As New System.Text.StringBuilder(256)
         Dim savecrcDlg As New SaveFileDialog
-        Dim fnidx As DialogResult
+        Dim dlgResult As DialogResult
         Dim m_captureManifest As New CaptureManifest()
 
         ' lets try to read manifest, in case it differs
@@ -929,9 +929,9 @@ Module Actions
 
         savecrcDlg.OverwritePrompt = True
         savecrcDlg.RestoreDirectory = False
-        fnidx = savecrcDlg.ShowDialog()
+        dlgResult = savecrcDlg.ShowDialog()
 
-        If fnidx = DialogResult.Cancel Then
+        If dlgResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
@@ -995,10 +995,10 @@ Module Actions
             ekfile.RestoreDirectory = True
             ekfile.InitialDirectory = CurDir()
 
-            Dim dialogResult0CancelledQ As DialogResult
-            dialogResult0CancelledQ = ekfile.ShowDialog()
+            Dim dlgResult As DialogResult
+            dlgResult = ekfile.ShowDialog()
 
-            If dialogResult0CancelledQ = DialogResult.Cancel Then Exit Sub
+            If dlgResult = DialogResult.Cancel Then Exit Sub
 
             EVaRT_dll_Declarations.Kinetics_ExportKineticsFile(ekfile.FileName)
             frmQuickFiles.RefreshMe()
@@ -1014,7 +1014,7 @@ Module Actions
     ''' </summary>
     Public Sub Action_ExportForcesFile()
         Dim strFilename As String
-        Dim strDirectory As New System.Text.StringBuilder(260)
+        Dim strDirectory As New System.Text.StringBuilder(MAX_PATH)
 
         Try
             strFilename = BuildCaptureExportFileName("forces", True)
@@ -1058,7 +1058,7 @@ Module Actions
     Public Sub Action_ExportAsyncDeviceData()
         ' bring up  EVaRT Export Async Device Data dialog
         Dim savecsvDlg As New SaveFileDialog
-        Dim fnidx As DialogResult
+        Dim dlgResult As DialogResult
         Dim strFilename As New System.Text.StringBuilder(256)
 
 
@@ -1081,9 +1081,9 @@ Module Actions
         savecsvDlg.RestoreDirectory = True
         savecsvDlg.AddExtension = True
 
-        fnidx = savecsvDlg.ShowDialog()
+        dlgResult = savecsvDlg.ShowDialog()
 
-        If (fnidx = DialogResult.Cancel) Then
+        If (dlgResult = DialogResult.Cancel) Then
             Exit Sub
         End If
 
@@ -1136,7 +1136,7 @@ Module Actions
             Try
                 Dim savemodDlg As New SaveFileDialog
                 Dim fnlen As Integer
-                Dim fnidx As DialogResult
+                Dim dlgResult As DialogResult
 
                 ' bring up "Export MOD File" dialog
                 savemodDlg.Title = My.Resources.strExportSkeletonModel
@@ -1152,7 +1152,7 @@ Module Actions
                 savemodDlg.InitialDirectory = CurDir()
 
                 ' copy .cap filename into download dialog (but use mod suffix)
-                Dim sMODFilename As New System.Text.StringBuilder(260)
+                Dim sMODFilename As New System.Text.StringBuilder(MAX_PATH)
 
                 Dim manifest As New CaptureManifest()
 
@@ -1176,8 +1176,8 @@ Module Actions
                     savemodDlg.FileName = MakeRelative(sMODFilename.ToString)
                 End If
 
-                fnidx = savemodDlg.ShowDialog()
-                If fnidx = DialogResult.Cancel Then
+                dlgResult = savemodDlg.ShowDialog()
+                If dlgResult = DialogResult.Cancel Then
                     Exit Sub
                 End If
 
@@ -1196,7 +1196,7 @@ Module Actions
     ''' Post_ExportFBX status is reported as failure.
     ''' </summary>
     Public Sub Action_AppendSkeletonDataToFBX()
-        Dim fnidx As DialogResult
+        Dim dlgResult As DialogResult
         Dim exportFBXDlg As New SaveFileDialog
         Dim appendFBXDlg As New OpenFileDialog
         Dim iMSIndex As Integer
@@ -1212,7 +1212,7 @@ Module Actions
                 'fix for NY-698
                 'Bit of an appoach for now, this is a lot more involved
                 'If the main marker set has a retarget applied, disable that that retarget, and re-enable it when done.
-                Dim sFilename As New System.Text.StringBuilder(260)
+                Dim sFilename As New System.Text.StringBuilder(MAX_PATH)
                 Dim bNeedsFixing As Boolean = False
                 If (iMSIndex <> (EVaRT_dll_Declarations.MarkerSet_Max() - 1)) AndAlso (EVaRT_dll_Declarations.Retarget_Exists() <> 0) Then
                     bNeedsFixing = True
@@ -1224,7 +1224,7 @@ Module Actions
                 ' An empty skin filename keeps the current directory as the start folder for the
                 ' append dialog.
                 If sFilename.ToString.Length > 0 Then
-                    Dim skinPath As New System.Text.StringBuilder(260)
+                    Dim skinPath As New System.Text.StringBuilder(MAX_PATH)
                     ' get skin location
                     EVaRT_dll_Declarations.Filename_GetDirectory(sFilename.ToString, skinPath)
                     ' use skin location if it exists
@@ -1244,16 +1244,16 @@ Module Actions
                 appendFBXDlg.InitialDirectory = defaultDirectory
                 appendFBXDlg.CheckFileExists = True
 
-                fnidx = appendFBXDlg.ShowDialog()
+                dlgResult = appendFBXDlg.ShowDialog()
 
-                If fnidx <> DialogResult.OK Then
+                If dlgResult <> DialogResult.OK Then
                     Exit Sub
                 End If
 
                 'suggest a filename
                 Dim sModelName As New System.Text.StringBuilder(260)
-                Dim sCaptureFile As New System.Text.StringBuilder(260)
-                Dim sSuggestedFileName As New System.Text.StringBuilder(260)
+                Dim sCaptureFile As New System.Text.StringBuilder(MAX_PATH)
+                Dim sSuggestedFileName As New System.Text.StringBuilder(MAX_PATH)
 
                 EVaRT_dll_Declarations.Model_GetName(sModelName)
                 EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, sCaptureFile)
@@ -1275,9 +1275,9 @@ Module Actions
                 exportFBXDlg.RestoreDirectory = True
                 exportFBXDlg.InitialDirectory = CurDir()
 
-                fnidx = exportFBXDlg.ShowDialog()
+                dlgResult = exportFBXDlg.ShowDialog()
 
-                If fnidx <> DialogResult.OK Then
+                If dlgResult <> DialogResult.OK Then
                     Exit Sub
                 End If
 
@@ -1321,9 +1321,9 @@ Module Actions
         c3dDialog.CheckPathExists = True
         c3dDialog.RestoreDirectory = False
 
-        Dim idx As DialogResult = c3dDialog.ShowDialog()
+        Dim dlgResult As DialogResult = c3dDialog.ShowDialog()
 
-        If idx = DialogResult.Cancel Then
+        If dlgResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
@@ -1355,9 +1355,9 @@ Module Actions
         End If
 
         'Display the dialog for options to import the C3D file.
-        idx = C3DImportDialog.LoadOrPopDialog()
+        dlgResult = C3DImportDialog.LoadOrPopDialog()
 
-        If idx = DialogResult.Cancel Then Exit Sub
+        If dlgResult = DialogResult.Cancel Then Exit Sub
 
         ' The import uses the dialog's ImportData after the user has edited the options, not the
         ' values read from the file.
@@ -1380,7 +1380,7 @@ Module Actions
         Try
 
             Dim ancDlg As New OpenFileDialog
-            Dim idx As DialogResult
+            Dim dlgResult As DialogResult
 
             ancDlg.Title = My.Resources.strImportANCFile
             ancDlg.Filter = "Analog Data (*.anc)|*.anc"
@@ -1408,9 +1408,9 @@ Module Actions
             'Not possible for the ANC to be loaded without a CAP file first loaded unless it is a live session.
             'Code no longer supports that, so we are safe.
             'BUT If the capture file is live, it uses the markeset rather than VDF
-            idx = ancDlg.ShowDialog()
+            dlgResult = ancDlg.ShowDialog()
 
-            If idx = DialogResult.Cancel Then
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1463,15 +1463,15 @@ Module Actions
             modDialog.RestoreDirectory = True
             modDialog.InitialDirectory = CurDir()
 
-            Dim modFilename As New System.Text.StringBuilder(260)
+            Dim modFilename As New System.Text.StringBuilder(MAX_PATH)
             Dim manifest As New CaptureManifest()
-            Dim idx As DialogResult
+            Dim dlgResult As DialogResult
 
             manifest.ReadFromDLLProgModeCurrent()
 
             modDialog.FileName = ""
-            idx = modDialog.ShowDialog()
-            If idx = DialogResult.Cancel Then
+            dlgResult = modDialog.ShowDialog()
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1495,7 +1495,7 @@ Module Actions
     End Sub
     Public Sub Action_ImportSkeletonFromHTRFile()
         ' bring up "Import HTR File" dialog
-        Dim idx As DialogResult
+        Dim dlgResult As DialogResult
 
         Try
             Dim htrdialog As New OpenFileDialog
@@ -1510,9 +1510,9 @@ Module Actions
             htrdialog.RestoreDirectory = True
             htrdialog.InitialDirectory = CurDir()
 
-            idx = htrdialog.ShowDialog()
+            dlgResult = htrdialog.ShowDialog()
 
-            If idx = DialogResult.Cancel Then
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1526,7 +1526,7 @@ Module Actions
     End Sub
     Public Sub Action_UpdateSkeletonFromHTRFile()
         ' bring up "Import HTR File" dialog
-        Dim idx As DialogResult
+        Dim dlgResult As DialogResult
 
         Try
 
@@ -1543,9 +1543,9 @@ Module Actions
             htrdialog.RestoreDirectory = True
             htrdialog.InitialDirectory = CurDir()
 
-            idx = htrdialog.ShowDialog()
+            dlgResult = htrdialog.ShowDialog()
 
-            If idx = DialogResult.Cancel Then
+            If dlgResult = DialogResult.Cancel Then
                 Exit Sub
             End If
 
@@ -1755,8 +1755,8 @@ Module Actions
         End If
         graphsDialog.FileName = savefolder
 
-        Dim idx As DialogResult = graphsDialog.ShowDialog()
-        If idx = DialogResult.Cancel Then
+        Dim dlgResult As DialogResult = graphsDialog.ShowDialog()
+        If dlgResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
@@ -1954,38 +1954,31 @@ Module Actions
     Public Sub Action_SetSave_ANB(TrueOrFalse As Boolean)
         ' CInt(True) is -1 in Visual Basic, so the Sky setter receives -1 when enabled and 0 when
         ' disabled, never 1. Every SetSave action below converts the same way.
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_ANB(n)   'new
+        SkyFunctions.swSetSave_ANB(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_AVI(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_AVI(n)   'new
+        SkyFunctions.swSetSave_AVI(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_CGV(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_CGV(n)   'new
+        SkyFunctions.swSetSave_CGV(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_EVT(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_EVT(n)   'new
+        SkyFunctions.swSetSave_EVT(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_TRB(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_TRB(n)   'new
+        SkyFunctions.swSetSave_TRB(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_TRC(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_TRC(n)   'new
+        SkyFunctions.swSetSave_TRC(CInt(TrueOrFalse))   'new
     End Sub
     <ParameterName("Enabled", SystemBool)> _
     Public Sub Action_SetSave_WAV(TrueOrFalse As Boolean)
-        Dim n As Integer = CInt(TrueOrFalse)
-        SkyFunctions.swSetSave_WAV(n)   'new
+        SkyFunctions.swSetSave_WAV(CInt(TrueOrFalse))   'new
     End Sub
     ''' <summary>
     ''' Unlike the other SetSave actions, this only sets the dashboard's record-skeleton flag;
