@@ -77,7 +77,7 @@ Partial Friend Class FilenameWithOverwrite
     Public Sub Reload(ByVal fName As String)
         ' Checks the global source rather than m_iSource; in source 3 nothing is loaded, only
         ' readiness is rechecked.
-        If g_iCollectionSource = 3 Then
+        If g_iCollectionSource = SOURCE_E1 Then
             CheckIfReady()
             Exit Sub
         End If
@@ -140,7 +140,7 @@ Partial Friend Class FilenameWithOverwrite
         TB_FileName.SetText(str)
         ' Only source 3 takes the default as the filename; other sources keep the file picked from
         ' the list.
-        If g_iCollectionSource = 3 Then
+        If g_iCollectionSource = SOURCE_E1 Then
             m_Filename = str
         End If
     End Sub
@@ -151,17 +151,17 @@ Partial Friend Class FilenameWithOverwrite
 
     ''' <summary>
     ''' Besides deciding readiness this sets control state and m_Comment, the reason when not ready.
-    ''' Sources other than 0, 1 and 3 return False and leave m_Comment as it was.
+    ''' Sources other than SOURCE_NONE, SOURCE_RAWFILES and SOURCE_E1 return False and leave m_Comment as it was.
     ''' </summary>
     Private Function IsReady() As Boolean
         Select Case g_iCollectionSource
-            Case 0
+            Case SOURCE_NONE
                 ' Dummy source
                 TB_FileName.Enabled = False
                 CB_OverWriteOK.Visible = False
                 m_Comment = My.Resources.strYouAreNeitherConnectedToCamerasOr
                 Return False
-            Case 3
+            Case SOURCE_E1
                 ' Real Source
                 TB_FileName.Enabled = True
                 CB_OverWriteOK.Visible = True
@@ -190,7 +190,7 @@ Partial Friend Class FilenameWithOverwrite
                 End If
                 m_Comment = ""
                 Return True
-            Case 1
+            Case SOURCE_RAWFILES
                 ' Live 
                 TB_FileName.Enabled = False
                 CB_OverWriteOK.Visible = False

@@ -44,7 +44,7 @@ Friend Class FootTrakControl
     ''' </summary>
     ''' <returns>Integer representing this app</returns>
     Public Overrides Function GetApplicationProgramMode() As Integer
-        Return 2
+        Return POSTPROCESSMODE
     End Function
 
     ''' <summary>

@@ -38,12 +38,12 @@ Partial Module GlobalScope
     '--------------------------------------
     ' Running State
     '--------------------------------------
-    Public g_iRunningState As Integer = 0
+    Public g_iRunningState As Integer = STATE_STOPPED
 
     '--------------------------------------
     ' Recording State
     '--------------------------------------
-    Public g_iRecordingState As Integer = 0
+    Public g_iRecordingState As Integer = STATE_STOPPED
 
     '--------------------------------------
     ' Eagle Info

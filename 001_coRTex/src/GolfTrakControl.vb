@@ -46,7 +46,7 @@ Friend Class GolfTrakControl
 
     Public Overrides Function GetApplicationProgramMode() As Integer
 
-        Return 2
+        Return POSTPROCESSMODE
 
     End Function
 

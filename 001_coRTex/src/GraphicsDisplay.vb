@@ -1629,14 +1629,14 @@ Friend Class GraphicsDisplay
 
                     Case 8
                         ' A user graph gets at least one page before its properties form opens.
-                        If g_ProgramMode <> 3 Then
+                        If g_ProgramMode <> PRESENTATIONMODE Then
                             ' If there are no pages setup yet, add one
                             If UserGraphs_GetNumberOfGraphPages() = 0 Then UserGraphs_AddPage()
                             g_GraphProperties.LoadOrPop(Nothing)
                         End If
 
                     Case 15
-                        If g_ProgramMode <> 3 Then
+                        If g_ProgramMode <> PRESENTATIONMODE Then
                             MainForm.ContextMenuADD.Show(sender_Renamed, e.X, e.Y)
                         End If
 

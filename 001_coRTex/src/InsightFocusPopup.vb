@@ -33,7 +33,7 @@ Partial Friend Class InsightFocusPopup
     Else
       ' Focus capability is queried only when the collection source is 3; every other source hides
       ' the focus buttons.
-      If g_iCollectionSource = 3 Then
+      If g_iCollectionSource = SOURCE_E1 Then
         Camera_GetCapabilities(m_iCamera, CameraCaps)
         m_bCanAutoFocus = CameraCaps.bFocusControl
       Else

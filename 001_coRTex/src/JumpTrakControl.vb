@@ -31,7 +31,7 @@ Friend Class JumpTrakControl
     End Sub
 
     Public Overrides Function GetApplicationProgramMode() As Integer
-        Return 2
+        Return POSTPROCESSMODE
     End Function
 
     Protected Overrides Function GetApplicationName() As String

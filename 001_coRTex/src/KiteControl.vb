@@ -247,7 +247,7 @@ Partial Friend Class KiteControl
     End Sub
 
     Private Sub UpdateDiagnostics()
-        Dim bConnected As Boolean = (Eagle_HasLanded() <> 0) OrElse (g_iCollectionSource = 1)
+        Dim bConnected As Boolean = (Eagle_HasLanded() <> 0) OrElse (g_iCollectionSource = SOURCE_RAWFILES)
 
         If Not bConnected Then
             Me.m_diagCameraNetwork.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, "Not connected to cameras")

@@ -29,7 +29,7 @@ Friend Class LiftTrakControl
 
 
     Public Overrides Function GetApplicationProgramMode() As Integer
-        Return 2
+        Return POSTPROCESSMODE
     End Function
 
     Protected Overrides Function GetApplicationName() As String

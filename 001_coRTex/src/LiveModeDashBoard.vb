@@ -47,9 +47,9 @@ Friend Class LiveModeDashBoard
     End Sub
 
     Private Sub RunButton_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles RunButton.Click
-        If g_iRunningState = 2 Then
+        If g_iRunningState = STATE_RUNNING Then
             Play_Stop()
-        ElseIf g_iRunningState = 0 Then
+        ElseIf g_iRunningState = STATE_STOPPED Then
             Play_Start()
         End If
     End Sub
@@ -160,11 +160,11 @@ Friend Class LiveModeDashBoard
 
     Public Function IsLive() As Boolean
         ' Both 1 (stopping) and 2 (running) count as live.
-        Return g_iRunningState <> 0
+        Return g_iRunningState <> STATE_STOPPED
     End Function
 
     Public Sub Play_Start()
-        If g_iRunningState <> 0 Then Exit Sub              ' if alread running
+        If g_iRunningState <> STATE_STOPPED Then Exit Sub              ' if alread running
         If Not CheckForDataCollectionSource() Then Exit Sub                 ' make sure collection source open
 
         ' Check to see if cameras are ready to go live.
@@ -183,7 +183,7 @@ Friend Class LiveModeDashBoard
         Threads_StartCollecting()
         ResetIdsButton.Focus()                ' set focus to a control
         ctlCameraButtons.RefreshMe()
-        g_iRunningState = 2
+        g_iRunningState = STATE_RUNNING
         RaiseOnRunStateChanged(2)
         RunButton.Image = My.Resources.Pause_Image
         SplashScreen.SessionInfo_StoreLiveInfo()
@@ -192,21 +192,21 @@ Friend Class LiveModeDashBoard
     End Sub
 
     Public Sub Play_Stop()
-        If g_iRunningState <> 2 Then Exit Sub          ' if already stopped
+        If g_iRunningState <> STATE_RUNNING Then Exit Sub          ' if already stopped
 
         If Recording_IsStarted() <> 0 Then
             ' Record_Stopped calls Play_Stop again when this flag is set. That second call takes
             ' the Else branch and actually stops collecting.
             bRecordStartedLiveMode = True      ' if record caused play mode to change
             Recording_Stop()
-            If g_iCollectionSource = 3 Then
+            If g_iCollectionSource = SOURCE_E1 Then
                 MainForm.ctlLiveModeDashBoard.m_RecordSettings.SetCOMRtsEnable(False)
             End If
             '  Play_Stop() occurs in Record_Stopped() code
         Else
             ' State 1 means a stop is pending. Play_Stopped sets 0. RunButton_Click and
             ' Play_Hotkey ignore state 1.
-            g_iRunningState = 1
+            g_iRunningState = STATE_STOPPING
             RaiseOnRunStateChanged(1)
             Threads_StopCollecting()
             ' This flag stops Play_Stopped from restarting playback when looping is enabled.
@@ -217,13 +217,13 @@ Friend Class LiveModeDashBoard
     Public Sub Play_Stopped()
 
         RunButton.Image = My.Resources.Run_Image
-        g_iRunningState = 0
+        g_iRunningState = STATE_STOPPED
         Thaw()
         RaiseOnRunStateChanged(0)
 
         If Not CalWiz.Visible Then
             If PlaybackSettings.DebugLoopingEnabled Then                                ' if set to repeat forever
-                If g_iCollectionSource = 1 Then
+                If g_iCollectionSource = SOURCE_RAWFILES Then
                     If Not m_bStoppedByUser Then
                         ' Auto-restart happens only for raw-file playback, outside the calibration
                         ' wizard, when the stop was not user-initiated. The one-second sleep
@@ -239,9 +239,9 @@ Friend Class LiveModeDashBoard
     End Sub
 
     Public Sub Play_Hotkey()
-        If g_iRunningState = 0 Then
+        If g_iRunningState = STATE_STOPPED Then
             Play_Start()
-        ElseIf g_iRunningState = 2 Then
+        ElseIf g_iRunningState = STATE_RUNNING Then
             Play_Stop()
         End If
     End Sub
@@ -305,12 +305,12 @@ Friend Class LiveModeDashBoard
     End Sub
 
     Private Sub VidSourceCamerasOption_Clicked(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles VidSourceCamerasOption.Click
-        If g_iCollectionSource = 3 Then Exit Sub
+        If g_iCollectionSource = SOURCE_E1 Then Exit Sub
         ConnectToCameras()
     End Sub
 
     Public Sub ConnectToCameras()
-        If g_iCollectionSource = 3 Then Exit Sub
+        If g_iCollectionSource = SOURCE_E1 Then Exit Sub
         Dim iRetval As Integer
 
         Try
@@ -390,7 +390,7 @@ Friend Class LiveModeDashBoard
     Private Sub VidSourceRawFilesOption_Clicked(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles VidSourceRawFilesOption.Click
 
         ' Sources 0 and 1 are already file-based, so there is nothing to switch.
-        If g_iCollectionSource = 1 Or g_iCollectionSource = 0 Then Exit Sub
+        If g_iCollectionSource = SOURCE_RAWFILES Or g_iCollectionSource = SOURCE_NONE Then Exit Sub
         RawPlaybackMode()
     End Sub
 
@@ -591,7 +591,7 @@ Friend Class LiveModeDashBoard
 
 
     Private Sub RecordButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecordButton.Click
-        If g_iRecordingState = 0 Then
+        If g_iRecordingState = STATE_STOPPED Then
 
             ' do not allow Corvid recording if there are unsaved marker sets
             Dim bCheckForMarkerSet As Boolean = False
@@ -607,7 +607,7 @@ Friend Class LiveModeDashBoard
             End If
 
             Record_Start()
-        ElseIf g_iRecordingState = 2 Then
+        ElseIf g_iRecordingState = STATE_RUNNING Then
             Record_Stop()
         End If
     End Sub
@@ -615,7 +615,7 @@ Friend Class LiveModeDashBoard
     Private Function Record_Init() As Boolean
         Dim mSet As Integer
 
-        If g_iRecordingState = 0 Then        '  User manual start
+        If g_iRecordingState = STATE_STOPPED Then        '  User manual start
             ' A disabled button at state 0 means CheckOKtoRecord refused, typically because the
             ' file exists without consent.
             If Not RecordButton.Enabled Then
@@ -664,7 +664,7 @@ Friend Class LiveModeDashBoard
         Dim istat As Boolean = Record_Init()
         If Not istat Then Exit Sub
 
-        If g_iRecordingState <> 0 Then Exit Sub        'if already recording
+        If g_iRecordingState <> STATE_STOPPED Then Exit Sub        'if already recording
         ' This is captured before recording starts so LoadLastCaptureButton can reopen this
         ' capture afterward.
         m_PreviousFilename = IO.Path.GetFullPath(m_CurrentFilename)
@@ -675,13 +675,13 @@ Friend Class LiveModeDashBoard
         istat = Recording_Start()
         If istat Then Exit Sub            ' if error then logged in RecordTimr
 
-        If g_iCollectionSource = 3 Then
+        If g_iCollectionSource = SOURCE_E1 Then
             MainForm.ctlLiveModeDashBoard.m_RecordSettings.SetCOMRtsEnable(True)
         End If
 
         ' send start recording message
         m_PluginManager.SendMessageToPlugins("START_RECORD", "", Nothing)            ' indicate camera recording active for plugins
-        g_iRecordingState = 2
+        g_iRecordingState = STATE_RUNNING
 
         ' The overwrite consent is locked in for the duration of the recording.
         If OKtoOverwrite_CheckBox.Checked Then
@@ -713,7 +713,7 @@ Friend Class LiveModeDashBoard
         MainForm.ctlLiveModeDashBoard.m_RecordSettings.SetCOMRtsEnable(False)
         ' State 1 means a stop is pending. Record_Stopped finishes the job, and RecordButton_Click
         ' ignores clicks meanwhile.
-        g_iRecordingState = 1           ' stop recording
+        g_iRecordingState = STATE_STOPPING           ' stop recording
     End Sub
 
     Public Sub Record_Stopped()
@@ -726,7 +726,7 @@ Friend Class LiveModeDashBoard
             LoadLastCaptureButton.Visible = True
             ' State 0 here means this control did not start the recording, so the button and trial
             ' number are left alone.
-            If (g_iRecordingState <> 0) Then
+            If (g_iRecordingState <> STATE_STOPPED) Then
                 RecordButton.Image = My.Resources.RecordNormalRed
                 LoadLastCaptureButton.Enabled = True
 
@@ -743,7 +743,7 @@ Friend Class LiveModeDashBoard
                     RecordButton.Enabled = False        ' force an overwrite check
                     OKtoOverwrite_CheckBox.Checked = False
                 End If
-                g_iRecordingState = 0
+                g_iRecordingState = STATE_STOPPED
 
                 Cursor.Current = Cursors.Default
             End If
@@ -851,7 +851,7 @@ Friend Class LiveModeDashBoard
         Dim numEvents As Integer = 0
         ' Only " Camera," carries a leading space. With VC and Analog set, the result is "Capture
         ' Data: Camera, Analog" once the trailing comma is trimmed.
-        If m_RecordSettings.PostTriggerEnabled And g_iCollectionSource = 3 Then str = str + "PT: "
+        If m_RecordSettings.PostTriggerEnabled And g_iCollectionSource = SOURCE_E1 Then str = str + "PT: "
         If m_RecordSettings.Record_VC Then
             If num > 0 Then str = str + " "
             str = str + " Camera,"
@@ -933,7 +933,7 @@ Friend Class LiveModeDashBoard
     Public Sub CheckOKtoRecord()
         If Not g_bInit Then Exit Sub
         ' While recording, the button must stay enabled, because it is the only way to stop.
-        If g_iRecordingState = 2 Then Exit Sub
+        If g_iRecordingState = STATE_RUNNING Then Exit Sub
 
         Dim Ok2Rec As Boolean = False
         Dim tmp As String = m_CurrentFilename.ToLower()
@@ -946,13 +946,13 @@ Friend Class LiveModeDashBoard
             Ok2Rec = OKtoOverwrite_CheckBox.Checked
         Else
 
-            If g_iCollectionSource = 3 Then
+            If g_iCollectionSource = SOURCE_E1 Then
                 ' Cameras can record raw video or tracked data. Raw-file playback can only produce
                 ' tracked data. Source 0 can never record.
                 Ok2Rec = m_RecordSettings.Record_VC Or
                           m_RecordSettings.Record_TrackedBinary Or
                           m_RecordSettings.Record_TrackedAscii
-            ElseIf g_iCollectionSource = 1 Then
+            ElseIf g_iCollectionSource = SOURCE_RAWFILES Then
                 Ok2Rec = m_RecordSettings.Record_TrackedBinary Or
                           m_RecordSettings.Record_TrackedAscii
             Else
@@ -967,17 +967,17 @@ Friend Class LiveModeDashBoard
 
     Sub CheckOKtoRun()
         ' Source 0 disables Run. Any other value leaves the button unchanged.
-        If g_iCollectionSource = 3 Then
+        If g_iCollectionSource = SOURCE_E1 Then
             RunButton.Enabled = True
-        ElseIf g_iCollectionSource = 0 Then
+        ElseIf g_iCollectionSource = SOURCE_NONE Then
             RunButton.Enabled = False
-        ElseIf g_iCollectionSource = 1 Then
+        ElseIf g_iCollectionSource = SOURCE_RAWFILES Then
             RunButton.Enabled = True
         End If
     End Sub
 
     Private Sub CalibrateBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        If g_iCollectionSource = 3 Then
+        If g_iCollectionSource = SOURCE_E1 Then
             ' A master camera is required only for camera system 0 while connected to cameras.
             If Cameras_GetCameraSystem() = 0 Then
                 If (Eagle_GetMasterCameraIndex() = -1) Then

@@ -472,7 +472,7 @@ Partial Class LiveStreamControl
         ' Intentionally left blank
     End Sub
     Public Overrides Function GetApplicationProgramMode() As Integer
-        Return 1
+        Return LIVEMODE
     End Function
 
     ''' <summary>
@@ -718,7 +718,7 @@ Partial Class LiveStreamControl
     ''' still returned.
     ''' </summary>
     Protected Function ToggleRecord() As Boolean
-        If g_iRecordingState = 0 Then
+        If g_iRecordingState = STATE_STOPPED Then
             SetSave_VCX(RecordVCX())
             SetSave_ANB(RecordANB())
             SetSave_AVI(RecordAVI())
@@ -738,7 +738,7 @@ Partial Class LiveStreamControl
             MainForm.ctlLiveModeDashBoard.Record_Start()
             ' DoRecordingStopped restores the record image.
             RecordButton.Image = My.Resources.StopNormalRed
-        ElseIf (g_iRecordingState = 2) Then
+        ElseIf (g_iRecordingState = STATE_RUNNING) Then
             MainForm.ctlLiveModeDashBoard.Record_Stop()
             MainForm.ctlLiveModeDashBoard.m_RecordSettings.SetCOMRtsEnable(False)
         End If
@@ -762,9 +762,9 @@ Partial Class LiveStreamControl
     ''' Only states 2 and 0 act. Any other run state is ignored.
     ''' </summary>
     Private Sub RunButton_Click(sender As System.Object, e As System.EventArgs) Handles RunButton.Click
-        If (g_iRunningState = 2) Then
+        If (g_iRunningState = STATE_RUNNING) Then
             MainForm.ctlLiveModeDashBoard.Play_Stop()
-        ElseIf (g_iRunningState = 0) Then
+        ElseIf (g_iRunningState = STATE_STOPPED) Then
             MainForm.ctlLiveModeDashBoard.Play_Start()
         Else
         End If

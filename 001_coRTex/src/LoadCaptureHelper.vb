@@ -40,7 +40,7 @@ Friend Class LoadCaptureHelper
     ''' </summary>
     Private Sub RefreshEnabledFlags(ByVal iDummy As Integer)
         ' The combo is locked only while live mode is running; in any other mode it stays enabled.
-        If g_ProgramMode = 1 And g_iRunningState <> 0 Then
+        If g_ProgramMode = LIVEMODE And g_iRunningState <> STATE_STOPPED Then
             CurDirCaptures.Enabled = False
         Else
             CurDirCaptures.Enabled = True
@@ -60,17 +60,17 @@ Friend Class LoadCaptureHelper
         '//  and maybe status events
 
         CurDirCaptures.Items.Clear()
-        If (g_ProgramMode = 1) Then
-            ' Sources other than 0, 1 and 3 add nothing here and end up with the blank fallback
+        If (g_ProgramMode = LIVEMODE) Then
+            ' Sources other than SOURCE_NONE, SOURCE_RAWFILES and SOURCE_E1 add nothing here and end up with the blank fallback
             ' entry.
             Select Case g_iCollectionSource
-                Case 0
+                Case SOURCE_NONE
                     CurDirCaptures.Items.Add("[" & My.Resources.strNoCaptureLoadedForRetracking & "]")
 
-                Case 3
+                Case SOURCE_E1
                     CurDirCaptures.Items.Add("")
 
-                Case 1
+                Case SOURCE_RAWFILES
 
                     l = New CaptureManifest
                     l.ReadFromDLLLive()
@@ -151,7 +151,7 @@ Friend Class LoadCaptureHelper
             If s <> "" Then
                 '// if live capture, check for RAW or VC and load it
                 ' this will leave the overlay state alone
-                If g_ProgramMode = 1 Then
+                If g_ProgramMode = LIVEMODE Then
                     ' Live mode aborts on any result other than OK.
                     iret = MarkerSetTools.QuerySaveLiveModeMarkerSets(True)
 
@@ -247,7 +247,7 @@ Friend Class LoadCaptureHelper
             Next
 
             ' .vc1 files are offered only in live mode; post mode lists .cap files alone.
-            If (g_ProgramMode = 1) Then
+            If (g_ProgramMode = LIVEMODE) Then
                 Dim afi2 As FileInfo() = di.GetFiles()
                 Dim fi2 As FileInfo
                 For Each fi2 In afi2
