@@ -70,7 +70,7 @@ Friend Class GraphicsDisplay
         Public Sub Clear()
             ' m_ContextID is left alone because the context stays with the pane for its whole
             ' life.
-            m_dataType = 0
+            m_dataType = TYPE_EMPTY
             m_dataTypeEx = Nothing
             m_dataTypeControl = Nothing
         End Sub
@@ -501,32 +501,32 @@ Friend Class GraphicsDisplay
             ' set the bitmap/model to be displayed in the pane.
             Select Case GetMajorType(GetPaneDataType(index))
 
-                Case 1
+                Case TYPE_AVI
                     If (iReason = 2) Then ViewVideo_RefitWindow()
                     ViewVideo_DrawFrame(iCurFrame)
 
-                Case 2
+                Case TYPE_2D
                     TwoDDisplay_DrawFrame(iMarkerSet, 1)
 
-                Case 3
+                Case TYPE_3D
                     MainDisplay_RequestRedrawType(3)
 
-                Case 4
+                Case TYPE_XYZ_GRAPHS
                     MainDisplay_RequestRedrawType(4)
 
-                Case 10
+                Case TYPE_ANALYSIS_GRAPHS
                     MainDisplay_RequestRedrawType(10)
 
-                Case 5
+                Case TYPE_ANALOG
                     MainDisplay_RequestRedrawType(5)
 
-                Case 15
+                Case TYPE_ADD_GRAPHS
                     MainDisplay_RequestRedrawType(15)
 
-                Case 9
+                Case TYPE_KINETICS_GRAPHS
                     MainDisplay_RequestRedrawType(9)
 
-                Case 8
+                Case TYPE_PRESENTATION_GRAPHS
                     MainDisplay_RequestRedraw2(8, 6)
 
             End Select
@@ -1005,51 +1005,51 @@ Friend Class GraphicsDisplay
             ' Ensure we are not trying to release an already released pane
             If iPane = GraphicsDisplay.PANE_NONE Then Return
             If iPane = SEL_PANE Then iPane = GetPanelIndexFromPane(m_SelectedPane)
-            If GetPaneDataType(iPane) = 0 Then Return
+            If GetPaneDataType(iPane) = TYPE_EMPTY Then Return
 
             Dim paneIndex As Integer = iPane
             Select Case GetMajorType(GetPaneDataType(iPane))
-                Case 1
+                Case TYPE_AVI
                     ' Release video window from the live image handling DLL
                     g_videoWindow.Visible = False
                     ' Controls.Clear removes every child. This fires ControlRemoved, which
                     ' detaches the mouse handlers added for the video window.
                     GetPaneByIndex(iPane).Controls.Clear()
 
-                Case 2
+                Case TYPE_2D
                     ' Release the main data streams
                     TwoDDisplay_Release()
 
-                Case 3
+                Case TYPE_3D
                     ' SetPane comes first so the release applies to this pane's context.
                     MainDisplay_SetPane(GetPaneContextByIndex(iPane))
                     MainDisplay_Release()
 
-                Case 4
+                Case TYPE_XYZ_GRAPHS
                     ' Release the main data streams
                     XYZGraphs_Release()
 
-                Case 10
+                Case TYPE_ANALYSIS_GRAPHS
                     ' Release the main data streams
                     AnalysisGraphs_Release()
 
-                Case 9
+                Case TYPE_KINETICS_GRAPHS
                     ' Release the main data streams
                     KinGraphs_Release()
 
-                Case 8
+                Case TYPE_PRESENTATION_GRAPHS
                     ' Release the main data streams
                     UserGraphs_Release()
 
-                Case 5
+                Case TYPE_ANALOG
                     ' Release analog data streams
                     AnalogGraphs_Release()
 
-                Case 15
+                Case TYPE_ADD_GRAPHS
                     ' Release analog data streams
                     ADDGraphs_Release()
 
-                Case 7
+                Case TYPE_PLUGIN
                     Dim plugin As cPlugin = m_PluginManager.GetPluginByPaneIndex(CShort(iPane))
                     If (Not IsNothing(plugin)) Then
                         ' The plugin is destroyed before its control is removed. Only plugin
@@ -1063,7 +1063,7 @@ Friend Class GraphicsDisplay
                         End If
                     End If
 
-                Case 11, 12, 14
+                Case TYPE_DOC, TYPE_WEB, TYPE_SKY
                     ' Document, web and feedback panes keep their control in m_dataTypeControl. It
                     ' is removed here, and Clear below drops the reference.
                     Dim pane As Control = GetGraphicsPaneByIndex(iPane).m_dataTypeControl
@@ -1099,7 +1099,7 @@ Friend Class GraphicsDisplay
         If iPane = PANE_NONE Then Exit Sub
 
         ' Handle the special case of the current backdrop type (on the main video 3D view)
-        If GetMajorType(iType) = 3 Then
+        If GetMajorType(iType) = TYPE_3D Then
             ' "Current" is replaced by the device name in use, which needs this pane's 3D context
             ' selected first.
             If strTypeEx IsNot Nothing AndAlso strTypeEx = "Current" Then
@@ -1116,7 +1116,7 @@ Friend Class GraphicsDisplay
             strTypeEx = GetPaneDataTypeExtension(iPane)) Then
 
             ' Set the desired cursor
-            If (iType = 0) Then GetPaneByIndex(iPane).Cursor = Cursors.Default
+            If (iType = TYPE_EMPTY) Then GetPaneByIndex(iPane).Cursor = Cursors.Default
             ' An identical type and extension keeps the existing binding. VB string = treats
             ' Nothing and "" as equal, and under Option Compare Text it ignores case.
             Exit Sub
@@ -1137,9 +1137,9 @@ Friend Class GraphicsDisplay
             pane.m_dataTypeEx = strTypeEx
             Dim iWindow As IntPtr
             ' Negative types share the branch of their absolute value. The sign only reaches
-            ' MainDisplay_ShowModelPose as iType < 0. Type 13 only records the type.
+            ' MainDisplay_ShowModelPose as iType < 0. TYPE_SOLVERSTATS_GRAPHS only records the type.
             Select Case Math.Abs(iType)
-                Case 1
+                Case TYPE_AVI
                     ' Place the live image window on this panel
                     g_videoWindow.Visible = True
                     Dim gPane As Panel = GetPaneByIndex(iPane)
@@ -1155,7 +1155,7 @@ Friend Class GraphicsDisplay
                     ' Reason 2 makes Graphics_Redraw refit the video window before drawing.
                     Graphics_Redraw(gPane, 2)
 
-                Case 2
+                Case TYPE_2D
                     ' Set the main window handle (initialize the display) for the 2D images and the strid gram
                     iWindow = GetPaneHandleByIndex(iPane)
                     TwoDDisplay_Init(iWindow)
@@ -1163,7 +1163,7 @@ Friend Class GraphicsDisplay
                     ' Redraw the graphicstwod display (which requires the updated window handle)
                     MainForm.RedrawGraphics(2, 0)
 
-                Case 3, 30
+                Case TYPE_3D, TYPE_3D_PERSPECTIVE
                     ' Set the main window handle (initialize the display)
                     MainDisplay_SetPane(GetPaneContextByIndex(iPane))
 
@@ -1176,7 +1176,7 @@ Friend Class GraphicsDisplay
                     ViewVideo_SetBackdropDevice(strTypeEx)
                     ViewVideo_SetBackdropEnabled(0)
 
-                Case 37
+                Case TYPE_3D_REFCAMERA
                     ' Set the main window handle (initialize the display)
                     MainDisplay_SetPane(GetPaneContextByIndex(iPane))
 
@@ -1189,7 +1189,7 @@ Friend Class GraphicsDisplay
                     ViewVideo_SetBackdropDevice(strTypeEx)
                     ViewVideo_SetBackdropEnabled(1)
 
-                Case 38
+                Case TYPE_3D_CAMERA
                     ' Set the main window handle (initialize the display)
                     MainDisplay_SetPane(GetPaneContextByIndex(iPane))
 
@@ -1203,7 +1203,7 @@ Friend Class GraphicsDisplay
                     ViewVideo_SetBackdropEnabled(0)
 
                 ' Math.Abs(iType) - 31 passes 0 for type 31 up to 5 for type 36.
-                Case 31, 32, 33, 34, 35, 36
+                Case TYPE_3D_ORTHO_MINUS_X, TYPE_3D_ORTHO_PLUS_X, TYPE_3D_ORTHO_MINUS_Y, TYPE_3D_ORTHO_PLUS_Y, TYPE_3D_ORTHO_MINUS_Z, TYPE_3D_ORTHO_PLUS_Z
                     ' Set the main window handle (initialize the display)
                     MainDisplay_SetPane(GetPaneContextByIndex(iPane))
 
@@ -1219,39 +1219,39 @@ Friend Class GraphicsDisplay
                     ViewVideo_SetBackdropDevice(strTypeEx)
                     ViewVideo_SetBackdropEnabled(0)
 
-                Case 9
+                Case TYPE_KINETICS_GRAPHS
                     ' Set the drawing context for the dll calls
                     iWindow = GetPaneHandleByIndex(iPane)
                     KinGraphs_SetWindow(iWindow)
 
-                Case 8
+                Case TYPE_PRESENTATION_GRAPHS
                     ' Set the drawing context for the dll calls
                     iWindow = GetPaneHandleByIndex(iPane)
                     UserGraphs_SetWindow(iWindow)
 
-                Case 13
+                Case TYPE_SOLVERSTATS_GRAPHS
 
-                Case 4
+                Case TYPE_XYZ_GRAPHS
                     ' Set the drawing context for the dll calls
                     iWindow = GetPaneHandleByIndex(iPane)
                     XYZGraphs_SetWindow(iWindow)
 
-                Case 10
+                Case TYPE_ANALYSIS_GRAPHS
                     ' Set the drawing context for the dll calls
                     iWindow = GetPaneHandleByIndex(iPane)
                     AnalysisGraphs_SetWindow(iWindow)
 
-                Case 15
+                Case TYPE_ADD_GRAPHS
                     ' Set the drawing context for the dll calls
                     iWindow = GetPaneHandleByIndex(iPane)
                     ADDGraphs_SetWindow(iWindow)
 
-                Case 5
+                Case TYPE_ANALOG
                     ' Set the drawing context for the dll calls
                     iWindow = GetPaneHandleByIndex(iPane)
                     AnalogGraphs_SetWindow(iWindow)
 
-                Case 7
+                Case TYPE_PLUGIN
                     MainForm.ReloadGraphicsPane(CShort(iPane))
 
                     Dim plugin As cPlugin
@@ -1275,7 +1275,7 @@ Friend Class GraphicsDisplay
                         End If
                     End If
 
-                Case 11
+                Case TYPE_DOC
                     ' Document and web controls fill the pane and are kept in m_dataTypeControl so
                     ' unbind can remove them.
                     Dim objDocControl As New DocControl(iPane)
@@ -1284,14 +1284,14 @@ Friend Class GraphicsDisplay
 
                     GetGraphicsPaneByIndex(iPane).m_dataTypeControl = objDocControl
 
-                Case 12
+                Case TYPE_WEB
                     Dim objDocControl As New WebControl(iPane)
                     GetPaneByIndex(iPane).Controls.Add(objDocControl)
                     objDocControl.Dock = DockStyle.Fill
 
                     GetGraphicsPaneByIndex(iPane).m_dataTypeControl = objDocControl
 
-                Case 14
+                Case TYPE_SKY
                     ' Add the lazy-loaded skyfeedback-bound pane
                     GetPaneByIndex(iPane).Controls.Add(g_SkyFeedbackPane)
                     g_SkyFeedbackPane.Dock = DockStyle.Fill
@@ -1305,8 +1305,8 @@ Friend Class GraphicsDisplay
             If (m_LayoutManager IsNot Nothing) Then m_LayoutManager.SetViewType(iPane - 1)
 
             ' Set the desired cursor
-            If (iType = 5 Or iType = 4 Or iType = 15) Then
-                ' Only exact types 5, 4 and 15 get the text cursor; their negative variants get
+            If (iType = TYPE_ANALOG Or iType = TYPE_XYZ_GRAPHS Or iType = TYPE_ADD_GRAPHS) Then
+                ' Only these three exact types get the text cursor; their negative variants get
                 ' the default one.
                 GetPaneByIndex(iPane).Cursor = TextCursor.Create("")
             Else
@@ -1338,23 +1338,23 @@ Friend Class GraphicsDisplay
         Dim iType As Integer = GetPaneDataType(iPane)
 
         Select Case GetMajorType(iType)
-            Case 1
-            Case 9, 4, 10, 5, 15
-            Case 0, 2, 8, 13
-            Case 3
+            Case TYPE_AVI
+            Case TYPE_KINETICS_GRAPHS, TYPE_XYZ_GRAPHS, TYPE_ANALYSIS_GRAPHS, TYPE_ANALOG, TYPE_ADD_GRAPHS
+            Case TYPE_EMPTY, TYPE_2D, TYPE_PRESENTATION_GRAPHS, TYPE_SOLVERSTATS_GRAPHS
+            Case TYPE_3D
 
-            Case 7
+            Case TYPE_PLUGIN
                 Dim plugin As cPlugin = m_PluginManager.GetPluginByPaneIndex(CShort(iPane))
                 If (plugin IsNot Nothing) Then
                     plugin.Content = content
                 End If
 
-            Case 11
+            Case TYPE_DOC
                 ' Document pane.  Open the specified file
                 Dim gDoc As DocControl = GetGraphicsPaneByIndex(iPane).m_dataTypeControl
                 gDoc.LoadFile(content, 1)
 
-            Case 12
+            Case TYPE_WEB
                 ' Web pane.  Open the specified web page
                 Dim gDoc As WebControl = GetGraphicsPaneByIndex(iPane).m_dataTypeControl
                 gDoc.LoadFile(content, 1)
@@ -1370,18 +1370,18 @@ Friend Class GraphicsDisplay
         Dim iType As Integer = GetPaneDataType(iPane)
 
         Select Case GetMajorType(iType)
-            Case 1, 3
-            Case 9, 4, 10, 5, 15
-            Case 0, 2, 8, 13
+            Case TYPE_AVI, TYPE_3D
+            Case TYPE_KINETICS_GRAPHS, TYPE_XYZ_GRAPHS, TYPE_ANALYSIS_GRAPHS, TYPE_ANALOG, TYPE_ADD_GRAPHS
+            Case TYPE_EMPTY, TYPE_2D, TYPE_PRESENTATION_GRAPHS, TYPE_SOLVERSTATS_GRAPHS
                 Return Nothing ' No customized display specific properties
 
-            Case 7
+            Case TYPE_PLUGIN
                 Dim plugin As cPlugin = m_PluginManager.GetPluginByPaneIndex(CShort(iPane))
                 If (plugin IsNot Nothing) Then
                     Return plugin.Content
                 End If
 
-            Case 11
+            Case TYPE_DOC
                 ' Document pane.  Remember the path to the loaded document
                 If GetGraphicsPaneByIndex(iPane).m_dataTypeControl IsNot Nothing Then
                     Dim gDoc As DocControl = GetGraphicsPaneByIndex(iPane).m_dataTypeControl
@@ -1390,7 +1390,7 @@ Friend Class GraphicsDisplay
                     Return Nothing
                 End If
 
-            Case 12
+            Case TYPE_WEB
                 ' Web pane.  Remember the URL to the loaded document
                 If GetGraphicsPaneByIndex(iPane).m_dataTypeControl IsNot Nothing Then
                     Dim gDoc As WebControl = GetGraphicsPaneByIndex(iPane).m_dataTypeControl
@@ -1577,7 +1577,7 @@ Friend Class GraphicsDisplay
             End If
 
             ' Grab focus from events
-            If (gPane.m_dataType <> 7) Then MainForm.TakeFocus()
+            If (gPane.m_dataType <> TYPE_PLUGIN) Then MainForm.TakeFocus()
 
             ' Plugin panes skip MainForm.TakeFocus above so they keep keyboard focus. A right
             ' click with Alt held skips the menus and goes to the normal handlers below.
@@ -1588,11 +1588,11 @@ Friend Class GraphicsDisplay
 
                 Select Case GetMajorType(gPane.m_dataType)
 
-                    Case 5
+                    Case TYPE_ANALOG
                         AnalogGraphs_MouseDown(e.X, e.Y)
                         MainForm.ContextMenuStripEMGDevices.Show(sender_Renamed, e.X, e.Y)
 
-                    Case 1
+                    Case TYPE_AVI
                         ' The context menu popup will only be displayed if the mouse
                         '  is over one of the live image windows.
                         Dim cameraNum As Integer = ViewVideo_UpdateSelection(e.X, e.Y)
@@ -1602,7 +1602,7 @@ Friend Class GraphicsDisplay
                             MsgBox("If a video window is present, you may right click within a video window for a menu of options.", MsgBoxStyle.OkOnly, Nothing)
                         End If
 
-                    Case 2
+                    Case TYPE_2D
                         ' Will show context menu if user right clicks on one of the traces
                         TwoDDisplay_UpdateSelection(e.X, e.Y, 1)
                         MainForm.ctlCamerasPanel.RefreshMe()
@@ -1610,7 +1610,7 @@ Friend Class GraphicsDisplay
 
                     ' Outside standalone mode a right click opens the 3D popup form. In standalone
                     ' mode it goes to the 3D handler like any other button.
-                    Case 3
+                    Case TYPE_3D
                         ' Create the popup form if not already shown
                         If (MainForm.PLAYER_MODE_STANDALONE = False) Then
                             frm3DPopup.LoadOrPop(Nothing)
@@ -1618,16 +1618,16 @@ Friend Class GraphicsDisplay
                             MainForm.ThreeDDisplay_MouseDown(gPane.m_ContextID, mei)
                         End If
 
-                    Case 4
+                    Case TYPE_XYZ_GRAPHS
                         MainForm.ContextMenuStrip_XYZ.Show(sender_Renamed, e.X, e.Y)
 
-                    Case 10
+                    Case TYPE_ANALYSIS_GRAPHS
                         AnalysisForm.LoadOrPop(Nothing)
 
-                    Case 9
+                    Case TYPE_KINETICS_GRAPHS
                         MainForm.ContextMenuKinetics.Show(sender_Renamed, e.X, e.Y)
 
-                    Case 8
+                    Case TYPE_PRESENTATION_GRAPHS
                         ' A user graph gets at least one page before its properties form opens.
                         If g_ProgramMode <> PRESENTATIONMODE Then
                             ' If there are no pages setup yet, add one
@@ -1635,7 +1635,7 @@ Friend Class GraphicsDisplay
                             g_GraphProperties.LoadOrPop(Nothing)
                         End If
 
-                    Case 15
+                    Case TYPE_ADD_GRAPHS
                         If g_ProgramMode <> PRESENTATIONMODE Then
                             MainForm.ContextMenuADD.Show(sender_Renamed, e.X, e.Y)
                         End If
@@ -1645,33 +1645,33 @@ Friend Class GraphicsDisplay
             Else
                 Select Case GetMajorType(gPane.m_dataType)
 
-                    Case 5
+                    Case TYPE_ANALOG
                         MainForm.Graphs_MouseDown(e, g_AnalogGraphInterface)
                         AnalogGraphs_MouseDown(e.X, e.Y)
 
-                    Case 2
+                    Case TYPE_2D
                         ' Will show context menu if user right clicks on one of the traces
                         MainForm.TwoDDisplay_MouseDown(mei)
 
-                    Case 3
+                    Case TYPE_3D
                         MainForm.ThreeDDisplay_MouseDown(gPane.m_ContextID, mei)
 
-                    Case 4
+                    Case TYPE_XYZ_GRAPHS
                         MainForm.Graphs_MouseDown(e, g_XYZGraphInterface)
 
-                    Case 10
+                    Case TYPE_ANALYSIS_GRAPHS
                         MainForm.Graphs_MouseDown(e, g_AnalysisGraphInterface)
 
-                    Case 9
+                    Case TYPE_KINETICS_GRAPHS
                         MainForm.Graphs_MouseDown(e, g_KinGraphInterface)
 
-                    Case 8
+                    Case TYPE_PRESENTATION_GRAPHS
                         MainForm.Graphs_MouseDown(e, g_UserGraphInterface)
 
-                    Case 15
+                    Case TYPE_ADD_GRAPHS
                         MainForm.Graphs_MouseDown(e, g_ADDGraphInterface)
 
-                    Case 1
+                    Case TYPE_AVI
                         MainForm.ViewVideo_MouseDown(mei)
 
                 End Select
@@ -1708,31 +1708,31 @@ Friend Class GraphicsDisplay
 
             Select Case GetMajorType(GetPaneDataType(iPane))
 
-                Case 5
+                Case TYPE_ANALOG
                     MainForm.Graphs_MouseMove(e, g_AnalogGraphInterface)
 
-                Case 2
+                Case TYPE_2D
                     MainForm.TwoDDisplay_MouseMove(mei)
 
-                Case 3
+                Case TYPE_3D
                     MainForm.ThreeDDisplay_MouseMove(iContext, mei)
 
-                Case 4
+                Case TYPE_XYZ_GRAPHS
                     MainForm.Graphs_MouseMove(e, g_XYZGraphInterface)
 
-                Case 10
+                Case TYPE_ANALYSIS_GRAPHS
                     MainForm.Graphs_MouseMove(e, g_AnalysisGraphInterface)
 
-                Case 9
+                Case TYPE_KINETICS_GRAPHS
                     MainForm.Graphs_MouseMove(e, g_KinGraphInterface)
 
-                Case 8
+                Case TYPE_PRESENTATION_GRAPHS
                     MainForm.Graphs_MouseMove(e, g_UserGraphInterface)
 
-                Case 15
+                Case TYPE_ADD_GRAPHS
                     MainForm.Graphs_MouseMove(e, g_ADDGraphInterface)
 
-                Case 1
+                Case TYPE_AVI
                     MainForm.ViewVideo_MouseMove(mei)
 
             End Select
@@ -1770,31 +1770,31 @@ Friend Class GraphicsDisplay
             ' The up event is still forwarded after the flags change.
             Select Case GetMajorType(GetPaneDataType(iPane))
 
-                Case 5
+                Case TYPE_ANALOG
                     MainForm.Graphs_MouseUp(e, g_AnalogGraphInterface)
 
-                Case 2
+                Case TYPE_2D
                     MainForm.TwoDDisplay_MouseUp(mei)
 
-                Case 3
+                Case TYPE_3D
                     MainForm.ThreeDDisplay_MouseUp(iContext, mei)
 
-                Case 4
+                Case TYPE_XYZ_GRAPHS
                     MainForm.Graphs_MouseUp(e, g_XYZGraphInterface)
 
-                Case 10
+                Case TYPE_ANALYSIS_GRAPHS
                     MainForm.Graphs_MouseUp(e, g_AnalysisGraphInterface)
 
-                Case 9
+                Case TYPE_KINETICS_GRAPHS
                     MainForm.Graphs_MouseUp(e, g_KinGraphInterface)
 
-                Case 8
+                Case TYPE_PRESENTATION_GRAPHS
                     MainForm.Graphs_MouseUp(e, g_UserGraphInterface)
 
-                Case 15
+                Case TYPE_ADD_GRAPHS
                     MainForm.Graphs_MouseUp(e, g_ADDGraphInterface)
 
-                Case 1
+                Case TYPE_AVI
                     MainForm.ViewVideo_MouseUp(mei)
 
             End Select
@@ -1816,29 +1816,29 @@ Friend Class GraphicsDisplay
 
         Try
             Select Case GetMajorType(GetPaneDataType(iPane))
-                Case 2
+                Case TYPE_2D
                     MainForm.TwoDDisplay_MouseDoubleClick(keyModifier)
 
-                Case 4
+                Case TYPE_XYZ_GRAPHS
                     MainForm.Graphs_MouseDoubleClick(keyModifier, g_XYZGraphInterface)
 
-                Case 10
+                Case TYPE_ANALYSIS_GRAPHS
                     MainForm.Graphs_MouseDoubleClick(keyModifier, g_AnalysisGraphInterface)
 
-                Case 3
+                Case TYPE_3D
                     MainForm.ThreeDDisplay_MouseDoubleClick(keyModifier)
 
-                Case 8
+                Case TYPE_PRESENTATION_GRAPHS
                     MainForm.Graphs_MouseDoubleClick(keyModifier, g_UserGraphInterface)
                     g_GraphProperties.RefreshMe()
 
-                Case 9
+                Case TYPE_KINETICS_GRAPHS
                     MainForm.Graphs_MouseDoubleClick(keyModifier, g_KinGraphInterface)
 
-                Case 5
+                Case TYPE_ANALOG
                     MainForm.Graphs_MouseDoubleClick(keyModifier, g_AnalogGraphInterface)
 
-                Case 15
+                Case TYPE_ADD_GRAPHS
                     MainForm.Graphs_MouseDoubleClick(keyModifier, g_ADDGraphInterface)
 
             End Select
