@@ -1584,20 +1584,20 @@ Friend Class GraphicsDisplay
             If e.Button = System.Windows.Forms.MouseButtons.Right _
                                     AndAlso Not ((Control.ModifierKeys And Keys.Alt) = Keys.Alt) Then
                 ' We don't want the menu to process mouse up as so it does not pop-up immediately after it has been closed from another mouse event
-                Dim sender_Renamed As System.Windows.Forms.Control = sender
+                Dim senderControl As System.Windows.Forms.Control = sender
 
                 Select Case GetMajorType(gPane.m_dataType)
 
                     Case TYPE_ANALOG
                         AnalogGraphs_MouseDown(e.X, e.Y)
-                        MainForm.ContextMenuStripEMGDevices.Show(sender_Renamed, e.X, e.Y)
+                        MainForm.ContextMenuStripEMGDevices.Show(senderControl, e.X, e.Y)
 
                     Case TYPE_AVI
                         ' The context menu popup will only be displayed if the mouse
                         '  is over one of the live image windows.
                         Dim cameraNum As Integer = ViewVideo_UpdateSelection(e.X, e.Y)
                         If cameraNum <> -1 Then
-                            MainForm.ContextMenuStripVideo.Show(sender_Renamed, e.X, e.Y)
+                            MainForm.ContextMenuStripVideo.Show(senderControl, e.X, e.Y)
                         Else
                             MsgBox("If a video window is present, you may right click within a video window for a menu of options.", MsgBoxStyle.OkOnly, Nothing)
                         End If
@@ -1606,7 +1606,7 @@ Friend Class GraphicsDisplay
                         ' Will show context menu if user right clicks on one of the traces
                         TwoDDisplay_UpdateSelection(e.X, e.Y, 1)
                         MainForm.ctlCamerasPanel.RefreshMe()
-                        MainForm.ContextMenuStrip_TwoD.Show(sender_Renamed, e.X, e.Y)
+                        MainForm.ContextMenuStrip_TwoD.Show(senderControl, e.X, e.Y)
 
                     ' Outside standalone mode a right click opens the 3D popup form. In standalone
                     ' mode it goes to the 3D handler like any other button.
@@ -1619,13 +1619,13 @@ Friend Class GraphicsDisplay
                         End If
 
                     Case TYPE_XYZ_GRAPHS
-                        MainForm.ContextMenuStrip_XYZ.Show(sender_Renamed, e.X, e.Y)
+                        MainForm.ContextMenuStrip_XYZ.Show(senderControl, e.X, e.Y)
 
                     Case TYPE_ANALYSIS_GRAPHS
                         AnalysisForm.LoadOrPop(Nothing)
 
                     Case TYPE_KINETICS_GRAPHS
-                        MainForm.ContextMenuKinetics.Show(sender_Renamed, e.X, e.Y)
+                        MainForm.ContextMenuKinetics.Show(senderControl, e.X, e.Y)
 
                     Case TYPE_PRESENTATION_GRAPHS
                         ' A user graph gets at least one page before its properties form opens.
@@ -1637,7 +1637,7 @@ Friend Class GraphicsDisplay
 
                     Case TYPE_ADD_GRAPHS
                         If g_ProgramMode <> PRESENTATIONMODE Then
-                            MainForm.ContextMenuADD.Show(sender_Renamed, e.X, e.Y)
+                            MainForm.ContextMenuADD.Show(senderControl, e.X, e.Y)
                         End If
 
                 End Select

@@ -33,8 +33,7 @@ Friend Class LiftTrakControl
     End Function
 
     Protected Overrides Function GetApplicationName() As String
-        Dim iAppName As String = "LiftTrak"
-        Return iAppName
+        Return "LiftTrak"
     End Function
     Protected Function GetSubjectInfoFileName() As String
         Return GetApplicationName() + "_subject.dat"

@@ -290,8 +290,8 @@ Partial Class LiveStreamControl
         ' adds the time-code offset to the raw frame.
         FrameCount_Label.Text = CStr(iCurrentFrame + 1)
         Dim sb As New Text.StringBuilder(1024)
-        Dim asdf As Integer = TimeCode_GetOffset()
-        TimeCode_Frames2String(iCurrentFrame + asdf, sb, 1)
+        Dim iTimeCodeOffset As Integer = TimeCode_GetOffset()
+        TimeCode_Frames2String(iCurrentFrame + iTimeCodeOffset, sb, 1)
         TimeCode_Label.Text = sb.ToString
 
     End Sub
