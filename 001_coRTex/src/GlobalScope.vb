@@ -1338,13 +1338,13 @@ Partial Module GlobalScope
         split.BackColor2SchemePart = DevComponents.DotNetBar.eColorSchemePart.BarBackground
         split.ExpandFillColor = System.Drawing.SystemColors.ActiveCaption
         split.ExpandFillColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarBackground
-        split.ExpandLineColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(128, Byte), Integer))
+        split.ExpandLineColor = System.Drawing.Color.FromArgb(0, 0, 128)
         split.ExpandLineColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
-        split.GripDarkColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(128, Byte), Integer))
+        split.GripDarkColor = System.Drawing.Color.FromArgb(0, 0, 128)
         split.GripDarkColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
-        split.GripLightColor = System.Drawing.Color.FromArgb(CType(CType(246, Byte), Integer), CType(CType(246, Byte), Integer), CType(CType(246, Byte), Integer))
+        split.GripLightColor = System.Drawing.Color.FromArgb(246, 246, 246)
         split.GripLightColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
-        split.HotBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(213, Byte), Integer), CType(CType(140, Byte), Integer))
+        split.HotBackColor = System.Drawing.Color.FromArgb(255, 213, 140)
         split.HotBackColor2 = System.Drawing.Color.Empty
         split.HotBackColor2SchemePart = DevComponents.DotNetBar.eColorSchemePart.BarBackground
         split.HotBackColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.ButtonHot
@@ -1352,9 +1352,9 @@ Partial Module GlobalScope
         split.HotExpandFillColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarBackground
         split.HotExpandLineColor = System.Drawing.SystemColors.ControlDark
         split.HotExpandLineColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.BarBackground
-        split.HotGripDarkColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(128, Byte), Integer))
+        split.HotGripDarkColor = System.Drawing.Color.FromArgb(0, 0, 128)
         split.HotGripDarkColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelText
-        split.HotGripLightColor = System.Drawing.Color.FromArgb(CType(CType(246, Byte), Integer), CType(CType(246, Byte), Integer), CType(CType(246, Byte), Integer))
+        split.HotGripLightColor = System.Drawing.Color.FromArgb(246, 246, 246)
         split.HotGripLightColorSchemePart = DevComponents.DotNetBar.eColorSchemePart.PanelBackground
         split.Style = DevComponents.DotNetBar.eSplitterStyle.Office2007
 

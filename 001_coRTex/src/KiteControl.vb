@@ -200,7 +200,7 @@ Partial Friend Class KiteControl
             Dim aDiag As New LiveStreamDiagnostic
             ' The label is one-based, for example camera index 2 shows as "Kite 3". CallbackData
             ' keeps the zero-based index that the button handlers read.
-            aDiag.DiagnosticType = "Kite " & CInt(iCamera + 1)
+            aDiag.DiagnosticType = "Kite " & (iCamera + 1)
             If str.Length = 0 Then
                 ' no calibrated studio camera
                 aDiag.DiagnosticName = "<no calibrated studio camera>"
@@ -267,15 +267,15 @@ Partial Friend Class KiteControl
             ' A hardware state of 1 means disabled, 4 means behind, and any other non-zero value
             ' means failed. Only state 0 goes on to the Kite checks.
             If (iCameraState = 1) Then
-                aDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, "camera " & CInt(iCamera + 1) & " is disabled")
+                aDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, "camera " & (iCamera + 1) & " is disabled")
                 Continue For
 
             ElseIf (iCameraState = 4) Then
-                aDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, "camera " & CInt(iCamera + 1) & " is behind")
+                aDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, "camera " & (iCamera + 1) & " is behind")
                 Continue For
 
             ElseIf (iCameraState <> 0) Then
-                aDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, "camera " & CInt(iCamera + 1) & " has failed")
+                aDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, "camera " & (iCamera + 1) & " has failed")
                 Continue For
             End If
 

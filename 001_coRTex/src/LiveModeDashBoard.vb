@@ -914,13 +914,13 @@ Friend Class LiveModeDashBoard
         ToolTip1.SetToolTip(SettingsSummaryLabel, SettingsSummaryLabel.Text)
 
         If SettingsSummaryLabel.Bounds.IntersectsWith(OKtoOverwrite_CheckBox.Bounds) Then
-            Dim labelRight = CInt(SettingsSummaryLabel.Bounds.Location.X + SettingsSummaryLabel.Bounds.Width)
+            Dim labelRight = SettingsSummaryLabel.Bounds.Location.X + SettingsSummaryLabel.Bounds.Width
             Dim box = OKtoOverwrite_CheckBox.Location.X
-            Dim diff = CInt(labelRight - box)
+            Dim diff = labelRight - box
             ' The width is capped so the label ends where the checkbox starts. For example, a
             ' label at X 10 and width 300 ends at 310. With the box at 250, diff is 60 and the
             ' maximum width is 240.
-            Dim len = CInt(SettingsSummaryLabel.Width - diff)
+            Dim len = SettingsSummaryLabel.Width - diff
             SettingsSummaryLabel.AutoEllipsis = 1
             SettingsSummaryLabel.MaximumSize = New Drawing.Size(len, SettingsSummaryLabel.Height)
         Else    'Set maximum length back to what it was
