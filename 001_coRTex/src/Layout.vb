@@ -32,20 +32,20 @@ Class Layout
   Public Sub New()
 
     ' Slots 6 and 14 also stay Nothing, and every loop skips Nothing slots.
-    m_dataViewFlags(0) = Nothing
-    m_dataViewFlags(1) = New ViewVideoFlags
-    m_dataViewFlags(2) = New View2DFlags
-    m_dataViewFlags(3) = New View3DFlags
-    m_dataViewFlags(4) = New ViewXYZFlags
-    m_dataViewFlags(5) = New ViewAnalogFlags
-    m_dataViewFlags(9) = New ViewHTRFlags
-    m_dataViewFlags(7) = New ViewPluginFlags
-    m_dataViewFlags(8) = New ViewUserGraphsFlags
-    m_dataViewFlags(11) = New ViewDocFlags
-    m_dataViewFlags(12) = New ViewWebFlags
-    m_dataViewFlags(10) = New ViewAnalysisFlags
-    m_dataViewFlags(15) = New ViewADDFlags
-    m_dataViewFlags(13) = Nothing
+    m_dataViewFlags(TYPE_EMPTY) = Nothing
+    m_dataViewFlags(TYPE_AVI) = New ViewVideoFlags
+    m_dataViewFlags(TYPE_2D) = New View2DFlags
+    m_dataViewFlags(TYPE_3D) = New View3DFlags
+    m_dataViewFlags(TYPE_XYZ_GRAPHS) = New ViewXYZFlags
+    m_dataViewFlags(TYPE_ANALOG) = New ViewAnalogFlags
+    m_dataViewFlags(TYPE_KINETICS_GRAPHS) = New ViewHTRFlags
+    m_dataViewFlags(TYPE_PLUGIN) = New ViewPluginFlags
+    m_dataViewFlags(TYPE_PRESENTATION_GRAPHS) = New ViewUserGraphsFlags
+    m_dataViewFlags(TYPE_DOC) = New ViewDocFlags
+    m_dataViewFlags(TYPE_WEB) = New ViewWebFlags
+    m_dataViewFlags(TYPE_ANALYSIS_GRAPHS) = New ViewAnalysisFlags
+    m_dataViewFlags(TYPE_ADD_GRAPHS) = New ViewADDFlags
+    m_dataViewFlags(TYPE_SOLVERSTATS_GRAPHS) = Nothing
 
   End Sub
 
