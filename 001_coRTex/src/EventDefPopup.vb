@@ -81,8 +81,7 @@ Friend Class EventDefPopup
         Dim SelectedObjects = m_Editor.SelectedObjects
         ' Callers must make sure the editor has at least one selected object, because index 0 is
         ' read directly.
-        Dim SelectedObject = SelectedObjects(0)
-        Return SelectedObject
+        Return SelectedObjects(0)
     End Function
 
     Private Sub RefreshPropertyGrid()
