@@ -29,12 +29,11 @@ Friend Class LiftTrakControl
 
 
     Public Overrides Function GetApplicationProgramMode() As Integer
-        Return 2
+        Return POSTPROCESSMODE
     End Function
 
     Protected Overrides Function GetApplicationName() As String
-        Dim iAppName As String = "LiftTrak"
-        Return iAppName
+        Return "LiftTrak"
     End Function
     Protected Function GetSubjectInfoFileName() As String
         Return GetApplicationName() + "_subject.dat"
