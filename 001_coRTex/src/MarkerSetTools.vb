@@ -219,7 +219,7 @@ Module MarkerSetTools
     SetStatusBarText("Save MarkerSet As", True)
     SaveMarkerSet(iContext, iMarkerSet, file)
 
-    RaiseOnCaptureChanged() 'Need this for Group Editor (see issue 4756).
+    RaiseOnCaptureChanged() 'Need this for Group Editor.
 
     Return DialogResult.OK
   End Function
