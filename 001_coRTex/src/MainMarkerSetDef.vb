@@ -689,7 +689,7 @@ Friend Class MainMarkerSetDef
             ' 0 to 100 inclusive is accepted, and 25 is sent to the model as 0.25.
             If blnSuccessful AndAlso (TestVal >= 0 AndAlso TestVal <= 100.0!) Then
 
-                m_fSkinTransparency = CSng(TestVal / 100.0!)
+                m_fSkinTransparency = TestVal / 100.0!
                 '[0..1]
                 EVaRT_dll_Declarations.Model_SetSkinTransparency(m_fSkinTransparency)
                 ' Stores the stripped text, so after an edit the grid shows "25" until GetValues

@@ -258,7 +258,7 @@ Friend Class MassModelEditor
             If Not IsNumeric(MyTextEditWeight.Text) Then
                 MsgBox("Please enter a numeric value.")
             Else
-                Call MarkerSet_SetPersonWeight(CDbl(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditWeight.Text, 1, 2)))
+                Call MarkerSet_SetPersonWeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditWeight.Text, 1, 2))
             End If
         Catch ex As Exception
             MessageBox.Show("MyTextEditWeight_Change exception = " & ex.ToString)

@@ -27,7 +27,7 @@ Friend Class MatrixTextInputDialog
                 m_TxtInput.AppendText(vbCrLf)
             End If
         Next
-        MyBase.Show(CType(parentForm, IWin32Window))
+        MyBase.Show(parentForm)
     End Sub
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Dim x As Integer = -1

@@ -358,7 +358,7 @@ Friend Class MyUpDown
             ' X.
             If Not (m_LastX = -1) Then
                 m_TotalDistance += (NewX - m_LastX)
-                Value = CDbl(m_StartValue + m_TotalDistance * m_DragStepSize)
+                Value = m_StartValue + m_TotalDistance * m_DragStepSize
             End If
 
             m_LastX = NewX

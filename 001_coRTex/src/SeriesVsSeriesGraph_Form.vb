@@ -22,7 +22,7 @@ Friend Class SeriesVsSeriesGraph_Form
         Dim hWnd As IntPtr
         ' Reading Handle creates the panel's window if needed, so the graphs have a real window to
         ' draw into.
-        hWnd = CType(Panel1.Handle, IntPtr)
+        hWnd = Panel1.Handle
         UserGraphs_XY_SetWindow(hWnd)
     End Sub
     Private m_LoadedFileName As String = Nothing

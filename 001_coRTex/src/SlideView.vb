@@ -210,7 +210,7 @@ Friend Class SlideView : Inherits MyUserControl
 			index = -1
 			Dim y As Integer = Y_SLIDE_MARGIN
 			For i As Integer = 0 To m_SlideList.Count - 1
-				slide = CType(m_SlideList.Item(i), Slide)
+				slide = m_SlideList.Item(i)
 				Dim thumbnailHeight As Integer = y + slide.GetThumbnail().Height
 				If y <= yZero AndAlso yZero <= thumbnailHeight Then
 					index = i

@@ -438,11 +438,11 @@ Friend NotInheritable Class SplashScreen
     ''' matching flag.
     ''' </summary>
     Public Shared Sub SessionInfo_StoreAppInfo(ByVal Mode As Integer, ByRef AppName As String)
-        If Mode = CInt(POSTPROCESSMODE) Then
+        If Mode = POSTPROCESSMODE Then
             m_bPostApp = True
             m_PostAppName = AppName
 
-        ElseIf Mode = CInt(LIVEMODE) Then
+        ElseIf Mode = LIVEMODE Then
             m_bLiveApp = True
             m_LiveAppName = AppName
 

@@ -79,7 +79,7 @@ Friend Class VMdefnForm
         For i As Integer = 0 To 2
             ' Entry 0 is "<none>", so marker m is entry m + 1.
             cboMarkers(i).SelectedIndex = If(markers(i) + 1 < cboMarkers(i).Items.Count, markers(i) + 1, 0)
-            udOffsets(i).Value = CDec(Math.Max(udOffsets(i).Minimum, Math.Min(udOffsets(i).Maximum, CDec(offsets(i)))))
+            udOffsets(i).Value = Math.Max(udOffsets(i).Minimum, Math.Min(udOffsets(i).Maximum, CDec(offsets(i))))
         Next
     End Sub
 
