@@ -25,8 +25,7 @@ Friend Class MarkerSlotDef
             ' The name is written into the shared m_sbNameSpace buffer, then copied out as a
             ' string.
             EVaRT_dll_Declarations.Post_GetSlotName(Index, m_sbNameSpace)
-            Dim str As String = m_sbNameSpace.ToString
-            Return str
+            Return m_sbNameSpace.ToString
         End Get
     End Property
 

@@ -404,8 +404,7 @@ Friend Class MyUpDown
     ''' <returns>Boundaries (Rectangle) of the screen that holds the text edit</returns>
     Private Function GetTextEditScreenBounds() As Rectangle
         Dim pt As Point = m_TextEdit.PointToScreen(m_TextEdit.Location)
-        Dim scr As Rectangle = Screen.GetBounds(pt)
-        Return scr
+        Return Screen.GetBounds(pt)
     End Function
 #End Region
 

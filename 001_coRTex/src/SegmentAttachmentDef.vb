@@ -146,8 +146,7 @@ Friend Class SegmentAttachmentDef
     Public Property Weight() As Double
         Get
             Dim currAtt As DataTypes.SolverAttachment = m_Parent.GetAttachment(Index)
-            Dim iWeight As Double = currAtt.Weight
-            Return iWeight
+            Return currAtt.Weight
         End Get
         Set(ByVal Value As Double)
             ' Writes go through the parent segment, keyed by this attachment's index.

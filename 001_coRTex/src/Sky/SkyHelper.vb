@@ -467,8 +467,7 @@ error_handler:
 
     Public Sub swExecuteProcess(ByRef strCmd As String)
 
-        Dim dumy As Object
-        dumy = ShellandWait(strCmd, 60)
+        ShellandWait(strCmd, 60)
 
     End Sub
 
@@ -485,7 +484,6 @@ error_handler:
     'Parameters: strInputFile, iHz, strOutputFile
     Public Sub swTrcResample(ByRef strInputFile As String, ByRef iHz As Short, ByRef strOutputFile As String)
 
-        Dim dumy As Object
         Dim strCmd As String
 
         ' MAC_DIR may or may not end with a backslash. Both forms produce a single separator
@@ -500,7 +498,7 @@ error_handler:
         strCmd = strCmd & " " & CInt(iHz)
         strCmd = strCmd & " " & strOutputFile
 
-        dumy = ShellandWait(strCmd, 60)
+        ShellandWait(strCmd, 60)
 
     End Sub
 

@@ -4376,8 +4376,7 @@ Partial Public Class swCortex
         ' A marker that is not attached to the segment returns -1 and nothing is written.
         If (iMatchAttachment = -1) Then Return (-1)
         UseSeg.Attachments(iMatchAttachment).Weight = Weight
-        iStatus = Solver_SetSegment(iSegment, UseSeg)
-        Return iStatus
+        Return Solver_SetSegment(iSegment, UseSeg)
     End Function
 
     'DEPRECATED
@@ -5414,11 +5413,8 @@ Partial Public Class swCortex
     End Function
 
     Public Function swEvents_GetEventNumberOfFrames(ByVal iEvent As Integer) As Integer
-        Dim nInstances As Integer
-
         If (EventIndexCheck(iEvent)) Then
-            nInstances = Events_GetNumberOfEventInstances_Context(iEvent)
-            Return nInstances
+            Return Events_GetNumberOfEventInstances_Context(iEvent)
         End If
 
         Return 0
