@@ -97,13 +97,13 @@ Friend Class NewSession_Popup
         ConfirmSystemObjectsDir()
 
         ' Any other mode leaves the controls' enabled state as it was.
-        If g_ProgramMode = 1 Then
+        If g_ProgramMode = LIVEMODE Then
             If IsRealTime() <> 0 Then
                 Freeze()
             Else
                 Thaw()
             End If
-        ElseIf g_ProgramMode = 2 Then
+        ElseIf g_ProgramMode = POSTPROCESSMODE Then
             If Post_IsPlayingBack() Then
                 Freeze()
             Else
@@ -201,7 +201,7 @@ Friend Class NewSession_Popup
         Next item
 
         'change the main directory to the new one
-        MainForm.SetProgramMode(1)
+        MainForm.SetProgramMode(LIVEMODE)
         MainForm.DirectoryChanged(m_NewDirInfo.FullName)
         SplashScreen.SessionInfo_StoreNewSessionInfo(List_SystemObjects.SelectedItems)
     End Sub

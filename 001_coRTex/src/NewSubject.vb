@@ -103,7 +103,7 @@ Friend Class NewSubject
 
         ' In program mode 1 the model is updated only while the system is not running in real
         ' time.
-        If g_ProgramMode = 1 Then
+        If g_ProgramMode = LIVEMODE Then
             If IsRealTime() = 0 Then
             Else
                 MsgBox("Please pause the system before updating the model")

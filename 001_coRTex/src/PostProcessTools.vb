@@ -102,7 +102,7 @@ Module PostProcessTools
 
 		Try
 			' Does nothing outside program mode 2.
-			If g_ProgramMode = 2 Then
+			If g_ProgramMode = POSTPROCESSMODE Then
 				SetStatusBarText("Marker ID", True)
 				IdentifyPopup.Text = "Marker ID"
 				IdentifyPopup.QuickID.Checked = False
@@ -481,7 +481,7 @@ Module PostProcessTools
 		SetStatusBarText("Calculate Everything", True)
 		Dim iOldMarkerSetPopupState As Integer = Popups_GetQuietMode()   ' this is to temporarily set the markerset popups to quiet mode if opening a biomechanics file
 
-		If g_ProgramMode = 3 Then Popups_SetQuietMode(1)  ' MarkerSet popups are disabled
+		If g_ProgramMode = PRESENTATIONMODE Then Popups_SetQuietMode(1)  ' MarkerSet popups are disabled
 		Try
 			MainForm.Cursor = Cursors.WaitCursor
 			' Passing 0 calculates virtual markers for every marker set, not just the main one.
