@@ -1279,9 +1279,9 @@ Friend Class PostProcessDashBoard
     Private Sub FrameNumber_TB_Change(sender As System.Object, e As System.EventArgs) Handles FrameNumber_TB.Change
         Try
             ' Non-numeric text is ignored; the frame is passed on unclamped.
-            Dim fNewFrame As Integer = CInt(FrameNumber_TB.Text) - 1
+            Dim iNewFrame As Integer = CInt(FrameNumber_TB.Text) - 1
 
-            EVaRT_dll_Declarations.LoadedTracks_SetFrameNumber(fNewFrame)
+            EVaRT_dll_Declarations.LoadedTracks_SetFrameNumber(iNewFrame)
             ManageSelectedFrames()
 
         Catch ex As Exception

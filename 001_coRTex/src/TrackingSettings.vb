@@ -24,7 +24,7 @@ Friend Class TrackingSettings
     Public Shared Sub RefreshMe()
         Dim unit_name As Text.StringBuilder = New Text.StringBuilder(256)
         Dim surface_area_label As Text.StringBuilder = New Text.StringBuilder(256)
-        Dim tempStr As Single
+        Dim fValue As Single
         Dim num_cameras As Integer
 
         EVaRT_dll_Declarations.Project_GetUnits(unit_name)
@@ -33,22 +33,22 @@ Friend Class TrackingSettings
         If (unitStr.Length = 0) Then unitStr = "<units>"
 
         m_Me.TrackMaxResLabel.Text = My.Resources.strMaxResidal & " (" & unitStr & "):"
-        tempStr = EVaRT_dll_Declarations.TrackControl_GetMaxRes()
+        fValue = EVaRT_dll_Declarations.TrackControl_GetMaxRes()
         ' CStr and CSng both use the current culture, so a value shown here reads back the same
         ' when it is edited.
-        m_Me.TrackMaxResidualsText.SetText(CStr(tempStr))
+        m_Me.TrackMaxResidualsText.SetText(CStr(fValue))
 
         m_Me.TrackMaxSpeedLabel.Text = My.Resources.strMaxSpeed & " (" & unitStr & "/frame):"
-        tempStr = EVaRT_dll_Declarations.TrackControl_GetMaxSpeed()
-        m_Me.TrackMaxSpeedText.SetText(CStr(tempStr))
+        fValue = EVaRT_dll_Declarations.TrackControl_GetMaxSpeed()
+        m_Me.TrackMaxSpeedText.SetText(CStr(fValue))
 
         m_Me.TrackMinSeparationLabel.Text = My.Resources.strMarkerSize & " (" & unitStr & "):"
-        tempStr = EVaRT_dll_Declarations.TrackControl_GetMinSeparation()
-        m_Me.TrackMinSeparationText.SetText(CStr(tempStr))
+        fValue = EVaRT_dll_Declarations.TrackControl_GetMinSeparation()
+        m_Me.TrackMinSeparationText.SetText(CStr(fValue))
 
         m_Me.TrackMaxPredictErrorLabel.Text = My.Resources.strMaxPredictionError & " (" & unitStr & "):"
-        tempStr = EVaRT_dll_Declarations.TrackControl_GetMaxPredErr()
-        m_Me.TrackMaxPredErrText.SetText(CStr(tempStr))
+        fValue = EVaRT_dll_Declarations.TrackControl_GetMaxPredErr()
+        m_Me.TrackMaxPredErrText.SetText(CStr(fValue))
 
         ' The designer limits this control to 2 to 9, in steps of 1.
         num_cameras = EVaRT_dll_Declarations.TrackControl_GetMinCameras()

@@ -33,16 +33,16 @@ Friend Class cLayoutManager
     End Sub
     Public Function ReadLayouts(ByRef strFilename As String) As Boolean
         m_bListening = False
-        Dim iRetCode As Boolean = True
+        Dim bRetCode As Boolean = True
         Try
             'read the layouts from an ascii file given the filename
             Dim output As New ConfigFileReader()
 
             ' And evaluates both sides, so the remaining layouts are still read after one fails.
-            iRetCode = iRetCode And output.BeginRead(strFilename, "Layouts")
+            bRetCode = bRetCode And output.BeginRead(strFilename, "Layouts")
 
             For p = 0 To m_Layouts.Length - 1
-                iRetCode = iRetCode And Me.m_Layouts(p).Read(output, p)
+                bRetCode = bRetCode And Me.m_Layouts(p).Read(output, p)
             Next
             output.EndRead()
 
@@ -50,11 +50,11 @@ Friend Class cLayoutManager
             ' -1 selects the layout for the current mode.
             Me.RestoreLayout(defaultLayout) ' set the UI to match
         Catch Ex As Exception
-            iRetCode = False
+            bRetCode = False
         End Try
         ' Listening resumes even when reading failed.
         m_bListening = True
-        Return iRetCode
+        Return bRetCode
     End Function
     Public Function WriteLayouts(ByVal fileName As String) As Boolean
         Try
