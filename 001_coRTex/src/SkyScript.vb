@@ -180,17 +180,17 @@ Partial Friend Class SkyScript
 
     Private Function GetNeededPluginAssemblies() As List(Of String)
         Dim lret As New List(Of String)
-        Dim bneedcortetextypes As Boolean = False
+        Dim bNeedCortexTypes As Boolean = False
 
         ' Every plugin type implementing ISkyCommand adds its assembly's path. CortexTypes.dll is
         ' added once if at least one does and the file is beside the program.
         For Each t As Type In GlobalScope.m_PluginManager.listTypes
             If GetType(MACTypes.ISkyCommand).IsAssignableFrom(t) Then
                 lret.Add(t.Assembly.Location)
-                bneedcortetextypes = True
+                bNeedCortexTypes = True
             End If
         Next
-        If bneedcortetextypes AndAlso File.Exists(My.Application.Info.DirectoryPath & "\\CortexTypes.dll") Then
+        If bNeedCortexTypes AndAlso File.Exists(My.Application.Info.DirectoryPath & "\\CortexTypes.dll") Then
             ' VB string literals have no escape sequences, so "\\" puts two backslashes into the
             ' path.
             lret.Add(My.Application.Info.DirectoryPath & "\\CortexTypes.dll")
@@ -955,12 +955,10 @@ Partial Friend Class SkyScript
         Dim strFunctionLine As String
         Dim strLastFilename As String
         Dim strErrorDetailLine As String
-        Dim iaa As Integer
         Dim bLineOne As Boolean
 
         strDetailOut = ""
         strLastFilename = ""
-        iaa = 0
         bLineOne = True
 
         Try

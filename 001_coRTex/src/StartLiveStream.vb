@@ -145,14 +145,14 @@ Friend Class StartLiveStream
     ''' again. It moves on whether or not a file was loaded.
     ''' </summary>
     Private Sub SaveSystemCal()
-        Dim blah As New System.Text.StringBuilder(260)
-        Dim retCode As Integer = EVaRT_dll_Declarations.Orion_GetLoadedSetupFileName(blah)
+        Dim SetupFile As New System.Text.StringBuilder(260)
+        Dim retCode As Integer = EVaRT_dll_Declarations.Orion_GetLoadedSetupFileName(SetupFile)
         ' A positive return means a setup file is loaded. Zero or less skips the save.
         Dim bHasSetupFile As Boolean = retCode > 0
 
         If bHasSetupFile Then
             Dim SetupFileNoPath As New System.Text.StringBuilder(260)
-            EVaRT_dll_Declarations.Filename_GetName(blah.ToString(), SetupFileNoPath)
+            EVaRT_dll_Declarations.Filename_GetName(SetupFile.ToString(), SetupFileNoPath)
             Me.StartAnimation("Saving " & SetupFileNoPath.ToString() & " as the System Setup...")
             GlobalScope.Sleep(2000)
             Me.StopAnimation()

@@ -22,8 +22,8 @@ Module StringManip
             End If
 
             ' get the number of lines in this block
-            Dim theEnd = endOffset - offset + 1
-            Dim block = text.Substring(offset, theEnd)
+            Dim blockLength = endOffset - offset + 1
+            Dim block = text.Substring(offset, blockLength)
             ' Passing maxLines - lineIndex keeps the total across all blocks within maxLines, and
             ' lineIndex as the store position appends each block after the lines already stored.
             lineIndex += GetLines(g, font, _
