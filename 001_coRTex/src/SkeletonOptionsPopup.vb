@@ -72,10 +72,10 @@ Friend Class SkeletonOptionsPopup
     End Sub
 	
 	Protected Overrides Sub RefreshForLoadOrPop()
-		Dim option_Renamed As Short
-        option_Renamed = Model_GetSkeletonAngleOrder
+		Dim iAngleOrder As Short
+        iAngleOrder = Model_GetSkeletonAngleOrder
         ' An order of 0 or less leaves the current selection untouched.
-        If option_Renamed > 0 Then AngleOrderOption(option_Renamed - 1).Checked = True
+        If iAngleOrder > 0 Then AngleOrderOption(iAngleOrder - 1).Checked = True
 		
         Dim basePositionIndex As Integer = Post_SaveHtr_GetBasePositionOption
         BasePositionOption(basePositionIndex).Checked = True

@@ -5366,7 +5366,7 @@ Partial Public Class swCortex
         Dim Ret As Integer
         Dim nInstances As Integer
         Dim i As Integer
-        Dim event_Renamed As Integer
+        Dim iFrameOfEvent As Integer
         Ret = (-1)
         ' An invalid event index leaves Ret at -1 and changes nothing.
         If (EventIndexCheck(iEvent)) Then
@@ -5378,9 +5378,9 @@ Partial Public Class swCortex
                 ' Only the first instance found on iFrame is removed. On this path the result
                 ' stays -1.
                 For i = 0 To (nInstances - 1)
-                    event_Renamed = Events_GetEventInstance_Context(iEvent, _
+                    iFrameOfEvent = Events_GetEventInstance_Context(iEvent, _
                                                                     i)
-                    If (event_Renamed = iFrame) Then
+                    If (iFrameOfEvent = iFrame) Then
                         Call Events_RemoveEventInstance_Context(iEvent, _
                                                                 i)
                         Exit For
@@ -5396,14 +5396,14 @@ Partial Public Class swCortex
         If (EventIndexCheck(iEvent)) Then
             Dim nInstances As Integer
             Dim i As Integer
-            Dim event_Renamed As Integer
+            Dim iFrameOfEvent As Integer
 
             nInstances = Events_GetNumberOfEventInstances_Context(iEvent)
 
             For i = 0 To (nInstances - 1)
-                event_Renamed = Events_GetEventInstance_Context(iEvent, _
+                iFrameOfEvent = Events_GetEventInstance_Context(iEvent, _
                                                                 i)
-                If (event_Renamed = iFrame) Then
+                If (iFrameOfEvent = iFrame) Then
                     ' EVENT FOUND.
                     Return (True)
                 End If
