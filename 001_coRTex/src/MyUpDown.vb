@@ -358,7 +358,7 @@ Friend Class MyUpDown
             ' X.
             If Not (m_LastX = -1) Then
                 m_TotalDistance += (NewX - m_LastX)
-                Value = CDbl(m_StartValue + m_TotalDistance * m_DragStepSize)
+                Value = m_StartValue + m_TotalDistance * m_DragStepSize
             End If
 
             m_LastX = NewX
@@ -404,8 +404,7 @@ Friend Class MyUpDown
     ''' <returns>Boundaries (Rectangle) of the screen that holds the text edit</returns>
     Private Function GetTextEditScreenBounds() As Rectangle
         Dim pt As Point = m_TextEdit.PointToScreen(m_TextEdit.Location)
-        Dim scr As Rectangle = Screen.GetBounds(pt)
-        Return scr
+        Return Screen.GetBounds(pt)
     End Function
 #End Region
 
