@@ -2069,7 +2069,7 @@ Module Actions
 
         ' remove parens
         Dim delimeters() As Char = {"("c, ")"c}
-        strOrigin.Trim(delimeters)
+        strOrigin = strOrigin.Trim(delimeters)
         ' read three values
         If (Not StringToTriple(strOrigin, m_SceneOffset)) Then
             MsgBox("Invalid translation string", MsgBoxStyle.OkOnly, Nothing)
@@ -2090,7 +2090,7 @@ Module Actions
 
         ' remove parens
         Dim delimeters() As Char = {"("c, ")"c}
-        strOrientation.Trim(delimeters)
+        strOrientation = strOrientation.Trim(delimeters)
         ' read three values
         If (Not StringToTriple(strOrientation, m_SceneOrientation)) Then
             MsgBox("Invalid orientation string", MsgBoxStyle.OkOnly, Nothing)
@@ -2191,7 +2191,7 @@ Module Actions
             ' get 0 based index for DLL
             Dim iMSIndex As Integer
             iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(-1, CurrentMarkerSetList(iMarkerset))
-            SkyFunctions.swCapture_SetMainMarkerset(iMarkerset, True)
+            SkyFunctions.swCapture_SetMainMarkerset(iMSIndex, True)
         End If
     End Sub
 
