@@ -37,7 +37,7 @@ Friend Class AdditionalCapturesDialog
         Next
         ' The default of -1 leaves no row selected after the rebuild. An out-of-range index is
         ' ignored rather than throwing.
-        If SelectedItem > 0 AndAlso SelectedItem < iNumCaptures Then
+        If SelectedItem >= 0 AndAlso SelectedItem < iNumCaptures Then
             gridCaptures.ClearSelection()
             gridCaptures.Rows(SelectedItem).Selected = True
         End If
@@ -113,8 +113,11 @@ Friend Class AdditionalCapturesDialog
     End Sub
 
     Private Sub btnRemoveCapture_Click(sender As Object, e As EventArgs) Handles btnRemoveCapture.Click
+        Dim lstHandles As New List(Of IntPtr)
         For Each r As DataGridViewRow In gridCaptures.SelectedRows
-            Dim p As IntPtr = Orion_AdditionalCapture_GetHandle(-1, r.Index)
+            lstHandles.Add(Orion_AdditionalCapture_GetHandle(-1, r.Index))
+        Next
+        For Each p As IntPtr In lstHandles
             Orion_AdditionalCapture_Unload(-1, p)
         Next
         RefreshMe()
@@ -238,7 +241,7 @@ Friend Class AdditionalCapturesDialog
     End Sub
 
     Private Sub btnLoadList_Click(sender As Object, e As EventArgs) Handles btnLoadList.Click
-        Dim openFileDialog As OpenFileDialog = New OpenFileDialog
+        Using openFileDialog As OpenFileDialog = New OpenFileDialog
         openFileDialog.Title = "Additional Capture Files"
         openFileDialog.Filter = "Capture File List|*.caps"
         openFileDialog.FilterIndex = 1
@@ -265,11 +268,12 @@ Friend Class AdditionalCapturesDialog
         MainForm.ctlMainMarkerSetSelector.RefreshMe()
         RefreshMe()
         MainDisplay_RequestRedrawReason(2)
+        End Using
 
     End Sub
 
     Private Sub btnSaveList_Click(sender As Object, e As EventArgs) Handles btnSaveList.Click
-        Dim saveFileDialog As SaveFileDialog = New SaveFileDialog
+        Using saveFileDialog As SaveFileDialog = New SaveFileDialog
         saveFileDialog.Title = "Additional Capture Files"
         saveFileDialog.Filter = "Capture File List|*.caps"
         saveFileDialog.FilterIndex = 1
@@ -288,6 +292,7 @@ Friend Class AdditionalCapturesDialog
         If iErr <> 0 Then
             MsgBox("Saving the capture list failed." & vbCrLf & "See status log for more information.")
         End If
+        End Using
     End Sub
     Private Sub gridCaptures_SelectionChanged(sender As Object, e As EventArgs) Handles gridCaptures.SelectionChanged
         RefreshDisplayedObjects()
