@@ -147,14 +147,14 @@ Friend Class AnalogControl
         Dim nChannel As Integer
         Dim szChannelName As New StringBuilder(256)
 
-        For nChannel = 0 To MAX_NUM_ANALOG_CHANNELS
+        For nChannel = 0 To MAX_NUM_ANALOG_CHANNELS - 1
             Analog_GetChannelName(nChannel, szChannelName)
             If szChannelName.Length > 0 Then
                 Return True
             End If
         Next nChannel
 
-        ' Every channel from 0 to MAX_NUM_ANALOG_CHANNELS was read and none had a name.
+        ' Every channel from 0 to MAX_NUM_ANALOG_CHANNELS - 1 was read and none had a name.
         Return False
 
     End Function
