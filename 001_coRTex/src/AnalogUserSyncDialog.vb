@@ -38,6 +38,7 @@ Friend Class AnalogUserSyncDialog
                 EVaRT_dll_Declarations.LoadedTracks_ShiftSelectedAnalogChannels(lValue)
             End If
         End If
+        EVaRT_dll_Declarations.AnalogGraphs_SetAnalogFramePlaybackOffset(0, SelectedChannels_Option.Checked)
         Me.Hide()
 OKButton_Click_ErrExit:
         Exit Sub
