@@ -173,7 +173,11 @@ Friend Class AnalysisForm
             ' Unlike the distance grid, only indices below markers plus virtual markers get a
             ' name. Others show blank in black, like an empty slot.
             If (0 <= iMarker) AndAlso (iMarker < iNumMarkersAndVMarkers) Then
-               Call EVaRT_dll_Declarations.Model_GetMarkerName(iMarker, sBuf)
+               If iMarker < iNumMarkers Then
+                  Call EVaRT_dll_Declarations.Model_GetMarkerName(iMarker, sBuf)
+               Else
+                  Call EVaRT_dll_Declarations.Model_GetVMarkerName(iMarker - iNumMarkers, sBuf)
+               End If
                sText = sBuf.ToString
                rgb = EVaRT_dll_Declarations.Model_GetMarkerColor(iMarker)
                clr = System.Drawing.ColorTranslator.FromOle(rgb)
@@ -389,17 +393,22 @@ Friend Class AnalysisForm
    End Sub
 
    ''' <summary>
-   ''' The new pair goes into the row whose index equals the current valid-pair count. When all 10
+   ''' The new pair goes into the first row that does not hold a valid pair. When all 10
    ''' are counted, nothing is stored but the list is still re-sent and redrawn. iPair needs at
    ''' least two elements.
    ''' </summary>
    Public Sub AddPair(ByVal iPair() As Integer)
       Dim iNumPairs As Integer
+      Dim iRow As Integer
 
       iNumPairs = GetNumberOfPairs()
       If iNumPairs < AnalysisForm.MAX_ITEMS Then
-         m_TwoMkrDists(iNumPairs, 0) = iPair(0)
-         m_TwoMkrDists(iNumPairs, 1) = iPair(1)
+         iRow = 0
+         While IsValidPairRow(iRow)
+            iRow = iRow + 1
+         End While
+         m_TwoMkrDists(iRow, 0) = iPair(0)
+         m_TwoMkrDists(iRow, 1) = iPair(1)
 
       End If
       SendDistPairs()
@@ -407,8 +416,13 @@ Friend Class AnalysisForm
 
    End Sub
 
+   Private Function IsValidPairRow(ByVal i As Integer) As Boolean
+      Dim iNumMarkersAndVMarkers As Integer = EVaRT_dll_Declarations.Model_GetNumberOfMarkers() + EVaRT_dll_Declarations.Model_GetNumberOfVMarkers()
+      Return (0 <= m_TwoMkrDists(i, 0)) AndAlso (m_TwoMkrDists(i, 0) < iNumMarkersAndVMarkers) AndAlso (0 <= m_TwoMkrDists(i, 1)) AndAlso (m_TwoMkrDists(i, 1) < iNumMarkersAndVMarkers)
+   End Function
+
    ''' <summary>
-   ''' Same placement rule as AddPair. iQuad needs at least four elements.
+   ''' The new quad goes into the row whose index equals the current valid-quad count. iQuad needs at least four elements.
    ''' </summary>
    Public Sub AddQuad(ByVal iQuad() As Integer)
       Dim iNumQuads As Integer
@@ -506,7 +520,7 @@ Friend Class AnalysisForm
       Dim sFileNameOut As String
       Dim sBuf As New Text.StringBuilder(256)
 
-      ' Any runtime error jumps to PIG and ends the handler with no message.
+      ' Any runtime error jumps to PIG, which shows the error message and ends the handler.
       On Error GoTo PIG
 
       If Not EVaRT_dll_Declarations.MMS_IsSet() Then
@@ -527,7 +541,7 @@ Friend Class AnalysisForm
       End If
       MainForm.DialogOpen.RestoreDirectory = True
 
-      MainForm.DialogSave.ShowDialog()
+      If MainForm.DialogSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
       sFileNameOut = MainForm.DialogSave.FileName
 
       'Base track file view requirements on current settings
@@ -544,7 +558,7 @@ Friend Class AnalysisForm
 
       Exit Sub
 PIG:
-
+      MsgBox("Export failed: " & Err.Description)
    End Sub
 
    Private Sub Combo_Difference_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo_Difference.SelectedIndexChanged
