@@ -225,6 +225,11 @@ Partial Friend Class ApplicationControl
         ' derived from it and must belong to the outgoing module.
         SaveCurrentApplicationSettings()
 
+        ' Tear down the outgoing module before loading another one.
+        If Not g_AppControl Is Nothing Then
+            PrepareFullCortexUI()
+        End If
+
         g_CurrentApplication = ApplicationID
 
         Select Case ApplicationID
