@@ -63,6 +63,7 @@ Friend Class AttachmentsPopup
 
         SelectRect_3D_Finish(1, -1)
         Solver_AttachSelectedMarkers(iSegment, -1)
+        Return True
     End Function
     Public Function Image_MouseDown(ByVal e As MouseEventInfo) As Boolean
 
