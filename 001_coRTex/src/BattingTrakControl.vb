@@ -185,7 +185,9 @@ Friend Class BattingTrakControl
             Return False
         Else
             'NOTE that the file is a CSV one with ',' characters delimiting the fields
-            Dim sb As String = txtName.Text & "," & txtID.Text & "," & txtHeight.Text & "," & txtWeight.Text & ","
+            ' Commas in the name and ID are stored as ';'; the notes are last, so the reader keeps any
+            ' commas in them.
+            Dim sb As String = txtName.Text.Replace(",", ";") & "," & txtID.Text.Replace(",", ";") & "," & txtHeight.Text & "," & txtWeight.Text & ","
 
             If rbLeft.Checked Then
                 sb &= "Left,"
@@ -215,9 +217,9 @@ Friend Class BattingTrakControl
         Try
             ' Any read failure, including a missing file, falls through and returns False.
             Dim filetext As String = System.IO.File.ReadAllText(FileName)
-            Dim lines() As String = filetext.Split(New Char() {","c})
-            ' Exactly eight comma-separated fields are required. A comma typed into any field,
-            ' notes included, produces more parts, and the whole file is ignored.
+            Dim lines() As String = filetext.Split(New Char() {","c}, 8)
+            ' Exactly eight comma-separated fields are required. The eighth, the notes, takes the
+            ' rest of the text, commas included. Commas in the name and ID are saved as ';'.
             If lines.Length = 8 Then
                 ' populate UI elements with this data
                 txtName.SetText(lines(0))
