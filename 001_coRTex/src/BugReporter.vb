@@ -102,6 +102,7 @@ Friend Class BugReporter
         Try
             Process.Start(MailTo)
         Catch ex As Exception
+            MsgBox("The email program could not be opened. The report shown below was not sent." & vbCrLf & ex.Message)
 
         End Try
     End Sub
