@@ -319,9 +319,9 @@ Friend Class CalWiz
     ''' </summary>
     Private Sub Btn_Next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Next.Click
 
-        m_CurrentPage.DoClose()
         ' If DoNext returns False, the wizard stays on the current page.
         If Not m_CurrentPage.DoNext Then Exit Sub
+        m_CurrentPage.DoClose()
 
         Select Case m_CurrentStage
             Case eStage.START
