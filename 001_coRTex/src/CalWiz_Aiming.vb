@@ -5,6 +5,7 @@ Class CalWiz_Aiming
 
     Private m_CB As ComboBox             ' Combo Box
     Private m_bStopWatching As Boolean   ' True to stop watching for the orientation combo box to appear
+    Private m_bWatching As Boolean = False ' True while a watcher thread is running
     Private m_iCamera As Integer         ' The index of the camera that is currently being edited
     Private m_bIsOpen As Boolean = False ' Is the Aiming page currently open?
     Private msgBoxReturn As MsgBoxResult = 0
@@ -179,11 +180,13 @@ Class CalWiz_Aiming
         ' Once m_CB holds the editing control, no further watcher is started, and the handler
         ' attached earlier stays on that control.
         If Not IsNothing(m_CB) Then Return
+        If m_bWatching Then Return
         Try
+            m_bWatching = True
             Dim RegThread As New Thread(AddressOf WatchForChange_ThreadFunc)
             RegThread.Start()
         Catch ex As Exception
-
+            m_bWatching = False
         End Try
     End Sub
 
@@ -199,13 +202,14 @@ Class CalWiz_Aiming
             If (IsNothing(m_CB)) Then
                 ' Only started for column 2, so the editing control is taken as the combo box. It
                 ' is Nothing until the control is shown.
-                m_CB = DataGridView_Cameras.EditingControl
+                m_CB = CType(DataGridView_Cameras.Invoke(New Func(Of Control)(Function() DataGridView_Cameras.EditingControl)), ComboBox)
                 If (IsNothing(m_CB)) Then
                     Sleep(1)
                 Else
                     ' DropDownClosed also fires when the selection did not change, which rewrites
                     ' the same flag.
-                    AddHandler m_CB.DropDownClosed, AddressOf UpdateOrientation_Handler
+                    DataGridView_Cameras.Invoke(New MethodInvoker(Sub() AddHandler m_CB.DropDownClosed, AddressOf UpdateOrientation_Handler))
+                    m_bWatching = False
                     Exit Sub
                 End If
             End If
