@@ -164,20 +164,24 @@ Friend Class CalWiz_Start
     End Sub
 
     Private Sub RB_Full_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RB_Full.CheckedChanged
+        If Not RB_Full.Checked Then Return
         coRTex.CalWiz.MainOption = 2
         RefreshMe()
     End Sub
 
     Private Sub RB_Update_CheckedChanged(sender As Object, e As EventArgs) Handles RB_Update.CheckedChanged
+        If Not RB_Update.Checked Then Return
         coRTex.CalWiz.MainOption = 3
         RefreshMe()
     End Sub
 
     Private Sub RB_Refine_CheckedChanged(sender As Object, e As EventArgs) Handles RB_Refine.CheckedChanged
+        If Not RB_Refine.Checked Then Return
         coRTex.CalWiz.MainOption = 4
         RefreshMe()
     End Sub
     Private Sub RB_Floor_CheckedChanged(sender As Object, e As EventArgs) Handles RB_Floor.CheckedChanged
+        If Not RB_Floor.Checked Then Return
         coRTex.CalWiz.MainOption = 5
         RefreshMe()
     End Sub
