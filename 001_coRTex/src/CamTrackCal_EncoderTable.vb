@@ -67,8 +67,8 @@ Friend Class CamTrackCal_EncoderTable
     ' Called when mouse is moved.
     Private Sub pnlTableRender_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pnlTableRender.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left AndAlso _
-        e.X <> m_iLastMouseX AndAlso _
-        e.Y <> m_iLastMouseY Then
+        (e.X <> m_iLastMouseX OrElse _
+        e.Y <> m_iLastMouseY) Then
             m_iLastMouseX = e.X
             m_iLastMouseY = e.Y
             CamTrackCalTableRender_SetFromMouse(e.X, e.Y)
