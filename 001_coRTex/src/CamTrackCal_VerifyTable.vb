@@ -19,10 +19,10 @@ Friend Class CamTrackCal_VerifyTable
     Protected Overrides Sub RefreshForLoadOrPop()
         MyBase.RefreshForLoadOrPop()
 
-        RefreshMe()
-
         ' A fresh load or pop starts unmodified.
         bModified = False
+
+        RefreshMe()
     End Sub
 
     Public Sub RefreshMe()
