@@ -108,8 +108,7 @@ Class CamTrackCal_Wizard
         Dim pSkeleton As IntPtr = IntPtr.Zero
         Dim iFocus As Integer
         Dim iZoom As Integer
-        CamTrackCal_GetEncoderValuesBeingCalibrated(iFocus, iZoom)
-        If Not pSkeleton = IntPtr.Zero Then
+        If CamTrackCal_GetEncoderValuesBeingCalibrated(iFocus, iZoom) = 0 Then
             bmessage = "Cancel calibration of encoder position [" & iFocus & ", " & iZoom & "]?"
         End If
 
@@ -148,6 +147,7 @@ Class CamTrackCal_Wizard
         bCreated = True
 
         m_bClosingByFinishButton = False
+        Me.Cancel_Btn.Text = "Cancel"
 
         ' All page group boxes are placed at the same spot, and pages are switched only by
         ' toggling Visible.
