@@ -71,7 +71,7 @@ Friend Class CamTrak3
                 Try
                     Dim nowTime As DateTime = DateTime.Now
                     Dim stringTime As String
-                    stringTime = nowTime.ToString("yyyy/M/dd hh:mm:s.ffff")
+                    stringTime = nowTime.ToString("yyyy/M/dd HH:mm:ss.ffff")
 
                     iLineNumber += 1
                     m_FileStream.WriteLine(iLineNumber.ToString + vbTab + stringTime + vbTab + sbEncoderName.ToString + vbTab + iFocus.ToString + vbTab + iZoom.ToString)
