@@ -98,6 +98,7 @@ Class CamTrakCalAdjustmentDialog
                 btnTXUp.MouseDown
 
         ' MouseUp relies on the timer created here.
+        If (m_HoldTimer IsNot Nothing) Then m_HoldTimer.Stop()
         m_HoldTimer = New ButtonHoldTimer(Sender, Me)
         m_HoldTimer.Start()
 
@@ -117,6 +118,7 @@ Class CamTrakCalAdjustmentDialog
                 btnTYUp.MouseUp, _
                 btnTXUp.MouseUp
 
+        If (m_HoldTimer Is Nothing) Then Exit Sub
         m_HoldTimer.Stop()
         ' The interval stays 500 until the first tick, so 500 here means the button was released
         ' before any repeat fired: apply one small step as a click. After a hold, the big steps
