@@ -64,10 +64,21 @@ Friend Class CameraButtonsControl
     ''' </summary>
     Public Shared Sub ThreadSafeRefreshMe()
 
-        If My.Forms.MainForm.InvokeRequired Then
-            My.Forms.MainForm.BeginInvoke(New MethodInvoker(AddressOf My.Forms.MainForm.ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe))
+        Dim frmMain As MainForm = Nothing
+        For Each frm As Form In System.Windows.Forms.Application.OpenForms
+            If TypeOf frm Is MainForm Then
+                frmMain = DirectCast(frm, MainForm)
+                Exit For
+            End If
+        Next
+        If frmMain Is Nothing Then
+            frmMain = My.Forms.MainForm
+        End If
+
+        If frmMain.InvokeRequired Then
+            frmMain.BeginInvoke(New MethodInvoker(AddressOf frmMain.ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe))
         Else
-            My.Forms.MainForm.ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
+            frmMain.ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
         End If
     End Sub
 
