@@ -446,8 +446,8 @@ Friend Class CameraDef
     End Property
 
     ''' <summary>
-    ''' Pushes the cached pose to the camera and then redraws. Any error jumps to L0 and is dropped,
-    ''' which skips the redraw too.
+    ''' Pushes the cached pose to the camera and then redraws. Any error jumps to L0, which reloads
+    ''' the cached values from the camera, redraws and passes the error on.
     ''' </summary>
     Private Sub Commit_PO_Values() ' position and orientation
         On Error GoTo L0
@@ -464,7 +464,12 @@ Friend Class CameraDef
         dXYZ(5) = m_Roll
         Camera_SetPosition(m_Index, dXYZ)
         MainDisplay_RequestRedraw(-1)
+        Exit Sub
 L0:
+        Dim ex As Exception = Err.GetException()
+        GetValues()
+        MainDisplay_RequestRedraw(-1)
+        Throw ex
     End Sub
 
     ''' <summary>
