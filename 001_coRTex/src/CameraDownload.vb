@@ -22,6 +22,7 @@ Friend Class CameraDownload
 
     Private m_gettingStatusBarEvents As Boolean = False
     Private m_showProgressMessages As Boolean = False
+    Private m_downloading As Boolean = False
 #Region "Form Overrides"
 
     Private Class DownloadThread
@@ -220,6 +221,9 @@ Friend Class CameraDownload
     ''' Shows dialog used to select file to download to cameras.
     ''' </summary>
     Private Sub btnSelectFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFile.Click
+        If m_downloading Then
+            Return
+        End If
         If IsRealTime() Then
             MessageBox.Show("Please pause the system before starting software download", "System Must be Paused", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ElseIf ConnectedToCameras() Then
@@ -264,7 +268,12 @@ Friend Class CameraDownload
                 th = New DownloadThread(Me.dlgSelectFile.FileName, Me.CameraGroup, RaptorImageTypes.FirmwareImage)
             End If
             If Not th Is Nothing Then
-                result = th.Start()
+                m_downloading = True
+                Try
+                    result = th.Start()
+                Finally
+                    m_downloading = False
+                End Try
             Else
                 result = -1
             End If
