@@ -192,12 +192,12 @@ Friend Class CamerasControl
             MyTextEditEagleFrameRate.SetText(Eagle_GetFrameRate())
             ShutterText.SetText(Eagle_GetShutterSpeed())
 
-            RefreshSelectedCameraSettings()
-            m_bRefreshing = False
-
             ' The upper limit for both line counts comes from the backend on every refresh.
             m_MinLinesUpDown.Maximum = Cameras_GetCentMinMaxLines_MAX()
             m_MaxLinesUpDown.Maximum = Cameras_GetCentMinMaxLines_MAX()
+
+            RefreshSelectedCameraSettings()
+            m_bRefreshing = False
         Catch ex As Exception
             ' Clears the flag on failure as well, otherwise every later user edit of these
             ' controls would be silently ignored.
