@@ -185,8 +185,10 @@ Friend Class CaptureControl
             If MarkerSet_IsProp(m_iMMS) Then
 
                 gridMMS.SelectedObject = New PropDef(m_iMMS)
-                btnRedoCamTrakProp.Visible = MMS_HasCamTrakCal() AndAlso CamTrackCal_GetTableEntryCount() > 1
+                bShowRedoCamTrak = MMS_HasCamTrakCal() AndAlso CamTrackCal_GetTableEntryCount() > 1
                 btnEditProp.Visible = True
+
+                Me.MarkersTab.Visible = True
 
 
                 Me.VMarkersTab.Visible = False
@@ -1190,7 +1192,7 @@ Friend Class CaptureControl
                 Case 1, 16
                     childCount = Model_DeleteMarker(CType(childObj, MarkerDef).Index)
                 Case 2
-                    childCount = Model_DeleteVMarker(CType(childObj, VMarkerDef).Index)
+                    childCount = Model_DeleteVMarker(CType(childObj, VMarkerDef).Index - Model_GetNumberOfMarkers())
                 Case 3
                     childCount = Model_DeleteLink(CType(childObj, LinkDef).Index)
                 Case 4
