@@ -37,8 +37,8 @@ Friend Class CaptureFileOptionsPanel
         End If
 
         RefreshMe()
-        ' m_bHasGloves is only set inside RefreshMe, and only when the glove box was checked and a
-        ' .cgv file was found.
+        ' m_bHasGloves is only set inside RefreshMe, and is True only when the glove box was checked
+        ' and a .cgv file was found.
         If Not m_bHasGloves Then
             GlobalScope.SetStatusBarText(My.Resources.strCyberglovesexcludedfrompackageFilecgvnotfound, True)
         End If
@@ -47,6 +47,7 @@ Friend Class CaptureFileOptionsPanel
 
     Public Sub RefreshMe()
         FileTree.ClearAllFiles()
+        m_bHasGloves = False
 
         ' The manifest is re-read on every refresh, so options that were unchecked and checked
         ' again get their files back.
