@@ -53,6 +53,7 @@ Public Class CaptureManifest
         If m_VCFile = fileName Then m_VCFile = Nothing
         If m_AnbFile = fileName Then m_AnbFile = Nothing
         If m_ENCFile = fileName Then m_ENCFile = Nothing
+        If m_CGVFile = fileName Then m_CGVFile = Nothing
         m_AviFiles.Remove(fileName)
         m_WavFiles.Remove(fileName)
         m_CtrFiles.Remove(fileName)
@@ -661,7 +662,7 @@ Public Class CaptureManifest
         Next
 
         'Repopulate the manifest object with the retrieved marker set manifest
-        Return 0
+        Return ret
     End Function
 
     ''' <summary>
