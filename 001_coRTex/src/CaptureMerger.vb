@@ -98,7 +98,9 @@ Friend Class CaptureMerger
         If iCap < 0 Then
             Return
         End If
+        Dim oTabPage As TabPage = m_CapturesToMerge.TabPages(iCap)
         m_CapturesToMerge.TabPages.RemoveAt(iCap)
+        oTabPage.Dispose()
     End Sub
 
     Private Function GetNumberOfCapturesToMerge() As Integer
