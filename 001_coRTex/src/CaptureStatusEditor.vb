@@ -36,7 +36,14 @@ Public Class CaptureStatusEditor
     End Sub
 
     Private Sub InitializeChoices()
+        Dim oldSelectors(m_SelectorPanel.Controls.Count - 1) As Control
+        m_SelectorPanel.Controls.CopyTo(oldSelectors, 0)
         m_SelectorPanel.Controls.Clear()
+        For Each oc As Control In oldSelectors
+            Dim sel As CaptureStatusSelector = TryCast(oc, CaptureStatusSelector)
+            If sel IsNot Nothing Then RemoveHandler sel.ValueChanged, AddressOf SelectorValueChanged
+            oc.Dispose()
+        Next
         Dim nuCount As Integer = CaptureStatusConfig.GetStatusCount()
         ' With no statuses this gives an empty array, so no selectors are added.
         ReDim m_Choices(0 To nuCount - 1)
@@ -203,9 +210,10 @@ Public Class CaptureStatusEditor
                         Dim rgs As New RectangleF(0, 0, img.Width, img.Height)
                         Dim rgd As New RectangleF(pos + leftpad, toppad, w, h)
                         g.DrawImage(img, rgd, rgs, GraphicsUnit.Pixel)
-                        pos += w
+                        pos += 24
                     End If
                 Next
+                g.Dispose()
             End If
         End If
         Return resultImage
