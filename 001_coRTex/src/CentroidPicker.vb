@@ -20,8 +20,10 @@ Friend Class CentroidPicker
         ' The outer circle fills the 17 x 17 bitmap; the inner one spans pixels 6 to 10.
         g.DrawEllipse(p, New Rectangle(0, 0, 16, 16))
         g.DrawEllipse(p, New Rectangle(6, 6, 4, 4))
+        g.Dispose()
+        p.Dispose()
 
-        CreateCursor(m_CursorBmp, 9, 7)
+        CreateCursor(m_CursorBmp, MID, MID)
     End Sub
 
     Public Shared Function Create(ByVal CursorColor As Color) As Cursor
