@@ -388,6 +388,7 @@ Friend Class CheckKite
             If (rTemp = -1) Then ' not a kite camera
                 MsgBox("This is NOT a Kite camera!")
                 Me.Close()
+                Exit Sub
             End If
 
             Kite_GetRefVideoDevice(m_KiteBeingTested, s)
