@@ -28,6 +28,7 @@ Friend Class ColorsForm
 
         Label_MarkerColor = {_Label_MarkerColor_0, _Label_MarkerColor_1, _Label_MarkerColor_2, _Label_MarkerColor_3, _Label_MarkerColor_4, _Label_MarkerColor_5, _Label_MarkerColor_6, _Label_MarkerColor_7, _Label_MarkerColor_8, _Label_MarkerColor_9, _Label_MarkerColor_10, _Label_MarkerColor_11, _Label_MarkerColor_12, _Label_MarkerColor_13, _Label_MarkerColor_14, _Label_MarkerColor_15}
         Shape_Marker = {_Shape_Marker_0, _Shape_Marker_1, _Shape_Marker_2, _Shape_Marker_3, _Shape_Marker_4, _Shape_Marker_5, _Shape_Marker_6, _Shape_Marker_7, _Shape_Marker_8, _Shape_Marker_9, _Shape_Marker_10, _Shape_Marker_11, _Shape_Marker_12, _Shape_Marker_13, _Shape_Marker_14, _Shape_Marker_15}
+        bBlackBackground = DarkModeEnabled
 
         ' Both arrays must stay in slot order 0 to 15. The Tag holds the color-table index that
         ' the click handler reads back.
@@ -52,6 +53,7 @@ Friend Class ColorsForm
         ' Defaults overwrite every slot from 0 to 24, including any colors the user picked.
         LoadDefaultColors()
         SetBlackBackground(DarkModeEnabled)
+        bBlackBackground = DarkModeEnabled
         RefreshMe()
 
     End Sub
@@ -275,6 +277,7 @@ Friend Class ColorsForm
         coRTex.DarkModeEnabled = F.ReadValue("DarkMode", False)
 
         SetBlackBackground(coRTex.DarkModeEnabled)
+        bBlackBackground = coRTex.DarkModeEnabled
 
         If coRTex.DarkModeEnabled Then
             Colors_SetDarkTheme()
@@ -361,6 +364,7 @@ Friend Class ColorsForm
         coRTex.DarkModeEnabled = Me.CheckBoxDarkMode.Checked
 
         SetBlackBackground(coRTex.DarkModeEnabled)
+        bBlackBackground = coRTex.DarkModeEnabled
         If coRTex.DarkModeEnabled Then
             Colors_SetDarkTheme()
         Else
@@ -385,7 +389,7 @@ Friend Class ColorsForm
 
         Label1.ForeColor = DarkModeForeground
 
-        MainForm.DarkMode(True)
+        MainForm.DarkMode(DarkModeEnabled)
         bColorChanged = True
         MainForm.Refresh()
         bColorChanged = False
