@@ -163,8 +163,6 @@ Partial Friend Class ComposerControl
         savedCursor = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-        m_Slides.Clear()
-
         reader = New ConfigFileReader
         If (Not reader.BeginRead(strFilename, "Presentation")) Then
             MsgBox("The selected file is not a valid Motion Composer presentation.", MsgBoxStyle.OkOnly, Nothing)
@@ -175,8 +173,13 @@ Partial Friend Class ComposerControl
             If StrLen(CortexVersionStr) = 0 Then
                 MsgBox("The Motion Composer presentation you are trying to load is not compatible with this software version.", MsgBoxStyle.OkOnly, Nothing)
                 SetStatusBarText("Loading project failed", True)
+                reader.EndRead()
+                System.Windows.Forms.Cursor.Current = savedCursor
                 Return
             End If
+
+            m_Slides.Clear()
+            m_DeletedSlides.Clear()
 
             ' This must run before the slides are read. It sets m_strCurrentFolder from
             ' strFilename, and the thumbnail paths below are built from that folder.
@@ -278,10 +281,13 @@ Partial Friend Class ComposerControl
         currentFolder = strFilename.Substring(0, lastBSIndex)
 
         For Each objSlide In m_Slides
-            ' Thumbnails go to m_strCurrentFolder, not to the folder part of strFilename. For
-            ' a normal save, the UpdateCurrentPresentation call above has just moved
-            ' m_strCurrentFolder there. For a pack-and-go save it is still the project folder.
-            objSlide.GetThumbnail().Save(m_strCurrentFolder + objSlide.GetDefaultThumbnailName())
+            ' Thumbnails go to the folder part of strFilename. For a pack-and-go save that is
+            ' the package data folder, and only a copy is written there.
+            If bForPackAndGo Then
+                objSlide.GetThumbnail().ExportThumbnail(currentFolder + objSlide.GetDefaultThumbnailName())
+            Else
+                objSlide.GetThumbnail().Save(m_strCurrentFolder + objSlide.GetDefaultThumbnailName())
+            End If
         Next
 
         writer = New ConfigFileWriter
@@ -296,18 +302,21 @@ Partial Friend Class ComposerControl
                 m_Slides(i).Write(writer, bForPackAndGo)
             Next
 
-            ' This also runs for pack-and-go saves. There UpdateCurrentPresentation was
-            ' skipped, so the label keeps the current presentation name and only its "*" is
-            ' removed.
-            CurrentDirty(False)
+            ' A pack-and-go save writes only a copy, so the presentation keeps its dirty
+            ' state.
+            If Not bForPackAndGo Then
+                CurrentDirty(False)
+            End If
 
             writer.EndWrite()
 
             'Now delete thumbnail images associated with deleted slides
-            For Each objSlide As Slide In m_DeletedSlides
-                objSlide.GetThumbnail().DeleteFile()
-            Next
-            m_DeletedSlides.Clear()
+            If Not bForPackAndGo Then
+                For Each objSlide As Slide In m_DeletedSlides
+                    objSlide.GetThumbnail().DeleteFile()
+                Next
+                m_DeletedSlides.Clear()
+            End If
         End If
     End Sub
 
@@ -363,6 +372,7 @@ Partial Friend Class ComposerControl
                     SaveZipDialog.FileName = MyCopyAndReplaceSuffix(loadedPresName, "zip")
                     SaveZipDialog.InitialDirectory = m_strCurrentFolder
                     res = SaveZipDialog.ShowDialog()
+                    If res = DialogResult.Cancel Then Exit Sub
                     ParsePath(SaveZipDialog.FileName, parentDir, outputName)
                     'Here we use a temp directory because we don't know a name for the zip yet
                     Dim n As Integer = 0
@@ -483,9 +493,9 @@ Partial Friend Class ComposerControl
             Dim prog As Double
             Dim i As Integer
             For i = 0 To m_Slides.Count - 1
-                ' Example with 4 slides and totalProgress 20: i = 0 gives 5, i = 1 gives 25, i
-                ' = 2 gives 45. CInt rounds a .5 to the nearest even integer.
-                prog = (i + (1 / m_Slides.Count)) * totalProgress
+                ' Example with 4 slides and totalProgress 20: each slide adds 5. CInt rounds a
+                ' .5 to the nearest even integer.
+                prog = (1 / m_Slides.Count) * totalProgress
                 ZipMessageForm.IncrementProgressBar(CInt(prog))
                 Application.DoEvents()
                 ' The two indent steps are undone together below. m_Log keeps its indent
@@ -976,6 +986,7 @@ Partial Friend Class ComposerControl
             ' The top-level node index equals the slide index because the tree is built in
             ' m_Slides order.
             GetSlide(e.Node.Index).Name = e.Label
+            e.Node.Name = e.Label
             e.Node.Text = e.Label 'autmatically shows edited label ...
             CurrentDirty(True)
         Else
@@ -1180,7 +1191,11 @@ Partial Friend Class ComposerControl
                 menuAddFiles.Enabled = True
                 If clickedNode.Parent IsNot Nothing Then 'Cursor is on a file node
                     menuRemoveFile.Enabled = True
-                    m_iContextMenuSlideSelection = clickedNode.Parent.Index
+                    Dim slideNode As TreeNode = clickedNode
+                    Do While slideNode.Parent IsNot Nothing
+                        slideNode = slideNode.Parent
+                    Loop
+                    m_iContextMenuSlideSelection = slideNode.Index
                     m_iContextMenuFileSelection = clickedNode.Index
                 Else 'Cursor is on a slide node
                     m_iContextMenuSlideSelection = clickedNode.Index
