@@ -35,11 +35,7 @@ Class ConfigFileReader
             m_Reader = XmlReader.Create(fileName, settings)
 
             ' ReadNode names the root after the node the reader currently stands on.
-            If m_Reader.Read Then
-                m_Root = ReadNode(Nothing)
-            Else
-                m_Root = Nothing
-            End If
+            m_Root = ReadNode(Nothing)
             m_Reader.Close()
 
             If rootName Is Nothing Then
@@ -49,6 +45,8 @@ Class ConfigFileReader
             End If
             Return True
         Catch e As Exception
+        Finally
+            If m_Reader IsNot Nothing Then m_Reader.Close()
         End Try
 
         Return False
