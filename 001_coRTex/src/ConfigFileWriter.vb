@@ -64,15 +64,21 @@ Class ConfigFileWriter
             Return
         End If
 
-        WriteNode(m_Writer, m_Root)
-        m_Writer.Flush()
-        m_Writer.Close()
-        Cleanup()
+        Try
+            WriteNode(m_Writer, m_Root)
+            m_Writer.Flush()
+        Finally
+            m_Writer.Close()
+            Cleanup()
+        End Try
     End Sub
     ''' <summary>
     ''' Discards the tree; the XML is never written.
     ''' </summary>
     Sub CancelWrite()
+        If m_Writer IsNot Nothing Then
+            m_Writer.Close()
+        End If
         Cleanup()
     End Sub
     Private Sub Cleanup()
