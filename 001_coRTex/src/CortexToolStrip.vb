@@ -389,12 +389,13 @@ Public Class CortexToolStrip
         Dim items As Integer = m_defItems.Length
 
         m_ButtonStrip.Items.Clear()
+        m_customButtons.Clear()
 
         ' Only items captured by InitToolStrip are re-added.
         For i = 0 To items - 1
             'Set visibility of objects
             Dim item As ToolStripItem = m_defItems(i)
-            item.Enabled = m_defVisible(i)
+            SetItemUserEnabled(item, m_defVisible(i))
 
             m_ButtonStrip.Items.Add(item)
         Next
