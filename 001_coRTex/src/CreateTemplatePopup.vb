@@ -63,6 +63,7 @@ Friend Class CreateTemplatePopup
         If type = ModelSkeleton.SKELETON_PROP Then
             Visible = False
             MeasurePropPopup.LoadOrPop()
+            Return
         End If
 
         Dim modelName As StringBuilder
