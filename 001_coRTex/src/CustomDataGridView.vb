@@ -7,14 +7,15 @@ Friend Class CustomDataGridView
     End Sub
 
     ''' <summary>
-    ''' Every key, Enter included, goes to ProcessDialogKey with only its key code, dropping
-    ''' modifiers.
+    ''' Enter goes to ProcessDialogKey with its modifiers; every other key keeps the grid's
+    ''' own handling.
     ''' </summary>
     Protected Overrides Function ProcessDataGridViewKey(ByVal keyData As KeyEventArgs) As Boolean
         If (keyData.KeyCode = Keys.Enter) Then
+            Return MyBase.ProcessDialogKey(keyData.KeyData)
         End If
 
-        Return MyBase.ProcessDialogKey(keyData.KeyCode)
+        Return MyBase.ProcessDataGridViewKey(keyData)
 
     End Function
 
