@@ -18,6 +18,10 @@ Friend Class CybergloveConnectForm
     ''' index plus one.
     ''' </summary>
     Dim nSelectedIndex As Integer = 2
+    ''' <summary>
+    ''' Copied from the glove check marks on each connect click, indexed by device.
+    ''' </summary>
+    Dim bGloveChecked() As Boolean = {}
 
     Private MyDevicesControl As DevicesControl
 
@@ -106,10 +110,17 @@ Friend Class CybergloveConnectForm
     End Sub
 
     ''' <summary>
-    ''' Runs each time the form gains focus. Clearing the items also clears their check marks.
+    ''' Runs each time the form gains focus. The glove check marks are kept across the rebuild.
     ''' </summary>
     Private Sub CybergloveConnectForm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+        Dim bChecked(Me.ListBoxGloves.Items.Count - 1) As Boolean
+        For nIDX As Integer = 0 To bChecked.Length - 1
+            bChecked(nIDX) = Me.ListBoxGloves.GetItemChecked(nIDX)
+        Next
         Me.RefreshMe()
+        For nIDX As Integer = 0 To Math.Min(bChecked.Length, Me.ListBoxGloves.Items.Count) - 1
+            Me.ListBoxGloves.SetItemChecked(nIDX, bChecked(nIDX))
+        Next
     End Sub
     Private Sub CybergloveConnectForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.ComboBox1.Items.Clear()
@@ -141,9 +152,9 @@ Friend Class CybergloveConnectForm
             ' Assume success. Any checked glove still disabled after the wait clears this flag.
             bAllAreConnected = True
             For nGloveIDX As Integer = 0 To nMocapDeviceNum - 1
-                ' Compares item text, so two gloves with the same name and status count as checked
-                ' together. The device count is read once, before the loop.
-                If (Me.ListBoxGloves.CheckedItems.Contains(Me.ListBoxGloves.Items(nGloveIDX))) Then
+                ' Uses the check marks copied at the connect click, by index. The device count is
+                ' read once, before the loop.
+                If (nGloveIDX < bGloveChecked.Length AndAlso bGloveChecked(nGloveIDX)) Then
                     Me.Invoke(Sub() Me.ListBoxGloves.SelectedIndex = nGloveIDX)
                     Dim GloveNameBuilder As New System.Text.StringBuilder(256)
                     MocapDevices_GetDeviceName(nGloveIDX, GloveNameBuilder)
@@ -208,6 +219,11 @@ Friend Class CybergloveConnectForm
             End If
             ' Read on the UI thread, because the worker must not touch the combo box.
             nSelectedIndex = ComboBox1.SelectedIndex
+            Dim bChecked(Me.ListBoxGloves.Items.Count - 1) As Boolean
+            For nIDX As Integer = 0 To bChecked.Length - 1
+                bChecked(nIDX) = Me.ListBoxGloves.GetItemChecked(nIDX)
+            Next
+            bGloveChecked = bChecked
             Me.btnConnectAll.Text = "Cancel Connect"
             ConnectThread = New System.Threading.Thread(New ThreadStart(AddressOf ConnectFunction))
             ConnectThread.Start()
