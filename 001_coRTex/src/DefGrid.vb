@@ -805,6 +805,7 @@ Friend Class DefGrid
             Dim rowDef As Def = Me.GetRowDef(Grid.Rows(e.RowIndex))
             ' hidden defs can be renamed by double clicking on the name
             If TypeOf rowDef Is HideableDef AndAlso (CType(rowDef, HideableDef).IsHidden) Then
+                Grid.Rows(e.RowIndex).Cells(1).Value = rowDef.Name
             End If
         End If
     End Sub
@@ -836,6 +837,7 @@ Friend Class DefGrid
             ' Add a new def if an enter press occurred on the last line
             If Me.CanAddRows AndAlso m_bEnterPressed AndAlso e.RowIndex = Grid.RowCount - 1 Then
             Else
+                m_bEnterPressed = False
                 Exit Sub
             End If
         End If
@@ -932,7 +934,7 @@ Friend Class DefGrid
             Dim rect As Rectangle = Grid.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, True)
 
             ' get all the active defs and put them in a list to pass around
-            Dim aDef(Grid.SelectedRows.Count - 1) As Def
+            Dim aDef(Grid.Rows.Count - 1) As Def
             Dim bReadOnly As Boolean = False
             Dim ind As Integer = 0
             For row = Grid.Rows.Count - 1 To 0 Step -1
