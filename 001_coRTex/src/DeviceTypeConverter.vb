@@ -30,9 +30,8 @@ Class GenericDevice
 
         'Get the device property count
         Dim ipropertyCount As Integer = DEV_GetPropertiesCount(m_DeviceHandle)
-        ' VB arrays are declared by upper bound, so this has ipropertyCount + 1 slots. The last
-        ' slot, and the slot of any property whose type is not mapped, stays Nothing.
-        Dim aDescriptors(ipropertyCount) As PropertyDescriptor
+        ' Only properties whose type is mapped are added to this list.
+        Dim aDescriptors As New List(Of PropertyDescriptor)
         Dim i As Integer
         ' One buffer is reused for every property name.
         Dim osb As New StringBuilder(256)
@@ -72,11 +71,11 @@ Class GenericDevice
             End Select
 
             If targetType <> GetType(GenericDevice) Then
-                aDescriptors(i) = New GenericDevicePropertyDescriptor(Me.m_DeviceHandle, propName, targetType)
+                aDescriptors.Add(New GenericDevicePropertyDescriptor(Me.m_DeviceHandle, propName, targetType))
             End If
 
         Next
-        Return New PropertyDescriptorCollection(aDescriptors)
+        Return New PropertyDescriptorCollection(aDescriptors.ToArray())
 
     End Function
 
