@@ -83,7 +83,7 @@ Friend Class DirectoryBrowser
 
     Public Shared Sub WriteSettings(ByVal Writer As ConfigFileWriter)
         Writer.BeginGroup("MyFolders")
-        Writer.WriteValue("NumberOfFolders", MainDisplay_AnimateFrame3D() + m_MyFolders.Count)
+        Writer.WriteValue("NumberOfFolders", m_MyFolders.Count)
 
         Dim i As Integer = 0
         For Each sPath As String In m_MyFolders
@@ -134,6 +134,7 @@ Friend Class DirectoryBrowser
                     currentRoot = AddNode(New DirectoryInfo(folder.Path), libraryRoot.Nodes, CType(folder, ShellObject).Name)
                     m_SearchRoots.Add(currentRoot)
                 Next
+                library.Dispose()
             Next
         End If
 

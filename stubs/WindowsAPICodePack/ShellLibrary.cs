@@ -27,7 +27,7 @@ namespace Microsoft.WindowsAPICodePack.Shell
         public string Path { get; }
     }
 
-    public class ShellLibrary : IEnumerable<ShellFileSystemFolder>
+    public class ShellLibrary : IEnumerable<ShellFileSystemFolder>, IDisposable
     {
         private readonly List<ShellFileSystemFolder> m_folders;
 
@@ -57,5 +57,8 @@ namespace Microsoft.WindowsAPICodePack.Shell
 
         public IEnumerator<ShellFileSystemFolder> GetEnumerator() => m_folders.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
+
+        /// <summary>The folder list is plain memory: nothing to release.</summary>
+        public void Dispose() { }
     }
 }
