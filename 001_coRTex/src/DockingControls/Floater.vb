@@ -46,6 +46,7 @@ Partial Friend Class Floater
     ''' </summary>
     Protected Overrides Sub OnMove(ByVal e As System.EventArgs)
         If Me.IsDisposed Then Exit Sub
+        MyBase.OnMove(e)
         Dim p As Point = Cursor.Position
         Dim pc As Point = Me.PointToClient(p)
         If pc.Y < -21 OrElse pc.Y > 0 Then Exit Sub
@@ -56,7 +57,6 @@ Partial Friend Class Floater
         Else
             SetOverlay(c, p)
         End If
-        MyBase.OnMove(e)
     End Sub
     ''' <summary>
     ''' Closing is always cancelled and turned into docking, so the form is hidden and reused, never
@@ -237,6 +237,7 @@ Partial Friend Class Floater
         End If
         If _dockManager.Overlay.Dock <> DockStyle.None Then
             _dockManager.Overlay.Bounds = r
+            _dockManager.Overlay.DockHostControl = c
         Else
             _dockManager.Overlay.Hide()
         End If
