@@ -35,7 +35,10 @@ Inherits coRTex.SmartForm
 
     Private Sub PopulateComboBoxValues()
         If EditTarget Is Nothing Then Exit Sub
-        If ComboBoxBaudRate.Items.Count > 0 Then Exit Sub          ' If more than one device has been added, lists will already be populated and we don't want to do it again
+        If ComboBoxBaudRate.Items.Count > 0 Then          ' If more than one device has been added, lists will already be populated and we don't want to do it again
+            ComboBoxCOMPort.SelectedIndex = ComboBoxCOMPort.FindString(EditTarget.ComPort.Name)
+            Exit Sub
+        End If
 
         If ComboBoxCOMPort.Items.Count = 0 Then
             Dim i As Int32
@@ -140,7 +143,7 @@ Inherits coRTex.SmartForm
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         If EditTarget Is Nothing Then Exit Sub
         ' The port name goes to the device before the other settings are pushed.
-        coRTex.EVaRT_dll_Declarations.Encoder_SetPortName(ComboBoxCOMPort.SelectedItem.ToString(), EditTarget.Handle)
+        If ComboBoxCOMPort.SelectedItem IsNot Nothing Then coRTex.EVaRT_dll_Declarations.Encoder_SetPortName(ComboBoxCOMPort.SelectedItem.ToString(), EditTarget.Handle)
         SetEditTargetToCurrentSettings()
 
         MainForm.ctlDevicesPanel.RebuildMe()
@@ -153,8 +156,10 @@ Inherits coRTex.SmartForm
         If EditTarget IsNot Nothing Then coRTex.EVaRT_dll_Declarations.Encoder_RemoveLiveEncoderDevice(EditTarget.Handle)
         ' Cancelling the close keeps the form alive so ShowOrPop can show it again. The live
         ' device is still removed.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub ComboBoxProtocol_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxProtocol.SelectedIndexChanged
