@@ -95,9 +95,11 @@ Module EncoderClasses
 
         Public ReadOnly Property Name() As String
             Get
-                ' Reading Name refreshes every cached field from the device and resets the
-                ' property order to the PopulateValues layout.
-                Me.PopulateValues()
+                ' Reading Name refreshes the reference name from the device and leaves the
+                ' property order as it is.
+                Dim tmpString As New StringBuilder(260)
+                Encoder_GetReferenceName(tmpString, m_Handle)
+                m_ReferenceName = tmpString.ToString
                 Name = m_ReferenceName
             End Get
         End Property
@@ -254,6 +256,8 @@ Module EncoderClasses
 
             End Get
             Set(ByVal Value As BaudDef)
+                ' The NONE entry carries no rate, so nothing is written for it.
+                If Value.Value < 0 Then Exit Property
                 Me.m_BaudRate = Value.Value
                 Encoder_SetBaudRate(Me.m_BaudRate, Me.Handle)
             End Set
@@ -396,12 +400,13 @@ Module EncoderClasses
         End Function
 
         ''' <summary>
-        ''' Only the cached list is searched, so a match is possible only after GetStandardValues
-        ''' has filled it. A match returns the shared instance from that list.
+        ''' The cached list is searched, and it is filled first if GetStandardValues has not yet
+        ''' run. A match returns the shared instance from that list.
         ''' </summary>
         Protected Overrides Function DoConvertFrom(ByVal value As String) As Object
             Try
                 Dim i As Integer
+                If BaudRates.Length = 0 Then GetStandardValues(Nothing)
                 For i = 0 To BaudRates.Length - 1
                     If BaudRates(i).Name = value Then
                         Return BaudRates(i)
@@ -515,6 +520,7 @@ Module EncoderClasses
         Protected Overrides Function DoConvertFrom(ByVal value As String) As Object
             Try
                 Dim i As Integer
+                If StopBitsValues.Length = 0 Then GetStandardValues(Nothing)
                 For i = 0 To StopBitsValues.Length - 1
                     If StopBitsValues(i).Name = value Then
                         Return StopBitsValues(i)
@@ -623,6 +629,7 @@ Module EncoderClasses
         Protected Overrides Function DoConvertFrom(ByVal value As String) As Object
             Try
                 Dim i As Integer
+                If ParityValues.Length = 0 Then GetStandardValues(Nothing)
                 For i = 0 To ParityValues.Length - 1
                     If ParityValues(i).Name = value Then
                         Return ParityValues(i)
@@ -811,6 +818,7 @@ Module EncoderClasses
         Protected Overrides Function DoConvertFrom(ByVal value As String) As Object
             Try
                 Dim i As Integer
+                If ProtocolValues.Length = 0 Then GetStandardValues(Nothing)
                 For i = 0 To ProtocolValues.Length - 1
                     If ProtocolValues(i).Name = value Then
                         Return ProtocolValues(i)
