@@ -43,9 +43,13 @@ Class EncoderSelector
     End Sub
 
     Private Sub cboAnalogChannel_DropDown(sender As Object, e As EventArgs) Handles cboEncoder.DropDown
-        ' The list is rebuilt on every open so new encoders appear, and passing Nothing clears the
-        ' current selection.
-        RepopulateEncoderList(Nothing)
+        ' The list is rebuilt on every open so new encoders appear, and the current selection is
+        ' kept by its port.
+        Dim selectedPort As String = Nothing
+        If (cboEncoder.SelectedIndex >= 0) Then
+            selectedPort = DirectCast(cboEncoder.Items(cboEncoder.SelectedIndex), ComboItem).Text
+        End If
+        RepopulateEncoderList(selectedPort)
     End Sub
 #End Region
 
