@@ -84,6 +84,7 @@ Friend Class EventGraphsPopup : Inherits SmartForm
     Private Sub LayoutEventButtons()
         For Each b As Button In m_EventButtons
             Me.Controls.Remove(b)
+            b.Dispose()
         Next
         m_EventButtons.Clear()
 
@@ -236,10 +237,11 @@ Friend Class EventGraphsPopup : Inherits SmartForm
 
         Dim c As Color = evt.Color
 
-        Dim b As Brush = New SolidBrush(c)
+        Using b As Brush = New SolidBrush(c)
         ' Draws a 2 pixel colour bar inset 2 pixels from each side and 4 pixels from the bottom.
         ' For example, a button 80 by 25 gets a bar at (2, 21) sized 76 by 2.
         e.Graphics.FillRectangle(b, OffsetColorBar, btn.Height - OffsetColorBar * 2, btn.Width - OffsetColorBar * 2, OffsetColorBar)
+        End Using
     End Sub
 
 
