@@ -84,7 +84,7 @@ Class EventMarkerSetNamePropertyEditorControl
 
     Public ReadOnly Property IsEditorFocused() As Boolean Implements DevComponents.DotNetBar.IPropertyValueEditor.IsEditorFocused
         Get
-            Return Focused
+            Return ContainsFocus
         End Get
     End Property
 
