@@ -30,6 +30,7 @@ Friend Class EventScriptPropertyEditorControl
     Public Property EditValue() As Object Implements DevComponents.DotNetBar.IPropertyValueEditor.EditValue
         Get
             Dim EventDef As EventDef = EventDefPopup.GetFirstSelectedObject
+            If EventDef Is Nothing Then Return Nothing
             ' The getter reads the stored script from the event, not the text box, so the grid
             ' sees what was actually saved.
             Return EventDef.Script
@@ -74,7 +75,7 @@ Friend Class EventScriptPropertyEditorControl
 
     Public ReadOnly Property IsEditorFocused() As Boolean Implements DevComponents.DotNetBar.IPropertyValueEditor.IsEditorFocused
         Get
-            Return Focused
+            Return ContainsFocus
         End Get
     End Property
 
@@ -126,6 +127,7 @@ Friend Class EventScriptPropertyEditorControl
 
     Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEdit.Click
         Dim EventDef As EventDef = EventDefPopup.GetFirstSelectedObject
+        If EventDef Is Nothing Then Exit Sub
 
         frmSky.SkyForm_Show(RemovePathSymbols(EventDef.Script))
     End Sub
