@@ -6,7 +6,9 @@ Module ExcelDataFile
         If Not IO.File.Exists(DataFilePath) Then Throw New Exception("Metadata file not found: " & DataFilePath)
 
         Dim Reader = New StreamReader(DataFilePath)
-        Dim xlsFile As ExcelPackage = New ExcelPackage(New FileInfo(ExcelFilePath))
+        Dim xlsFile As ExcelPackage = Nothing
+        Try
+        xlsFile = New ExcelPackage(New FileInfo(ExcelFilePath))
         Dim LineNumber = 0
         Do
             LineNumber += 1
@@ -43,9 +45,11 @@ Module ExcelDataFile
             End If
         Loop
 
-        Reader.Close()
         xlsFile.Save()
-        xlsFile.Dispose()
+        Finally
+            Reader.Close()
+            If xlsFile IsNot Nothing Then xlsFile.Dispose()
+        End Try
         xlsFile = Nothing
         GC.Collect()
     End Sub
