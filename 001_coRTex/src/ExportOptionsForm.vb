@@ -119,6 +119,8 @@ Partial Friend Class ExportOptionsForm
         EVaRT_dll_Declarations.Filename_GetDirectory(filenameBuffer.ToString(), filenameBuffer)
         OriginalDirLabel.Text = filenameBuffer.ToString()
         ExportDirLabel.Text = My.Forms.MainForm.ExportsDir
+        ExportDirOption.Checked = m_Options.bUseExportDir
+        OriginalDirOption.Checked = m_Options.bUseExportDir = False
 
         cbTrimVCX.Checked = m_Options.bTrimVCX
         cbTrimANB.Checked = m_Options.bTrimANB
@@ -153,7 +155,6 @@ Partial Friend Class ExportOptionsForm
                 If eventSender Is _Option_Frames_0 Then
                     Check_AutoSelectFrames.Enabled = False
                 Else
-                    m_Options.bSaveAllFrames = False
                     If EVaRT_dll_Declarations.PostTimeCode_GetStandard() <> 0 Then
                         Check_AutoSelectFrames.Enabled = True
                     End If
