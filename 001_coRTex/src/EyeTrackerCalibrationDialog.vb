@@ -34,7 +34,7 @@ Friend Class EyeTrackerCalibrationDialog
                 Dim devSubType As AsyncDeviceType = ADD_GetDeviceType(-1, i)
                 Dim devType As Integer = ADD_GetDeviceType(-1, i)
                 Dim IsEyeTracker As Integer = DEV_TypeIsEyeTracker(devType)
-                If IsEyeTracker Then
+                If IsEyeTracker <> 0 AndAlso i = CType(cboDevice.SelectedItem, Tuple(Of String, Integer)).Item2 Then
                     Dim NumDevs = DEV_GetDeviceCount(devSubType)
                     If NumDevs > 0 Then
                         eyeTrackerCnt += 1
@@ -110,8 +110,8 @@ Friend Class EyeTrackerCalibrationDialog
         Dim prtString As String = "Frame " + CStr(Pt.iFrame + 1)
         prtString += "     Gaze Dir Left  = (" + CStr(Pt.GazeDir_L(0)) + ", " + CStr(Pt.GazeDir_L(1)) + ", " + CStr(Pt.GazeDir_L(2)) + ")" + vbCrLf
         prtString += "     Gaze Dir Right = (" + CStr(Pt.GazeDir_R(0)) + ", " + CStr(Pt.GazeDir_R(1)) + ", " + CStr(Pt.GazeDir_R(2)) + ")" + vbCrLf
-        prtString += "   Segment PO Left  = (" + CStr(Pt.EyePO_L.x) + ", " + CStr(Pt.EyePO_L.y) + ", " + CStr(Pt.EyePO_L.z) + ", " + CStr(Pt.EyePO_L.ax) + ", " + CStr(Pt.EyePO_L.ay) + ", " + CStr(Pt.EyePO_L.ax) + ")" + vbCrLf
-        prtString += "   Segment PO Right = (" + CStr(Pt.EyePO_R.x) + ", " + CStr(Pt.EyePO_R.y) + ", " + CStr(Pt.EyePO_R.z) + ", " + CStr(Pt.EyePO_R.ax) + ", " + CStr(Pt.EyePO_R.ay) + ", " + CStr(Pt.EyePO_R.ax) + ")" + vbCrLf
+        prtString += "   Segment PO Left  = (" + CStr(Pt.EyePO_L.x) + ", " + CStr(Pt.EyePO_L.y) + ", " + CStr(Pt.EyePO_L.z) + ", " + CStr(Pt.EyePO_L.ax) + ", " + CStr(Pt.EyePO_L.ay) + ", " + CStr(Pt.EyePO_L.az) + ")" + vbCrLf
+        prtString += "   Segment PO Right = (" + CStr(Pt.EyePO_R.x) + ", " + CStr(Pt.EyePO_R.y) + ", " + CStr(Pt.EyePO_R.z) + ", " + CStr(Pt.EyePO_R.ax) + ", " + CStr(Pt.EyePO_R.ay) + ", " + CStr(Pt.EyePO_R.az) + ")" + vbCrLf
         prtString += "  Target Marker Pos = (" + CStr(Pt.MarkerPos(0)) + ", " + CStr(Pt.MarkerPos(1)) + ", " + CStr(Pt.MarkerPos(2)) + ")" + vbCrLf
         Return prtString
     End Function
@@ -194,6 +194,7 @@ Friend Class EyeTrackerCalibrationDialog
         Dim g As System.Drawing.Graphics = lstPoints.CreateGraphics()
         Dim maxlength As Integer = g.MeasureString( _
                                         lstPoints.Items(lstPoints.Items.Count - 1).ToString(), lstPoints.Font).Width
+        g.Dispose()
         lstPoints.HorizontalExtent = maxlength
         Return maxlength
 
