@@ -147,6 +147,7 @@ Class FadeBox
         Dim i As Integer
         Dim sleepTime As Integer
 
+        Try
         'we are going to use invoke() to thread across to the Form/GUI thread
 
         '#####################################
@@ -212,6 +213,12 @@ Class FadeBox
             Me.Invoke(m_SetOpacity_Delegate, i / m_nSteps)
 
         Next i
+
+        Catch ex As ObjectDisposedException
+            ' The box was closed while the thread slept; there is nothing left to fade.
+        Catch ex As InvalidOperationException
+            ' The box's window handle is already gone; there is nothing left to fade.
+        End Try
 
     End Sub
 
