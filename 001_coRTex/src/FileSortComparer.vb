@@ -43,6 +43,11 @@ Class FileSortComparer
                         Return 1
                     End If
                     j = 0
+                    If s1.Chars(i) < s2.Chars(i) Then
+                        Return -1
+                    ElseIf s1.Chars(i) > s2.Chars(i) Then
+                        Return 1
+                    End If
                 Else
                     If s2.Chars(i) >= "0" And s2.Chars(i) <= "9" Then Return 1
                     If s1.Chars(i) < s2.Chars(i) Then
@@ -78,6 +83,13 @@ Class FileSortComparer
                     If s1.Chars(nMin) >= "0" And s1.Chars(nMin) <= "9" Then Return 1
                 ElseIf n1 < n2 Then
                     If s2.Chars(nMin) >= "0" And s2.Chars(nMin) <= "9" Then Return -1
+                End If
+                d1 = CDbl(s1.Substring(k, j))
+                d2 = CDbl(s2.Substring(k, j))
+                If d1 < d2 Then
+                    Return -1
+                ElseIf d1 > d2 Then
+                    Return 1
                 End If
             End If
         End If
