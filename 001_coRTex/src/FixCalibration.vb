@@ -514,6 +514,7 @@ Partial Friend Class FixCalibration
 			m_iNextStep = 100000
 		Else
 			' Let the user try again
+			m_iNextStep = Steps.CheckFinalCalibration
 			Invoke(Sub() UpdateBody(Nothing, "Calibrating the system failed: " + strLastDiagnostic + vbNewLine + "Press 'Next' to try again." + vbNewLine + "Press 'Cancel' to exit."))
 
 			' Something must be visible
