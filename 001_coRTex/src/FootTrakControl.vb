@@ -197,10 +197,10 @@ Friend Class FootTrakControl
             Return False
         End If
 
-        ' Fields are joined with bare commas and nothing is escaped. A comma typed into the name,
-        ' ID, height, weight or notes adds extra fields, and the reader then rejects the whole
-        ' file. Height and weight are written as typed, not as the parsed numbers.
-        Dim outString As String = txtName.Text + "," + txtID.Text + "," + txtHeight.Text + "," + txtWeight.Text + ","
+        ' Fields are joined with bare commas. Commas in the name and ID are written as semicolons;
+        ' the notes are last, so the reader keeps any commas in them. Height and weight are
+        ' written as typed, not as the parsed numbers.
+        Dim outString As String = txtName.Text.Replace(",", ";") + "," + txtID.Text.Replace(",", ";") + "," + txtHeight.Text + "," + txtWeight.Text + ","
         ' A failed TryParse leaves the DateTime at its default value, which equals Nothing here.
         ' The date field is then left empty but its comma is still written.
         If dDOB <> Nothing Then
@@ -233,7 +233,7 @@ Friend Class FootTrakControl
 
         Try
             Dim strInData As String = File.ReadAllText(FileName)
-            Dim ary As String() = strInData.Split(","c)
+            Dim ary As String() = strInData.Split(New Char() {","c}, 7)
 
             ' The file must hold exactly 7 fields. Any other count leaves the controls untouched
             ' and returns False.
