@@ -76,6 +76,10 @@ Friend Class ForcePlateConfigPopup
         m_CalKyowaButton.Visible = False
 
 
+        Dim savedPlates As sForcePlate() = DirectCast(m_ForcePlates.Clone(), sForcePlate())
+        Dim savedStatus As ForcePlateStatus() = DirectCast(m_PlateStatus.Clone(), ForcePlateStatus())
+        Dim savedNumPlates As Integer = m_NumPlates
+
         Dim numDeleted As Integer = 0
         ' Walks backwards so shifting later entries left never moves an unvisited entry below i.
         ' Example: 4 plates with 1 and 2 removed: i=2 pulls 3 into 2, i=1 pulls it into 1, and the
@@ -103,6 +107,10 @@ Friend Class ForcePlateConfigPopup
         ' filters are not sent.
         If result <> 0 Then
             MsgBox("Error applying force plate configuration.", MsgBoxStyle.OkOnly, Nothing)
+            m_ForcePlates = savedPlates
+            m_PlateStatus = savedStatus
+            m_NumPlates = savedNumPlates
+            m_CalKyowaButton.Visible = (Kyowa_Exists)
             Exit Sub
         End If
 
@@ -435,6 +443,9 @@ Friend Class ForcePlateConfigPopup
                 SetStatusBarText("Calibration Completed", True)
             Else
                 SetStatusBarText("Error Calibrating", True)
+                FreeMemory(ppData)
+                Cursor.Current = Cursors.Default
+                Exit Sub
             End If
 
             FillStructArrayFromIntPtr(m_ForcePlates, ppData)
