@@ -144,9 +144,12 @@ Class ForcePlateEditor
 
                     For j As Integer = 0 To m_Plate.AsyncDevice.Length - 1
                         ' AsyncDevice is null-padded, and comparison stops at the first null. The
-                        ' stored name only has to match the start of a device name. If several
+                        ' stored name must match the whole device name. If several
                         ' devices match, the last one becomes the selection.
-                        If m_Plate.AsyncDevice(j) = ChrW(0) Then Exit For ' Short circuit at the first char of the string
+                        If m_Plate.AsyncDevice(j) = ChrW(0) Then ' Short circuit at the first char of the string
+                            bMatches = (j = item.Item1.Length)
+                            Exit For
+                        End If
                         If j >= item.Item1.Length OrElse m_Plate.AsyncDevice(j) <> item.Item1(j) Then
                             bMatches = False
                             Exit For
@@ -391,7 +394,9 @@ Class ForcePlateEditor
     End Sub
 
     Private Sub UIToPlate()
-        m_Plate.Type = typeListOrdering(m_TypeInput.SelectedIndex)
+        If m_TypeInput.SelectedIndex >= 0 Then
+            m_Plate.Type = typeListOrdering(m_TypeInput.SelectedIndex)
+        End If
         m_Plate.ScaleFactor = m_ScaleInput.Text
         m_Plate.Width = m_WidthInput.Text
         m_Plate.Length = m_LengthInput.Text
