@@ -29,8 +29,8 @@ Friend Class ForcePlateSelector
     End Sub
 
     Private Sub cboPlates_DropDown(sender As Object, e As EventArgs) Handles cboPlates.DropDown
-        ' Opening the list reselects the first plate whenever any plates exist.
-        RepopulatePlateList(0)
+        ' Opening the list keeps the current plate, or selects the first plate when none is selected.
+        RepopulatePlateList(If(cboPlates.SelectedIndex >= 0, cboPlates.SelectedIndex, 0))
     End Sub
 
     Public Overrides Sub ResetUIToDefaults()
