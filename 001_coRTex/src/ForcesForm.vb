@@ -173,7 +173,7 @@ Friend Class ForcesForm
     Private Sub ForcesGrid_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ForcesGrid.CellContentClick
 
         ' Column 1 holds each plate's Zero button.
-        If e.ColumnIndex <> 1 Then Return
+        If e.ColumnIndex <> 1 OrElse e.RowIndex < 0 Then Return
         If (ForcePlates_GetAutozero() = 2) Then 'Only applicable if GetAutoZero is MANUAL
             ForcePlates_StoreForcePlateOffsets(e.RowIndex)
             RefreshMe()
