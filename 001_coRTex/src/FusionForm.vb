@@ -31,6 +31,9 @@ Friend Class FusionForm
     Dim iMax_Objects As Integer
 	
     Dim m_DataObject As DataObject
+
+    ' Full paths of listed objects that were added from outside the current folder.
+    Dim m_objectPaths As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 	
 	
 	'dragging
@@ -293,9 +296,9 @@ Friend Class FusionForm
         If listObjects.Items.Count >= iMax_Objects Then
             Exit Sub
         Else
-            If Not (str_Renamed.EndsWith(m_strFileFilters(FileFilters.PROJECT)) Or _
-                    str_Renamed.EndsWith(m_strFileFilters(FileFilters.PROP)) Or _
-                    str_Renamed.EndsWith(m_strFileFilters(FileFilters.MARS))) Then
+            If Not (StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.PROJECT)) Or _
+                    StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.PROP)) Or _
+                    StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.MARS))) Then
                 Exit Sub
             End If
         End If
@@ -319,6 +322,11 @@ Friend Class FusionForm
 		
 		If FindObject(strFName) < 0 Then
             listObjects.Items.Add(strFName)
+            If bFullPath Then
+                m_objectPaths(strFName) = strFullPath
+            Else
+                m_objectPaths.Remove(strFName)
+            End If
         End If
     End Sub
 	
@@ -412,6 +420,14 @@ Friend Class FusionForm
 			listObjects.Items(fromIdx) = tmp
 			listObjects.SetSelected(toIdx, True)
 		End If
+    End Sub
+
+    Private Sub CloseQuietly(ByVal obj As IDisposable)
+        If obj Is Nothing Then Exit Sub
+        Try
+            obj.Dispose()
+        Catch
+        End Try
     End Sub
 
     Private Function StringEndsWith(ByVal strInput As String, ByVal strEnding As String) As Boolean
@@ -526,6 +542,7 @@ ErrorHandler:
         Exit Function
 
 ErrorHandler:
+        CloseQuietly(ofile)
         WriteObjectGroupToFile = False
         Exit Function
     End Function
@@ -563,6 +580,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        CloseQuietly(ifile)
     End Sub
 	
     Private Function IsRunning() As Boolean
@@ -617,7 +635,9 @@ ErrorHandler:
         LoadObject = False
         If (idx >= 0) And (idx < listObjects.Items.Count) And (idx < iMax_Objects) Then
             Dim strFullPath As String
-            strFullPath = CurDir() & "\" & listObjects.Items(idx).ToString
+            If Not m_objectPaths.TryGetValue(listObjects.Items(idx).ToString, strFullPath) Then
+                strFullPath = CurDir() & "\" & listObjects.Items(idx).ToString
+            End If
             If File.Exists(strFullPath) Then
                 Dim result As Integer
                 result = EVaRT_dll_Declarations.Orion_AddMarkerSet(-3, strFullPath)
@@ -688,7 +708,7 @@ ErrorHandler:
         Dim strFile As String
         ' Option Strict Off allows the Object item to be assigned to a String.
         strFile = cboMRU.SelectedItem
-		Dim strFullPath As String = CurDir() & "\" & strFile
+		Dim strFullPath As String = IO.Path.Combine(CurDir(), strFile)
 		
         If Not File.Exists(strFullPath) Then
             SetStatusMessage(strFile & " doesn't exist in the current folder", MessageTypes.MsgWarn)
@@ -705,7 +725,7 @@ ErrorHandler:
         ClearObjectList()
 
         ' Repopulate from selected MRU item
-        AddObjectsFromFusionFile(strFile)
+        AddObjectsFromFusionFile(strFullPath, True)
 
         ' Reload objects into DLL
         LoadObjectsIntoDLL()
