@@ -491,13 +491,14 @@ Friend Class GaitControl
     Private Sub WriteStudyOverviewToFile(FileName As String, Study As GaitStudyOverview)
 
         '// Construct CSV text
-        Dim sData As String = Study.PatientName & "," & Study.PatientNumber & "," & Study.PatientGender & "," & Study.PatientAge & "," & Study.PatientHeight & "," & Study.PatientWeight & ","
+        Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
+        Dim sData As String = CsvField(Study.PatientName) & "," & CsvField(Study.PatientNumber) & "," & Study.PatientGender & "," & Study.PatientAge & "," & Study.PatientHeight.ToString(inv) & "," & Study.PatientWeight.ToString(inv) & ","
         ' An unset date is written as an empty field. Reading it back fails to parse, gives
         ' MinValue and shows as blank, so the round trip holds.
         If Study.StudyDate <> Date.MinValue Then
             sData = sData & Study.StudyDate.ToShortDateString()
         End If
-        sData = sData & "," & Study.Technician & "," & Study.Diagnosis & "," & Study.PatientLtFootLen & "," & Study.PatientRtFootLen
+        sData = sData & "," & CsvField(Study.Technician) & "," & CsvField(Study.Diagnosis) & "," & Study.PatientLtFootLen.ToString(inv) & "," & Study.PatientRtFootLen.ToString(inv)
 
         Try
             ' Any existing file is overwritten. A failure is only reported, so the caller goes on
@@ -509,12 +510,26 @@ Friend Class GaitControl
 
     End Sub
 
+    Private Function CsvField(s As String) As String
+        ' Only a field that would not read back as it is gets quotes.
+        If s Is Nothing OrElse (s.IndexOf(","c) < 0 AndAlso Not s.StartsWith("""")) Then Return s
+        Return """" & s.Replace("""", """""") & """"
+    End Function
+
     Private Function ReadStudyOverviewFromFile(FileName As String, ByRef Study As GaitStudyOverview) As Boolean
 
         Try
             Dim sData As String = IO.File.ReadAllText(FileName)
             '// Parse the CSV text
-            Dim Words As String() = sData.Split(Chr(44))
+            Dim Words As String()
+            Using p As New TextFieldParser(New IO.StringReader(sData))
+                p.TextFieldType = FieldType.Delimited
+                p.SetDelimiters(",")
+                p.HasFieldsEnclosedInQuotes = True
+                p.TrimWhiteSpace = False
+                Words = p.ReadFields()
+            End Using
+            Dim inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
             ' Files with 9 fields still load; fields 9 and 10 (foot lengths) are read only when
             ' present, and extra fields are ignored.
             If Words.Length < 9 Then
@@ -528,13 +543,13 @@ Friend Class GaitControl
                     ' PushStudyOverviewIntoUI shows as a blank field.
                     Case 2 : Int32.TryParse(Words(2), Study.PatientGender)
                     Case 3 : Int32.TryParse(Words(3), Study.PatientAge)
-                    Case 4 : Single.TryParse(Words(4), Study.PatientHeight)
-                    Case 5 : Single.TryParse(Words(5), Study.PatientWeight)
+                    Case 4 : Single.TryParse(Words(4), Globalization.NumberStyles.Float, inv, Study.PatientHeight)
+                    Case 5 : Single.TryParse(Words(5), Globalization.NumberStyles.Float, inv, Study.PatientWeight)
                     Case 6 : Date.TryParse(Words(6), Study.StudyDate)
                     Case 7 : Study.Technician = Words(7)
                     Case 8 : Study.Diagnosis = Words(8)
-                    Case 9 : Single.TryParse(Words(9), Study.PatientLtFootLen)
-                    Case 10 : Single.TryParse(Words(10), Study.PatientRtFootLen)
+                    Case 9 : Single.TryParse(Words(9), Globalization.NumberStyles.Float, inv, Study.PatientLtFootLen)
+                    Case 10 : Single.TryParse(Words(10), Globalization.NumberStyles.Float, inv, Study.PatientRtFootLen)
 
                 End Select
             Next i
