@@ -548,7 +548,7 @@ Partial Module GlobalScope
     ''' Keeps bits 0..15. For example, &amp;H12345678 gives &amp;H5678.
     ''' </summary>
     Public Function GetLoWord(ByRef l As Integer) As Short
-        GetLoWord = l And &HFFFF
+        GetLoWord = CShort((l And &H7FFF) - (l And &H8000))
     End Function
 
     ''' <summary>
@@ -852,6 +852,9 @@ Partial Module GlobalScope
     Public Function IsUrl(ByRef str_Renamed As String) As Boolean
         IsUrl = False
         If Left(str_Renamed, 5) = "http:" Then
+            IsUrl = True
+        End If
+        If Left(str_Renamed, 6) = "https:" Then
             IsUrl = True
         End If
         If Left(str_Renamed, 4) = "www." Then
@@ -1179,12 +1182,12 @@ Partial Module GlobalScope
     ''' rounded to two decimals, so 3.14159 becomes "3.14".
     ''' </summary>
     Private Function FormatForDisplay(ByVal val As Double) As String 'used for triple val only!
-        Dim str As String = val.ToString
+        Dim str As String = val.ToString(System.Globalization.CultureInfo.InvariantCulture)
         Dim idx As Integer = str.IndexOf("."c)
         If idx < 0 Then
             Return str
         Else
-            Return Format(val, "#0.00")
+            Return val.ToString("#0.00", System.Globalization.CultureInfo.InvariantCulture)
         End If
     End Function
     ''' <summary>
