@@ -35,7 +35,7 @@ Friend Class GloveDofDef
             sDofName = sbTemp.ToString()
 
             ' Get the rest of the values
-            sbTemp.Remove(0, sbTemp.Length - 1)
+            sbTemp.Remove(0, sbTemp.Length)
 
             ' Get the sensor name
             Dim iSensorIndex As Integer
@@ -45,7 +45,7 @@ Friend Class GloveDofDef
             EVaRT_dll_Declarations.MocapDevices_GetGloveSensorAssignedToModelDof(iDeviceID, iDofIndex, iSensorIndex, iSubSensorIndex)
             EVaRT_dll_Declarations.MocapDevices_GetSensorName(iDeviceID, iSensorIndex, iSubSensorIndex, sbTemp)
             sSensorName = sbTemp.ToString()
-            sbTemp.Remove(0, sbTemp.Length - 1)
+            sbTemp.Remove(0, sbTemp.Length)
 
             ' Save off the cal max and min
             dCalMin = EVaRT_dll_Declarations.MocapDevices_GetCalMin(iDeviceID, iSensorIndex, iSubSensorIndex)
