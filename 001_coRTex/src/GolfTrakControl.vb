@@ -232,7 +232,8 @@ Friend Class GolfTrakControl
 
         ' The field order (name, ID, height, weight, hand, DOB, study date, notes) must match the
         ' indexes read back in ReadStudyOverviewFromFileIntoUI.
-        Dim fileContents As String = txtName.Text + "," + txtID.Text + "," + txtHeight.Text + "," + txtWeight.Text + ","
+        ' A comma in the name or ID is written as ChrW(31) and turned back on reading.
+        Dim fileContents As String = txtName.Text.Replace(",", ChrW(31)) + "," + txtID.Text.Replace(",", ChrW(31)) + "," + subjectHeight.ToString(System.Globalization.CultureInfo.InvariantCulture) + "," + subjectWeight.ToString(System.Globalization.CultureInfo.InvariantCulture) + ","
         If rbLeft.Checked Then
             fileContents &= "Left,"
         Else
@@ -270,14 +271,14 @@ Friend Class GolfTrakControl
             Dim fields() As String = fileContents.Split(New Char() {","c}, 8)
             ' A missing file throws and a short file fails this check, and both return False.
             If fields.Length = 8 Then
-                txtName.SetText(fields(0))
-                txtID.SetText(fields(1))
+                txtName.SetText(fields(0).Replace(ChrW(31), ","))
+                txtID.SetText(fields(1).Replace(ChrW(31), ","))
 
                 ' A failed parse leaves 0, so a bad stored height shows as "0".
-                Double.TryParse(fields(2), subjectHeight)
+                Double.TryParse(fields(2), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, subjectHeight)
                 txtHeight.SetText(subjectHeight.ToString)
 
-                Double.TryParse(fields(3), subjectWeight)
+                Double.TryParse(fields(3), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, subjectWeight)
                 txtWeight.SetText(subjectWeight.ToString)
                 ' Option Compare Text makes this test case-insensitive, and any other value falls
                 ' back to right-handed.

@@ -183,8 +183,9 @@ Friend Class LiftTrakControl
         End If
 
         ' Fields are written in the order Name,ID,Height,Weight,DOB,Date,Notes, which
-        ' ReadStudyOverviewFromFileIntoUI depends on.
-        Dim SubjectInfoString As String = txtName.Text + "," + txtID.Text + "," + txtHeight.Text + "," + txtWeight.Text + ","
+        ' ReadStudyOverviewFromFileIntoUI depends on. A comma in the name or ID is written as
+        ' ChrW(31) and turned back on reading.
+        Dim SubjectInfoString As String = txtName.Text.Replace(",", ChrW(31)) + "," + txtID.Text.Replace(",", ChrW(31)) + "," + txtHeight.Text + "," + txtWeight.Text + ","
         ' MinValue means the date failed to parse. Its field is left empty, but the comma is kept
         ' so the line still has 7 fields.
         If (SubjectDOB <> DateTime.MinValue) Then
@@ -211,14 +212,15 @@ Friend Class LiftTrakControl
         Try
             Dim FileContents As String = System.IO.File.ReadAllText(FileName)
 
-            ' Limit the split to 7 so the trailing Notes field can hold commas. Any comma in an
-            ' earlier field shifts every later field by one.
+            ' Limit the split to 7 so the trailing Notes field can hold commas. Commas in the name
+            ' and ID are stored as ChrW(31); a comma in any other earlier field shifts every later
+            ' field by one.
             Dim ContentsParsed() As String = FileContents.Split(New Char() {","c}, 7)
             ' Fewer than 7 fields leaves the UI untouched and returns False. A missing or
             ' unreadable file lands in the empty Catch and also returns False.
             If ((ContentsParsed.Length = 7)) Then
-                txtName.SetText(ContentsParsed(0))
-                txtID.SetText(ContentsParsed(1))
+                txtName.SetText(ContentsParsed(0).Replace(ChrW(31), ","))
+                txtID.SetText(ContentsParsed(1).Replace(ChrW(31), ","))
                 Dim PatientHeight As Double
                 ' A value that fails to parse leaves 0, so the box shows "0" rather than staying
                 ' blank.
