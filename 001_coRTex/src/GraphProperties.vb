@@ -75,7 +75,7 @@ Class GraphProperties
         Dim vRetVal As Object = Nothing
 
         For iPage = 0 To iCount - 1
-            UserGraphs_GetProperty("ScriptFile", vRetVal)
+            UserGraphs_GetGraphPageProperty(iPage, "ScriptFile", vRetVal)
             Dim sScriptFile As String = CStr(vRetVal)
 
             Dim bCheck As Boolean = ScriptInterop.CheckIfScriptShouldBeReCompiled(sScriptFile, sFilename)
@@ -401,9 +401,7 @@ Class GraphProperties
             For i As Integer = 0 To Count - 1
                 RunningList(i) = TreeView1.SelectedNodes(i).Tag
             Next
-            If PropertyGrid1.SelectedObjects IsNot Nothing Then
-                PropertyGrid1.SelectedObjects = RunningList
-            End If
+            PropertyGrid1.SelectedObjects = RunningList
         End If
 
     End Sub
@@ -575,21 +573,21 @@ Class GraphProperties
 
         ' The page image is written to a file named after the page's ScriptFile and then read
         ' back. Pages that share a script file therefore write the same file.
-        Dim sFilename As String = g_UserFilesDir & "\Graphs\" & m_ActiveGraphPage.ScriptFile & "_PrintImage.bmp"
+        Dim sFilename As String = g_UserFilesDir & "\Graphs\" & IO.Path.GetFileName(m_ActiveGraphPage.ScriptFile) & "_PrintImage.bmp"
         UserGraphs_SaveImage(sFilename)
 
-        Dim bm As Image
-        bm = Image.FromFile(sFilename)
+        Using bm As Image = Image.FromFile(sFilename)
 
-        ' A printer Graphics works in hundredths of an inch by default, so the Print values are
-        ' taken as inches. A PrintLeft of 1.5 places the image 150 units, which is 1.5 inches,
-        ' from the left edge.
-        e.Graphics.DrawImage(
-            bm,
-            100 * m_ActiveGraphPage.PrintLeft,
-            100 * m_ActiveGraphPage.PrintTop,
-            100 * m_ActiveGraphPage.PrintWidth,
-            100 * m_ActiveGraphPage.PrintHeight)
+            ' A printer Graphics works in hundredths of an inch by default, so the Print values are
+            ' taken as inches. A PrintLeft of 1.5 places the image 150 units, which is 1.5 inches,
+            ' from the left edge.
+            e.Graphics.DrawImage(
+                bm,
+                100 * m_ActiveGraphPage.PrintLeft,
+                100 * m_ActiveGraphPage.PrintTop,
+                100 * m_ActiveGraphPage.PrintWidth,
+                100 * m_ActiveGraphPage.PrintHeight)
+        End Using
     End Sub
 
     Private Sub TreeView1_BeforeCellEdit(sender As Object, e As CellEditEventArgs) Handles TreeView1.BeforeCellEdit
@@ -642,7 +640,10 @@ Class GraphProperties
     End Sub
 
     Sub mnuSaveGraphsFile_Click(sender As Object, e As EventArgs) Handles mnuSaveGraphsFile.Click
-        If StrLen(m_DescFilename) = 0 Then ButtonSaveLayout_Click(Nothing, Nothing)
+        If StrLen(m_DescFilename) = 0 Then
+            ButtonSaveLayout_Click(Nothing, Nothing)
+            Exit Sub
+        End If
         If FileIsReadonly(m_DescFilename) Then
             MsgBox("Not saved because the existing file is ReadOnly!", vbCritical, Nothing)
             Exit Sub
@@ -763,10 +764,10 @@ Class GraphProperties
             Handles mnuDeletePage.Click
 
         UserGraphs_DeletePage()
-        Me.RefreshMe()
         If UserGraphs_GetNumberOfGraphPages() = 0 Then
             m_DescFilename = ""
         End If
+        Me.RefreshMe()
     End Sub
 
     Private Sub mnuPrintGraphImage_Click(
@@ -804,6 +805,7 @@ Class GraphProperties
         Try
             UserGraphs_SaveData(SaveFileDialog1.FileName, bSelectedRange)
         Catch ex As Exception
+            MsgBox("Graph data not saved: " & ex.Message, vbCritical, Nothing)
         End Try
     End Sub
 
@@ -835,8 +837,10 @@ Class GraphProperties
             ' DoEvents lets the minimized forms leave the screen before the image is saved.
             Application.DoEvents()
             UserGraphs_SaveImage(strFilename)
-            MainForm.RestoreAllSmartForms()
         Catch ex As Exception
+            MsgBox("Graph image not saved: " & ex.Message, vbCritical, Nothing)
+        Finally
+            MainForm.RestoreAllSmartForms()
         End Try
     End Sub
 
