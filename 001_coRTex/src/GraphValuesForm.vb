@@ -48,7 +48,9 @@ Friend Class GraphValuesForm
             vParent = Nothing
             kGraph = KineticsGraph_GetCurrentGraph()
             n = KineticsGraph_GetChildren(kGraph, vParent)
-            n = KineticsGraph_GetChildren(vParent(0), vParent)
+            If Not IsNothing(vParent) Then
+                n = KineticsGraph_GetChildren(vParent(0), vParent)
+            End If
 
             If Not IsNothing(vParent) Then
                 For i = LBound(vParent) To UBound(vParent)
@@ -57,14 +59,17 @@ Friend Class GraphValuesForm
                         n = KineticsGraph_GetProperty(vParent(i), "Y Axis Label", sHeader)
                         nColumns = GraphGrid.Columns.Add(sHeader, sHeader)
                         GraphGrid.Columns(nColumns).Width = nColumnWidth
+                        GraphGrid.Columns(nColumns).Tag = vParent(i)
                     End If
                 Next
             End If
 
             vNames = Nothing
-            n = KineticsGraph_GetSeriesList(vParent(0), vNames)
+            If Not IsNothing(vParent) Then
+                n = KineticsGraph_GetSeriesList(vParent(0), vNames)
+            End If
 
-            If n >= 0 Then
+            If Not IsNothing(vNames) AndAlso n >= 0 Then
                 nCols = UBound(vNames) + 1
 
                 If (nCols > 0) Then
@@ -102,7 +107,7 @@ Friend Class GraphValuesForm
             ' One entry per row and per value column; the Name column is excluded.
             ReDim IDMatrix(nRows - 1, nCols - 1)
             For k = 0 To nCols - 1
-                n = KineticsGraph_GetSeriesList(vParent(k), vNames)
+                n = KineticsGraph_GetSeriesList(GraphGrid.Columns(k + 1).Tag, vNames)
                 For j = 0 To nRows - 1
                     ' Each row's Tag picks the same series index from every column's series list.
                     IDMatrix(j, k) = vNames(GraphGrid.Rows(j).Tag)
