@@ -197,23 +197,17 @@ Friend Class GraphicsDisplay
         Select Case strType
             Case "1 Pane"
                 iConfig = PaneConfiguration.SinglePane
-            Case "2 Panes (bottom/top)"
-            Case "2 Panes: Top/Bottom"
+            Case "2 Panes (bottom/top)", "2 Panes: Top/Bottom"
                 iConfig = PaneConfiguration.TopBottom
-            Case "2 Panes (left/right)"
-            Case "2 Panes: Left/Right"
+            Case "2 Panes (left/right)", "2 Panes: Left/Right"
                 iConfig = PaneConfiguration.LeftRight
-            Case "3 Panes (Split top)"
-            Case "3 Panes: Split Top"
+            Case "3 Panes (Split top)", "3 Panes: Split Top"
                 iConfig = PaneConfiguration.SplitTop
-            Case "3 Panes (split bottom)"
-            Case "3 Panes: Split Bottom"
+            Case "3 Panes (split bottom)", "3 Panes: Split Bottom"
                 iConfig = PaneConfiguration.SplitBottom
-            Case "3 Panes (split left)"
-            Case "3 Panes: Split Left"
+            Case "3 Panes (split left)", "3 Panes: Split Left"
                 iConfig = PaneConfiguration.SplitLeft
-            Case "3 Panes (split right)"
-            Case "3 Panes: Split Right"
+            Case "3 Panes (split right)", "3 Panes: Split Right"
                 iConfig = PaneConfiguration.SplitRight
             Case "4 Panes"
                 iConfig = PaneConfiguration.FourPanes
@@ -394,14 +388,15 @@ Friend Class GraphicsDisplay
                     splitterDistances(0) = splitterFractions(0) * SplitContainer_MainDisplay.Height
                     splitterDistances(2) = splitterFractions(2) * SplitContainer_MainDisplay.Width
                 Case PaneConfiguration.SplitLeft
-                    splitterDistances(0) = splitterFractions(0) * SplitContainer_MainDisplay.Height
-                    splitterDistances(1) = splitterFractions(1) * SplitContainer_MainDisplay.Width
+                    splitterDistances(0) = splitterFractions(0) * SplitContainer_MainDisplay.Width
+                    splitterDistances(1) = splitterFractions(1) * SplitContainer_MainDisplay.Height
                 Case PaneConfiguration.SplitRight
                     splitterDistances(0) = splitterFractions(0) * SplitContainer_MainDisplay.Width
                     splitterDistances(2) = splitterFractions(2) * SplitContainer_MainDisplay.Height
                 Case PaneConfiguration.FourPanes
                     splitterDistances(0) = splitterFractions(0) * SplitContainer_MainDisplay.Width
                     splitterDistances(1) = splitterFractions(1) * SplitContainer_MainDisplay.Height
+                    splitterDistances(2) = splitterFractions(2) * SplitContainer_MainDisplay.Height
             End Select
         Catch ex As System.Exception
             MessageBox.Show("ConvertPaneFractionsToDistances exception =  " & ex.ToString)
@@ -427,14 +422,15 @@ Friend Class GraphicsDisplay
                     splitterFractions(0) = CSng(splitterDistances(0)) / CSng(SplitContainer_MainDisplay.Height)
                     splitterFractions(2) = CSng(splitterDistances(2)) / CSng(SplitContainer_MainDisplay.Width)
                 Case PaneConfiguration.SplitLeft
-                    splitterFractions(0) = CSng(splitterDistances(0)) / CSng(SplitContainer_MainDisplay.Height)
-                    splitterFractions(1) = CSng(splitterDistances(1)) / CSng(SplitContainer_MainDisplay.Width)
+                    splitterFractions(0) = CSng(splitterDistances(0)) / CSng(SplitContainer_MainDisplay.Width)
+                    splitterFractions(1) = CSng(splitterDistances(1)) / CSng(SplitContainer_MainDisplay.Height)
                 Case PaneConfiguration.SplitRight
                     splitterFractions(0) = CSng(splitterDistances(0)) / CSng(SplitContainer_MainDisplay.Width)
                     splitterFractions(2) = CSng(splitterDistances(2)) / CSng(SplitContainer_MainDisplay.Height)
                 Case PaneConfiguration.FourPanes
                     splitterFractions(0) = CSng(splitterDistances(0)) / CSng(SplitContainer_MainDisplay.Width)
                     splitterFractions(1) = CSng(splitterDistances(1)) / CSng(SplitContainer_MainDisplay.Height)
+                    splitterFractions(2) = CSng(splitterDistances(2)) / CSng(SplitContainer_MainDisplay.Height)
             End Select
         Catch ex As System.Exception
             MessageBox.Show("ConvertPaneFractionsToDistances exception =  " & ex.ToString)
@@ -463,6 +459,7 @@ Friend Class GraphicsDisplay
             ' pixel. Example: a 100 x 80 container draws (0,0,99,79), then (1,1,97,77).
             e.Graphics.DrawRectangle(pen, New Rectangle(i, i, con.Width - 2 * i - 1, con.Height - 2 * i - 1))
         Next
+        pen.Dispose()
     End Sub
 
     ' New scheme to draw the pane backgrounds.
@@ -829,6 +826,7 @@ Friend Class GraphicsDisplay
 
             Catch ex As System.Exception
                 MessageBox.Show("An error was encountered while changing the pane configuration:" & ex.ToString)
+                SplitContainer_MainDisplay.Show()
             End Try
 
         End If
@@ -1003,8 +1001,8 @@ Friend Class GraphicsDisplay
     Public Sub UnbindPaneByIndex(iPane As Integer)
         Try
             ' Ensure we are not trying to release an already released pane
-            If iPane = GraphicsDisplay.PANE_NONE Then Return
             If iPane = SEL_PANE Then iPane = GetPanelIndexFromPane(m_SelectedPane)
+            If iPane = GraphicsDisplay.PANE_NONE Then Return
             If GetPaneDataType(iPane) = TYPE_EMPTY Then Return
 
             Dim paneIndex As Integer = iPane
@@ -1068,12 +1066,13 @@ Friend Class GraphicsDisplay
                     ' is removed here, and Clear below drops the reference.
                     Dim pane As Control = GetGraphicsPaneByIndex(iPane).m_dataTypeControl
                     GetPaneByIndex(iPane).Controls.Remove(pane)
+                    If TypeOf pane Is DocControl OrElse TypeOf pane Is WebControl Then pane.Dispose()
             End Select
 
             ' Update the panel and graphic object
             GetGraphicsPaneByIndex(iPane).Clear()
 
-            GetGraphicsPaneByIndex(paneIndex).CreateGraphics()
+            GetGraphicsPaneByIndex(paneIndex).CreateGraphics().Dispose()
             ' Invalidate repaints the pane empty. The layout manager index below is zero-based,
             ' hence paneIndex - 1.
             GetGraphicsPaneByIndex(paneIndex).Invalidate()
@@ -1520,8 +1519,8 @@ Friend Class GraphicsDisplay
 
         ' Check to see if we are within double click time
         If (timeElapsed < SystemInformation.DoubleClickTime * 10000) AndAlso
-            (e.X - m_MouseClick_X_Prev < SystemInformation.DoubleClickSize.Width) AndAlso
-            (e.Y - m_MouseClick_Y_Prev < SystemInformation.DoubleClickSize.Height) Then
+            (Math.Abs(e.X - m_MouseClick_X_Prev) < SystemInformation.DoubleClickSize.Width) AndAlso
+            (Math.Abs(e.Y - m_MouseClick_Y_Prev) < SystemInformation.DoubleClickSize.Height) Then
             ' Set the double click time and start another mouse down so we require a tripleclick or higher 
             '  in order to activate a properties sheet
             m_bDoubleClick = True
