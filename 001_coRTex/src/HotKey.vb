@@ -97,10 +97,10 @@ Partial Class HotKey : Inherits MyUserControl
     Private Shared m_TextFont As New Font("Tahoma", 8, FontStyle.Regular)
 
     ''' <summary>
-    ''' Paint builds its own brush from the same &amp;HE6CCCC value instead of reading this field,
-    ''' so the two must be changed together.
+    ''' Paint fills used tiles with a shared brush built once from this field.
     ''' </summary>
     Private Shared COLOR_BACK_USED As Color = ColorTranslator.FromOle(&HE6CCCC)
+    Private Shared m_BackUsedBrush As New SolidBrush(COLOR_BACK_USED)
     Private Shared COLOR_BACK_UNUSED As Color = Color.White
     Private Shared COLOR_BACK_SELECTED As Color = Color.White
     Private Shared COLOR_TEXT_SELECTED As Color = Color.Red
@@ -363,7 +363,7 @@ Partial Class HotKey : Inherits MyUserControl
         Else
             text_brush = Brushes.Black
             If Used() Then
-                background_brush = New SolidBrush(ColorTranslator.FromOle(&HE6CCCC))
+                background_brush = m_BackUsedBrush
             Else
                 background_brush = Brushes.White
             End If
