@@ -32,6 +32,7 @@ Module InsightControl
 
         bAutomationCapableCameraConnected = False
         iSelectedCamera = GetSelectedCamera()
+        If iSelectedCamera < 0 Then iSelectedCamera = 0
         iNumberOfCameras = Project_GetNumberOfCameras()
         For j = 0 To iNumberOfCameras - 1
             ' The search starts at the selected camera and wraps around. With 4 cameras and camera
