@@ -799,10 +799,13 @@ Friend Class JointEditorForm
 		'First, set the 'Got focus' handlers of the axis groupbox.
 		Select Case iAxis
 			Case 0
+				RemoveHandler c.GotFocus, AddressOf Axis1_GotFocus
 				AddHandler c.GotFocus, AddressOf Axis1_GotFocus
 			Case 1
+				RemoveHandler c.GotFocus, AddressOf Axis2_GotFocus
 				AddHandler c.GotFocus, AddressOf Axis2_GotFocus
 			Case 2
+                RemoveHandler c.GotFocus, AddressOf Axis3_GotFocus
                 AddHandler c.GotFocus, AddressOf Axis3_GotFocus
         End Select
         For Each subcontrol As Control In c.Controls
@@ -1351,6 +1354,7 @@ Friend Class JointEditorForm
                 ' Removing the master also frees the joint type in the same step.
                 MySegments(iSegment).Joint.JointType = SolverUtils.JointType_GetFreed(MySegments(iSegment).Joint.JointType)
                 MySegments(iSegment).Joint.Master = -1
+                Solver_SetSegment_Preview(iSegment, MySegments(iSegment))
             End If
         Else
             Dim jointType As DataTypes.SOLVER_JOINTTYPE = MySegments(iSegment).Joint.JointType
