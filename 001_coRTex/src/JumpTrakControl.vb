@@ -194,7 +194,7 @@ Friend Class JumpTrakControl
 
         ' The field order must match the reader: name, ID, height, weight, hand, DOB, study date,
         ' notes. Notes must stay last so their commas survive the split.
-        sWrite = txtName.Text & "," & txtID.Text & "," & txtHeight.Text & "," &
+        sWrite = EncodeField(txtName.Text) & "," & EncodeField(txtID.Text) & "," & txtHeight.Text & "," &
                  txtWeight.Text & ","
         If rbLeft.Checked Then
             sWrite &= "Left" & ","
@@ -227,12 +227,13 @@ Friend Class JumpTrakControl
         Try
             Dim sText As String = IO.File.ReadAllText(FileName)
             ' The limit of 8 keeps any commas in the notes, the last field, inside that field. A
-            ' comma in an earlier field shifts every later field, and a file with fewer than 8
+            ' comma in name or ID is stored as ChrW(31) and restored here; a comma in any other
+            ' earlier field shifts every later field, and a file with fewer than 8
             ' fields is rejected.
             Dim sSplit As String() = sText.Split(New Char() {","c}, 8)
             If sSplit.Length = 8 Then
-                txtName.SetText(sSplit(0))
-                txtID.SetText(sSplit(1))
+                txtName.SetText(DecodeField(sSplit(0)))
+                txtID.SetText(DecodeField(sSplit(1)))
                 Dim dHeight As Double
                 ' An unparsable value becomes 0, so the box shows "0" rather than the stored text.
                 Double.TryParse(sSplit(2), dHeight)
@@ -258,6 +259,14 @@ Friend Class JumpTrakControl
         End Try
 
         Return False
+    End Function
+
+    Private Shared Function EncodeField(s As String) As String
+        Return s.Replace(","c, ChrW(31))
+    End Function
+
+    Private Shared Function DecodeField(s As String) As String
+        Return s.Replace(ChrW(31), ","c)
     End Function
 
     Private Sub btnProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcess.Click

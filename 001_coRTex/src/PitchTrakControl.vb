@@ -201,8 +201,9 @@ Class PitchTrakControl
             Return False
         End If
 
-        ' This field order must stay in step with ReadStudyOverviewFromFileIntoUI.
-        Dim sData As String = txtName.Text & "," & txtID.Text & "," & txtHeight.Text & "," & txtWeight.Text & ","
+        ' This field order must stay in step with ReadStudyOverviewFromFileIntoUI. A comma in the
+        ' name or ID is written as ChrW(31) and turned back on reading.
+        Dim sData As String = txtName.Text.Replace(",", ChrW(31)) & "," & txtID.Text.Replace(",", ChrW(31)) & "," & txtHeight.Text & "," & txtWeight.Text & ","
 
         If rbLeft.Checked Then
             sData &= "Left" & ","
@@ -234,19 +235,20 @@ Class PitchTrakControl
 
     ''' <summary>
     ''' Fields are read back by position in the order the writer uses: name, ID, height, weight,
-    ''' hand, DOB, study date, notes. A comma typed into any field changes the count, and then the
-    ''' whole file is ignored.
+    ''' hand, DOB, study date, notes. The limit of 8 keeps any commas in the notes, the last field,
+    ''' inside that field; a comma typed into the height or weight shifts every later field, and a
+    ''' file with fewer than 8 fields is ignored.
     ''' </summary>
     Private Function ReadStudyOverviewFromFileIntoUI(ByVal FileName As String) As Boolean
         Try
             Dim sData As String = File.ReadAllText(FileName)
-            Dim sValues() As String = sData.Split(","c)
+            Dim sValues() As String = sData.Split(New Char() {","c}, 8)
 
             ' Any count other than 8, an unreadable file or any exception returns False, and
             ' PrepareUI then clears the form.
             If sValues.Length = 8 Then
-                txtName.SetText(sValues(0))
-                txtID.SetText(sValues(1))
+                txtName.SetText(sValues(0).Replace(ChrW(31), ","))
+                txtID.SetText(sValues(1).Replace(ChrW(31), ","))
 
                 Dim ht As Double
                 ' A height that does not parse is shown as 0 rather than left blank.
