@@ -412,6 +412,9 @@ Partial Class KiteCal_Wizard
         If (cbAutoRecord.Checked) AndAlso (cbAutoRecord.Visible) Then
             Dim capName As String = "CamTrakCal_"
             Dim cam As IntPtr = New System.IntPtr(0)
+            If ComboBoxEncoder.SelectedIndex > 0 Then
+                cam = DEV_GetDevice(ComboBoxEncoder.SelectedIndex - 1, AsyncDeviceType.COMEncoder)
+            End If
 
             Dim FocusVal, ZoomVal As Integer
             CamTrackCal_GetEncoderValuesBeingCalibrated(FocusVal, ZoomVal)
