@@ -24,6 +24,7 @@ Partial Friend Class KiteControl
     Private m_Settings As New KiteControl_DiagnosticSettings
     Private m_LastMMS As String = Nothing
     Private m_KiteChecker As CheckKite = Nothing
+    Private m_KiteCheckerCamera As Integer = -1
 
     Public Sub New()
         ' This call is required by the designer.
@@ -305,7 +306,7 @@ Partial Friend Class KiteControl
                 ElseIf Not bEncoderInFRange Then
                     aDiag.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, "The focus setting is out of the calibrated range")
 
-                ElseIf (m_KiteChecker IsNot Nothing) Then
+                ElseIf (m_KiteChecker IsNot Nothing) AndAlso (iCamera = m_KiteCheckerCamera) Then
                     ' Running a check, let it do the updating of status
                     m_KiteChecker.CheckFrame()
 
@@ -455,12 +456,15 @@ Partial Friend Class KiteControl
         ' The checker stays set until its form closes. Until then, UpdateDiagnostics hands this
         ' camera's status to CheckFrame.
         m_KiteChecker = New CheckKite(Sender, CInt(Sender.CallbackData), CSng(m_Settings.RotationalNoise), CSng(m_Settings.ResidualError), m_Settings.RotationalTestLength)
+        m_KiteCheckerCamera = CInt(Sender.CallbackData)
         AddHandler m_KiteChecker.FormClosing, AddressOf Checker_Closed
         Me.OpenDialog(Sender, m_KiteChecker)
     End Sub
 
     Private Sub KiteDiagnostic_ShowCalTable(ByVal Sender As LiveStreamDiagnostic, ByVal Args As LiveStreamDiagnostic.EventArgs)
+        Kite_SetCurrentKiteCameraCal(CInt(Sender.CallbackData))
         If CamTrackCal_GetTableEntryCount() = -1 Then
+            Kite_SetCurrentKiteCameraCal(-1)
             MsgBox("This Kite does not have a CamTrak calibration. Click ""Calibrate..."" to perform one.", MsgBoxStyle.OkOnly, Nothing)
             Return
         End If
@@ -471,6 +475,7 @@ Partial Friend Class KiteControl
     Private Sub Checker_Closed(ByVal Sender As Object, ByVal Args As FormClosingEventArgs)
         ' Clearing the checker returns status updates to the normal tracking path.
         m_KiteChecker = Nothing
+        m_KiteCheckerCamera = -1
     End Sub
 
     Private Sub KiteDiagnostic_ToggleRefineCalibration(ByVal Sender As LiveStreamDiagnostic, ByVal Args As LiveStreamDiagnostic.EventArgs)
