@@ -330,6 +330,8 @@ Class KiteRefinement
     Private Sub KiteRefinement_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Any close that did not come through cancel or finish goes through the cancel prompt.
         If (Not m_bClosingFromCancelOrFinish) Then
+            ' The close is held back; DoCancel closes the dialog itself once the cancel completes.
+            e.Cancel = True
             DoCancel()
         End If
     End Sub
