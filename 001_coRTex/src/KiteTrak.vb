@@ -246,7 +246,7 @@ Partial Friend Class KiteTrak
     End Sub
 
     ''' <summary>
-    ''' Pulls every setting from the DLL into the controls. Any exception is swallowed, and the rest
+    ''' Pulls every setting from the DLL into the controls. Any exception is written to the console, and the rest
     ''' of the steps after it are skipped.
     ''' </summary>
     Sub RefreshMe()
@@ -343,7 +343,7 @@ Partial Friend Class KiteTrak
             DecimalPlacesUpDown.Value = EVaRT_dll_Declarations.SDK2_GetCamTrakDecimalPlaces()
 
         Catch ex As Exception
-
+            Console.WriteLine(ex.ToString)
         End Try
         'enables Cam Track Cal events to run again.
         m_bRefreshing = False
