@@ -97,10 +97,9 @@ Class CamTrackCal_Wizard
     End Sub
 
     Private Function ShowCancelMessage() As MsgBoxResult
-        ' In quiet mode this returns Ok, not Yes, so callers that test for Yes act as if the user
-        ' answered No: the form stays open and the collect page is kept.
+        ' In quiet mode no question is asked and the cancel goes ahead.
         If Popups_GetQuietMode() Then
-            Return MsgBoxResult.Ok
+            Return MsgBoxResult.Yes
         End If
 
         Dim bmessage As String = "Cancel calibration?"

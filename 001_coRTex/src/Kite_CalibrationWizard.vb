@@ -148,7 +148,7 @@ End Sub
 Private Function ShowCancelMessage() As MsgBoxResult
     Dim Msg As String
     If (Popups_GetQuietMode() <> 0) Then
-        Return MsgBoxResult.Ok
+        Return MsgBoxResult.Yes
     End If
 
     Msg = "Cancel calibration?"
@@ -228,6 +228,7 @@ Private Sub Initialize()
     ' Start on the choices page only when a diagnostic was supplied. Otherwise no choice is made,
     ' and later pages take their fallback branches.
     If (m_Diagnostic Is Nothing) Then
+        m_rbChoiceMade = Nothing
         m_iPage = 1
     Else
         m_iPage = 0
@@ -363,13 +364,18 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
             Dim ftThresholds(5) As Single
 
             ' With Option Strict Off the text is converted to Single implicitly. Text that is not
-            ' numeric throws here, and nothing in this handler catches it.
-            ftThresholds(0) = MinHue_TB.Text
-            ftThresholds(1) = MaxHue_TB.Text
-            ftThresholds(2) = MinSaturation_TB.Text
-            ftThresholds(3) = MaxSaturation_TB.Text
-            ftThresholds(4) = MinValue_TB.Text
-            ftThresholds(5) = MinWhiteRGB_TB.Text
+            ' numeric throws here, is reported to the user, and the wizard stays on page 2.
+            Try
+                ftThresholds(0) = MinHue_TB.Text
+                ftThresholds(1) = MaxHue_TB.Text
+                ftThresholds(2) = MinSaturation_TB.Text
+                ftThresholds(3) = MaxSaturation_TB.Text
+                ftThresholds(4) = MinValue_TB.Text
+                ftThresholds(5) = MinWhiteRGB_TB.Text
+            Catch ex As InvalidCastException
+                MsgBox("Thresholds must be numeric")
+                Exit Select
+            End Try
 
 
             CamTrackCal_SetThresholds(ftThresholds, IncludeWhitePixels_CB.Checked)
