@@ -75,7 +75,9 @@ Class Layout
 
     copy.m_iConfig = m_iConfig
     copy.m_iOnePane = m_iOnePane
-    ' m_bShowPPTools and m_sName are not copied, so the copy keeps True and an unset name.
+    ' m_bShowPPTools and m_sName are copied as well.
+    copy.m_bShowPPTools = m_bShowPPTools
+    copy.m_sName = m_sName
     Array.Copy(m_SplitterFractions, copy.m_SplitterFractions, m_SplitterFractions.Length)
     For i As Integer = 0 To m_dataViewFlags.Length - 1
       If m_dataViewFlags(i) Is Nothing Then
