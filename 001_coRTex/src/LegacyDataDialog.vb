@@ -281,11 +281,10 @@ Partial Class LegacyDataDialog
 
     Private Function GenerateImportFiles(ByVal strPrj As String, ByVal strTrx As String) As ImportFiles
         Dim strBase As String = BuildImportedBaseFileName(strTrx)
-        ' The setup name is built from the prefix and the project's base name only, with no
-        ' folder. ImportFiles then resolves it against the process's current directory. For
-        ' example, prefix "Import_" and "C:\data\walk.prj" give "Import_walk.cal" in whatever
-        ' folder is current.
-        Dim strCal As String = ImportPrefix & Path.GetFileNameWithoutExtension(strPrj) & ".cal"
+        ' The setup name is built from the prefix and the project's base name, in the project's
+        ' folder. For example, prefix "Import_" and "C:\data\walk.prj" give
+        ' "C:\data\Import_walk.cal".
+        Dim strCal As String = Path.Combine(Path.GetDirectoryName(strPrj), ImportPrefix & Path.GetFileNameWithoutExtension(strPrj) & ".cal")
         Dim strCap As String = strBase & "cap"
         Return New ImportFiles(strPrj, strTrx, strCal, strCap)
     End Function
