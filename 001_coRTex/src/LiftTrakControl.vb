@@ -200,7 +200,7 @@ Friend Class LiftTrakControl
         Try
             System.IO.File.WriteAllText(FileName, SubjectInfoString)
         Catch ex As Exception
-            MsgBox("ERROR: Could not write to " + FileName + ". Check that the folder is not read-only.")
+            If bPopupErrors Then MsgBox("ERROR: Could not write to " + FileName + ". Check that the folder is not read-only.")
             Return False
         End Try
         Return True
