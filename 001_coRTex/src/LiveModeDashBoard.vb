@@ -472,11 +472,13 @@ Friend Class LiveModeDashBoard
     ''' value back to the threads.
     ''' </summary>
     Public Sub RefreshCheckBoxes()
+        ' Tracking is read before the other boxes, whose handlers may switch it on.
+        Dim bTracking As Boolean = Threads_GetTracking() <> 0
         EnableSolvingCheckBox.Checked = Threads_GetCalcSkeleton() <> 0
         EnableIdentifyingCheckBox.Checked = Threads_GetIdentifying() <> 0
-        EnableTrackingCheckBox.Checked = Threads_GetTracking() <> 0
         EnableVMJoinCheckBox.Checked = Streaming_GetUseVMFill() <> 0
         DetectEventsCheckBox.Checked = Threads_GetDetectEvents() <> 0
+        EnableTrackingCheckBox.Checked = bTracking
     End Sub
 
     Public Sub SetCaptureName(ByVal FileName As String)
