@@ -551,6 +551,7 @@ Partial Class LiveStreamControl
 
         MainForm.ctlLiveModeDashBoard.RefreshCheckBoxes()
 
+        coRTex.Events.RunStateChangedUnsubscribe(AddressOf HandleRunStateChanged)
         coRTex.Events.DoRedrawGraphicsUnsubscribe(AddressOf RefreshMe)
 
         ' After a canceled startup the system setup is reloaded. Otherwise it is saved. Invoke
