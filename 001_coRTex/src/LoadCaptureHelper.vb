@@ -156,6 +156,8 @@ Friend Class LoadCaptureHelper
                     iret = MarkerSetTools.QuerySaveLiveModeMarkerSets(True)
 
                     If iret <> Windows.Forms.DialogResult.OK Then
+                        '// reset the current display
+                        RefreshMe()
                         Exit Sub
                     End If
 
