@@ -288,6 +288,7 @@ Friend Class MQ16_Device
             Return obj
         End Get
         Set(ByVal value As eChannel)
+            MQ16_SetProperty(m_Index, "T1", CInt(value))
             m_Enabled_T(0) = value
         End Set
     End Property
@@ -298,6 +299,7 @@ Friend Class MQ16_Device
             Return obj
         End Get
         Set(ByVal value As eChannel)
+            MQ16_SetProperty(m_Index, "T2", CInt(value))
             m_Enabled_T(1) = value
         End Set
     End Property
@@ -308,6 +310,7 @@ Friend Class MQ16_Device
             Return obj
         End Get
         Set(ByVal value As eChannel)
+            MQ16_SetProperty(m_Index, "T3", CInt(value))
             m_Enabled_T(2) = value
         End Set
     End Property
@@ -318,6 +321,7 @@ Friend Class MQ16_Device
             Return obj
         End Get
         Set(ByVal value As eChannel)
+            MQ16_SetProperty(m_Index, "T4", CInt(value))
             m_Enabled_T(3) = value
         End Set
     End Property
