@@ -435,7 +435,7 @@ Partial Class MainForm
             DialogOpen.RestoreDirectory = False
             DialogOpen.FileName = ""
             DialogOpen.InitialDirectory = CurDir()
-            DialogOpen.ShowDialog()
+            If DialogOpen.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
 
 
             ret = EVaRT_dll_Declarations.Kinetics_ImportKineticsFile(DialogOpen.FileName)
