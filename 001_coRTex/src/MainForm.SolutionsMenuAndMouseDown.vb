@@ -71,8 +71,8 @@ Partial Friend Class MainForm
         '   Save the status log
         Static bDisplayedErrorMessage As Boolean = False
         '
+        Dim s As System.IO.StreamWriter = Nothing
         Try
-            Dim s As System.IO.StreamWriter
             Static bFirstTime As Boolean = True
             Static myFile As System.IO.FileInfo = Nothing
             ' Rotation happens once per run. bFirstTime is cleared only after the new file is
@@ -111,6 +111,13 @@ Partial Friend Class MainForm
                 bDisplayedErrorMessage = True
                 MsgBox("Saving the status log failed. Verify that it is not Read-Only.", MsgBoxStyle.OkOnly, Nothing)
             End If
+        Finally
+            ' Closing flushes again and throws again after a failed write; the handle is still
+            ' released, and the failure has already been reported above.
+            Try
+                If s IsNot Nothing Then s.Close()
+            Catch
+            End Try
         End Try
 
     End Sub
