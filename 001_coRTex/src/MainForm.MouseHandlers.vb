@@ -279,7 +279,7 @@ Partial Friend Class MainForm
             Return
         End If
 
-        If e.Alt And e.Left Then 'Zoom Rect
+        If e.Alt And e.Left And (Not e.Shift) Then 'Zoom Rect
             If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = OK Then
                 m_i2dAction = 2
             End If
