@@ -254,11 +254,18 @@ Partial Friend Class MainForm
     ' ============================================================================================
     Public Sub UpdatePanelTabs()
         'Update all three tab bars here so that they match each other
-        UpdateLiveTabs()
-        ' UpdatePresTabs rebuilds PPTabs too, so after this call PPTabs holds only the composer
-        ' tab and post selection is 0, whatever mode is active.
-        UpdatePostTabs()
-        UpdatePresTabs()
+        ' The bar of the active mode is rebuilt last so it keeps the shared panels. UpdatePresTabs
+        ' rebuilds PPTabs too, so it runs only in presentation mode.
+        If (g_ProgramMode = 1) Then
+            UpdatePostTabs()
+            UpdateLiveTabs()
+        Else
+            UpdateLiveTabs()
+            UpdatePostTabs()
+            If (g_ProgramMode = 3) Then
+                UpdatePresTabs()
+            End If
+        End If
     End Sub
 
     ' ============================================================================================
