@@ -62,7 +62,7 @@ Partial Friend Class MainForm
 				
 			ElseIf iDataType = TYPE_2D Then
 				If Not GraphicsControl.DataTypeIsDisplayed(TYPE_2D) Then Exit Sub
-				Call TwoDDisplay_DrawFrame(iFrame, 1)
+				Call TwoDDisplay_DrawFrame(iFrameSet, 1)
 				'3D Updates
 			ElseIf (iDataType = TYPE_3D) Or (GetMajorType(iDataType) = TYPE_3D) Then
 				Call MainDisplay_AnimateFrame3D()
@@ -101,7 +101,7 @@ Partial Friend Class MainForm
 				'kinimation
 				For i = 1 To 4
                     If GraphicsControl.GetPaneDataType(i) = TYPE_KINETICS_GRAPHS Then
-                        If Reason = 0 Then DoKinGraphsRedraw()
+                        DoKinGraphsRedraw()
                         Exit For
                     End If
                 Next i
