@@ -344,6 +344,10 @@ Partial Friend Class MainForm
                 If changingDirectories Then UnloadFilesForDirectoryChange(NewDirReason.SaveCaptureAs)
 
                 DirectoryChanged(newWD)  ' in case an event handler messes with the dir after the change
+
+                ' Legacy import names are cleared only after a successful save.
+                g_ImportedLegacyPrjFileName = ""
+                g_ImportedLegacyTrxFileName = ""
             End If
 
             RefreshCaption()
@@ -355,10 +359,6 @@ Partial Friend Class MainForm
 
         ' Also reached after a handled exception, since the Catch does not rethrow.
         Cursor.Current = prevCursor
-        ' Reached after the save attempt, whether it succeeded or not, and after a handled
-        ' exception; the early exits above leave the legacy import names in place.
-        g_ImportedLegacyPrjFileName = ""
-        g_ImportedLegacyTrxFileName = ""
     End Sub
 
     Public Function LoadCapture(ByRef _strCaptureFile As String, ByVal bLoadCal As Boolean, ByVal bLoadVC As Boolean, Optional ByVal bForceSilent As Boolean = False) As Integer
@@ -395,16 +395,18 @@ Partial Friend Class MainForm
                        vbTab & "FileName=" & strNewFileName & vbNewLine & _
                        vbTab & "AbsoluteCaptureFilePath=" & strCaptureFile & vbNewLine & _
                        vbTab & "RelativeFilePath=" & _strCaptureFile)
+                EnableGraphics()
+                Cursor.Current = prevCursor
                 Return -1
             End Try
         End If
 
         Dim rc As Integer = Orion_Post_LoadCapture(strCaptureFile, bLoadCal)  'ok if load fails
         Dim bSilent As Boolean = bForceSilent OrElse Popups_GetQuietMode() <> 0
-        ' When silent, a nonzero rc also takes the Else branch below, so the capture is recorded
-        ' as last loaded and its tracks are processed even though the load reported an error.
-        If rc <> 0 AndAlso Not bSilent Then
-            MsgBox("Error loading capture." & vbNewLine & _
+        ' When silent, a nonzero rc only suppresses the message; the capture is not recorded
+        ' as last loaded and its tracks are not processed.
+        If rc <> 0 Then
+            If Not bSilent Then MsgBox("Error loading capture." & vbNewLine & _
                    "See status log for more information.")
         Else
             m_LastLoadedCapture = strCaptureFile
@@ -537,6 +539,8 @@ Partial Friend Class MainForm
                 MsgBox("Error Setting Current Path: " & vbNewLine & _
                        vbTab & "Directory=" & strPath & vbNewLine & _
                        vbTab & "FileName=" & strCaptureFile)
+                EnableGraphics()
+                Cursor.Current = prevCursor
                 Return -1
             End Try
         End If
@@ -586,6 +590,8 @@ Partial Friend Class MainForm
         RefreshCaption()
 
         EnableGraphics()
+
+        Return rc
     End Function
 
     Public Sub mnuMergeCapture_Action()
