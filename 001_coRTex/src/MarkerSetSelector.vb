@@ -62,4 +62,8 @@ Friend Class MarkerSetSelector
     Protected Overridable Sub MarkerSetChanged()
 
     End Sub
+
+    Private Sub cboMarkerSet_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboMarkerSet.SelectedIndexChanged
+        MarkerSetChanged()
+    End Sub
 End Class
