@@ -41,6 +41,9 @@ Module MarkerSetTools
           retVal = Orion_ReplaceMarkerSet(CONTEXT_THIS, iThisMS, fileName, False)
           bSelectNewMS = False
         End If
+      ElseIf iThisMS <> -1 Then
+        retVal = Orion_ReplaceMarkerSet(CONTEXT_THIS, iThisMS, fileName, True)
+        bSelectNewMS = False
       End If
     Else
       If iThisMS <> -1 Then
@@ -49,8 +52,8 @@ Module MarkerSetTools
       End If
     End If
     ' A new entry is added only when the file is not loaded in this context and no replace was
-    ' done here. With a forced reload and a copy only in this context, nothing is added or
-    ' replaced.
+    ' done here. With a forced reload and a copy only in this context, that copy is replaced
+    ' with reload on.
     If retVal = 0 AndAlso iThisMS = -1 AndAlso bSelectNewMS Then retVal = Orion_AddMarkerSet(CONTEXT_THIS, fileName)
     If retVal <> 0 Then
       MsgBox("Error adding MarkerSet file: " & fileName, MsgBoxStyle.OkOnly, Nothing)
@@ -180,7 +183,8 @@ Module MarkerSetTools
     If fileName.Length = 0 Then Return SaveMarkerSetAs(iContext, iMarkerSet)
     SaveMarkerSet(iContext, iMarkerSet, fileName)
 
-    ' OK is returned even if the write failed. The failure is only shown in a message box.
+    ' If the MarkerSet is still marked as edited, the write failed and Cancel is returned.
+    If Orion_MarkerSetIsEdited(iContext, iMarkerSet) Then Return DialogResult.Cancel
     Return DialogResult.OK
   End Function
 
@@ -402,14 +406,13 @@ Module MarkerSetTools
       bForceReload = res = MsgBoxResult.Yes
     End If
 
-    ' This runs even when bProceed is False. Its result is ignored, so Cancel here does not stop
-    ' the load.
+    ' This runs even when bProceed is False. Cancel here stops the load.
     If bThisMSD_HaveUnsavedChanges AndAlso Not bIncomingIsThisMainMarkerSet Then
       'Don't want user to overwrite (lose) their main MarkerSet changes when adding new MarkerSet or changing main MarkerSet.
       'After bProceed and bForceReload logic, because don't care about main MarkerSet if user is doing something else
       'because they already acknowledge likely changes by declining to overwrite or in single MarkerSet case, since not
       'adding new am losing the old.
-      QuerySaveMarkerSet(CONTEXT_THIS, thisMainMarkerSet) 'Ask about main MarkerSet changes if any
+      If QuerySaveMarkerSet(CONTEXT_THIS, thisMainMarkerSet) = DialogResult.Cancel Then bProceed = False 'Ask about main MarkerSet changes if any
     End If
   End Sub
 End Module
