@@ -31,7 +31,7 @@ Module MetricViewPrefs
     '**************************************************************************************************
     Public Function ConvertDoubleToDisplayText(ByVal dInput As Double, ByVal iType As Integer, Optional ByVal iSigFigs As Integer = 2) As String
         Dim sReturnValue As String = ""
-        Dim sFormatMe As String = "{0:#"
+        Dim sFormatMe As String = "{0:0"
         Dim sSigFigString As String = New String("0", iSigFigs)
         Dim fConvertMe As Double = 1
         Try
