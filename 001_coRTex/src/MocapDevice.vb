@@ -79,6 +79,7 @@ Friend Class MocapDevice
             If ((Value <> Me.m_bEnabled)) Then
                 If (MocapDevices_ManagedLocally(Me.GetID()) <> 0) Then
                     MocapDevices_Enable(Me.GetID(), Value)
+                    Me.m_bEnabled = Value
                 Else
                     SendEnableBroadcast(Me.GetID(), Value)
                     ' Starts the devices panel timer so the panel re-reads device state after the
