@@ -325,8 +325,9 @@ Friend Class MyTextEdit
         If m_DataType = DataType.Type_Integer Then
             If Integer.TryParse(strTemp, nTemp) = True Then
                 strTemp = nTemp.ToString()
-                Do While strTemp.Length < m_nMinDigits
-                    strTemp = "0" + strTemp
+                Dim nSign As Integer = If(nTemp < 0, 1, 0)
+                Do While strTemp.Length - nSign < m_nMinDigits
+                    strTemp = strTemp.Insert(nSign, "0")
                 Loop
             End If
         End If
