@@ -149,7 +149,7 @@ Friend Class NewSession_Popup
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim ErrorString As String
 
-        If (Not m_ParentDirInfo.Exists) Then
+        If (Not IO.Directory.Exists(ParentDirectory.Input)) Then
             MsgBox("The selected parent directory doesn't exist")
             Exit Sub
         End If
@@ -169,6 +169,9 @@ Friend Class NewSession_Popup
         End If
 
         CreateNewSession()
+        ' A failed creation leaves no session folder; the dialog stays open and reports no OK.
+        m_NewDirInfo.Refresh()
+        If Not m_NewDirInfo.Exists Then Exit Sub
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Visible = False
 
@@ -183,22 +186,33 @@ Friend Class NewSession_Popup
         Dim SMSetDirName As String
         Dim OutFileName As String
 
-        m_NewDirInfo.Create()
-        ' DirectoryInfo caches Exists; without Refresh the check below would still see the folder
-        ' as missing.
-        m_NewDirInfo.Refresh()
+        Try
+            m_NewDirInfo.Create()
+            ' DirectoryInfo caches Exists; without Refresh the check below would still see the folder
+            ' as missing.
+            m_NewDirInfo.Refresh()
 
-        If Not m_NewDirInfo.Exists Then
-            MsgBox("Unable to create the directory. Please check permissions.")
+            If Not m_NewDirInfo.Exists Then
+                MsgBox("Unable to create the directory. Please check permissions.")
+                Exit Sub
+            End If
+
+            'Copy the files to the new directory.
+            For Each item In List_SystemObjects.SelectedItems
+                SMSetDirName = m_SystemObjectsDir.FullName & "\" & item.ToString
+                OutFileName = m_NewDirInfo.FullName & "\" & item.ToString
+                IO.File.Copy(SMSetDirName, OutFileName, True)
+            Next item
+        Catch ex As Exception
+            ' Remove the partly built session folder so the same name can be used again.
+            Try
+                m_NewDirInfo.Refresh()
+                If m_NewDirInfo.Exists Then m_NewDirInfo.Delete(True)
+            Catch
+            End Try
+            MsgBox("Unable to create the new session: " & ex.Message)
             Exit Sub
-        End If
-
-        'Copy the files to the new directory.
-        For Each item In List_SystemObjects.SelectedItems
-            SMSetDirName = m_SystemObjectsDir.FullName & "\" & item.ToString
-            OutFileName = m_NewDirInfo.FullName & "\" & item.ToString
-            IO.File.Copy(SMSetDirName, OutFileName, True)
-        Next item
+        End Try
 
         'change the main directory to the new one
         MainForm.SetProgramMode(LIVEMODE)
