@@ -265,7 +265,7 @@ Friend Class NewSubject
 
         'This is getting called too often when using the schedular to scroll
         'by raw data.
-        AutoFitModel_Button.Enabled = (ResetSkeleton_CheckBox.Checked Or Template_CheckBox.Checked)
+        UpdateAutoFitButtonEnabled()
 
         Dim lHybridCanUpdateZero As Boolean
 
