@@ -815,6 +815,7 @@ Friend Class OrionObjects
 
         'Find the file in the system objects dir
         If (m_SystemObjectsDir Is Nothing) Then RefreshMe()
+        If (m_SystemObjectsDir Is Nothing) Then m_SystemObjectsDir = New IO.DirectoryInfo(g_UserFilesDir & "\SystemObjects")
         Dim sObject As String = GetSystemObjectFile(strName)
 
         'Select it in the list
