@@ -136,7 +136,7 @@ Friend Class OutputStructureSettings
         m_Inputs(9) = m_EVTFolderInput
         m_EVTFolderInput.Tag = FolderPaths.EVT
         m_Inputs(10) = m_EMGFolderInput
-        m_EMRFolderInput.Tag = FolderPaths.EMG
+        m_EMGFolderInput.Tag = FolderPaths.EMG
         m_Inputs(12) = m_EMRFolderInput
         m_EMRFolderInput.Tag = FolderPaths.EMR
         m_Inputs(11) = m_ENCFolderInput
@@ -326,7 +326,7 @@ Friend Class OutputStructureSettings
         strPath_In = ""
         For Each badPathChar In badPathChars
             If strTest.Contains(badPathChar) Then
-                strPath_In = "'" & badPathChar & "' "
+                strPath_In &= "'" & badPathChar & "' "
             End If
         Next
 
