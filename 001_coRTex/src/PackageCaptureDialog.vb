@@ -262,7 +262,7 @@ Partial Friend Class PackageCaptureDialog
         ' Each alternative key overrides the value just read only when that key is present,
         ' because the current value is passed as the default. Later keys win over earlier ones.
         options.MarkerData = reader.ReadValue("UnnamedMarkerTrbData", options.MarkerData)
-        options.MarkerData = reader.ReadValue("UnnamedMarkerTrbData", options.MarkerData)
+        options.MarkerData = reader.ReadValue("UnnamedMarkerTrcData", options.MarkerData)
         options.MarkerData = reader.ReadValue("NamedMarkerTrbData", options.MarkerData)
         options.MarkerData = reader.ReadValue("NamedMarkerTrcData", options.MarkerData)
         options.SkeletonData = reader.ReadValue("SkeletonData", options.SkeletonData)
