@@ -37,6 +37,8 @@ Class PackageManifest
         Return AllFiles
     End Function
     Protected Overridable Sub UpdateCaptureFiles()
+        m_CaptureFiles.Clear()
+
         Dim Buffer As New Text.StringBuilder(260)
         Orion_GetCaptureFilename(-4, Buffer)
 
@@ -87,8 +89,9 @@ Class PackageManifest
                 Dim s2 As New SkyScript("VBScript")
                 Dim DependenciesFound As List(Of String) = s2.GetScriptDependencies(SkyScriptFile)
 
-                ' These dependencies are added exactly as GetScriptDependencies returns them.
+                ' These dependencies are resolved to paths before adding, as for event scripts.
                 For Each DependentScript As String In DependenciesFound
+                    DependentScript = frmSky.FindScript(DependentScript, Nothing)
                     m_GraphFiles.Add(DependentScript)
                 Next
             End If
