@@ -113,6 +113,9 @@ Module PackageTools
             Catch ex As System.Exception
                 log.LogMessage("ERROR: Creating zip file failed. Uncompressed folder can be found at" &
                         vbNewLine & pZipFolder.FullName)
+                log.ChangeIndent(-1)
+                Cursor.Current = prevCursor
+                Return -1
             End Try
             log.ChangeIndent(-1)
 
