@@ -20,7 +20,12 @@ Friend Class PluginsSettings
     ''' are skipped and the group height becomes 23.
     ''' </summary>
     Public Shared Sub RefreshMe()
+        Dim oldControls(m_Me.PluginsGB.Controls.Count - 1) As Control
+        m_Me.PluginsGB.Controls.CopyTo(oldControls, 0)
         m_Me.PluginsGB.Controls.Clear()
+        For Each oldControl As Control In oldControls
+            oldControl.Dispose()
+        Next
         Dim X As Integer = 15         'X drawing coordinate
         Dim Y As Integer = 20         'Y drawing coordinate
 
