@@ -652,10 +652,13 @@ Friend Class PostProcessDashBoard
             'Ensure that the slider is never pushed off the screen due to stretching
             Dim iMaxHi As Integer = EVaRT_dll_Declarations.LoadedTracks_GetNumberOfFrames()
 
+            Dim iLoShadeX As Integer = iLoX
+            Dim iHiShadeX As Integer = iHiX
             If g_bInit Then
                 iLoNew = EVaRT_dll_Declarations.LoadedTracks_GetLowFrameLock()
                 iHiNew = EVaRT_dll_Declarations.LoadedTracks_GetHighFrameLock()
-
+                If (iLoNew > -1) Then iLoShadeX = iLoNew * (iWidthX - 1) / Math.Max(iMaxHi - 1, 1)
+                If (iHiNew < iMaxHi) Then iHiShadeX = iHiNew * (iWidthX - 1) / Math.Max(iMaxHi - 1, 1)
             End If
 
 
@@ -667,18 +670,19 @@ Friend Class PostProcessDashBoard
             ' frame count, since an unlocked high lock is Int32.MaxValue.
             If (iLoNew > -1) Then
 
-                g.FillRectangle(SliderBackBrushLocked, 0, 0, iLoX, iHeightY - 1)
+                g.FillRectangle(SliderBackBrushLocked, 0, 0, iLoShadeX, iHeightY - 1)
 
-                g.DrawRectangle(Pens.Red, 0, 0, iLoX, iHeightY - 1)
+                g.DrawRectangle(Pens.Red, 0, 0, iLoShadeX, iHeightY - 1)
 
             End If
 
             If (iHiNew < iMaxHi) Then
-                g.FillRectangle(SliderBackBrushLocked, iHiX, 0, iWidthX - iHiX - 1, iHeightY - 1)
+                g.FillRectangle(SliderBackBrushLocked, iHiShadeX, 0, iWidthX - iHiShadeX - 1, iHeightY - 1)
 
-                g.DrawRectangle(Pens.Red, iHiX, 0, iWidthX - iHiX - 1, iHeightY - 1)
+                g.DrawRectangle(Pens.Red, iHiShadeX, 0, iWidthX - iHiShadeX - 1, iHeightY - 1)
 
             End If
+            g.Dispose()
 
         End If
 
@@ -703,13 +707,14 @@ Friend Class PostProcessDashBoard
         iHeightY = TimeZoomPanel.ClientSize.Height
 
         ' E.g. a 404 px panel, 1001 frames, frame 500: 1 + 500 * 400 / 1000 = 201.
-        iNewX = 1 + iFrame * (iWidthX - 4) / (iFrames - 1)
+        iNewX = 1 + iFrame * (iWidthX - 4) / Math.Max(iFrames - 1, 1)
         'The 4 is *experimental* and ensures that the end frame is visible (but not on the extreme right edge, either).
         g = Graphics.FromHwnd(TimeZoomPanel.Handle)
 
         If m_bTimeZoomRedLineIsDrawn Then g.DrawLine(ThemePen, iOldX, 2, iOldX, iHeightY - 3)
         g.DrawLine(Pens.Red, iNewX, 2, iNewX, iHeightY - 3)
         iOldX = iNewX
+        g.Dispose()
 
         m_bTimeZoomRedLineIsDrawn = True
     End Sub
@@ -769,6 +774,7 @@ Friend Class PostProcessDashBoard
         g.DrawLine(WhitePen2, iLoX, 0, iLoX, iHeightY)
         g.DrawLine(BlackPen2, iHiX, 0, iHiX, iHeightY)
         g.DrawLine(BlackPen2, iLoX, iHeightY - 1, iHiX + 1, iHeightY - 1)
+        g.Dispose()
 
         ' The background fill above has painted over the old red line, so the flag is cleared.
         ' Otherwise TimeZoom_Update would erase at a stale x. Locks are drawn last so their
