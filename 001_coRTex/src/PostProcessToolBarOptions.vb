@@ -35,7 +35,9 @@ Class PostProcessToolBarOptions
 
 
     Private Sub Relayout()
-        IconOptionsBox.Controls.Clear()
+        For i As Integer = IconOptionsBox.Controls.Count - 1 To 0 Step -1
+            If TypeOf IconOptionsBox.Controls(i) Is CheckBox Then IconOptionsBox.Controls(i).Dispose()
+        Next
 
         Dim iTmp As ToolStripItem
 
