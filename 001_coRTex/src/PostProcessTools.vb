@@ -42,12 +42,12 @@ Module PostProcessTools
 			PostStopPopup.Show(MainForm)
 			Post_TemplateRectify(MainForm.PPToolStrip.m_TemplateRectify_Option)
 			PPT_UpdateDisplays()
-			MainForm.ThawPanelContainer()
 			MainForm.SelectionChanged()
 
 		Catch ex As Exception
 			MessageBox.Show("PPT_TemplateRectify exception = " & ex.ToString)
 		Finally
+			MainForm.ThawPanelContainer()
 			PostStopPopup.Hide()
 			MainForm.Cursor = System.Windows.Forms.Cursors.Default
 		End Try
@@ -199,6 +199,7 @@ Module PostProcessTools
 			' There is no Finally block, so the stop popup is also hidden here when an exception
 			' is thrown.
 			PostStopPopup.Hide()
+			MainForm.Cursor = Cursors.Default
 		End Try
 
 	End Sub
@@ -500,6 +501,8 @@ Module PostProcessTools
 			MainForm.Cursor = Cursors.Default
 
 		Catch ex As Exception
+			MainForm.Cursor = Cursors.Default
+			MessageBox.Show("PPT_CalculateEverything exception = " & ex.ToString)
 		End Try
 
 		' This restore sits outside the Try, so the saved quiet mode comes back even when a
@@ -571,7 +574,7 @@ Module PostProcessTools
 					End If
 				Else ' searching backwards
 					Dim iHighFrameLock As Integer
-					If LoadedTracks_GetLowFrameLock = -1 Then ' no low lock...
+					If LoadedTracks_GetHighFrameLock = System.Int32.MaxValue Then ' no high lock...
 						iHighFrameLock = LoadedTracks_GetNumberOfFrames() - 1
 					Else
 						iHighFrameLock = LoadedTracks_GetHighFrameLock
