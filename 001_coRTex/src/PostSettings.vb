@@ -96,11 +96,11 @@ Partial Friend Class PostSettings
 
         m_Me.Check_AutoCenter3D.Checked = m_bAutoCenter3D
 
-        ' These lines only ever check a box; a False flag leaves that box as it was.
-        If m_bSearchForGaps Then m_Me.Check_Gaps.Checked = True
-        If m_bSearchForSpikes Then m_Me.Check_Spikes.Checked = True
-        If m_bSearchForSwitches Then m_Me.Check_Switches.Checked = True
-        If m_bSearchForBigAccel Then m_Me.Check_BigAccel.Checked = True
+        ' Each box is set to match its flag, so a False flag clears the box.
+        m_Me.Check_Gaps.Checked = m_bSearchForGaps
+        m_Me.Check_Spikes.Checked = m_bSearchForSpikes
+        m_Me.Check_Switches.Checked = m_bSearchForSwitches
+        m_Me.Check_BigAccel.Checked = m_bSearchForBigAccel
 
         'LMAC undo
         m_Me.Option_StoreEditsDisable.Checked = PostUndo_GetActive() = 0
