@@ -85,6 +85,7 @@ Friend Class PresentationControl
         Dim _btn As EnhancedGlassButton.GlassButton
         For Each _btn In arrButtons
             Me.Controls.Remove(_btn)
+            _btn.Dispose()
         Next _btn
         arrButtons.Clear()
     End Sub
@@ -104,7 +105,7 @@ Friend Class PresentationControl
         Key = Chr(KeyCode)
 
         If KeyCode >= System.Windows.Forms.Keys.D1 And KeyCode <= System.Windows.Forms.Keys.D9 Then
-            MainForm.ctlMotionComposer.SetActiveSlide(Key)
+            MainForm.ctlMotionComposer.SetActiveSlide(CInt(Key) - 1)
         End If
         Select Case KeyCode
             Case System.Windows.Forms.Keys.P
