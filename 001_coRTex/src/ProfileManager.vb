@@ -260,11 +260,11 @@ Partial Class ProfileManager
         If initializeToFactory Then LoadDefaults(PROFILE_ALL)
 
         ' Save profile settings as the current. 
-        SaveProfile(name)
+        Dim bSaved As Boolean = SaveProfile(name)
 
         ' Refresh profile list. 
         RefreshProfileList()
-        Return True
+        Return bSaved
 
     End Function
 
@@ -340,7 +340,7 @@ Partial Class ProfileManager
         Catch ex As Exception
             Output("Some portions of the profile could not be loaded.")
             Output("Using the default values")
-            LoadDefaults(bFailure)
+            LoadDefaults(flags)
         End Try
 
     End Sub
