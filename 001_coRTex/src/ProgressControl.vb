@@ -6,8 +6,8 @@ Public Class ProgressControl
 #Region "Properties"
     Private Delegate Sub UiAction()         'Used with Invoke method
 
-    Private Shared m_AnimationThread As System.Threading.Thread = Nothing
-    Private Shared m_KeepAnimating As Boolean = False
+    Private m_AnimationThread As System.Threading.Thread = Nothing
+    Private m_KeepAnimating As Boolean = False
     Private Shared m_AnimationRate As Double = 1.0
     Private Shared m_AnimationTimeout As Int32 = 10
     Private Shared m_AnimationMessage As String = Nothing
@@ -83,8 +83,11 @@ Public Class ProgressControl
     Public Sub StopAnimation()
         If m_AnimationThread IsNot Nothing Then
             m_KeepAnimating = False
-            ' Wait for the loop to see the cleared flag and exit before dropping the thread.
-            m_AnimationThread.Join()
+            ' Wait for the loop to see the cleared flag and exit before dropping the thread,
+            ' processing messages meanwhile so its pending Invoke calls can complete.
+            Do While Not m_AnimationThread.Join(10)
+                System.Windows.Forms.Application.DoEvents()
+            Loop
             m_AnimationThread = Nothing
         End If
         ' Invoke needs a window handle, so the reset is skipped when none exists.
