@@ -160,7 +160,7 @@ Friend Class PropSegmentEditor
             m_iTranslationGizmoIndex = GizmoManager_EnableGizmo(15, iMarkerSet, "TRANSLATION")
         ElseIf iTranslateOrRotate = 2 Then
             'start the rotation gizmo
-            m_iTranslationGizmoIndex = GizmoManager_EnableGizmo(15, iMarkerSet, "ROTATION")
+            m_iRotationGizmoIndex = GizmoManager_EnableGizmo(15, iMarkerSet, "ROTATION")
         End If
 
     End Sub
