@@ -75,11 +75,12 @@ Friend Class RecordSettings
                 m_nPostTriggerMaxFileSize = value
                 Dim err As Integer = PostTrigger_SetMaxFileSize(m_nPostTriggerMaxFileSize)
                 ' A nonzero return means the buffer could not be allocated. PostTrigger_Allocate
-                ' is then called, but the cached size keeps the requested value.
+                ' is then called, and the cached size is cleared so the getter reads it from the DLL.
                 If (err <> 0) Then
                     MsgBox("Unable to allocate memory for post trigger mode." & vbLf & _
                            "Resetting to default values")
                     PostTrigger_Allocate()
+                    m_nPostTriggerMaxFileSize = -1
                 End If
             Catch ex As Exception
                 Beep()
