@@ -71,7 +71,7 @@ Friend MustInherit Class Reflective : Implements ICloneable
                 finfo.SetValue(theNew, finfo.GetValue(Me))
             Else
                 Dim cloneable As ICloneable = finfo.GetValue(Me)
-                finfo.SetValue(theNew, cloneable.Clone())
+                finfo.SetValue(theNew, If(cloneable Is Nothing, Nothing, cloneable.Clone()))
             End If
         Next
         Return theNew
