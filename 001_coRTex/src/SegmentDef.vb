@@ -464,6 +464,8 @@ Friend Class SegmentDef
             ' end.
             If Value = "Hinge" Then
                 m_sSolverSegment.Joint.JointType = DataTypes.SOLVER_JOINTTYPE.SOLVER_HINGE
+            ElseIf Value = "Slider" Then
+                m_sSolverSegment.Joint.JointType = DataTypes.SOLVER_JOINTTYPE.SOLVER_SLIDER
             ElseIf Value = "Universal" Then
                 m_sSolverSegment.Joint.JointType = DataTypes.SOLVER_JOINTTYPE.SOLVER_UNIVERSAL
             ElseIf Value = "Spherical" Then
@@ -476,6 +478,8 @@ Friend Class SegmentDef
                 m_sSolverSegment.Joint.JointType = DataTypes.SOLVER_JOINTTYPE.SOLVER_FIXED
             ElseIf Value = "Shared Hinge" Then
                 m_sSolverSegment.Joint.JointType = DataTypes.SOLVER_JOINTTYPE.SOLVER_SHAREDHINGE
+            ElseIf Value = "Shared Slider" Then
+                m_sSolverSegment.Joint.JointType = DataTypes.SOLVER_JOINTTYPE.SOLVER_SHAREDSLIDER
             ElseIf Value = "Shared Universal" Then
                 m_sSolverSegment.Joint.JointType = DataTypes.SOLVER_JOINTTYPE.SOLVER_SHAREDUNIVERSAL
             ElseIf Value = "Shared Spherical" Then
@@ -830,7 +834,7 @@ Friend Class SegmentDefConverter
         If value = My.Resources.strGLOBALCAPS Then Return New SegmentDef(-1)
 
         sbNameSpace = New StringBuilder(128)
-        For i = 0 To ModelControl_GetNumberOfSegments()
+        For i = 0 To ModelControl_GetNumberOfSegments() - 1
             ModelControl_GetSegmentName(i, sbNameSpace)
             ' The first index whose name matches exactly is returned.
             If String.Equals(value, sbNameSpace.ToString) Then
