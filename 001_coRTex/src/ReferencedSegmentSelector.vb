@@ -38,7 +38,9 @@ Friend Class ReferencedSegmentSelector
     Private Sub cboReferenceSegment_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboReferenceSegment.DropDown
         ' The reference list always offers <GLOBAL> and <PARENT> before the segments, and never
         ' <FullBody>.
-        Call RepopulateSegmentList(cboReferenceSegment, GetReferenceMarkerSet(), False, True, True)
+        Dim ciSelected As DevComponents.Editors.ComboItem = cboReferenceSegment.SelectedItem
+        Dim sSelected As String = If(ciSelected IsNot Nothing, ciSelected.Text, Nothing)
+        Call RepopulateSegmentList(cboReferenceSegment, GetReferenceMarkerSet(), False, True, True, sSelected)
     End Sub
     Public Overrides Sub ResetUIToDefaults()
 
