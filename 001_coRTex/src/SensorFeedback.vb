@@ -161,6 +161,7 @@ Friend Class SensorFeedback
     ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
     Public Sub SetValue(ByVal percentage As Double)
 
+        If (percentage < 0) Then percentage = 0 Else If (percentage > 1) Then percentage = 1
         m_Percentage = percentage
         RefreshMe()
 
