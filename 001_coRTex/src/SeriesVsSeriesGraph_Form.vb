@@ -97,6 +97,7 @@ Friend Class SeriesVsSeriesGraph_Form
         ' picking a page is ignored.
         Select Case e.Node.Level
             Case 1
+                If (e.Node.Nodes.Count = 0) Then Return
                 Node = e.Node.Nodes(0)
             Case 2
                 Node = e.Node
@@ -121,6 +122,7 @@ Friend Class SeriesVsSeriesGraph_Form
         Dim Node As Node
         Select Case e.Node.Level
             Case 1
+                If (e.Node.Nodes.Count = 0) Then Return
                 Node = e.Node.Nodes(0)
             Case 2
                 Node = e.Node
@@ -344,11 +346,13 @@ Friend Class SeriesVsSeriesGraph_Form
         End If
 
         If (iGraph <> -1) Then
+            BuildDropDownTreeNodes(m_HorizontalSeriesSelector.Nodes)
+            BuildDropDownTreeNodes(m_VerticalSeriesSelector.Nodes)
             UserGraphs_XY_GetSeries(iPage, iGraph, 0, iFileH, iGraphH, iSeriesH)
             UserGraphs_XY_GetSeries(iPage, iGraph, 1, iFileV, iGraphV, iSeriesV)
             If (iFileH <> -1) AndAlso (iGraphH <> -1) AndAlso (iSeriesH <> -1) Then
                 ' This reaches the node by position, which assumes the drop-down still matches the
-                ' stored indices. The drop-downs are built in New before the first call.
+                ' stored indices. The drop-downs are rebuilt just above for that reason.
                 m_HorizontalSeriesSelector.SelectedNode = m_HorizontalSeriesSelector.Nodes(iFileH).Nodes(iGraphH).Nodes(iSeriesH)
             Else
                 m_HorizontalSeriesSelector.SelectedNode = Nothing
