@@ -534,10 +534,12 @@ Friend Class Show3DSettings
     End Sub
 
     ''' <summary>
-    ''' This handler has neither the Initialized nor the m_bRefreshing check. It runs for any change
+    ''' This handler has the Initialized and m_bRefreshing checks. It runs for any other change
     ''' of the spinner, including changes made by code.
     ''' </summary>
     Private Sub udNearClip_ValueChanged(sender As Object, e As EventArgs) Handles udNearClip.ValueChanged
+        If Not Initialized Then Return
+        If m_bRefreshing Then Return
 
         ' The engine takes the near plane as Single. The spinner allows 1 to 1000.
         EVaRT_dll_Declarations.MainDisplay_SetNearClip(CSng(udNearClip.Value))
@@ -579,10 +581,12 @@ Friend Class Show3DSettings
 
     ''' <summary>
     ''' One click changes two buttons, so this runs twice. Each run sends the option of whichever
-    ''' button is checked at that moment. If none is checked, nothing is sent. This handler has no
-    ''' refresh guard, so RefreshDistortionOption also reaches it.
+    ''' button is checked at that moment. If none is checked, nothing is sent. This handler has the
+    ''' Initialized and refresh checks, so changes made by RefreshDistortionOption send nothing.
     ''' </summary>
     Private Sub rbDistortionOpiton_CheckedChanged(sender As Object, e As EventArgs) Handles rbNoDistortion.CheckedChanged, rbDistortGraphics.CheckedChanged, rbCorrectVideo.CheckedChanged
+        If Not Initialized Then Return
+        If m_bRefreshing Then Return
 
         ' The order of checks matters only if more than one button reads as checked. In that case
         ' no distortion wins, then graphics.
