@@ -83,8 +83,10 @@ Public Class SkinDebugForm
     ''' VisibleChanged.
     ''' </summary>
     Private Sub SkinDebugForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     ''' <summary>
