@@ -13,9 +13,9 @@
  *    under Mono shows as the plain cursor), and DeleteObject of no object fails.
  *  - Sleep (kernel32, GlobalScope.vb): waits the milliseconds asked, as the wizards, the workflow
  *    and the progress popups do between steps.
- *  - OpenProcess and GetExitCodeProcess (kernel32, Sky/SkyHelper.vb): the Sky helper that starts a
- *    program and waits for it; the process id serves as its handle, and the exit code reads
- *    STILL_ACTIVE (0x103) while the process runs.
+ *  - OpenProcess, GetExitCodeProcess and CloseHandle (kernel32, Sky/SkyHelper.vb): the Sky helper
+ *    that starts a program, waits for it and closes its handle; the process id serves as its handle,
+ *    and the exit code reads STILL_ACTIVE (0x103) while the process runs.
  * Under Mono an icon handle is a GDI+ bitmap of libgdiplus (what Icon.FromHandle takes), so the
  * icons are made and freed through libgdiplus.
  * Built by stubs/native.targets into libWin32.so; 001's App.config maps the DLL names to it. */
@@ -137,4 +137,10 @@ int GetExitCodeProcess(int hProcess, int *lpExitCode)
     else if (done == 0 || kill(hProcess, 0) == 0) *lpExitCode = 0x103;
     else *lpExitCode = 0;
     return 1;
+}
+
+/* The handle is the process id, which holds nothing to free: closing a valid one succeeds. */
+int CloseHandle(int hObject)
+{
+    return hObject > 0;
 }

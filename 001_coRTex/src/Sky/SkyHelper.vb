@@ -23,6 +23,8 @@ Public Class SkyHelper
     Private Declare Function GetExitCodeProcess Lib "kernel32" (ByVal hProcess As Integer, _
       ByRef lpExitCode As Integer) As Integer
 
+    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
+
     Const STATUS_PENDING As Integer = &H103
     Const PROCESS_QUERY_INFORMATION As Short = 1024
 
@@ -81,8 +83,8 @@ Public Class SkyHelper
 
     Public Sub GoSleep(ByRef lMilliseconds As Object)
 
-        ' i is Short, so waits above about 327 seconds overflow the counter.
-        Dim i As Short
+        ' i counts the 10 ms slices of the wait.
+        Dim i As Integer
         Dim iIntervals As Integer
 
         ' Waits are at least 10 ms, and ByRef raises the caller's variable too. The loop runs
@@ -114,10 +116,8 @@ Public Class SkyHelper
             Return -1
         End If
 
-        ' Frame indices are Short, so a recording of more than 32768 frames raises an overflow
-        ' here.
-        Dim iMaxFrame As Short = LoadedTracks_GetNumberOfFrames() - 1
-        Dim j As Short
+        Dim iMaxFrame As Integer = LoadedTracks_GetNumberOfFrames() - 1
+        Dim j As Integer
         Dim m1 As Short, m2 As Short, m3 As Short
 
         ' A start frame j needs three things: frame j-1 has no marker, frame j has one, and frame
@@ -133,7 +133,7 @@ Public Class SkyHelper
             End If
             LoadedTracks_SetFrameNumber(j)
             m2 = Context_GetMarkerPosition(iMarker, f)      'current (must spot for trajectory length)
-            If j + iLen < iMaxFrame - 1 Then
+            If j + iLen <= iMaxFrame Then
                 LoadedTracks_SetFrameNumber(j + iLen)
                 m3 = Context_GetMarkerPosition(iMarker, f)  'subsequent  (must miss for enging time)
             Else
@@ -156,7 +156,7 @@ Public Class SkyHelper
             Return -1
         End If
 
-        Dim iMaxFrame As Short
+        Dim iMaxFrame As Integer
         iMaxFrame = LoadedTracks_GetNumberOfFrames() - 1
 
         'check we will end before the end or data
@@ -165,13 +165,13 @@ Public Class SkyHelper
             swPost_SearchOneMarkerForPreGap = -1
         End If
 
-        Dim j As Short, m As Short
+        Dim j As Integer, m As Integer
         Dim lRes As Short
         Dim fFound As Boolean
         ' This looks for iLen frames with no marker followed by a spotted frame. For example, with
         ' iLen 3, frames 10 to 12 missing and 13 spotted, it returns 10 and sets the range to
         ' 10..13. The loop bound keeps j+iLen at or before the last frame.
-        For j = iFrame To iMaxFrame - iLen - 1
+        For j = iFrame To iMaxFrame - iLen
             LoadedTracks_SetFrameNumber(j + iLen)
             lRes = Context_GetMarkerPosition(iMarker, f) 'if we have found a gap
             If lRes = 0 Then                             'then
@@ -206,7 +206,7 @@ Public Class SkyHelper
             Return -1
         End If
 
-        Dim iMaxFrame As Short
+        Dim iMaxFrame As Integer
         iMaxFrame = LoadedTracks_GetNumberOfFrames() - 1
 
         'check we will end before the end or data
@@ -214,13 +214,13 @@ Public Class SkyHelper
             swPost_SearchOneMarkerForPostGap = -1
         End If
 
-        Dim j As Short, m As Short
+        Dim j As Integer, m As Integer
         Dim lRes As Short
         Dim fFound As Boolean
         ' This looks for a spotted frame followed by iLen frames with no marker. For example, with
         ' iLen 3, frame 20 spotted and 21 to 23 missing, it returns 20 and sets the range to
         ' 20..23.
-        For j = iFrame To iMaxFrame - 1
+        For j = iFrame To iMaxFrame - iLen
             LoadedTracks_SetFrameNumber(j)
             lRes = Context_GetMarkerPosition(iMarker, f) 'if we have found a gap
             If lRes = 0 Then                            'then
@@ -457,10 +457,15 @@ PROC_ERR:
         ' only from a raised error.
         ShellandWait = True
         m_objFrmProgressBar.Hide()
+        m_objFrmProgressBar.timerCover.Stop()
+        m_objFrmProgressBar.Dispose()
+        CloseHandle(hProcess)
         Exit Function
 
 error_handler:
         ShellandWait = False
+        If hProcess <> 0 Then CloseHandle(hProcess)
+        If m_objFrmProgressBar IsNot Nothing Then m_objFrmProgressBar.Dispose()
 
     End Function
 
@@ -494,9 +499,9 @@ error_handler:
         Else
             strCmd = strCmd & "\bin\TrcResample"
         End If
-        strCmd = strCmd & " " & strInputFile
+        strCmd = """" & strCmd & """ """ & strInputFile & """"
         strCmd = strCmd & " " & CInt(iHz)
-        strCmd = strCmd & " " & strOutputFile
+        strCmd = strCmd & " """ & strOutputFile & """"
 
         ShellandWait(strCmd, 60)
 
@@ -586,8 +591,8 @@ error_handler:
         ' Quiet mode is switched off again both on a stop request and at the end. Progress is
         ' reported every 500 frames, starting with frame 0.
         Popups_SetQuietMode(1)
-        Dim i As Short
-        Dim iMax As Short = LoadedTracks_GetNumberOfFrames() - 1
+        Dim i As Integer
+        Dim iMax As Integer = LoadedTracks_GetNumberOfFrames() - 1
         For i = 0 To iMax
             LoadedTracks_SetFrameNumber(i)
             Post_AutoID()
