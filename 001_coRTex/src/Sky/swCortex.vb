@@ -24,9 +24,9 @@ Partial Public Class swCortex
 
     'DEPRECATED
     Public Function swCalibration_ActiveRefinement(ByVal Value As Integer) As Integer
-        ' Values -1 through 2 pass the check here (iMax = 1). Anything else gives a message and
+        ' Values -1 through 2 pass the check here (iMax = 3). Anything else gives a message and
         ' -1.
-        If InvalidUserInput(Value, 1, "swCalibration_ActiveRefinement") = False Then
+        If InvalidUserInput(Value, 3, "swCalibration_ActiveRefinement") = False Then
             Return Calibration_ActiveRefinement(Value)
         End If
         Return (-1)
@@ -125,7 +125,7 @@ Partial Public Class swCortex
         ' Both checks use And rather than AndAlso, so both run and each invalid argument shows its
         ' own message. The orientation value passes from -1 to 4.
         If InvalidUserInput(iCamera, Project_GetNumberOfCameras(), "swCalibration_SetAlternatePositionFlag camera") = False And
-           InvalidUserInput(iValue, 3, "swCalibration_SetAlternatePositionFlag orientation") = False Then
+           InvalidUserInput(iValue, 5, "swCalibration_SetAlternatePositionFlag orientation") = False Then
             Return Calibration_SetAlternatePositionFlag(iCamera, iValue)
         End If
         Return (-1)
@@ -197,8 +197,8 @@ Partial Public Class swCortex
 
     'DEPRECATED
     Public Function swCalibration_SetUpAxis(ByVal Value As Integer) As Integer
-        ' Up-axis values -1 through 3 pass the check (iMax = 2).
-        If InvalidUserInput(Value, 2, "swCalibration_SetUpAxis") = False Then
+        ' Up-axis values -1 through 3 pass the check (iMax = 4).
+        If InvalidUserInput(Value, 4, "swCalibration_SetUpAxis") = False Then
             Return Calibration_SetUpAxis(Value)
         End If
         Return (-1)
@@ -371,9 +371,9 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCamera_SetSelected(ByVal iCamera As Integer, ByVal bValue As Integer) As Integer
         ' And evaluates both checks, so two messages can appear. The selection value passes from
-        ' -1 to 2 (iMax = 1).
+        ' -1 to 2 (iMax = 3).
         If InvalidUserInput(iCamera, Project_GetNumberOfCameras(), "swCamera_SetSelected camera") = False And
-           InvalidUserInput(bValue, 1, "swCamera_SetSelected value") = False Then
+           InvalidUserInput(bValue, 3, "swCamera_SetSelected value") = False Then
             Return Camera_SetSelected(iCamera, bValue)
         End If
         Return (-1)
@@ -720,9 +720,9 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Sub swExport_Htr(ByVal iRotationAngle As Integer, ByVal iBasePosition As Integer, ByVal bBasePosition As Boolean, ByVal strFileName As String)
         ' And evaluates both checks, so a bad angle and a bad position each show a message. With
-        ' iMax 6 and 3, the angle passes from -1 to 7 and the position from -1 to 4.
-        If InvalidUserInput(iRotationAngle, 6, "swExport_Htr") = False And
-           InvalidUserInput(iBasePosition, 3, "swExport_Htr") = False Then
+        ' iMax 8 and 5, the angle passes from -1 to 7 and the position from -1 to 4.
+        If InvalidUserInput(iRotationAngle, 8, "swExport_Htr") = False And
+           InvalidUserInput(iBasePosition, 5, "swExport_Htr") = False Then
             ' After the decrement, a value of 0 forces bBasePosition off. Example: iBasePosition =
             ' 1 with bBasePosition = True reaches ExportHtr as 0 and False.
             iBasePosition -= 1
@@ -825,8 +825,10 @@ Partial Public Class swCortex
     'DEPRECATED
     Function swCapture_Trim(ByVal strTrimmedCapFileName As String) As Integer
         If isString(strTrimmedCapFileName,
-                    "swCapture_Trim") Then _
+                    "swCapture_Trim") Then
             My.Forms.MainForm.ExportTrimmedCapture(strTrimmedCapFileName)
+            Return 0
+        End If
         Return (-1)
     End Function
 
@@ -1401,7 +1403,7 @@ Partial Public Class swCortex
         If InvalidUserInput(iLink,
                             Model_GetNumberOfLinks(),
                             "swLink_IsSelected") = False Then
-            Return (swLink_IsSelected = Link_IsSelected(iLink))
+            Return Link_IsSelected(iLink)
         End If
         Return (-1)
     End Function
@@ -1412,7 +1414,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iLink, _
                              Model_GetNumberOfLinks(), _
                              "swLink_SetSelected") = False) Then
-            Return (swLink_SetSelected = Link_SetSelected(iLink, bValue))
+            Return Link_SetSelected(iLink, bValue)
         Else
             Return (-1)
         End If
@@ -1423,7 +1425,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iLink,
                              Model_GetNumberOfLinks(),
                              "swLink_ToggleSelected") = False) Then
-            Return (swLink_ToggleSelected = Link_ToggleSelected(iLink))
+            Return Link_ToggleSelected(iLink)
         Else
             Return (-1)
         End If
@@ -1895,7 +1897,7 @@ Partial Public Class swCortex
            (InvalidUserInput(iMarker2, _
                              iTotalMarkers, _
                              "swModel_AddLink marker 2") = False) Then
-            Return (swModel_AddLink = Model_AddLink(iMarker1, iMarker2, iColor))
+            Return Model_AddLink(iMarker1, iMarker2, iColor)
         End If
         Return (-1)
     End Function
@@ -1930,7 +1932,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iLink,
                              Model_GetNumberOfLinks(),
                              "swModel_DeleteLink") = False) Then
-            Return (swModel_DeleteLink = Model_DeleteLink(iLink))
+            Return Model_DeleteLink(iLink)
         Else
             Return (-1)
         End If
@@ -1941,7 +1943,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iMarker,
                              GetMaxNumberOfMarkers(),
                              "swModel_DeleteMarker") = False) Then
-            Return (swModel_DeleteMarker = Model_DeleteMarker(iMarker))
+            Return Model_DeleteMarker(iMarker)
         Else
             Return (-1)
         End If
@@ -1952,7 +1954,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iVmarker,
                              GetMaxNumberOfMarkers(),
                              "swModel_DeleteVMarker") = False) Then
-            Return (swModel_DeleteVMarker = Model_DeleteVMarker(iVmarker))
+            Return Model_DeleteVMarker(iVmarker)
         Else
             Return (-1)
         End If
@@ -3429,7 +3431,9 @@ Partial Public Class swCortex
         Dim iRet As Integer
         ' The low bound is set before the high bound.
         iRet = Post_SetRangeLo(iRangeLo)
-        iRet = Post_SetRangeHi(iRangeHi)
+        Dim iRetHi As Integer = Post_SetRangeHi(iRangeHi)
+        If (iRet <> 0) Then Return iRet
+        Return iRetHi
     End Function
 
     'DEPRECATED
@@ -3773,6 +3777,16 @@ Partial Public Class swCortex
                                           sz)
             Else
                 iIndex = Skeleton_InsertSegment(iNumSegments)
+                If (iIndex >= 0) Then
+                    Segro_SetSegment(iIndex, _
+                                     strName, _
+                                     iOriginMarker, _
+                                     iLongMarker, _
+                                     iPlaneMarker, _
+                                     sx, _
+                                     sy, _
+                                     sz)
+                End If
             End If
         End If
         Return iIndex
@@ -3955,13 +3969,16 @@ Partial Public Class swCortex
 
     'DEPRECATED
     Public Function swSolver_GetSegmentAttachmentName(ByVal lIndex As Integer, ByVal mIndex As Integer) As String
-        Dim iIndexes() As Integer = {lIndex, mIndex}
+        Dim iIndexes() As Integer = {lIndex}
         Dim i As Integer
         For Each i In iIndexes
             If (InvalidUserInput(i, GetData_NumberOfSegments, "swSolver_GetSegmentAttachmentName")) Then Return (-1)
         Next
         Dim UseSeg As DataTypes.SolverSegment = Nothing
         Call Solver_GetSegment(lIndex, UseSeg)
+        If ((mIndex < 0) Or (mIndex >= UseSeg.nAttachments)) Then
+            frmSky.Message("swSolver_GetSegmentAttachmentName: invalid selection.") : Return (-1)
+        End If
         Return swModel_GetMarkerName(UseSeg.Attachments(mIndex).iMarker)
     End Function
 
@@ -4761,17 +4778,16 @@ Partial Public Class swCortex
     'DEPRECATED
     'This function only applies for tracker mode.
     Public Function swGetData_CameraTriangulatedMarker(ByVal iCamera As Integer, ByVal iMarker As Integer) As Boolean
-        ' For the wrong mode or a bad index the result is True, the same value as a successful
-        ' answer.
+        ' For the wrong mode or a bad index the result is False.
         If (g_ProgramMode <> 1) Then
-            Return (True)
+            Return (False)
         End If
         If (InvalidUserInput(iCamera, _
                             Project_GetNumberOfCameras(), _
-                            "swGetData_CameraTriangulatedMarker Camera")) Then Return (True)
+                            "swGetData_CameraTriangulatedMarker Camera")) Then Return (False)
         If (InvalidUserInput(iMarker, _
                              GetMaxNumberOfMarkers, _
-                             "swGetData_CameraTriangulatedMarker Marker")) Then Return (True)
+                             "swGetData_CameraTriangulatedMarker Marker")) Then Return (False)
         swGetData_CameraTriangulatedMarker = GetData_CameraSeesMarker(iCamera, iMarker)
     End Function
 
@@ -5802,8 +5818,8 @@ Partial Public Class swCortex
 #Region "Private Functions"
     ''' <summary>
     ''' Returns True when the value is rejected, so every caller tests "= False" before going on.
-    ''' The accepted range runs from iMin (-1) through iMax + 1 inclusive. Example: with iMax = 8
-    ''' cameras, values -1 to 9 pass, while -2 and 10 are rejected.
+    ''' The accepted range runs from iMin (-1) through iMax - 1 inclusive. Example: with iMax = 8
+    ''' cameras, values -1 to 7 pass, while -2 and 8 are rejected.
     ''' </summary>
     Private Function InvalidUserInput(ByVal iValue As Integer, _
                                       ByVal iMax As Integer, _
@@ -5812,7 +5828,7 @@ Partial Public Class swCortex
         iMin = -1
         ' A rejected value shows "<strFunc>: invalid selection." before True is returned, so
         ' callers add no message of their own and simply return -1.
-        If ((iValue < iMin) Or (iValue > (iMax + 1))) Then _
+        If ((iValue < iMin) Or (iValue >= iMax)) Then _
             frmSky.Message(strFunc & ": invalid selection.") : Return (True)
         Return (False)
     End Function
