@@ -165,8 +165,12 @@ Friend Class SkyEditor
         End If
 
         If add Then
-            InputText.Source.BookMarks.SetBookMark(pos, InputText.Source.BookMarks.Count)
-            bookmarksTable.Add(pos, bookmarksTable.Count)
+            Dim index As Integer = 0
+            While bookmarksTable.ContainsValue(index)
+                index += 1
+            End While
+            InputText.Source.BookMarks.SetBookMark(pos, index)
+            bookmarksTable.Add(pos, index)
         End If
 
 
