@@ -405,12 +405,14 @@ Partial Friend Class SkyForm
             Others.Name = "Other Functions"
             TreeViewSkyFunctions.Nodes.Add(Others)
 
+            Dim iShown As Integer = PluginFunctionsList.Nodes.Count
             For Each strFunction As String In m_SkyFunctionList
                 If strFunction.ToLower.Contains(Filter) Then 'If the filter will allow this node
                     AssignFunctionToTreeNode(strFunction)
+                    iShown += 1
                 End If
             Next
-            Msg.Text = m_PluginFunctionList.Count + m_SkyFunctionList.Count & " Sky Functions shown"
+            Msg.Text = iShown & " Sky Functions shown"
         Catch ex As System.Exception
             MessageBox.Show("Cloud form FillFunctionList Exception(thrown = " & ex.ToString)
         End Try
