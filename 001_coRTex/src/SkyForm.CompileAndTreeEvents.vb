@@ -201,7 +201,16 @@ Partial Friend Class SkyForm
 
 	Private Sub SkyFunctionClicked(ByVal Editor As SkyEditor, ByVal Func As String)
 		m_strSkyFunctionDocFile = m_strSkyFunctionDocsFolder & Func & ".rtf"
-		OutputText.LoadFile(m_strSkyFunctionDocFile)
+		Try
+			OutputText.LoadFile(m_strSkyFunctionDocFile)
+		Catch ex As Exception
+			Msg.Text = "Unable to load function documentation for " & m_strSkyFunctionDocFile
+			MakeBlankDocument(m_strSkyFunctionDocFile)
+			Try
+				OutputText.LoadFile(m_strSkyFunctionDocFile)
+			Catch ex2 As Exception
+			End Try
+		End Try
 	End Sub
 
 	Private Sub Menu_New_ButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolBarMain_NewScript.Click, mnuNew.Click
@@ -462,6 +471,7 @@ Partial Friend Class SkyForm
 					' trees it always copies. The copy's read-only flag is cleared so it can be
 					' overwritten later.
 					If bSameTrees And Not bControl Then
+						If File.Exists(strDestFile) Then File.Delete(strDestFile)
 						File.Move(draggedNode.Tag, strDestFile)
 					Else
 						File.Copy(draggedNode.Tag, strDestFile, True)
