@@ -170,6 +170,7 @@ Partial Friend Class SkyForm
     Private Sub UpdateLoadedDocuemntsForFileSystemChange()
         Dim i As Integer, sPath As String
         Dim numScripts As Integer
+        Dim bRemoved As Boolean = False
         Dim syntaxEditor As SkyEditor
 
         'update the number of open scripts
@@ -184,12 +185,13 @@ Partial Friend Class SkyForm
                 sPath = GlobalScope.RemovePathSymbols(sPath)
                 If File.Exists(sPath) = False Then
                     m_DocumentTabs.Tabs.Remove(m_DocumentTabs.Tabs.Item(i))
+                    bRemoved = True
                 End If
             End If
         Next
 
-        ' The first tab is selected after every file-system change, even when no tab was removed.
-        If (m_DocumentTabs.Tabs.Count > 0) Then
+        ' The first tab is selected after a file-system change only when a tab was removed.
+        If bRemoved AndAlso (m_DocumentTabs.Tabs.Count > 0) Then
             m_DocumentTabs.SelectedTabIndex = 0
         End If
 
@@ -658,7 +660,8 @@ Partial Friend Class SkyForm
     End Function
 
     Private Sub m_DocumentTabs_TabItemClose(sender As Object, e As DevComponents.DotNetBar.TabStripActionEventArgs) Handles m_DocumentTabs.TabItemClose
-        Dim syntaxEditor As SkyEditor = GetSelectedEditor()
+        If e.TabItem Is Nothing Then Return
+        Dim syntaxEditor As SkyEditor = TryCast(e.TabItem.AttachedControl, SkyEditor)
         If syntaxEditor Is Nothing Then Return
 
         ' Cancelling the save prompt keeps the tab open and leaves the event handler attached.

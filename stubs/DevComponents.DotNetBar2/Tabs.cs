@@ -16,6 +16,7 @@ namespace DevComponents.DotNetBar
     public class TabStripActionEventArgs : EventArgs
     {
         public bool Cancel { get; set; }
+        public TabItem TabItem { get; set; }
     }
 
     /// <summary>One tab: its text and image, and the control shown while it is selected.</summary>
@@ -300,7 +301,7 @@ namespace DevComponents.DotNetBar
         void CloseTab(TabItem tab)
         {
             if (tab == null) return;
-            var args = new TabStripActionEventArgs();
+            var args = new TabStripActionEventArgs { TabItem = tab };
             TabItemClose?.Invoke(this, args);
             if (args.Cancel || !AutoCloseTabs) return;
             int index = Tabs.IndexOf(tab);
