@@ -415,7 +415,7 @@ Partial Friend Class SkyScript
         ipos = 0
 
         Try
-            ipos = strCode.IndexOf("'", 0)
+            ipos = FindCommentStart(strCode)
             If ipos <> -1 Then
                 strTemp = strCode.Substring(0, ipos)
             End If
@@ -427,21 +427,33 @@ Partial Friend Class SkyScript
         End Try
     End Function
 
+    Private Function FindCommentStart(ByVal strCode As String) As Integer
+        Dim bInString As Boolean = False
+        For i As Integer = 0 To strCode.Length - 1
+            If strCode.Chars(i) = """"c Then
+                bInString = Not bInString
+            ElseIf strCode.Chars(i) = "'"c AndAlso Not bInString Then
+                Return i
+            End If
+        Next
+        Return -1
+    End Function
+
     Private Function CaseCheckSkyMain(ByVal strCode As String) As String
         Dim strNormal, strNewCode, oldCode As String
         Dim ipos As Integer
 
         strNormal = "SkyMain"
 
-        ' A line containing "skymain" in any casing is cut at that word and ends in " SkyMain".
-        ' For example, "Public Sub skyMain() '__MacSkyLine A 4" becomes "Public Sub  SkyMain". The
-        ' rest of the line is lost, including parentheses, arguments and the line marker. The
+        ' In a line containing "skymain" in any casing, that word is respelled "SkyMain".
+        ' For example, "Public Sub skyMain() '__MacSkyLine A 4" becomes "Public Sub SkyMain() '__MacSkyLine A 4". The
+        ' rest of the line is kept, including parentheses, arguments and the line marker. The
         ' spelling matters because GetMethod("SkyMain") in Compile and in the generated entry
         ' point is case-sensitive.
         If (strCode.ToLower.Contains("skymain")) Then
             ipos = strCode.ToLower().IndexOf("skymain")
             oldCode = strCode.Substring(0, ipos)
-            strNewCode = oldCode + " " + strNormal
+            strNewCode = oldCode + strNormal + strCode.Substring(ipos + strNormal.Length)
         Else
             strNewCode = strCode
         End If
@@ -479,16 +491,13 @@ Partial Friend Class SkyScript
 
         Try
             Dim i As Integer = 0
+            Dim bLastLine As Boolean = False
             Do
                 strLine = GetNextLine(strCode, iLine)
                 i = i + 1
                 If iLine >= strCode.Length Then
                     ' We're passed the last character of the code
-                    If ShouldAddMeteData(strLine) Then
-                        strLine = strLine & MAC_ERR_LINE_COMMENT & strFileShort & " " & i
-                    End If
-                    strResult = strResult & strLine & vbCrLf
-                    Exit Do
+                    bLastLine = True
                 End If
                 strLine = strLine.Trim
                 strLine = RemoveComments(strLine)
@@ -507,7 +516,7 @@ Partial Friend Class SkyScript
                     strResult = strResult & strLine & vbCrLf
                 End If
 
-            Loop
+            Loop Until bLastLine
         Catch ex As Exception
             Console.WriteLine(ex)
         Finally
@@ -697,7 +706,7 @@ Partial Friend Class SkyScript
     ''' m_MyType is Nothing.
     ''' </summary>
     Public Sub Invoke(ByRef strName As String)
-        m_MyType.InvokeMember(strName, m_MyBindingFlags, Nothing, m_MyClassObject, Nothing, Nothing)
+        m_MyType.InvokeMember(strName, m_MyBindingFlags Or Reflection.BindingFlags.InvokeMethod, Nothing, m_MyClassObject, Nothing, Nothing)
     End Sub
 
     Public Sub Close()
@@ -809,14 +818,14 @@ Partial Friend Class SkyScript
                     sCodeLine = m.Name & " =  " & objName & "." & m.Name & "("
                 End If
                 mm.Name = m.Name
-                Dim orgm As Reflection.MethodInfo = objType.GetMethod(m.Name)
+                Dim orgm As Reflection.MethodInfo = m
                 Dim pis() As Reflection.ParameterInfo = orgm.GetParameters()
                 For Each pram As Reflection.ParameterInfo In pis
                     bHasParams = True
                     Dim par As CodeDom.CodeParameterDeclarationExpression
                     If pram.IsOptional Then
                         'possibly need to parse out string delimeters
-                        par = New CodeDom.CodeParameterDeclarationExpression(pram.ParameterType.FullName & " = " & pram.DefaultValue.ToString, "Optional " & pram.Name)
+                        par = New CodeDom.CodeParameterDeclarationExpression(pram.ParameterType.FullName & " = " & If(pram.DefaultValue Is Nothing, "Nothing", pram.DefaultValue.ToString), "Optional " & pram.Name)
                     Else
                         par = New CodeDom.CodeParameterDeclarationExpression(pram.ParameterType.FullName, pram.Name)
                     End If
@@ -846,7 +855,7 @@ Partial Friend Class SkyScript
 
                 'Map the reflected attributes back to CodeDom attributes
                 mm.Attributes = ReflectionAttribToCodeCOMAttrib(m.Attributes)
-                mm.Attributes = mm.Attributes Or CodeDom.MemberAttributes.Static 'All methods are going to be static
+                mm.Attributes = (mm.Attributes And Not CodeDom.MemberAttributes.ScopeMask) Or CodeDom.MemberAttributes.Static 'All methods are going to be static
                 mm.ReturnType = rettype
                 mm.Statements.Add(csCodeSnippetStatementInstance)
 
@@ -877,16 +886,16 @@ Partial Friend Class SkyScript
         If (ref And System.Reflection.MethodAttributes.Abstract) <> 0 Then
             retnew = retnew Or CodeDom.MemberAttributes.Abstract
         End If
-        If (ref And System.Reflection.MethodAttributes.Assembly) <> 0 Then
+        If (ref And System.Reflection.MethodAttributes.MemberAccessMask) = System.Reflection.MethodAttributes.Assembly Then
             retnew = retnew Or CodeDom.MemberAttributes.Assembly
         End If
-        If (ref And System.Reflection.MethodAttributes.FamANDAssem) <> 0 Then
+        If (ref And System.Reflection.MethodAttributes.MemberAccessMask) = System.Reflection.MethodAttributes.FamANDAssem Then
             retnew = retnew Or CodeDom.MemberAttributes.FamilyAndAssembly
         End If
-        If (ref And System.Reflection.MethodAttributes.Family) <> 0 Then
+        If (ref And System.Reflection.MethodAttributes.MemberAccessMask) = System.Reflection.MethodAttributes.Family Then
             retnew = retnew Or CodeDom.MemberAttributes.Family
         End If
-        If (ref And System.Reflection.MethodAttributes.FamORAssem) <> 0 Then
+        If (ref And System.Reflection.MethodAttributes.MemberAccessMask) = System.Reflection.MethodAttributes.FamORAssem Then
             retnew = retnew Or CodeDom.MemberAttributes.FamilyOrAssembly
         End If
         If (ref And System.Reflection.MethodAttributes.Final) <> 0 Then
@@ -895,10 +904,10 @@ Partial Friend Class SkyScript
         If (ref And System.Reflection.MethodAttributes.Virtual) <> 0 Then
             retnew = retnew Or CodeDom.MemberAttributes.Override
         End If
-        If (ref And System.Reflection.MethodAttributes.Private) <> 0 Then
+        If (ref And System.Reflection.MethodAttributes.MemberAccessMask) = System.Reflection.MethodAttributes.Private Then
             retnew = retnew Or CodeDom.MemberAttributes.Private
         End If
-        If (ref And System.Reflection.MethodAttributes.Public) <> 0 Then
+        If (ref And System.Reflection.MethodAttributes.MemberAccessMask) = System.Reflection.MethodAttributes.Public Then
             retnew = retnew Or CodeDom.MemberAttributes.Public
         End If
         If (ref And System.Reflection.MethodAttributes.Static) <> 0 Then
