@@ -216,7 +216,7 @@ Friend Class Slide
         Next
 
         '4, export thumbnail as slidename_thumb.jpg
-        GetThumbnail().ExportThumbnail(packAndGoFolder & GetDefaultThumbnailName)
+        GetThumbnail().ExportThumbnail(sfolderName & GetDefaultThumbnailName)
         ' Only the thumbnail name is logged; the export result never reaches iErrors.
         log.LogMessage(GetDefaultThumbnailName)
 
