@@ -329,6 +329,9 @@ Friend Class SlideContent
         ' pane. With three panes empty, the stored ",,,a.x" still reads back as four entries. An
         ' empty string passes through FileNameConverter unchanged.
         ReadCSVString(reader, "PaneContent", m_PaneContent, FileNameConverter, bAllowEmpties:=True)
+        While m_PaneContent.Count < 4
+            m_PaneContent.Add(Nothing)
+        End While
         ReadCSVString(reader, "UserFiles", m_UserAddedFiles, FileNameConverter)
 
         ' read selection info
