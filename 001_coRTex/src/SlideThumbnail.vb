@@ -18,9 +18,11 @@ Friend Class SlideThumbnail
 		Dim bSize As Size = New Size(srcRect.Width, srcRect.Height)
 		Dim srcPoint As Point = MainForm.GraphicsControl.PointToScreen(srcRect.Location)
 		Dim dstPoint As Point = New Point(0, 0)
+		Dim screenBitmap As Bitmap = Nothing
+		Dim g As Graphics = Nothing
 		Try
-			Dim screenBitmap As New Bitmap(bSize.Width, bSize.Height)
-			Dim g As Graphics = Graphics.FromImage(screenBitmap)
+			screenBitmap = New Bitmap(bSize.Width, bSize.Height)
+			g = Graphics.FromImage(screenBitmap)
 			' CopyFromScreen copies whatever is on screen over the graphics area, so a window
 			' covering it is captured too.
 			g.CopyFromScreen(srcPoint, dstPoint, srcSize)
@@ -35,13 +37,16 @@ Friend Class SlideThumbnail
 				h = 152
 				w = CInt((h / screenBitmap.Height) * screenBitmap.Width)
 			End If
-			m_Thumbnail = New Bitmap(screenBitmap, w, h)
-			screenBitmap.Dispose()
-			g.Dispose()
+			Dim newThumbnail As New Bitmap(screenBitmap, w, h)
+			If m_Thumbnail IsNot Nothing Then m_Thumbnail.Dispose()
+			m_Thumbnail = newThumbnail
 		Catch ex As Exception
 			' Any failure is reported as a memory shortage. The previous m_Thumbnail is kept,
 			' because it is assigned only after scaling succeeds.
 			SetStatusBarText("Not enough memory to take snapshot", True)
+		Finally
+			If g IsNot Nothing Then g.Dispose()
+			If screenBitmap IsNot Nothing Then screenBitmap.Dispose()
 		End Try
 	End Sub
 
@@ -96,17 +101,23 @@ Friend Class SlideThumbnail
 ''' </summary>
 ''' <param name="fileName">Name of image file.</param>
 	Public Function Read(ByVal fileName As String) As Boolean
+		If String.Equals(fileName, m_FileName, StringComparison.OrdinalIgnoreCase) Then m_FileName = Nothing
 		DeleteFile()
 		Dim fStream As IO.Stream = Nothing
 		Dim result As Boolean = True
 		Try
 			fStream = New IO.FileStream(fileName, IO.FileMode.Open)
-			m_Thumbnail = CType(Image.FromStream(fStream), Bitmap)
+			Using loaded As Image = Image.FromStream(fStream)
+				Dim newThumbnail As New Bitmap(loaded)
+				If m_Thumbnail IsNot Nothing Then m_Thumbnail.Dispose()
+				m_Thumbnail = newThumbnail
+			End Using
 			m_FileName = fileName
 		Catch ex As Exception
 			SetStatusBarText("Reading thumbnail, " & fileName & " failed: " & ex.Message, True)
 			' Cleared so that Draw shows the placeholder. m_FileName stays Nothing, since
 			' DeleteFile cleared it.
+			If m_Thumbnail IsNot Nothing Then m_Thumbnail.Dispose()
 			m_Thumbnail = Nothing
 			result = False
 		Finally
