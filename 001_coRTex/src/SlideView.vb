@@ -138,13 +138,11 @@ Friend Class SlideView : Inherits MyUserControl
 					newIndex = SlideIndexByLocation(SlideFrame.PointToScreen(e.Location))
 
 					If newIndex >= 0 AndAlso newIndex <= m_SlideList.Count - 1 AndAlso newIndex <> DragIndex Then
-						If DragIndex < newIndex Then
-							' Reversing a two-item range swaps the slide at the lower index with
-							' the one after it, so dragging from 0 to 1 turns A,B,C into B,A,C.
-							m_SlideList.Reverse(DragIndex, 2)
-						Else
-							m_SlideList.Reverse(newIndex, 2)
-						End If
+						' The dragged slide is taken out and put back at the new index, so dragging
+						' from 0 to 1 turns A,B,C into B,A,C and from 0 to 2 turns it into B,C,A.
+						Dim movedSlide As Slide = m_SlideList(DragIndex)
+						m_SlideList.RemoveAt(DragIndex)
+						m_SlideList.Insert(newIndex, movedSlide)
 						RaiseEvent SlideMoved(Me, New SlideMovedEventArgs(DragIndex, newIndex))
 						' DragIndex follows the moved slide so the next mouse move compares
 						' against its new place.
