@@ -126,9 +126,9 @@ Partial Friend Class SmartForm        : Inherits System.Windows.Forms.Form
         Else
             RememberState()
             ' On hide, focus goes back to the parent form, or to the main form when there is none.
-            If ParentForm IsNot Nothing Then
-                ParentForm.Select()
-                ParentForm.BringToFront()
+            If Owner IsNot Nothing AndAlso Owner IsNot MainForm Then
+                Owner.Select()
+                Owner.BringToFront()
             Else
                 MainForm.TakeFocus()
             End If
@@ -162,7 +162,7 @@ Partial Friend Class SmartForm        : Inherits System.Windows.Forms.Form
     ''' corner lies on a current screen, so a window never comes back on a monitor that is gone.
     ''' </summary>
     Public Sub RecallState()
-        If ((m_lastX >= 0) AndAlso (m_lastY >= 0)) Then
+        If Not ((m_lastX = -1) AndAlso (m_lastY = -1)) Then
             For Each scr As Screen In Screen.AllScreens
                 If (scr.Bounds.Contains(m_lastX, m_lastY)) Then
                     Me.Left = m_lastX
@@ -284,20 +284,20 @@ Partial Friend Class SmartForm        : Inherits System.Windows.Forms.Form
                 If c Is Nothing Then Return False
                 Dim t As Type = c.GetType
 
-                If t.IsAssignableFrom(GetType(ComboBox)) Then Return True
+                If GetType(ComboBox).IsAssignableFrom(t) Then Return True
 
                 Return False
             End If
             Dim [cType] As Type = c.GetType
             If [cType] Is Nothing Then Return False
 
-            If [cType].IsAssignableFrom(GetType(TextBox)) Then Return True
-            If [cType].IsAssignableFrom(GetType(DevComponents.DotNetBar.Controls.TextBoxX)) Then Return True
+            If GetType(TextBox).IsAssignableFrom([cType]) Then Return True
+            If GetType(DevComponents.DotNetBar.Controls.TextBoxX).IsAssignableFrom([cType]) Then Return True
 
-            If [cType].IsAssignableFrom(GetType(RichTextBox)) Then Return True
-            If [cType].IsAssignableFrom(GetType(DataGridViewTextBoxEditingControl)) Then Return True
-            If [cType].IsAssignableFrom(GetType(Alternet.Editor.SyntaxEdit)) Then Return True
-            If [cType].IsAssignableFrom(GetType(System.Windows.Forms.TreeView)) Then Return True
+            If GetType(RichTextBox).IsAssignableFrom([cType]) Then Return True
+            If GetType(DataGridViewTextBoxEditingControl).IsAssignableFrom([cType]) Then Return True
+            If GetType(Alternet.Editor.SyntaxEdit).IsAssignableFrom([cType]) Then Return True
+            If GetType(System.Windows.Forms.TreeView).IsAssignableFrom([cType]) Then Return True
             ' Editor controls from these libraries are matched by namespace text, so inner types
             ' not listed above still count as text entry.
             If [cType].FullName.Contains("Alternet") Then Return True
