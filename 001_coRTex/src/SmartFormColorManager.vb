@@ -290,7 +290,7 @@ Public Class SmartFormColorManager
                     tcp.Style.BackColor1.Color = LightModeBackground
                     tcp.Style.BackColor2.Color = LightModeBackground
                     tcp.Style.BorderColor.Color = LightModeForeground
-
+                    tcp.Style.ForeColor.Color = LightModeForeground
                 End If
 
             Next
@@ -326,8 +326,11 @@ Public Class SmartFormColorManager
             ' A button with a background image gets a 16x16 thumbnail of the system question icon
             ' as its Image.
             If IsNothing(btn.BackgroundImage) = False Then
-                btn.Image = System.Drawing.SystemIcons.Question.ToBitmap
-                btn.Image = btn.Image.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero)
+                Dim oldImage As Image = btn.Image
+                Using questionBmp As Bitmap = System.Drawing.SystemIcons.Question.ToBitmap
+                    btn.Image = questionBmp.GetThumbnailImage(16, 16, Nothing, IntPtr.Zero)
+                End Using
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 btn.BackColor = LightModeBackground
             ElseIf IsNothing(btn.Image) = False Then
                 btn.BackColor = LightModeBackground
