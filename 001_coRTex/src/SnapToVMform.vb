@@ -179,11 +179,11 @@ Friend Class SnapToVMform
                     m = 2001
                 End If
             Next m
-            If m = nMarkerSlots Then Exit Sub
+            If m = nNamedMarkers Then Exit Sub
 
             RefreshMe()
             IthJoinOption_CheckedChanged(_IthJoinOption_0, New System.EventArgs())
-            Height = Line5.Location.Y + 20
+            Height = Line5.Location.Y + m_iMargin
         Catch ex As Exception
             MessageBox.Show("Initializer exception = " & ex.ToString)
         End Try
@@ -282,16 +282,17 @@ Friend Class SnapToVMform
                 End If
 
                 Dim bShown As Integer
+                If hilitedBox IsNot Nothing Then
+                    Marker_SetSelected(iOriginMarker, 0)
+                    Marker_SetSelected(iLongAxisMarker, 0)
+                    Marker_SetSelected(iPlaneMarker, 0)
+                End If
                 ' Loads the stored triple of the chosen definition into the working indices,
                 ' replacing those of the other definition.
                 Model_GetVMJoinDef(iMarkerToJoin, ithJoinDef, bShown, iOriginMarker, iLongAxisMarker, iPlaneMarker)
                 ' With nothing highlighted, switching definitions only loads the triple and leaves
                 ' the 3D selection alone.
                 If hilitedBox Is Nothing Then Exit Sub
-
-                Marker_SetSelected(iOriginMarker, 0)
-                Marker_SetSelected(iLongAxisMarker, 0)
-                Marker_SetSelected(iPlaneMarker, 0)
 
                 If ithJoinDef = 0 Then
                     If _LabelMarker_1.Text = "" Then
@@ -385,6 +386,7 @@ Friend Class SnapToVMform
 
             If nSelectedMarkers > 1 Then
                 bMultipleJoin = True
+                iMarkerToJoin = -1
             Else
                 bMultipleJoin = False
                 iMarkerToJoin = -1
