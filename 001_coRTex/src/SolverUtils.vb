@@ -121,6 +121,9 @@ Module SolverUtils
             Case DataTypes.SOLVER_JOINTTYPE.SOLVER_SHAREDSPHERICAL
                 Return DataTypes.SOLVER_JOINTTYPE.SOLVER_SPHERICAL
 
+            Case DataTypes.SOLVER_JOINTTYPE.SOLVER_SHAREDSLIDER
+                Return DataTypes.SOLVER_JOINTTYPE.SOLVER_SLIDER
+
             Case Else
                 Return iJointType
 
