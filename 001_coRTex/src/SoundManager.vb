@@ -148,7 +148,7 @@ Friend Class SoundManager
                 writer.WriteValue("Name", sName.ToString)
                 writer.WriteValue("File", sPath.ToString)
                 writer.WriteValue("Volume", BioFeedMedia_GetBaseVolume(Sound).ToString)
-                writer.WriteValue("Pitch", BioFeedMedia_GetPitch(Sound).ToString)
+                writer.WriteValue("Pitch", BioFeedMedia_GetBasePitch(Sound).ToString)
                 writer.EndGroup()
 
             End If
@@ -279,7 +279,7 @@ Friend Class SoundManager
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         If Not ComboBox1 Is Nothing Then
-            If ComboBox1.SelectedItem.ToString <> "" Then
+            If ComboBox1.SelectedItem IsNot Nothing AndAlso ComboBox1.SelectedItem.ToString <> "" Then
                 ' The sound is found by name, so names must be unique.
                 SelectedWavSound = BioFeedMedia_GetSoundByName(ComboBox1.SelectedItem.ToString)
                 UpdateSelectedSound()
