@@ -16,7 +16,7 @@ Module StringManip
         Do
             ' search for the next newline
             nextNewline = text.IndexOf(NEW_LINE, offset)
-            If nextNewline > 0 Then
+            If nextNewline >= 0 Then
                 ' found a newline. this block ends right before it
                 endOffset = nextNewline - 1
             End If
@@ -36,8 +36,8 @@ Module StringManip
             ' set the next end offset
             endOffset = text.Length - 1
             ' push the offset past the newline
-            If nextNewline > 0 Then offset += 3
-        Loop While nextNewline > 0 AndAlso lineIndex < maxLines
+            If nextNewline >= 0 Then offset += 3
+        Loop While nextNewline >= 0 AndAlso lineIndex < maxLines
 
         Return lineIndex
     End Function
@@ -56,7 +56,7 @@ Module StringManip
         Dim endIndex = text.Length - 1
         ' how many lines are returned
         Dim numLines = 0
-        Do While startIndex < endIndex AndAlso numLines < maxLines
+        Do While startIndex <= endIndex AndAlso numLines < maxLines
             Dim testText = text.Substring(startIndex, _
                                           endIndex - startIndex + 1)
             Dim size As SizeF = g.MeasureString(testText, font)
