@@ -344,6 +344,10 @@ Friend Class SystemSettings
         ' DrawItem also runs for the combo's edit area. When nothing is selected (SelectedIndex
         ' -1), only the item equal to SelectedText is drawn red. Otherwise, every item that is
         ' neither one of this machine's NICs nor the loopback default is drawn red.
+        If e.Index < 0 Then
+            e.DrawBackground()
+            Exit Sub
+        End If
         Dim itemText As String = IPAddressCombo.Items.Item(e.Index).ToString()
         Dim itemBrush As SolidBrush = New SolidBrush(Color.Black)
         Dim itemColor As Color = New Color()
@@ -351,14 +355,14 @@ Friend Class SystemSettings
         If m_Me.IPAddressCombo.SelectedIndex = -1 Then
             selText = m_Me.IPAddressCombo.SelectedText
             If itemText = m_SDKDefaultAddress Then
-                itemBrush = New SolidBrush(Color.Black)
+                itemBrush.Color = Color.Black
             ElseIf itemText = selText Then
-                itemBrush = New SolidBrush(Color.Red)
+                itemBrush.Color = Color.Red
             End If
         Else
             If Not IPAddress_IsOneOfMine(IPAddressCombo.Items.Item(e.Index)) Then
                 If IPAddressCombo.Items.Item(e.Index).ToString <> m_SDKDefaultAddress Then
-                    itemBrush = New SolidBrush(Color.Red)
+                    itemBrush.Color = Color.Red
                 End If
             Else
                 m_Me.IPAddressCombo.ForeColor = Color.Black
@@ -367,6 +371,7 @@ Friend Class SystemSettings
         e.DrawBackground()
         e.Graphics.DrawString(itemText, IPAddressCombo.Font, itemBrush, New PointF(e.Bounds.X, e.Bounds.Y))
         e.DrawFocusRectangle()
+        itemBrush.Dispose()
     End Sub
     ''' <summary>
     ''' This has a side effect: it sets m_bValidSdkIP, which DropDownClosed reads. That flag
