@@ -21,6 +21,7 @@ Friend Class TextCursor
         g.DrawLine(Pens.Black, 5, 4, 8, 4)
 
         g.DrawString(Text, m_CursorFont, Brushes.Black, 6, 6)
+        g.Dispose()
 
         CreateCursor(m_CursorBmp, 4, 4)
     End Sub
