@@ -122,7 +122,11 @@ Partial Friend Class ThreeDPopup
     ''' </summary>
     Private Sub cbSceneFile_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSceneFile.DropDown
         ' Repopulate all the time because the user might have added a scene file this session.
+        Dim oSelected As Object = cbSceneFile.SelectedItem
         RepopulateScenesList()
+        If oSelected IsNot Nothing Then
+            cbSceneFile.SelectedIndex = cbSceneFile.Items.IndexOf(oSelected)
+        End If
     End Sub
     ''' <summary>
     ''' Index 0 is always "&lt;NONE&gt;", and the handlers treat an index of 0 or less as "no scene
@@ -617,7 +621,7 @@ Partial Friend Class ThreeDPopup
         SceneControl_SetOrientation(dTripleArray(0), dTripleArray(1), dTripleArray(2))
 
         'enable the rotation gizmo
-        m_iSceneTranslationGizmo = GizmoManager_EnableGizmo(23, 0, "ROTATION")
+        m_iSceneRotationGizmo = GizmoManager_EnableGizmo(23, 0, "ROTATION")
     End Sub
 
     Private Sub txtSceneRotation_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSceneRotation.Enter
@@ -636,6 +640,10 @@ Partial Friend Class ThreeDPopup
         If m_iSceneTranslationGizmo <> -1 Then
             GizmoManager_DisableGizmo(m_iSceneTranslationGizmo)
             m_iSceneTranslationGizmo = -1
+        End If
+        If m_iSceneRotationGizmo <> -1 Then
+            GizmoManager_DisableGizmo(m_iSceneRotationGizmo)
+            m_iSceneRotationGizmo = -1
         End If
     End Sub
 
