@@ -29,8 +29,8 @@ Friend Class FourMarkerSelector
         Return Me.cboMarkerSet4.SelectedIndex
     End Function
     Public Overrides Sub ResetUIToDefaults()
-        ' The base reset already handles sets 1 and 2 and marker 2, so this only adds sets 3 and
-        ' 4.
+        ' The base reset already handles sets 1 and 2 and markers 1 and 2, so this only adds sets
+        ' 3 and 4.
         MyBase.ResetUIToDefaults()
 
         Dim nMainMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)

@@ -46,8 +46,9 @@ Friend Class TwoMarkerSelector
             Me.RepopulateMarkerSetList(cboMarkerSet2, Nothing)
         End If
 
-        ' With no item selected, ConfigureVariableFromUI skips MarkerName2, so nothing is written
-        ' for it until the user picks a marker.
+        ' With no item selected, ConfigureVariableFromUI skips MarkerName1 and MarkerName2, so
+        ' nothing is written for them until the user picks a marker.
+        Me.cboMarker1.SelectedIndex = -1
         Me.cboMarker2.SelectedIndex = -1
     End Sub
 
