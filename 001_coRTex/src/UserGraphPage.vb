@@ -370,9 +370,11 @@ Friend Class UserGraphPage
         Get
             ' Rounds up NumberOfGraphs / Rows with integer division. For example, 7 graphs in 3
             ' rows give 1 + 6 \ 3 = 3 columns, and 0 graphs give 1 + (-1) \ 3 = 1. A Rows value of
-            ' 0 throws DivideByZeroException, and this getter is evaluated whenever the grid reads
+            ' 0 is treated as 1 row, and this getter is evaluated whenever the grid reads
             ' it.
-            Columns = 1 + (NumberOfGraphs - 1) \ Rows
+            Dim nRows As Integer = Rows
+            If nRows = 0 Then nRows = 1
+            Columns = 1 + (NumberOfGraphs - 1) \ nRows
         End Get
     End Property
 
