@@ -236,7 +236,7 @@ Friend Class VideoCaptureDeviceEditor
     ''' Rebuilt on every open so the list shows the filters available now.
     ''' </summary>
     Private Sub ComboBoxCompression_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxCompression.DropDown
-        PopulateCompressionDropDown("")
+        PopulateCompressionDropDown(myCaptureDevice.VideoCompression)
     End Sub
 
     Private Sub ComboBoxCompression_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxCompression.DropDownClosed
@@ -263,6 +263,7 @@ Friend Class VideoCaptureDeviceEditor
             Cursor.Current = Cursors.WaitCursor
             myCaptureDevice.SetVideoCompression(OldVal)
             Cursor.Current = OldCursor
+            PopulateCompressionDropDown(OldVal)
         End If
     End Sub
 
