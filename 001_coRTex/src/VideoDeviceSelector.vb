@@ -24,7 +24,7 @@ Friend Class VideoDeviceSelector
         End Sub
 
         ''' <summary>
-        ''' The setter always passes m_DeviceID as stored, which for an AVI entry is the file path.
+        ''' The setter passes DeviceID, which for an AVI entry comes from the AVI lookup.
         ''' </summary>
         Property Name() As String
             Get
@@ -41,7 +41,7 @@ Friend Class VideoDeviceSelector
             End Get
 
             Set(ByVal value As String)
-                ViewVideo_SetAlias(m_DeviceID, value)
+                ViewVideo_SetAlias(DeviceID, value)
             End Set
         End Property
 
