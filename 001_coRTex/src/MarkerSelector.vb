@@ -14,7 +14,8 @@ Friend Class MarkerSelector
     End Sub
 
     Private Sub cboMarker_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker.DropDown
-        Call RepopulateMarkerList(cboMarker, GetSelectedMarkerSet(), False, Nothing)
+        Dim ci As DevComponents.Editors.ComboItem = cboMarker.SelectedItem
+        Call RepopulateMarkerList(cboMarker, GetSelectedMarkerSet(), False, If(ci IsNot Nothing, ci.Text, Nothing))
     End Sub
     Public Overrides Sub ResetUIToDefaults()
 

@@ -42,7 +42,8 @@ Friend Class VirtualMarkerSelector
 
     End Sub
     Private Sub cboMarker_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker.DropDown
-        Call RepopulateMarkerList()
+        Dim ci As DevComponents.Editors.ComboItem = cboMarker.SelectedItem
+        Call RepopulateMarkerList(If(ci IsNot Nothing, ci.Text, Nothing))
     End Sub
 
     Public Overrides Sub ResetUIToDefaults()
