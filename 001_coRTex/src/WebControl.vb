@@ -130,8 +130,9 @@ Friend Class WebControl
         Else
             Dim strURL As String = strFilename
             WebBrowser1.ScriptErrorsSuppressed = True  'It needs to be here for the browser not to crash.
-            If strURL.StartsWith("http://www.") Or strURL.StartsWith("https://www.") Then
-                WebBrowser1.Navigate(New Uri(strURL))
+            Dim uriTarget As Uri = Nothing
+            If Uri.TryCreate(strURL, UriKind.Absolute, uriTarget) Then
+                WebBrowser1.Navigate(uriTarget)
             Else
                 WebBrowser1.Navigate(New Uri("https://www." & strURL))
             End If
@@ -234,7 +235,7 @@ ErrorHandler:
 
                 Dim reader As New System.IO.StringReader(strResult)
 
-                Dim sw As New System.IO.StreamWriter(strFilename)
+                Using sw As New System.IO.StreamWriter(strFilename)
                 Dim line As String
                 ' TextControl1 is saved as HTML text and copied line by line. Any line containing
                 ' "<base href" is dropped, so the written file carries no base tag.
@@ -250,7 +251,7 @@ ErrorHandler:
                     End If
                 End While
 
-                sw.Close()
+                End Using
             End If
 
             SaveFile = True
@@ -321,7 +322,7 @@ ErrorHandler:
                     Dim strBasePath As String = strFolder.ToString & "\.\"
                     strBasePath = strBasePath.Replace("%20", " ") 'Made when content was moved to local server for performance
                     LoadSettings.DocumentBasePath = strBasePath
-                    TextControl1.Load(strURL, TXTextControl.StreamType.HTMLFormat)
+                    TextControl1.Load(strURL, TXTextControl.StreamType.HTMLFormat, LoadSettings)
                 Catch ex As Exception
                     TextControl1.Visible = False
                     ButtonBar1.Visible = False
@@ -512,6 +513,14 @@ ErrorHandler:
 
     Private Sub WebDoc_Click(sender As Object, e As HtmlElementEventArgs)
         MainForm.GraphicsControl.SetSelectedPaneIndex(m_iPane)
+    End Sub
+
+    Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
+        Dim WebDoc As HtmlDocument = WebBrowser1.Document
+        If WebDoc IsNot Nothing Then
+            RemoveHandler WebDoc.Click, AddressOf WebDoc_Click
+            AddHandler WebDoc.Click, AddressOf WebDoc_Click
+        End If
     End Sub
 
     Private Sub WebView_MouseDown(sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown
