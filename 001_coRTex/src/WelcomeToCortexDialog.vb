@@ -22,7 +22,7 @@ Partial Class WelcomeToCortexDialog
 	End Sub
 
 	Public Sub StartHttpQuery()
-		' Navigation starts off the UI thread. ShowThreadFunc ignores any exception.
+		' The worker thread hands navigation to the UI thread. Both ignore any exception.
 		m_ThreadHandle = New Threading.Thread(AddressOf ShowThreadFunc)
 		m_ThreadHandle.Start()
 	End Sub
@@ -37,10 +37,20 @@ Partial Class WelcomeToCortexDialog
 				m_ThreadHandle = Nothing
 			End If
 		Catch ex As Exception
+		Finally
+			m_ThreadLock.ReleaseMutex()
 		End Try
 	End Sub
 
 	Private Sub ShowThreadFunc()
+		Try
+			HTMLBrowser.BeginInvoke(New MethodInvoker(AddressOf NavigateOnlineURL))
+		Catch ex As Exception
+
+		End Try
+	End Sub
+
+	Private Sub NavigateOnlineURL()
 		Try
 			HTMLBrowser.Navigate(New Uri(m_OnlineURL))
 		Catch ex As Exception
