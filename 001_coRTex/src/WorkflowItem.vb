@@ -82,10 +82,10 @@ Partial Friend Class WorkflowItem
             BoolParamValue = boolLoadedInput
 
             If (itemCollection IsNot Nothing) Then
-                Dim m As [Module] = GetType(Actions).Module
-                ' The name is resolved at run time with CallByName; the member must return a
+                Dim m As PropertyInfo = GetType(Actions).GetProperty(itemCollection, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static)
+                ' The name is resolved at run time on the Actions type; the member must return a
                 ' String array or the CType fails.
-                m_wfTask.ItemCollection = CType(CallByName(m, itemCollection, CallType.Get), String())
+                If m IsNot Nothing Then m_wfTask.ItemCollection = CType(m.GetValue(Nothing, Nothing), String())
             End If
 
         End If
@@ -143,10 +143,11 @@ Partial Friend Class WorkflowItem
                             Try
                                 p = m_rowLayout.Controls(ItemNumber).Text
 
-                                ' TryParse writes iparam2 on every textbox row and leaves it at 0
-                                ' when the text is not a whole number; any text that parses, even
-                                ' on a string parameter, is treated as a number.
-                                If (Integer.TryParse(p, iparam2)) Then
+                                ' TryParse writes iparam2 on every non-string textbox row and leaves
+                                ' it at 0 when the text is not a whole number; text on a string
+                                ' parameter is always kept as a string.
+                                Dim rowType As Type = Type.GetType(m_wfTask.Paramater(ItemNumber \ 2).ParamType(), True, True)
+                                If (rowType IsNot GetType(String) AndAlso Integer.TryParse(p, iparam2)) Then
                                     ' Two controls means a single parameter row, so the number is
                                     ' the first integer; with more rows a numeric textbox feeds
                                     ' the second integer, since row 0 then holds the combo box or
@@ -253,13 +254,13 @@ Partial Friend Class WorkflowItem
             Dim paramType As Type = wfTask.GetDelegateType()
 
             If paramType Is GetType(WorkflowTask.ParameterizedActionStringInteger) Then
-                xmlWriter.WriteAttributeString("InputValue", Nothing, Me.StringParamValue.ToString)
+                xmlWriter.WriteAttributeString("InputValue", Nothing, Me.StringParamValue)
                 xmlWriter.WriteAttributeString("InputType", Nothing, "String")
                 xmlWriter.WriteAttributeString("InputValue2", Nothing, Me.IntParamValue.ToString)
                 xmlWriter.WriteAttributeString("InputType2", Nothing, "Integer")
             ElseIf paramType Is GetType(WorkflowTask.ParameterizedActionStringBoolean) Then
 
-                xmlWriter.WriteAttributeString("InputValue", Nothing, Me.StringParamValue.ToString)
+                xmlWriter.WriteAttributeString("InputValue", Nothing, Me.StringParamValue)
                 xmlWriter.WriteAttributeString("InputType", Nothing, "String")
                 xmlWriter.WriteAttributeString("InputValue2", Nothing, Me.BoolParamValue.ToString)
                 xmlWriter.WriteAttributeString("InputType2", Nothing, "Boolean")
@@ -274,7 +275,7 @@ Partial Friend Class WorkflowItem
 
             ElseIf paramType Is GetType(WorkflowTask.ParameterizedActionString) Then
 
-                xmlWriter.WriteAttributeString("InputValue", Nothing, Me.StringParamValue.ToString)
+                xmlWriter.WriteAttributeString("InputValue", Nothing, Me.StringParamValue)
                 xmlWriter.WriteAttributeString("InputType", Nothing, "String")
 
             ElseIf paramType Is GetType(WorkflowTask.ParameterizedActionInteger) Then
@@ -392,7 +393,7 @@ Partial Friend Class WorkflowItem
                                     cb.Items.Add(Item)
                                 End If
                             Next
-                            If cb.Items.Count > 0 Then
+                            If cb.Items.Count > 0 AndAlso IntParamValue < cb.Items.Count Then
                                 ' IntParamValue must lie between 0 and the item count minus one,
                                 ' otherwise setting SelectedIndex throws.
                                 cb.SelectedIndex = IntParamValue    '20121024 select the last saved user input
