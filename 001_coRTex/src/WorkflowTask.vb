@@ -40,7 +40,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     Public Delegate Sub ParameterizedActionStringBoolean(ByVal paramString As String, ByVal paramBool As Boolean)
     Public Delegate Sub ParameterizedActionStringInteger(ByVal paramString As String, ByVal paramInt As Integer)
 
-    Friend Shared m_strBriefDesc As String
+    Friend m_strBriefDesc As String
     Dim m_parameterizedActionNone As ParameterizedActionNone
     Dim m_parameterizedActionBoolean As ParameterizedActionBoolean
     Dim m_parameterizedActionInteger As ParameterizedActionInteger
@@ -48,8 +48,8 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     Dim m_parameterizedActionStringInteger As ParameterizedActionStringInteger
     Dim m_parameterizedActionStringBoolean As ParameterizedActionStringBoolean
     Dim m_parameterizedActionIntegerInteger As ParameterizedActionIntegerInteger
-    Friend Shared m_category As ToolStripMenuItem
-    Friend Shared m_validMode As Integer
+    Friend m_category As ToolStripMenuItem
+    Friend m_validMode As Integer
 
 
     ''' <summary>
@@ -128,6 +128,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
         MyBase.New(Nothing, briefDesc, cat, -1, True)
         m_parameterizedActionStringBoolean = parameterizedAction
         m_strBriefDesc = briefDesc
+        m_category = cat
         m_validMode = progMode
         GetParameterAttributes(parameterizedAction.GetMethodInfo())
     End Sub
