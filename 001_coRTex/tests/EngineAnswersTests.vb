@@ -47,6 +47,11 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
+    Public Sub AdditionalCapturesRemovesEverySelectedCapture()
+        AssertJob(m_Seen.Files, "AdditionalCapturesRemove", "walk.cap,more.cap|")
+    End Sub
+
+    <Fact>
     Public Sub ImportLegacyDataShowsTheProjectChosen()
         AssertJob(m_Seen.Files, "LegacyProject", "Selected project file: walk.prj")
     End Sub
@@ -199,6 +204,22 @@ Partial Friend Class DriverSteps
                                             seen.Add("AdditionalCaptures=" & String.Join("|", shown))
                                             dialog.Close()
                                         End Sub)
+
+        ' Remove with both rows selected from the bottom up: the two captures the list loaded
+        ' above, then the rows left.
+        Job(seen, "AdditionalCapturesRemove", Sub()
+                                                  Click(main, "ManageAdditionalCapturesToolStripMenuItem")
+                                                  Dim dialog As Form = Application.OpenForms.OfType(Of coRTex.AdditionalCapturesDialog)().First()
+                                                  Dim grid As DataGridView = CType(Find(dialog, "gridCaptures"), DataGridView)
+                                                  Dim rows As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                                                  Dim before As String = rows()
+                                                  grid.ClearSelection()
+                                                  grid.Rows(1).Selected = True
+                                                  grid.Rows(0).Selected = True
+                                                  Press(Find(dialog, "btnRemoveCapture"))
+                                                  seen.Add("AdditionalCapturesRemove=" & before & "|" & rows())
+                                                  dialog.Close()
+                                              End Sub)
 
         Job(seen, "LegacyProject", Sub()
                                        Dim project As String = Path.Combine(FolderWith(root, "legacy", "walk.prj"), "walk.prj")
