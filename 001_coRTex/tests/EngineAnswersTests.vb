@@ -52,6 +52,11 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
+    Public Sub BattingTrakSubjectWithACommaInItsNotesReadsBack()
+        AssertJob(m_Seen.Files, "BattingSubject", "True|sore, left knee")
+    End Sub
+
+    <Fact>
     Public Sub ImportLegacyDataShowsTheProjectChosen()
         AssertJob(m_Seen.Files, "LegacyProject", "Selected project file: walk.prj")
     End Sub
@@ -220,6 +225,22 @@ Partial Friend Class DriverSteps
                                                   seen.Add("AdditionalCapturesRemove=" & before & "|" & rows())
                                                   dialog.Close()
                                               End Sub)
+
+        ' BattingTrak's subject details, saved with a comma in the notes and read into a new panel
+        ' (the module wants a licence, so its own save and read are called): read, and the notes.
+        Job(seen, "BattingSubject", Sub()
+                                        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                                        Dim subject As String = Path.Combine(FolderWith(root, "batting"), "BattingTrak_subject.dat")
+                                        Dim batting As Type = GetType(coRTex.BattingTrakControl)
+                                        Dim box As Func(Of Object, String, coRTex.MyTextEdit) = Function(o, n) CType(batting.GetProperty(n, flags).GetValue(o, Nothing), coRTex.MyTextEdit)
+                                        Using saved As New coRTex.BattingTrakControl(), loaded As New coRTex.BattingTrakControl()
+                                            box(saved, "txtName").SetText("Casey")
+                                            box(saved, "txtNotes").SetText("sore, left knee")
+                                            batting.GetMethod("WriteStudyOverviewFromUIToFile", flags).Invoke(saved, New Object() {subject, False})
+                                            Dim read As Object = batting.GetMethod("ReadStudyOverviewFromFileIntoUI", flags).Invoke(loaded, New Object() {subject})
+                                            seen.Add("BattingSubject=" & CStr(read) & "|" & box(loaded, "txtNotes").Text)
+                                        End Using
+                                    End Sub)
 
         Job(seen, "LegacyProject", Sub()
                                        Dim project As String = Path.Combine(FolderWith(root, "legacy", "walk.prj"), "walk.prj")
