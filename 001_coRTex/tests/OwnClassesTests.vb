@@ -105,4 +105,23 @@ Public Class OwnClassesTests
         Assert.Equal("Ball.prj", manifest.MarkerSetFiles(0).PrjFileName)
     End Sub
 
+    <Fact>
+    Public Sub ConfigFileReadsItsRootWithOrWithoutAnXmlDeclaration()
+        Dim file As String = Path.GetTempFileName()
+        Try
+            For Each declaration As String In {"<?xml version=""1.0"" encoding=""utf-8""?>", ""}
+                IO.File.WriteAllText(file, declaration & "<CaptureList><Capture><Name>Walk</Name></Capture></CaptureList>")
+                Dim reader As New ConfigFileReader
+                Assert.True(reader.BeginRead(file, "CaptureList"))
+                Assert.Equal(1, reader.GetNumGroups())
+                reader.EnterGroup("Capture")
+                Assert.Equal("Walk", reader.ReadValue("Name", ""))
+                reader.ExitGroup()
+                reader.EndRead()
+            Next
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class

@@ -40,6 +40,12 @@ Public Class PostJobsTests
     End Sub
 
     <Fact>
+    Public Sub ComposerKeepsItsSlidesWhenTheFilePickedIsNoPresentation()
+        Assert.Equal("The selected file is not a valid Motion Composer presentation.", seen("ComposerLoad"))
+        Assert.Equal("1", seen("ComposerSlides"))
+    End Sub
+
+    <Fact>
     Public Sub ViewOptionsOpenThe3DPopupToggleTheXyzFlagAndCheckTheGridSize()
         Assert.Equal("3D", seen("ThreeD"))
         AssertToggled(seen("AutoScale"))
@@ -112,6 +118,16 @@ Partial Friend Class DriverSteps
         WhenFileDialogShown(Path.Combine(Path.GetTempPath(), "jobs_talk"))
         WhenMessageShown(seen, "ComposerSave")
         Item(main.ctlMotionComposer, "SaveAsButton").PerformClick()
+
+        ' A slide made, then a file that is no presentation loaded: the message, and the slides
+        ' the presentation still holds.
+        main.MakeSlideToolStripMenuItem.PerformClick()
+        Dim notAPresentation As String = Path.Combine(Path.GetTempPath(), "jobs_notapresentation.xml")
+        File.WriteAllText(notAPresentation, "")
+        WhenMessageShown(seen, "ComposerLoad")
+        main.ctlMotionComposer.LoadProject(notAPresentation)
+        seen.Add("ComposerSlides=" & main.ctlMotionComposer.GetNumSlides())
+        File.Delete(notAPresentation)
     End Sub
 
     ' Clicks a view option's item and gives back "flag before,flag after,item checked" (the layout
