@@ -9,7 +9,7 @@ Public Class CaptureJobsStart
     Public Sub New()
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "a.cap"), "")
-        Seen = JobStarts.StartKeepingSettings("Watchdog,Post,PackageCapture,TrimCapture,SaveCapture,MergeCaptures,ReplaceTracks")
+        Seen = JobStarts.StartKeepingSettings("Watchdog,Post,PackageCapture,TrimCapture,ExportsFolderKept,SaveCapture,MergeCaptures,ReplaceTracks")
     End Sub
 End Class
 
@@ -36,6 +36,11 @@ Public Class CaptureJobsTests
     <Fact>
     Public Sub TrimmingWithNoCaptureLoadedIsRefused()
         Assert.Equal("No capture is loaded to trim.", m_Seen("TrimCapture"))
+    End Sub
+
+    <Fact>
+    Public Sub ExportOptionsClosedWithOKKeepTheExportsFolderChoice()
+        Assert.Equal("True", m_Seen("ExportsFolderKept"))
     End Sub
 
     <Fact>
@@ -73,6 +78,16 @@ Partial Friend Class DriverSteps
         Click(main, "mnuTrimCaptureWithOptions")
         WhenMessageShown(seen, "TrimCapture")
         Press(Find(Shown(Of coRTex.ExportOptionsForm)(), "ExportTrimmedCapture_Button"))
+    End Sub
+
+    ' Export options with the exports folder chosen, as the saved settings give it at start: the
+    ' options opened and closed with OK keep that choice.
+    Public Shared Sub ExportsFolderKept(main As coRTex.MainForm, seen As List(Of String))
+        coRTex.ExportOptionsForm.m_Options.bUseExportDir = True
+        Click(main, "mnuTrimCaptureWithOptions")
+        Press(Find(Shown(Of coRTex.ExportOptionsForm)(), "OKButton"))
+        seen.Add("ExportsFolderKept=" & coRTex.ExportOptionsForm.m_Options.bUseExportDir)
+        coRTex.ExportOptionsForm.m_Options.bUseExportDir = False
     End Sub
 
     Public Shared Sub MergeCaptures(main As coRTex.MainForm, seen As List(Of String))
