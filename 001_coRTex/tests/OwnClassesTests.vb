@@ -76,6 +76,13 @@ Public Class OwnClassesTests
         Assert.Equal(-1, unknown.Value)
     End Sub
 
+    <Fact>
+    Public Sub CaptureNamesWithTheSameNumberSortByTheLettersAfterIt()
+        ' The capture file list is sorted with this comparer.
+        Assert.True(FileSortComparer.FileSortCompare("walk1a.cap", "walk1b.cap") < 0)
+        Assert.True(FileSortComparer.FileSortCompare("walk1b.cap", "walk1a.cap") > 0)
+    End Sub
+
     Private Shared Function MarkerSetFiles(ByVal name As String) As MarkerSetManifestFiles
         Return New MarkerSetManifestFiles With {
             .PrjFileName = name & ".prj", .TrbFileName = name & ".trb", .TrcFileName = name & ".trc",
