@@ -78,6 +78,62 @@ Public Class PostJobsStart
     Public ReadOnly Seen As Dictionary(Of String, String) = StartTests.Start("PostJobs")
 End Class
 
+''' <summary>
+''' The Solutions' subject files: what is typed is saved and read back field by field, commas in
+''' the text included.
+''' </summary>
+Public Class SolutionSubjectFilesTests
+
+    <Fact>
+    Public Sub SubjectFilesKeepTextWithCommas()
+        Dim seen = StartTests.Start("SubjectFiles")
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        Assert.Equal("Doe, Jane|flat feet, left|24.5|25", seen("GaitSubject"))
+        For Each trak As String In {"GolfTrakControl", "JumpTrakControl", "PitchTrakControl"}
+            Assert.Equal("Doe, Jane|A,7|180|ok, rested", seen(trak))
+        Next
+    End Sub
+
+End Class
+
+Partial Friend Class DriverSteps
+
+    ' Saves each Solution's subject file into a new folder and reads it back.
+    Public Shared Sub SubjectFiles(main As coRTex.MainForm, seen As List(Of String))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(folder)
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Using gait As New coRTex.GaitControl(coRTex.GaitControl.eGaitType.Walking)
+            Dim file As String = Path.Combine(folder, "Gait_subject.dat")
+            Dim study As New coRTex.GaitStudyOverview With {.PatientName = "Doe, Jane", .PatientNumber = "7", .Technician = "Lee",
+                                                            .Diagnosis = "flat feet, left", .PatientLtFootLen = 24.5, .PatientRtFootLen = 25}
+            GetType(coRTex.GaitControl).GetMethod("WriteStudyOverviewToFile", flags).Invoke(gait, {file, study})
+            Dim args As Object() = {file, New coRTex.GaitStudyOverview}
+            GetType(coRTex.GaitControl).GetMethod("ReadStudyOverviewFromFile", flags).Invoke(gait, args)
+            Dim back As coRTex.GaitStudyOverview = CType(args(1), coRTex.GaitStudyOverview)
+            seen.Add("GaitSubject=" & String.Join("|", back.PatientName, back.Diagnosis, back.PatientLtFootLen, back.PatientRtFootLen))
+        End Using
+        For Each trak As UserControl In {New coRTex.GolfTrakControl(), New coRTex.JumpTrakControl(), New coRTex.PitchTrakControl()}
+            Dim box = Function(name As String) CType(trak.GetType().GetProperty(name, flags).GetValue(trak), coRTex.MyTextEdit)
+            box("txtName").SetText("Doe, Jane")
+            box("txtID").SetText("A,7")
+            box("txtHeight").SetText("180")
+            box("txtWeight").SetText("80")
+            box("txtNotes").SetText("ok, rested")
+            Dim file As String = Path.Combine(folder, trak.GetType().Name & "_subject.dat")
+            trak.GetType().GetMethod("WriteStudyOverviewFromUIToFile", flags).Invoke(trak, {file, False})
+            For Each name As String In {"txtName", "txtID", "txtHeight", "txtNotes"}
+                box(name).SetText("")
+            Next
+            trak.GetType().GetMethod("ReadStudyOverviewFromFileIntoUI", flags).Invoke(trak, {file})
+            seen.Add(trak.GetType().Name & "=" & String.Join("|", box("txtName").Text, box("txtID").Text, box("txtHeight").Text, box("txtNotes").Text))
+            trak.Dispose()
+        Next
+        Directory.Delete(folder, True)
+    End Sub
+
+End Class
+
 Partial Friend Class DriverSteps
 
     Public Shared Sub PostJobs(main As coRTex.MainForm, seen As List(Of String))
