@@ -62,6 +62,11 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
+    Public Sub LegacyBatchImportFindsTheSetupBesideTheProject()
+        AssertJob(m_Seen.Files, "LegacyBatchSetup", "Import_walk.cal,True,True")
+    End Sub
+
+    <Fact>
     Public Sub QuickFilesLoadsACalFileClicked()
         AssertJob(m_Seen.Files, "QuickFilesCal", "quick")
     End Sub
@@ -253,6 +258,24 @@ Partial Friend Class DriverSteps
                                        seen.Add("LegacyProject=" & dialog.Controls.Find("m_lblPrjPreview", True)(0).Text)
                                        dialog.Close()
                                    End Sub)
+
+        ' Batch import of a project chosen in a folder that is not the working folder, with its
+        ' setup already made beside it: the setup row is named in the project's folder, so it is
+        ' marked red as one that exists (setup name, red).
+        Job(seen, "LegacyBatchSetup", Sub()
+                                           Dim folder As String = FolderWith(root, "batch", "walk.prj", "walk.trb", "Import_walk.cal")
+                                           main.ImportLegacyDataToolStripMenuItem.PerformClick()
+                                           Dim dialog As Form = Application.OpenForms.OfType(Of coRTex.LegacyDataDialog)().First()
+                                           Dim batch As TabPage = CType(dialog.Controls.Find("m_tpBatchLoader", True)(0), TabPage)
+                                           CType(batch.Parent, TabControl).SelectedTab = batch
+                                           WhenFileDialogShown(Path.Combine(folder, "walk.prj"))
+                                           CType(batch.Controls.Find("m_btnBatchPrj", True)(0), Button).PerformClick()
+                                           WhenFileDialogShown(Path.Combine(folder, "walk.trb"))
+                                           CType(batch.Controls.Find("m_btnBatchTrx", True)(0), Button).PerformClick()
+                                           Dim row As DataGridViewRow = CType(batch.Controls.Find("m_gridBatchPreview", True)(0), DataGridView).Rows(0)
+                                           seen.Add("LegacyBatchSetup=" & CStr(row.Cells(2).Value) & "," & (row.DefaultCellStyle.ForeColor = Drawing.Color.Red) & "," & (CurDir() <> folder))
+                                           dialog.Close()
+                                       End Sub)
 
         ' Quick Files: the user picks the folder in its tree, lists .cal files and clicks the one listed.
         Job(seen, "QuickFilesCal", Sub()
