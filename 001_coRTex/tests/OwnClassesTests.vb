@@ -27,6 +27,28 @@ Public Class OwnClassesTests
     End Sub
 
     <Fact>
+    Public Sub ASegmentsJointTakesEachTypeNameItShows()
+        ' Each name the Joint row shows, set back through the row, gives that joint type.
+        Dim segment As New SegmentDef(0)
+        For Each name As String In {"Hinge", "Slider", "Universal", "Spherical", "Gimbal", "Global", "Fixed",
+                                    "Shared Hinge", "Shared Slider", "Shared Universal", "Shared Spherical", "Translation"}
+            segment.Joint = name
+            Assert.Equal(name, segment.Joint)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ASensorReadingOutsideFullScaleShowsAFullOrEmptyBar()
+        ' A glove sensor can read a little over its calibrated range.
+        Using sensor As New SensorFeedback()
+            sensor.SetValue(1.2)
+            Assert.Equal(1.0, sensor.FillPercentage)
+            sensor.SetValue(-0.1)
+            Assert.Equal(0.0, sensor.FillPercentage)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MenuOptionLabelsAndIDsConvertBothWays()
         Dim converter As New SkeletonOptionTypeConverter
         Dim ids As List(Of Object) = converter.GetStandardValues(Nothing).Cast(Of Object).ToList()
