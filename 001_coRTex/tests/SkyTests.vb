@@ -12,6 +12,13 @@ Public Class SkyTests
     End Sub
 
     <Fact>
+    Public Sub AScriptWhoseStringHoldsAnApostropheAndSkyMainRunsWhole()
+        Dim seen = StartTests.Start("SkyRunQuoted")
+        Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
+        Assert.Contains("SkyMain's sum 42", seen("SkyOutput"))
+    End Sub
+
+    <Fact>
     Public Sub ACompileErrorInTheSkyWindowNamesTheScriptLine()
         Dim seen = StartTests.Start("SkyCompileError")
         Assert.Contains("jobs_sky_error.sky(2) : error", seen("SkyOutput"))
@@ -48,6 +55,18 @@ Partial Friend Class DriverSteps
         Dim sky As coRTex.SkyForm = coRTex.GlobalScope.frmSky
         sky.mnuNew.PerformClick()
         sky.Controls.Find("InputText", True).Last().Text = "Sub SkyMain()" & vbLf & "    Message(""Sum "" & (20 + 22))" & vbLf & "End Sub" & vbLf
+        sky.mnuRun.PerformClick()
+        seen.Add("SkyOutput=" & sky.OutputText.Text.Replace(vbCr, " ").Replace(vbLf, " "))
+        sky.Close()
+    End Sub
+
+    ' Tools, Sky; New; a script whose message text holds an apostrophe and the word SkyMain; Run:
+    ' the output box's text.
+    Public Shared Sub SkyRunQuoted(main As coRTex.MainForm, seen As List(Of String))
+        main.ToolStripMenuItem_Tools_Sky.PerformClick()
+        Dim sky As coRTex.SkyForm = coRTex.GlobalScope.frmSky
+        sky.mnuNew.PerformClick()
+        sky.Controls.Find("InputText", True).Last().Text = "Sub SkyMain()" & vbLf & "    Message(""SkyMain's sum "" & (20 + 22))" & vbLf & "End Sub" & vbLf
         sky.mnuRun.PerformClick()
         seen.Add("SkyOutput=" & sky.OutputText.Text.Replace(vbCr, " ").Replace(vbLf, " "))
         sky.Close()
