@@ -42,6 +42,11 @@ Public Class ToolsJobsTests
     End Sub
 
     <Fact>
+    Public Sub ASoundsPitchSetWithTheSliderIsTheOneSaved()
+        Assert.Equal("1.25", seen("SoundPitchSaved"))
+    End Sub
+
+    <Fact>
     Public Sub StatusBarHistoryShowsTheLogAndRenderDelayOpens()
         Assert.Matches("^Status Bar Log\|.*StatusBarLog_.*\(1\) [0-9:]+ - .*Ready", seen("StatusBarLog"))
         Assert.Equal("Live Mode 3D Render Delay", seen("RenderDelay"))
@@ -113,6 +118,17 @@ Partial Friend Class DriverSteps
                   End Sub)
         sounds.btnAdd.PerformClick()
         seen.Add("SoundListed=" & before & "," & listed())
+        ' Its pitch, set with the slider (2500 is a gain of 1.25), is what the settings keep for it.
+        sounds.TrackBarPitch.Value = 2500
+        Dim saved As String = Path.Combine(Path.GetTempPath(), "jobs_sounds.xml")
+        Dim writer As New coRTex.ConfigFileWriter()
+        writer.BeginWrite(saved, "Settings", False)
+        sounds.WriteState(writer)
+        writer.EndWrite()
+        Dim doc As New System.Xml.XmlDocument()
+        doc.Load(saved)
+        seen.Add("SoundPitchSaved=" & Single.Parse(doc.SelectSingleNode("//*[Name='Beep']/Pitch").InnerText).ToString(Globalization.CultureInfo.InvariantCulture))
+        File.Delete(saved)
         sounds.btnDelete.PerformClick()
         sounds.Close()
         File.Delete(wav)
