@@ -3,7 +3,7 @@
 ''' HTR and project export with nothing loaded, and a workflow run.
 ''' </summary>
 Public Class MoreJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,VirtualMarkers,ExportHtrPrj,Workflow")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,VirtualMarkers,ExportHtrPrj,Workflow,WorkflowSave")
 End Class
 
 Public Class MoreJobsTests
@@ -38,6 +38,11 @@ Public Class MoreJobsTests
         Assert.Equal("Tasks completed", m_Seen("WorkflowDone"))
         Assert.Equal(CStr(coRTex.GlobalScope.TYPE_3D_PERSPECTIVE), m_Seen("Workflow"))
         Assert.Equal("jobs_task.sky,ran", m_Seen("WorkflowSky"))
+    End Sub
+
+    <Fact>
+    Public Sub ASavedWorkflowKeepsACaptureNameMadeOfDigits()
+        Assert.Equal("001", m_Seen("WorkflowSaved"))
     End Sub
 
 End Class
@@ -131,6 +136,26 @@ Partial Friend Class DriverSteps
         Dim label As Control = Find(flow, "m_lblName")
         seen.Add("WorkflowSky=" & label.Text & "," & If(File.Exists(script & ".out"), File.ReadAllText(script & ".out"), ""))
         Directory.Delete(folder, True)
+    End Sub
+
+    ' Workflow tab: adds Set Name of Capture, types 001 as the name and saves the workflow as a file;
+    ' then the name the file keeps for the task.
+    Public Shared Sub WorkflowSave(main As coRTex.MainForm, seen As List(Of String))
+        Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
+        ' The step before removed the folder it worked in.
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = coRTex.WorkflowTask.SetCaptureName.Category.Text
+        CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.WorkflowTask.SetCaptureName
+        Press(Find(flow, "m_btnAdd"))
+        Dim name As TextBox = (From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of TextBox)() Select box).Single()
+        name.Text = "001"
+        Dim saved As String = Path.Combine(Path.GetTempPath(), "jobs_workflow.xml")
+        WhenFileDialogShown(saved)
+        Item(flow, "SaveAsButton").PerformClick()
+        Dim doc As New System.Xml.XmlDocument()
+        doc.Load(saved)
+        seen.Add("WorkflowSaved=" & doc.SelectSingleNode("//Task[@InputType='String']/@InputValue").Value)
+        File.Delete(saved)
     End Sub
 
 End Class
