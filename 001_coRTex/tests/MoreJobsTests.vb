@@ -150,6 +150,7 @@ Partial Friend Class DriverSteps
         Dim name As TextBox = (From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of TextBox)() Select box).Single()
         name.Text = "001"
         Dim saved As String = Path.Combine(Path.GetTempPath(), "jobs_workflow.xml")
+        File.Delete(saved)
         WhenFileDialogShown(saved)
         Item(flow, "SaveAsButton").PerformClick()
         Dim doc As New System.Xml.XmlDocument()
