@@ -89,7 +89,7 @@ Public Class SolutionSubjectFilesTests
         Dim seen = StartTests.Start("SubjectFiles")
         Assert.False(seen.ContainsKey("Error"), If(seen.ContainsKey("Error"), seen("Error"), ""))
         Assert.Equal("Doe, Jane|flat feet, left|24.5|25", seen("GaitSubject"))
-        For Each trak As String In {"GolfTrakControl", "JumpTrakControl", "PitchTrakControl"}
+        For Each trak As String In {"GolfTrakControl", "JumpTrakControl", "PitchTrakControl", "LiftTrakControl"}
             Assert.Equal("Doe, Jane|A,7|180|ok, rested", seen(trak))
         Next
     End Sub
@@ -113,7 +113,7 @@ Partial Friend Class DriverSteps
             Dim back As coRTex.GaitStudyOverview = CType(args(1), coRTex.GaitStudyOverview)
             seen.Add("GaitSubject=" & String.Join("|", back.PatientName, back.Diagnosis, back.PatientLtFootLen, back.PatientRtFootLen))
         End Using
-        For Each trak As UserControl In {New coRTex.GolfTrakControl(), New coRTex.JumpTrakControl(), New coRTex.PitchTrakControl()}
+        For Each trak As UserControl In {New coRTex.GolfTrakControl(), New coRTex.JumpTrakControl(), New coRTex.PitchTrakControl(), New coRTex.LiftTrakControl()}
             Dim box = Function(name As String) CType(trak.GetType().GetProperty(name, flags).GetValue(trak), coRTex.MyTextEdit)
             box("txtName").SetText("Doe, Jane")
             box("txtID").SetText("A,7")
