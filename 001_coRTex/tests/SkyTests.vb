@@ -51,22 +51,19 @@ Partial Friend Class DriverSteps
 
     ' Tools, Sky; New; a script that prints a computed value; Run: the output box's text.
     Public Shared Sub SkyRun(main As coRTex.MainForm, seen As List(Of String))
-        main.ToolStripMenuItem_Tools_Sky.PerformClick()
-        Dim sky As coRTex.SkyForm = coRTex.GlobalScope.frmSky
-        sky.mnuNew.PerformClick()
-        sky.Controls.Find("InputText", True).Last().Text = "Sub SkyMain()" & vbLf & "    Message(""Sum "" & (20 + 22))" & vbLf & "End Sub" & vbLf
-        sky.mnuRun.PerformClick()
-        seen.Add("SkyOutput=" & sky.OutputText.Text.Replace(vbCr, " ").Replace(vbLf, " "))
-        sky.Close()
+        RunNewSkyScript(main, seen, "Sum ")
     End Sub
 
-    ' Tools, Sky; New; a script whose message text holds an apostrophe and the word SkyMain; Run:
-    ' the output box's text.
+    ' As SkyRun, with a message text that holds an apostrophe and the word SkyMain.
     Public Shared Sub SkyRunQuoted(main As coRTex.MainForm, seen As List(Of String))
+        RunNewSkyScript(main, seen, "SkyMain's sum ")
+    End Sub
+
+    Private Shared Sub RunNewSkyScript(main As coRTex.MainForm, seen As List(Of String), text As String)
         main.ToolStripMenuItem_Tools_Sky.PerformClick()
         Dim sky As coRTex.SkyForm = coRTex.GlobalScope.frmSky
         sky.mnuNew.PerformClick()
-        sky.Controls.Find("InputText", True).Last().Text = "Sub SkyMain()" & vbLf & "    Message(""SkyMain's sum "" & (20 + 22))" & vbLf & "End Sub" & vbLf
+        sky.Controls.Find("InputText", True).Last().Text = "Sub SkyMain()" & vbLf & "    Message(""" & text & """ & (20 + 22))" & vbLf & "End Sub" & vbLf
         sky.mnuRun.PerformClick()
         seen.Add("SkyOutput=" & sky.OutputText.Text.Replace(vbCr, " ").Replace(vbLf, " "))
         sky.Close()
