@@ -70,27 +70,17 @@ Class FileSortComparer
         ' The loop ended inside a shared digit run. If the longer name continues that run, its
         ' number is larger.
         If j > 0 Then
-            If n1 = n2 Then
-                d1 = CDbl(s1.Substring(k, j))
-                d2 = CDbl(s2.Substring(k, j))
-                If d1 < d2 Then
-                    Return -1
-                ElseIf d1 > d2 Then
-                    Return 1
-                End If
-            Else
-                If n1 > n2 Then
-                    If s1.Chars(nMin) >= "0" And s1.Chars(nMin) <= "9" Then Return 1
-                ElseIf n1 < n2 Then
-                    If s2.Chars(nMin) >= "0" And s2.Chars(nMin) <= "9" Then Return -1
-                End If
-                d1 = CDbl(s1.Substring(k, j))
-                d2 = CDbl(s2.Substring(k, j))
-                If d1 < d2 Then
-                    Return -1
-                ElseIf d1 > d2 Then
-                    Return 1
-                End If
+            If n1 > n2 Then
+                If s1.Chars(nMin) >= "0" And s1.Chars(nMin) <= "9" Then Return 1
+            ElseIf n1 < n2 Then
+                If s2.Chars(nMin) >= "0" And s2.Chars(nMin) <= "9" Then Return -1
+            End If
+            d1 = CDbl(s1.Substring(k, j))
+            d2 = CDbl(s2.Substring(k, j))
+            If d1 < d2 Then
+                Return -1
+            ElseIf d1 > d2 Then
+                Return 1
             End If
         End If
         ' All else being equal, the shorter name sorts first.
