@@ -10,15 +10,13 @@ Friend Class FourMarkerSelector
     End Sub
     Private Sub cboMarker3_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker3.DropDown
         ' The list follows the set selected when it opens, and gets -1 when no set is chosen.
-        Dim ci As DevComponents.Editors.ComboItem = Me.cboMarker3.SelectedItem
-        Me.RepopulateMarkerList(cboMarker3, Me.GetSelectedMarkerSet3(), True, If(ci IsNot Nothing, ci.Text, Nothing))
+        Me.RepopulateMarkerList(cboMarker3, Me.GetSelectedMarkerSet3(), True, SelectedItemText(cboMarker3))
     End Sub
     Private Sub cboMarkerSet4_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarkerSet4.DropDown
         Me.RepopulateMarkerSetList(cboMarkerSet4, Nothing)
     End Sub
     Private Sub cboMarker4_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker4.DropDown
-        Dim ci As DevComponents.Editors.ComboItem = Me.cboMarker4.SelectedItem
-        Me.RepopulateMarkerList(cboMarker4, Me.GetSelectedMarkerSet4(), True, If(ci IsNot Nothing, ci.Text, Nothing))
+        Me.RepopulateMarkerList(cboMarker4, Me.GetSelectedMarkerSet4(), True, SelectedItemText(cboMarker4))
     End Sub
 
     ''' <summary>

@@ -14,8 +14,7 @@ Friend Class MarkerSelector
     End Sub
 
     Private Sub cboMarker_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker.DropDown
-        Dim ci As DevComponents.Editors.ComboItem = cboMarker.SelectedItem
-        Call RepopulateMarkerList(cboMarker, GetSelectedMarkerSet(), False, If(ci IsNot Nothing, ci.Text, Nothing))
+        Call RepopulateMarkerList(cboMarker, GetSelectedMarkerSet(), False, SelectedItemText(cboMarker))
     End Sub
     Public Overrides Sub ResetUIToDefaults()
 

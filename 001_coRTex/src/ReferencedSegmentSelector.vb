@@ -38,9 +38,7 @@ Friend Class ReferencedSegmentSelector
     Private Sub cboReferenceSegment_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboReferenceSegment.DropDown
         ' The reference list always offers <GLOBAL> and <PARENT> before the segments, and never
         ' <FullBody>.
-        Dim ciSelected As DevComponents.Editors.ComboItem = cboReferenceSegment.SelectedItem
-        Dim sSelected As String = If(ciSelected IsNot Nothing, ciSelected.Text, Nothing)
-        Call RepopulateSegmentList(cboReferenceSegment, GetReferenceMarkerSet(), False, True, True, sSelected)
+        Call RepopulateSegmentList(cboReferenceSegment, GetReferenceMarkerSet(), False, True, True, SelectedItemText(cboReferenceSegment))
     End Sub
     Public Overrides Sub ResetUIToDefaults()
 

@@ -89,9 +89,7 @@ Friend Class SegmentSelector
 
     Private Sub cboSegment_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboSegment.DropDown
         ' The main segment list may include <FullBody> but never <GLOBAL> or <PARENT>.
-        Dim ciSelected As DevComponents.Editors.ComboItem = cboSegment.SelectedItem
-        Dim sSelected As String = If(ciSelected IsNot Nothing, ciSelected.Text, Nothing)
-        Call RepopulateSegmentList(cboSegment, GetSelectedMarkerSet(), m_FullBody, False, False, sSelected)
+        Call RepopulateSegmentList(cboSegment, GetSelectedMarkerSet(), m_FullBody, False, False, SelectedItemText(cboSegment))
     End Sub
     Public Overrides Sub ResetUIToDefaults()
 

@@ -11,15 +11,13 @@ Friend Class TwoMarkerSelector
     Private Sub cboMarker1_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker1.DropDown
         ' The marker list is built from whatever set is selected when the list opens, so it
         ' follows the current set choice rather than the one at load time.
-        Dim ci As DevComponents.Editors.ComboItem = Me.cboMarker1.SelectedItem
-        Me.RepopulateMarkerList(cboMarker1, Me.GetSelectedMarkerSet1(), True, If(ci IsNot Nothing, ci.Text, Nothing))
+        Me.RepopulateMarkerList(cboMarker1, Me.GetSelectedMarkerSet1(), True, SelectedItemText(cboMarker1))
     End Sub
     Private Sub cboMarkerSet2_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarkerSet2.DropDown
         Me.RepopulateMarkerSetList(cboMarkerSet2, Nothing)
     End Sub
     Private Sub cboMarker2_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker2.DropDown
-        Dim ci As DevComponents.Editors.ComboItem = Me.cboMarker2.SelectedItem
-        Me.RepopulateMarkerList(cboMarker2, Me.GetSelectedMarkerSet2(), True, If(ci IsNot Nothing, ci.Text, Nothing))
+        Me.RepopulateMarkerList(cboMarker2, Me.GetSelectedMarkerSet2(), True, SelectedItemText(cboMarker2))
     End Sub
     ''' <summary>
     ''' Returns -1 when no marker set is selected, and that value is passed straight on to the

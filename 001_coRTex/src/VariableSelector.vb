@@ -151,6 +151,15 @@ Friend Class VariableSelector
         End Set
     End Property
 
+    ''' <summary>
+    ''' The text of the combo's selected item, or Nothing when none is selected. The drop-downs
+    ''' pass it back when they rebuild their lists, so opening a list keeps its choice.
+    ''' </summary>
+    Protected Shared Function SelectedItemText(Combo As ComboBox) As String
+        Dim ci As DevComponents.Editors.ComboItem = Combo.SelectedItem
+        Return If(ci IsNot Nothing, ci.Text, Nothing)
+    End Function
+
     Protected Sub RepopulateMarkerList(Combo As ComboBox, iMarkerSet As Integer, bIncludeVMs As Boolean, Optional selectedMarker As String = Nothing)
         ' The marker list comes from the global main marker set, so that set is switched for the
         ' duration and restored at the end. Callers must not rely on it changing.

@@ -42,8 +42,7 @@ Friend Class VirtualMarkerSelector
 
     End Sub
     Private Sub cboMarker_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker.DropDown
-        Dim ci As DevComponents.Editors.ComboItem = cboMarker.SelectedItem
-        Call RepopulateMarkerList(If(ci IsNot Nothing, ci.Text, Nothing))
+        Call RepopulateMarkerList(SelectedItemText(cboMarker))
     End Sub
 
     Public Overrides Sub ResetUIToDefaults()
