@@ -113,15 +113,23 @@ Friend Class CybergloveConnectForm
     ''' Runs each time the form gains focus. The glove check marks are kept across the rebuild.
     ''' </summary>
     Private Sub CybergloveConnectForm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Dim bChecked(Me.ListBoxGloves.Items.Count - 1) As Boolean
-        For nIDX As Integer = 0 To bChecked.Length - 1
-            bChecked(nIDX) = Me.ListBoxGloves.GetItemChecked(nIDX)
-        Next
+        Dim bChecked() As Boolean = GloveCheckMarks()
         Me.RefreshMe()
         For nIDX As Integer = 0 To Math.Min(bChecked.Length, Me.ListBoxGloves.Items.Count) - 1
             Me.ListBoxGloves.SetItemChecked(nIDX, bChecked(nIDX))
         Next
     End Sub
+    ''' <summary>
+    ''' The glove list's check marks, by index.
+    ''' </summary>
+    Private Function GloveCheckMarks() As Boolean()
+        Dim bChecked(Me.ListBoxGloves.Items.Count - 1) As Boolean
+        For nIDX As Integer = 0 To bChecked.Length - 1
+            bChecked(nIDX) = Me.ListBoxGloves.GetItemChecked(nIDX)
+        Next
+        Return bChecked
+    End Function
+
     Private Sub CybergloveConnectForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.ComboBox1.Items.Clear()
         Me.ComboBox1.Items.Add("1")
@@ -219,11 +227,7 @@ Friend Class CybergloveConnectForm
             End If
             ' Read on the UI thread, because the worker must not touch the combo box.
             nSelectedIndex = ComboBox1.SelectedIndex
-            Dim bChecked(Me.ListBoxGloves.Items.Count - 1) As Boolean
-            For nIDX As Integer = 0 To bChecked.Length - 1
-                bChecked(nIDX) = Me.ListBoxGloves.GetItemChecked(nIDX)
-            Next
-            bGloveChecked = bChecked
+            bGloveChecked = GloveCheckMarks()
             Me.btnConnectAll.Text = "Cancel Connect"
             ConnectThread = New System.Threading.Thread(New ThreadStart(AddressOf ConnectFunction))
             ConnectThread.Start()
