@@ -202,8 +202,6 @@ Partial Friend Class KiteTrak
             If Not m_FileStream Is Nothing Then
                 Try
                     Dim timeOfDate As Date = DateTime.Now
-                    ' Hours are on a 12-hour clock with no AM/PM marker, and seconds are not
-                    ' zero-padded. For example, 14:05:07.1234 is written as 02:05:7.1234.
                     Dim myTime As String = timeOfDate.ToString("yyyy/M/dd HH:mm:ss.ffff")
                     ' This counter belongs to the instance and is never reset, so numbering
                     ' continues across reopened log files.

@@ -256,13 +256,13 @@ Partial Friend Class MainForm
         'Update all three tab bars here so that they match each other
         ' The bar of the active mode is rebuilt last so it keeps the shared panels. UpdatePresTabs
         ' rebuilds PPTabs too, so it runs only in presentation mode.
-        If (g_ProgramMode = 1) Then
+        If (g_ProgramMode = LIVEMODE) Then
             UpdatePostTabs()
             UpdateLiveTabs()
         Else
             UpdateLiveTabs()
             UpdatePostTabs()
-            If (g_ProgramMode = 3) Then
+            If (g_ProgramMode = PRESENTATIONMODE) Then
                 UpdatePresTabs()
             End If
         End If
