@@ -43,8 +43,8 @@ Friend Class cPluginManager
         For Each plugin As String In pluginFiles
             Dim pluginFileInfo As FileInfo = New FileInfo(plugin)
 
-            ' String.Equals is case-sensitive, so a file ending in ".DLL" is skipped.
-            If pluginFileInfo.Extension.Equals(".dll") Then
+            ' The extension check ignores case, so a file ending in ".DLL" is also loaded.
+            If pluginFileInfo.Extension.Equals(".dll", StringComparison.OrdinalIgnoreCase) Then
                 Try
                     ' Option Compare Text makes this name check case-insensitive.
                     If pluginFileInfo.Name = "CamTrack2.dll" Then
@@ -103,6 +103,8 @@ Friend Class cPluginManager
                 objRtrn = GetPluginByName(t.Name)
             End If
 
+            Dim blnReused As Boolean = objRtrn IsNot Nothing
+
             If objRtrn Is Nothing Then
                 objRtrn = New cPlugin
                 ' Throws if the type is not a UserControl; the catch then returns Nothing.
@@ -131,10 +133,10 @@ Friend Class cPluginManager
             ' Every plug-in type must implement IBase, or this cast throws and creation returns
             ' Nothing.
             Dim b As IBase = objRtrn.Instance
-            AddHandler b.SendMessageToHost, AddressOf PluginEvent_SendMessageToHost
+            If Not blnReused Then AddHandler b.SendMessageToHost, AddressOf PluginEvent_SendMessageToHost
             AddHandler EventToPlugins, AddressOf b.ReceiveMessageFromHost
 
-            listPlugins.Add(objRtrn)
+            If Not blnReused Then listPlugins.Add(objRtrn)
             ' Created hidden; the caller decides when to show it.
             objRtrn.Instance.Visible = False
             objRtrn.Instance.Dock = DockStyle.Fill
@@ -168,8 +170,11 @@ Friend Class cPluginManager
             'Dispose it
             If Not blnSingletonPlugin Then objPlugin.Instance.Dispose()
 
+            Return True
+
         Catch ex As Exception
             MyError("The following exception was encountered while destroying " & objPlugin.Name & ": " & ex.Message)
+            Return False
         End Try
 
     End Function
@@ -183,6 +188,12 @@ Friend Class cPluginManager
     End Function
 
     Private Sub AfterMessageCompletesCallback(ByVal ar As IAsyncResult)
+        Try
+            Dim d As ReceiveMessageFromHostDelegate = CType(CType(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, ReceiveMessageFromHostDelegate)
+            d.EndInvoke(ar)
+        Catch ex As Exception
+            MyError("The following exception was encountered while sending a message to a plugin: " & ex.Message)
+        End Try
     End Sub
 
     Public Sub SendMessageToPlugins(ByVal evMessage As PluginMessageEventArgs, Optional ByRef objPlugin As cPlugin = Nothing)
