@@ -335,8 +335,8 @@ Class frmQuickFiles1
                 For Each file As FileInfo In currentDirectory.GetFiles()
                     ' List.Contains uses the string's own equality, which is case-sensitive.
                     ' Option Compare Text does not apply to it, unlike the Select Case in
-                    ' FileList_CellClick.
-                    If acceptableExtensions Is Nothing OrElse acceptableExtensions.Contains(file.Extension) Then
+                    ' FileList_CellClick, so the extension is put in lower case first.
+                    If acceptableExtensions Is Nothing OrElse acceptableExtensions.Contains(file.Extension.ToLowerInvariant()) Then
                         Dim sName As String = file.Name
                         Dim sExt As String = file.Extension
                         ' The leading dot is stripped and the rest uppercased, e.g. "scan.cap"
@@ -403,12 +403,15 @@ Class frmQuickFiles1
         ' Equal values fall through to a tie-break on column 0, the name.
         If e.Column Is colModified AndAlso str1 <> str2 Then
             e.SortResult = Date.Compare(Date.Parse(str1), Date.Parse(str2))
+        ElseIf e.Column Is colSize AndAlso str1 <> str2 Then
+            ' The size column orders by byte count.
+            e.SortResult = Val(str1).CompareTo(Val(str2))
         Else
             If str1 = str2 Then 'sort by name
                 str1 = FileList.Rows(e.RowIndex1).Cells(0).Value.ToString()
                 str2 = FileList.Rows(e.RowIndex2).Cells(0).Value.ToString()
             End If
-            ' Other columns compare as text, so "900 Bytes" orders after "2048 Bytes".
+            ' Other columns compare as text.
             e.SortResult = String.Compare(str1, str2)
         End If
         e.Handled = True
