@@ -48,6 +48,11 @@ Friend Class MatrixInputPanel
 
         'Make the new matrix values be equal to the temporary matrix values
         Controls.Clear()
+        If m_MatrixInputs IsNot Nothing Then
+            For Each oldInput As MyTextEdit In m_MatrixInputs
+                oldInput.Dispose()
+            Next
+        End If
         ' The sizes are updated only after the copy loop, which needs the old ones.
         m_nRows = nRows
         m_nCols = nCols
