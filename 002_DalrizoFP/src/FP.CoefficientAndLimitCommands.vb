@@ -54,7 +54,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETTPRF", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 5) <> "TPRF_" Then
+        If Not recs1.StartsWith("TPRF_", StringComparison.Ordinal) Then
             ' The command is traced together with the raw reply, so a bad answer can be matched to
             ' the query that produced it.
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETTPRF:" & recs1)
@@ -174,7 +174,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GET_A", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 2) <> "A_" Then
+        If Not recs1.StartsWith("A_", StringComparison.Ordinal) Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GET_A:" & recs1)
             AddSystemError(ERR.REPLY_ERROR)
             Return False
@@ -235,7 +235,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GET_B", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 2) <> "B_" Then
+        If Not recs1.StartsWith("B_", StringComparison.Ordinal) Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GET_B:" & recs1)
             AddSystemError(ERR.REPLY_ERROR)
             Return False
@@ -295,7 +295,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GET_AZ0", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 4) <> "AZ0_" Then
+        If Not recs1.StartsWith("AZ0_", StringComparison.Ordinal) Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GET_AZ0:" & recs1)
             AddSystemError(ERR.REPLY_ERROR)
             Return False
@@ -483,7 +483,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETPLIMIT", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 7) <> "PLIMIT_" Then
+        If Not recs1.StartsWith("PLIMIT_", StringComparison.Ordinal) Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPLIMIT:" & recs1)
             AddSystemError(ERR.REPLY_ERROR)
             Return False
@@ -544,7 +544,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETNLIMIT", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 7) <> "NLIMIT_" Then
+        If Not recs1.StartsWith("NLIMIT_", StringComparison.Ordinal) Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETNLIMIT:" & recs1)
             AddSystemError(ERR.REPLY_ERROR)
             Return False
@@ -604,7 +604,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETAVE", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 4) <> "AVE_" Then
+        If Not recs1.StartsWith("AVE_", StringComparison.Ordinal) Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETAVE:" & recs1)
             AddSystemError(ERR.REPLY_ERROR)
             Return False
@@ -637,7 +637,7 @@ Partial Public Class FP
             If GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETNPU", recs2, False) = False Then Return False
         Loop Until recs1 = recs2
 
-        If recs1.Substring(0, 4) <> "NPU_" Then
+        If Not recs1.StartsWith("NPU_", StringComparison.Ordinal) Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETNPU:" & recs1)
             AddSystemError(ERR.REPLY_ERROR)
             Return False
