@@ -79,12 +79,12 @@ Public Class FT
 #Region "Imports"
 
     <DllImport("winmm.dll", EntryPoint:="timeBeginPeriod", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
-    Private Shared Function timeBeginPeriod(ByVal uPeriod As Long) As Long
+    Private Shared Function timeBeginPeriod(ByVal uPeriod As UInteger) As UInteger
 
     End Function
 
     <DllImport("winmm.dll", EntryPoint:="timeEndPeriod", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
-    Private Shared Function timeEndPeriod(ByVal uPeriod As Long) As Long
+    Private Shared Function timeEndPeriod(ByVal uPeriod As UInteger) As UInteger
 
     End Function
 
@@ -608,59 +608,62 @@ Public Class FT
 
 
     ''' <summary>
-    ''' Unlike WaitCommandReply, this waits outside commandLock. Only the send itself is serialised.
+    ''' Like WaitCommandReply, the whole exchange runs inside commandLock.
     ''' </summary>
     Public Function WaitData(ByVal command As String, ByRef buffer As Byte(), ByVal dataLength As Integer) As Boolean
         Dim rxByteCnt As UInteger
         Dim sw As Stopwatch
 
-        ' Очищаем буфер
-        If Not ClearBuffer() Then
-            Return False
-        End If
+        SyncLock commandLock
 
-        ' Отправляем команду 
-        If Not SendCommand(command) Then
-            Return False
-        End If
-
-        sw = Stopwatch.StartNew
-
-        ' Ожидаем ответ 
-        Do
-
-            ' Проверяем наличие данных в буфере
-            If Not GetRxByteCount(rxByteCnt) Then
+            ' Очищаем буфер
+            If Not ClearBuffer() Then
                 Return False
             End If
 
-            ' A poll must see exactly dataLength bytes. If more bytes have piled up by the time of
-            ' the poll, the call fails instead of reading a prefix. buffer must hold at least
-            ' dataLength bytes.
-            If rxByteCnt = dataLength Then
-                ' Целевое количество байт - читаем буфер
-                If ReadData(buffer, dataLength) Then
-                    ' Прочитали данные из порта.
-                    Return True
-                Else
+            ' Отправляем команду 
+            If Not SendCommand(command) Then
+                Return False
+            End If
+
+            sw = Stopwatch.StartNew
+
+            ' Ожидаем ответ 
+            Do
+
+                ' Проверяем наличие данных в буфере
+                If Not GetRxByteCount(rxByteCnt) Then
                     Return False
                 End If
-            ElseIf rxByteCnt > dataLength Then
 
-                ' Читаем слишком много данных - это некорректное поведение.
-                Return False
-            End If
+                ' A poll must see exactly dataLength bytes. If more bytes have piled up by the time of
+                ' the poll, the call fails instead of reading a prefix. buffer must hold at least
+                ' dataLength bytes.
+                If rxByteCnt = dataLength Then
+                    ' Целевое количество байт - читаем буфер
+                    If ReadData(buffer, dataLength) Then
+                        ' Прочитали данные из порта.
+                        Return True
+                    Else
+                        Return False
+                    End If
+                ElseIf rxByteCnt > dataLength Then
 
-            ' Проверяем истекло ли время ожидания 
-            If sw.ElapsedMilliseconds > repTimeout Then
-                Return False
-            End If
+                    ' Читаем слишком много данных - это некорректное поведение.
+                    Return False
+                End If
 
-            ' Время ожидания не истекло и данных не получено - обрабатываем события.
-            Dim ap As New Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
-            ap.DoEvents()
+                ' Проверяем истекло ли время ожидания 
+                If sw.ElapsedMilliseconds > repTimeout Then
+                    Return False
+                End If
 
-        Loop
+                ' Время ожидания не истекло и данных не получено - обрабатываем события.
+                Dim ap As New Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
+                ap.DoEvents()
+
+            Loop
+        End SyncLock
 
     End Function
 
@@ -672,50 +675,53 @@ Public Class FT
         Dim rxByteCnt As UInteger
         Dim sw As Stopwatch
 
-        ' Очищаем буфер
-        If Not ClearBuffer() Then
-            Return False
-        End If
+        SyncLock commandLock
 
-        ' Отправляем команду 
-        If Not SendCommand(command) Then
-            Return False
-        End If
-
-        sw = Stopwatch.StartNew
-
-        ' Ожидаем ответ 
-        Do
-
-            ' Проверяем наличие данных в буфере
-            If Not GetRxByteCount(rxByteCnt) Then
+            ' Очищаем буфер
+            If Not ClearBuffer() Then
                 Return False
             End If
 
-            If rxByteCnt = dataLength Then
-                ' Целевое количество байт - читаем буфер
-                If ReadData(buffer, dataLength) Then
-                    ' Прочитали данные из порта.
-                    Return True
-                Else
+            ' Отправляем команду 
+            If Not SendCommand(command) Then
+                Return False
+            End If
+
+            sw = Stopwatch.StartNew
+
+            ' Ожидаем ответ 
+            Do
+
+                ' Проверяем наличие данных в буфере
+                If Not GetRxByteCount(rxByteCnt) Then
                     Return False
                 End If
-            ElseIf rxByteCnt > dataLength Then
 
-                ' Читаем слишком много данных - это некорректное поведение.
-                Return False
-            End If
+                If rxByteCnt = dataLength Then
+                    ' Целевое количество байт - читаем буфер
+                    If ReadData(buffer, dataLength) Then
+                        ' Прочитали данные из порта.
+                        Return True
+                    Else
+                        Return False
+                    End If
+                ElseIf rxByteCnt > dataLength Then
 
-            ' Проверяем истекло ли время ожидания 
-            If sw.ElapsedMilliseconds > timeout Then
-                Return False
-            End If
+                    ' Читаем слишком много данных - это некорректное поведение.
+                    Return False
+                End If
 
-            ' Время ожидания не истекло и данных не получено - обрабатываем события.
-            Dim ap As New Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
-            ap.DoEvents()
+                ' Проверяем истекло ли время ожидания 
+                If sw.ElapsedMilliseconds > timeout Then
+                    Return False
+                End If
 
-        Loop
+                ' Время ожидания не истекло и данных не получено - обрабатываем события.
+                Dim ap As New Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
+                ap.DoEvents()
+
+            Loop
+        End SyncLock
 
     End Function
 
@@ -789,7 +795,6 @@ Public Class FT
         Dim status As FTD2XX_NET.FTDI.FT_STATUS
 
         Dim devtype As FTD2XX_NET.FTDI.FT_DEVICE
-        Dim isHS As Boolean
         Dim devID As UInteger
 
         status = dev.GetDeviceType(devtype)
@@ -826,7 +831,7 @@ Public Class FT
             Return False
         End If
 
-        Return isHS
+        Return True
 
     End Function
 
