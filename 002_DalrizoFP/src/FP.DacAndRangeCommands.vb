@@ -28,7 +28,7 @@ Partial Public Class FP
         Loop While s1 <> s2
         ' The prefix is checked before splitting; the rest of the reply after "DAC_GAIN_" is a
         ' comma-separated list of integers.
-        If s1.Substring(0, 9) <> "DAC_GAIN_" Then
+        If Not s1.StartsWith("DAC_GAIN_", StringComparison.Ordinal) Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_DAC_GAIN:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -119,7 +119,7 @@ Partial Public Class FP
             ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETZERO", s2, False)
             If Not ret Then Return ret
         Loop While s1 <> s2
-        If s1.Substring(0, 5) <> "ZERO_" Then
+        If Not s1.StartsWith("ZERO_", StringComparison.Ordinal) Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETZERO:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -272,7 +272,7 @@ Partial Public Class FP
                     ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_" & "GETCOEF_" & (range + 1).ToString & "_" & len.ToString, s2, False)
                     If Not ret Then Return ret
                 Loop While s1 <> s2
-                If s1.Substring(0, 5) <> "COEF_" Then
+                If Not s1.StartsWith("COEF_", StringComparison.Ordinal) Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETCOEF_" & (range + 1).ToString & "_" & len.ToString & ":" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
@@ -330,7 +330,7 @@ Partial Public Class FP
             ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETTRIG", s2, False)
             If Not ret Then Return ret
         Loop While s1 <> s2
-        If s1.Substring(0, 5) <> "TRIG_" Then
+        If Not s1.StartsWith("TRIG_", StringComparison.Ordinal) Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETTRIG:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -402,7 +402,7 @@ Partial Public Class FP
             ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETFS", s2, False)
             If Not ret Then Return ret
         Loop While s1 <> s2
-        If s1.Substring(0, 3) <> "FS_" Then
+        If Not s1.StartsWith("FS_", StringComparison.Ordinal) Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETFS:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -487,7 +487,7 @@ Partial Public Class FP
             Loop While s1 <> s2
             ' The prefix here is seven characters long and includes the range tag, so a reply
             ' meant for another range is rejected.
-            If s1.Substring(0, 7) <> "PRF_R1_" Then
+            If Not s1.StartsWith("PRF_R1_", StringComparison.Ordinal) Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R1:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -521,7 +521,7 @@ Partial Public Class FP
                 ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R2", s2, False)
                 If Not ret Then Return ret
             Loop While s1 <> s2
-            If s1.Substring(0, 7) <> "PRF_R2_" Then
+            If Not s1.StartsWith("PRF_R2_", StringComparison.Ordinal) Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R2:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -554,7 +554,7 @@ Partial Public Class FP
                 ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R3", s2, False)
                 If Not ret Then Return ret
             Loop While s1 <> s2
-            If s1.Substring(0, 7) <> "PRF_R3_" Then
+            If Not s1.StartsWith("PRF_R3_", StringComparison.Ordinal) Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R3:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -591,7 +591,7 @@ Partial Public Class FP
                 ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_GETPRF", s2, False)
                 If Not ret Then Return ret
             Loop While s1 <> s2
-            If s1.Substring(0, 4) <> "PRF_" Then
+            If Not s1.StartsWith("PRF_", StringComparison.Ordinal) Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)

@@ -104,7 +104,7 @@ Partial Public Class FP
                     End If
                 Loop While reply1 <> reply2
                 ' "ITF_1_" is six characters long, so the number is taken from index 6 on.
-                If reply1.Substring(0, 6) <> "ITF_1_" Then
+                If Not reply1.StartsWith("ITF_1_", StringComparison.Ordinal) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_1_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -139,7 +139,7 @@ Partial Public Class FP
                         Return False
                     End If
                 Loop While reply1 <> reply2
-                If reply1.Substring(0, 6) <> "ITF_2_" Then
+                If Not reply1.StartsWith("ITF_2_", StringComparison.Ordinal) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_2_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -171,7 +171,7 @@ Partial Public Class FP
                         Return False
                     End If
                 Loop While reply1 <> reply2
-                If reply1.Substring(0, 6) <> "ITF_3_" Then
+                If Not reply1.StartsWith("ITF_3_", StringComparison.Ordinal) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_3_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -203,7 +203,7 @@ Partial Public Class FP
                         Return False
                     End If
                 Loop While reply1 <> reply2
-                If reply1.Substring(0, 6) <> "ITF_4_" Then
+                If Not reply1.StartsWith("ITF_4_", StringComparison.Ordinal) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_4_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -401,7 +401,7 @@ Partial Public Class FP
                     End If
                 Loop While reply1 <> reply2
                 ' "ITF_6X12_" is nine characters long, so the number starts at index 9.
-                If reply1.Substring(0, 9) <> "ITF_6X12_" Then
+                If Not reply1.StartsWith("ITF_6X12_", StringComparison.Ordinal) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_6X12_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -483,7 +483,7 @@ Partial Public Class FP
                     Return False
                 End If
                 ' "ZEROTUNING_" is eleven characters long, so the integer starts at index 11.
-                If reply.Substring(0, 11) <> "ZEROTUNING_" Then
+                If Not reply.StartsWith("ZEROTUNING_", StringComparison.Ordinal) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GET_ZEROTUNING_" & (CType(range, Integer) + 1).ToString & "_" & ch.ToString & ":" & reply)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
