@@ -94,6 +94,20 @@ Public Class PluginManagerTests
 
         Dim pane As cPlugin = manager.CreatePlugin(manager.GetPluginType("TestSingletonPane"), New Panel)
         Assert.Same(pane, manager.CreatePlugin(manager.GetPluginType("TestSingletonPane"), New Panel))
+        ' The reused pane's messages still reach the host once.
+        Dim messages As Integer = 0
+        AddHandler manager.EventToHost, Sub(p, e) messages += 1
+        CType(pane.Instance, TestSingletonPane).RaiseTestEvent()
+        Assert.Equal(1, messages)
+    End Sub
+
+    <Fact>
+    Public Sub APluginFileWithAnUpperCaseExtensionIsLoaded()
+        Dim folder As String = PluginFolder()
+        File.Move(Path.Combine(folder, "TestPlugin.dll"), Path.Combine(folder, "TestPlugin.DLL"))
+        Dim manager As New cPluginManager
+        manager.LoadPlugins(folder)
+        Assert.NotNull(manager.GetPluginType("TestPanel"))
     End Sub
 
 End Class
