@@ -77,6 +77,11 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
+    Public Sub QuickFilesListsAFileWhoseExtensionIsUpperCase()
+        AssertJob(m_Seen.Files, "QuickFilesUpperCase", "RUN.CAL,walk.cal")
+    End Sub
+
+    <Fact>
     Public Sub SettingsOpenTwiceOnEveryPageAndKeepTheValuesChanged()
         AssertJob(m_Seen.Others, "Settings", "9,9,300,7,True")
     End Sub
@@ -277,15 +282,17 @@ Partial Friend Class DriverSteps
                                            dialog.Close()
                                        End Sub)
 
-        ' Quick Files: the user picks the folder in its tree, lists .cal files and clicks the one listed.
+        ' Quick Files: the user picks the folder in its tree, lists .cal files and clicks walk.cal;
+        ' the names listed are shown too.
         Job(seen, "QuickFilesCal", Sub()
-                                       Dim folder As String = FolderWith(root, "quick", "walk.cal")
+                                       Dim folder As String = FolderWith(root, "quick", "walk.cal", "RUN.CAL")
                                        main.ToolStripMenuItem_Tools_QuickFiles.PerformClick()
                                        Dim quick As Form = Application.OpenForms.OfType(Of coRTex.frmQuickFiles1)().First()
                                        Dim tree As Object = quick.Controls.Find("DirTree", True)(0)
                                        tree.SelectedDirectory = New DirectoryInfo(folder)
                                        Press(Find(quick, "CheckBoxCal"))
                                        Dim list As DataGridView = CType(quick.Controls.Find("FileList", True)(0), DataGridView)
+                                       seen.Add("QuickFilesUpperCase=" & String.Join(",", list.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value))))
                                        Dim row As Integer = list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "walk.cal").Index
                                        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(list, {New DataGridViewCellEventArgs(0, row)})
                                        seen.Add("QuickFilesCal=" & Path.GetFileName(CurDir()))
