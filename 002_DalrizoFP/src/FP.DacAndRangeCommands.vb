@@ -7,11 +7,11 @@ Partial Public Class FP
     Private Function GetFPDACGain(ByVal dv As Device) As Boolean
 
         Dim n As Integer
-        Dim nSMod As OUT_MODE
+        Dim lastMode As OUT_MODE
 
         Dim s1 As String = ""
         Dim s2 As String = ""
-        Dim sw() As String
+        Dim tokens() As String
 
         Dim mode As OUT_MODE
         Dim ch As CH_OUT
@@ -35,10 +35,10 @@ Partial Public Class FP
             Return False
         End If
         'データ分解
-        sw = s1.Substring(9).Split(","c)
+        tokens = s1.Substring(9).Split(","c)
         ' The gain reply must always hold 12 fields, even on units without current output; in that
         ' case only the first six are parsed and the rest are ignored.
-        If sw.Length <> 12 Then
+        If tokens.Length <> 12 Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_DAC_GAIN:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -46,17 +46,17 @@ Partial Public Class FP
         End If
         n = 0
         If dv.IsCurrentAvailable Then
-            nSMod = OUT_MODE.OUT_MODE_CURRENT
+            lastMode = OUT_MODE.OUT_MODE_CURRENT
         Else
-            nSMod = OUT_MODE.OUT_MODE_VOLTAGE
+            lastMode = OUT_MODE.OUT_MODE_VOLTAGE
         End If
         ' Fields are ordered mode first, then channel: six voltage values, then six current
-        ' values. Stepping from VOLTAGE up to nSMod relies on OUT_MODE_CURRENT following
+        ' values. Stepping from VOLTAGE up to lastMode relies on OUT_MODE_CURRENT following
         ' OUT_MODE_VOLTAGE.
-        For mode = OUT_MODE.OUT_MODE_VOLTAGE To nSMod
+        For mode = OUT_MODE.OUT_MODE_VOLTAGE To lastMode
             For ch = CH_OUT.Fx To CH_OUT.Mz
                 'ゲイン
-                If Int32.TryParse(sw(n), dv.DACGain(mode, ch)) = False Then
+                If Int32.TryParse(tokens(n), dv.DACGain(mode, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_DAC_GAIN:" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
@@ -105,10 +105,10 @@ Partial Public Class FP
     Private Function GetFPDACZero(ByVal dv As Device) As Boolean
 
         Dim n As Integer
-        Dim nSMod As OUT_MODE
+        Dim lastMode As OUT_MODE
         Dim s1 As String = ""
         Dim s2 As String = ""
-        Dim sw() As String
+        Dim tokens() As String
         Dim mode As OUT_MODE
         Dim ch As CH_OUT
         Dim ret As Boolean
@@ -126,11 +126,11 @@ Partial Public Class FP
             Return False
         End If
         'データ分解
-        sw = s1.Substring(5).Split(","c)
+        tokens = s1.Substring(5).Split(","c)
         ' Unlike the gain reply, the zero reply length depends on the unit: 6 fields without
         ' current output, 12 with it.
-        If (Not dv.IsCurrentAvailable And sw.Length <> 6) _
-        OrElse (dv.IsCurrentAvailable And sw.Length <> 12) Then
+        If (Not dv.IsCurrentAvailable And tokens.Length <> 6) _
+        OrElse (dv.IsCurrentAvailable And tokens.Length <> 12) Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETZERO:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -139,13 +139,13 @@ Partial Public Class FP
         'ゼロ点
         n = 0
         If dv.IsCurrentAvailable Then
-            nSMod = OUT_MODE.OUT_MODE_CURRENT
+            lastMode = OUT_MODE.OUT_MODE_CURRENT
         Else
-            nSMod = OUT_MODE.OUT_MODE_VOLTAGE
+            lastMode = OUT_MODE.OUT_MODE_VOLTAGE
         End If
-        For mode = OUT_MODE.OUT_MODE_VOLTAGE To nSMod
+        For mode = OUT_MODE.OUT_MODE_VOLTAGE To lastMode
             For ch = CH_OUT.Fx To CH_OUT.Mz
-                If Int32.TryParse(sw(n), dv.DACZero(mode, ch)) = False Then
+                If Int32.TryParse(tokens(n), dv.DACZero(mode, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETZERO:" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
@@ -250,38 +250,38 @@ Partial Public Class FP
     ''' 384 on 8x8 units.
     ''' </summary>
     Private Function GetFPItf(ByVal dv As Device) As Boolean
-        Dim n1 As Integer
-        Dim len As Int32
+        Dim lastPos As Integer
+        Dim pos As Int32
         Dim s1 As String = ""
         Dim s2 As String = ""
         Dim range As RNG
         Dim ret As Boolean
         ' Assume it is not a 8x8 module and correct below if necessary
-        n1 = 35
+        lastPos = 35
         If Is8x8Available(dv) Then
-            n1 = 63
+            lastPos = 63
         End If
         ' Check all channels and calibration ranges
         For range = RNG.RANGE_1 To RNG.RANGE_3
-            For len = 0 To n1
+            For pos = 0 To lastPos
                 Do
                     ' The range number is sent one-based, but the coefficient index is sent as-is,
                     ' starting at 0.
-                    ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_" & "GETCOEF_" & (range + 1).ToString & "_" & len.ToString, s1, False)
+                    ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_" & "GETCOEF_" & (range + 1).ToString & "_" & pos.ToString, s1, False)
                     If Not ret Then Return ret
-                    ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_" & "GETCOEF_" & (range + 1).ToString & "_" & len.ToString, s2, False)
+                    ret = Me.GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_" & "GETCOEF_" & (range + 1).ToString & "_" & pos.ToString, s2, False)
                     If Not ret Then Return ret
                 Loop While s1 <> s2
                 If Not s1.StartsWith("COEF_", StringComparison.Ordinal) Then
                     'エラー
-                    Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETCOEF_" & (range + 1).ToString & "_" & len.ToString & ":" & s1)
+                    Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETCOEF_" & (range + 1).ToString & "_" & pos.ToString & ":" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
                     Return False
                 End If
                 '前半分
-                If Single.TryParse(s1.Substring(5), dv.Itf(range, len)) = False Then
+                If Single.TryParse(s1.Substring(5), dv.Itf(range, pos)) = False Then
                     'エラー
-                    Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETCOEF_" & (range + 1).ToString & "_" & len.ToString & ":" & s1)
+                    Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETCOEF_" & (range + 1).ToString & "_" & pos.ToString & ":" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
                     Return False
                 End If
@@ -320,7 +320,7 @@ Partial Public Class FP
         Dim i As Integer
         Dim s1 As String = ""
         Dim s2 As String = ""
-        Dim s3() As String
+        Dim tokens() As String
         Dim ch As CH_OUT
         Dim ret As Boolean
 
@@ -337,9 +337,9 @@ Partial Public Class FP
             Return False
         End If
         'データ分解
-        s3 = s1.Substring(5).Split(","c)
+        tokens = s1.Substring(5).Split(","c)
         ' Exactly six trigger levels are expected, one per output channel from Fx to Mz.
-        If s3.Length <> 6 Then
+        If tokens.Length <> 6 Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETTRIG:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -348,7 +348,7 @@ Partial Public Class FP
         '== Trigger Levels ==
         i = 0
         For ch = CH_OUT.Fx To CH_OUT.Mz
-            If Single.TryParse(s3(i), dv.TrigLevel(ch)) = False Then
+            If Single.TryParse(tokens(i), dv.TrigLevel(ch)) = False Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETTRIG:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -391,7 +391,7 @@ Partial Public Class FP
         Dim i As Integer
         Dim s1 As String = ""
         Dim s2 As String = ""
-        Dim s3() As String
+        Dim tokens() As String
         Dim range As RNG
         Dim ch As CH_OUT
         Dim ret As Boolean
@@ -409,10 +409,10 @@ Partial Public Class FP
             Return False
         End If
         'データ分解
-        s3 = s1.Substring(3).Split(","c)
+        tokens = s1.Substring(3).Split(","c)
         ' 18 fields are expected: 3 ranges × 6 channels, ordered range first. RANGE_1 uses fields
         ' 0 to 5, RANGE_2 uses 6 to 11, and RANGE_3 uses 12 to 17.
-        If s3.Length <> 18 Then
+        If tokens.Length <> 18 Then
             'エラー
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETFS:" & s1)
             AddSystemError(ERR.REPLY_ERROR)
@@ -421,7 +421,7 @@ Partial Public Class FP
         i = 0
         For range = RNG.RANGE_1 To RNG.RANGE_3
             For ch = CH_OUT.Fx To CH_OUT.Mz
-                If Single.TryParse(s3(i), dv.FullScale(range, ch)) = False Then
+                If Single.TryParse(tokens(i), dv.FullScale(range, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETFS:" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
@@ -467,7 +467,7 @@ Partial Public Class FP
         Dim i As Integer
         Dim s1 As String = ""
         Dim s2 As String = ""
-        Dim s3() As String
+        Dim tokens() As String
         Dim range As RNG
         Dim ch As CH_IN
         Dim ret As Boolean
@@ -494,8 +494,8 @@ Partial Public Class FP
                 Return False
             End If
             'データ分解
-            s3 = s1.Substring(7).Split(","c)
-            If s3.Length <> 12 Then
+            tokens = s1.Substring(7).Split(","c)
+            If tokens.Length <> 12 Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R1:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -506,7 +506,7 @@ Partial Public Class FP
             '==== Prf full force for 12ch input shield ====
             For ch = CH_IN.X12 To CH_IN.X3
                 'レンジ１
-                If Single.TryParse(s3(i), dv.Prf(RNG.RANGE_1, ch)) = False Then
+                If Single.TryParse(tokens(i), dv.Prf(RNG.RANGE_1, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R1:" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
@@ -528,8 +528,8 @@ Partial Public Class FP
                 Return False
             End If
             'データ分解
-            s3 = s1.Substring(7).Split(","c)
-            If s3.Length <> 12 Then
+            tokens = s1.Substring(7).Split(","c)
+            If tokens.Length <> 12 Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R2:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -539,7 +539,7 @@ Partial Public Class FP
             '==== Prf mini force for 12ch input shield ====
             For ch = CH_IN.X12 To CH_IN.X3
                 'レンジ２
-                If Single.TryParse(s3(i), dv.Prf(RNG.RANGE_2, ch)) = False Then
+                If Single.TryParse(tokens(i), dv.Prf(RNG.RANGE_2, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R2:" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
@@ -561,8 +561,8 @@ Partial Public Class FP
                 Return False
             End If
             'データ分解
-            s3 = s1.Substring(7).Split(","c)
-            If s3.Length <> 12 Then
+            tokens = s1.Substring(7).Split(","c)
+            If tokens.Length <> 12 Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R3:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -572,7 +572,7 @@ Partial Public Class FP
             '==== Prf micro force for 12ch input shield ====
             For ch = CH_IN.X12 To CH_IN.X3
                 'レンジ３
-                If Single.TryParse(s3(i), dv.Prf(RNG.RANGE_3, ch)) = False Then
+                If Single.TryParse(tokens(i), dv.Prf(RNG.RANGE_3, ch)) = False Then
                     'エラー
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF_R3:" & s1)
                     AddSystemError(ERR.REPLY_ERROR)
@@ -598,9 +598,9 @@ Partial Public Class FP
                 Return False
             End If
             'データ分解
-            s3 = s1.Substring(4).Split(","c)
+            tokens = s1.Substring(4).Split(","c)
             ' 24 = 3 ranges × 8 channels (X12 to Z4), ordered range first.
-            If s3.Length <> 24 Then
+            If tokens.Length <> 24 Then
                 'エラー
                 Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF:" & s1)
                 AddSystemError(ERR.REPLY_ERROR)
@@ -612,7 +612,7 @@ Partial Public Class FP
             For range = RNG.RANGE_1 To RNG.RANGE_3
                 For ch = CH_IN.X12 To CH_IN.Z4
                     'プルフォース値
-                    If Single.TryParse(s3(i), dv.Prf(range, ch)) = False Then
+                    If Single.TryParse(tokens(i), dv.Prf(range, ch)) = False Then
                         'エラー
                         Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETPRF:" & s1)
                         AddSystemError(ERR.REPLY_ERROR)
