@@ -98,7 +98,7 @@ Partial Public Class FP
         ' After a successful write, all gains are read back to refresh dv. A failed read-back
         ' makes this return False even though the device accepted the write.
         ret = Me.GetFPDACGain(dv)
-        Return If(ret = True, True, False)
+        Return ret
     End Function
     ''' <summary>get fp dac zero</summary>
     ''' <param name="dv">first param</param>
@@ -184,7 +184,7 @@ Partial Public Class FP
         End If
         ' Re-reads every zero value so dv matches the device after the write.
         ret = Me.GetFPDACZero(dv)
-        Return If(ret = True, True, False)
+        Return ret
     End Function
 #Region "Other DAC Functions"
     ''' <summary>set fp dac data</summary>
@@ -309,7 +309,7 @@ Partial Public Class FP
 
         'データ更新
         ret = Me.GetFPItf(dv)
-        Return If(ret = True, True, False)
+        Return ret
     End Function
 #End Region
 #Region "TRIGGER FUNCTIONS"
@@ -380,7 +380,7 @@ Partial Public Class FP
 
         'データ更新
         ret = Me.GetFPTrigLevel(dv)
-        Return If(ret = True, True, False)
+        Return ret
     End Function
 #End Region
 
@@ -454,7 +454,7 @@ Partial Public Class FP
 
         'データ更新
         ret = Me.GetFPFs(dv)
-        Return If(ret = True, True, False)
+        Return ret
     End Function
 #End Region
 #Region "FORCE RANGES"
@@ -647,7 +647,7 @@ Partial Public Class FP
         ' The refresh re-reads through the same shield-dependent path, which is three or one
         ' double-read commands.
         ret = Me.GetFPPrf(dv)
-        Return If(ret = True, True, False)
+        Return ret
     End Function
 #End Region
 End Class
