@@ -331,7 +331,7 @@ Partial Public Class FP
                 ' This is how many whole blocks fit in dataBuffer. Example: 48000 / 480 = 100.
                 ' Count and Matome must be above zero here, or dataLength is 0 and the division
                 ' throws.
-                numOfDtCheck = CInt(dataBuffer.Length \ dataLength)
+                numOfDtCheck = dataBuffer.Length \ dataLength
 
                 If mMode = MEASURE_MODE.MEASURE_MODE_NOW Then
                     ' The NOW snapshot holds 12 bytes per plate and is reallocated at each start,

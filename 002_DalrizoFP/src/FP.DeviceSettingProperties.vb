@@ -25,7 +25,7 @@ Partial Public Class FP
             ' When the lookup fails, INDEX_ERROR is logged and -1 is returned in place of a value.
             ' The numeric getters below follow the same pattern.
             Try
-                Return CInt(DirectCast(devices(deviceIndex), Device).DACZero(mode, ch))
+                Return DirectCast(devices(deviceIndex), Device).DACZero(mode, ch)
             Catch ex As Exception
                 AddSystemError(FP.ERR.INDEX_ERROR)
                 Return -1
@@ -33,7 +33,7 @@ Partial Public Class FP
         End Get
         Set(ByVal value As Integer)
             Try
-                If CInt(DirectCast(devices(deviceIndex), Device).DACZero(mode, ch)) = value Then
+                If DirectCast(devices(deviceIndex), Device).DACZero(mode, ch) = value Then
                     Return
                 End If
                 SetFPDACZero(DirectCast(devices(deviceIndex), Device), mode, ch, value)
