@@ -387,10 +387,10 @@ Partial Public Class FP
         End If
     End Function
 
-    Private Function SetFpStart(ByVal serial As Integer) As Boolean
+    Private Function SetFpStart(ByVal value As Integer) As Boolean
         Dim reply As String
         reply = ""
-        If Not GetCommandReply("FPSTART_" & serial.ToString, reply, False) Then
+        If Not GetCommandReply("FPSTART_" & value.ToString, reply, False) Then
             Return False
         Else
             If reply <> "FPSTART_OK" Then
@@ -425,10 +425,10 @@ Partial Public Class FP
         End If
     End Function
 
-    Private Function SetFpEnd(ByVal serial As Integer) As Boolean
+    Private Function SetFpEnd(ByVal value As Integer) As Boolean
         Dim reply As String
         reply = ""
-        If Not GetCommandReply("FPEND_" & serial.ToString, reply, False) Then
+        If Not GetCommandReply("FPEND_" & value.ToString, reply, False) Then
             Return False
         Else
             If reply <> "FPEND_OK" Then
@@ -463,10 +463,10 @@ Partial Public Class FP
         End If
     End Function
 
-    Private Function SetFpMax(ByVal serial As Integer) As Boolean
+    Private Function SetFpMax(ByVal value As Integer) As Boolean
         Dim reply As String
         reply = ""
-        If Not GetCommandReply("FPMAX_" & serial.ToString, reply, False) Then
+        If Not GetCommandReply("FPMAX_" & value.ToString, reply, False) Then
             Return False
         Else
             If reply <> "FPMAX_OK" Then
@@ -500,10 +500,10 @@ Partial Public Class FP
         End If
     End Function
 
-    Private Function SetNdFrom(ByVal serial As Integer) As Boolean
+    Private Function SetNdFrom(ByVal value As Integer) As Boolean
         Dim reply As String
         reply = ""
-        If Not GetCommandReply("ND_FROM_" & serial.ToString, reply, False) Then
+        If Not GetCommandReply("ND_FROM_" & value.ToString, reply, False) Then
             Return False
         Else
             If reply <> "ND_FROM_OK" Then
@@ -537,10 +537,10 @@ Partial Public Class FP
         End If
     End Function
 
-    Private Function SetNdTo(ByVal serial As Integer) As Boolean
+    Private Function SetNdTo(ByVal value As Integer) As Boolean
         Dim reply As String
         reply = ""
-        If Not GetCommandReply("ND_TO_" & serial.ToString, reply, False) Then
+        If Not GetCommandReply("ND_TO_" & value.ToString, reply, False) Then
             Return False
         Else
             If reply <> "ND_TO_OK" Then
@@ -686,20 +686,20 @@ Partial Public Class FP
     ''' </summary>
     Private Function GetFPVersion(ByVal dv As Device) As Boolean
         Dim reply As String
-        Dim revReply As String
+        Dim repeatReply As String
         reply = ""
-        revReply = ""
+        repeatReply = ""
         Do
             ' Plate commands carry the serial padded to four digits. Serial 7 becomes
             ' "FP_0007_VERSION"; serials above 9999 print in full and are not cut.
             If Not GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_VERSION", reply, False) Then
                 Return False
             Else
-                If Not GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_VERSION", revReply, False) Then
+                If Not GetCommandReply("FP_" & dv.Serial.ToString("0000") & "_VERSION", repeatReply, False) Then
                     Return False
                 End If
             End If
-        Loop Until (reply = revReply)
+        Loop Until (reply = repeatReply)
 
         If Left(reply, 4) = "Ver." Then
             dv.Version = reply
