@@ -169,8 +169,8 @@ Partial Public Class FP
         Else
             rmtVersion = Mid(reply, 5)
             _isRmt12chInAvailable = VersionCompare(RemoteVersion.Replace("Ver.", ""), In12chAvailableVersion)
-            _isRmt120_240HzAvailable = VersionCompare(RemoteVersion.Replace("Ver.", ""), "3.3.0")
-            _isRmtNowAvailable = VersionCompare(RemoteVersion.Replace("Ver.", ""), "3.3.0")
+            _isRmt120_240HzAvailable = VersionCompare(RemoteVersion.Replace("Ver.", ""), SPS120_240HzAvailableVersion)
+            _isRmtNowAvailable = VersionCompare(RemoteVersion.Replace("Ver.", ""), NowAvailableVersion)
             Return True
         End If
     End Function
