@@ -647,16 +647,16 @@ Partial Public Class FP
         ' 12-channel device must send exactly 12 values and any other device exactly 8. A reply
         ' with the wrong count is rejected before any channel is written.
         Dim tokens() As String = recs1.Substring(4).Split(",")
-        Dim tmpend As CH_IN
+        Dim lastCh As CH_IN
         Dim i, max As Integer
         ' The channel count comes from the device flag, not from the reply, so the reply is
         ' checked against what this device is expected to send.
         If dv.Is12chInAvailable Then
             max = 12
-            tmpend = CH_IN.X3
+            lastCh = CH_IN.X3
         Else
             max = 8
-            tmpend = CH_IN.Z4
+            lastCh = CH_IN.Z4
         End If
         If tokens.Length <> max Then
             Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETNPU:" & recs1)
@@ -664,10 +664,10 @@ Partial Public Class FP
             Return False
         End If
         i = 0
-        ' The loop runs from channel 0 up to tmpend, while i walks the tokens. The number of
+        ' The loop runs from channel 0 up to lastCh, while i walks the tokens. The number of
         ' channels covered must equal max, so the last channel reads the last token. For example,
         ' on an 8-channel device channels 0 to Z4 take tokens 0 to 7.
-        For ch As CH_IN = 0 To tmpend
+        For ch As CH_IN = 0 To lastCh
             ' TryParse writes straight into dv.Npu. Channels before a bad token keep their new
             ' values, and the channel that fails to parse is set to 0.
             If Not Single.TryParse(tokens(i), dv.Npu(ch)) Then
