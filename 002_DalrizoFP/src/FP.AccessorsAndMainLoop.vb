@@ -207,10 +207,10 @@ Partial Public Class FP
         ' The measure state lives here and is passed by reference, so it survives between passes
         ' and can be reset from the loop.
         Dim measureState As MEASURE_STATE = MEASURE_STATE.SEND_START
-        Dim av As New Stopwatch
+        Dim pollTimer As New Stopwatch
         Dim gettingRange As Boolean = False
 
-        av.Start()
+        pollTimer.Start()
 
         Do
             ' Window messages are processed on every pass of the loop.
@@ -229,7 +229,7 @@ Partial Public Class FP
                         ' While idle, the range is polled after 100 ms and the status after 200
                         ' ms, then the timer restarts. gettingRange limits the range poll to one
                         ' success per cycle; a failed poll is retried each pass until 200 ms.
-                        If (av.ElapsedMilliseconds > 100) AndAlso (gettingRange = False) Then
+                        If (pollTimer.ElapsedMilliseconds > 100) AndAlso (gettingRange = False) Then
                             ' A poll is skipped when a command is already in progress.
                             If isCommandSending = False Then
                                 If GetRange() Then
@@ -237,14 +237,14 @@ Partial Public Class FP
                                 End If
                             End If
 
-                        ElseIf av.ElapsedMilliseconds > 200 Then
+                        ElseIf pollTimer.ElapsedMilliseconds > 200 Then
                             If isCommandSending = False Then
                                 If GetRmtStatus(False) Then
                                     SystemStatus = rmtStatus
                                 End If
                             End If
-                            av.Reset()
-                            av.Start()
+                            pollTimer.Reset()
+                            pollTimer.Start()
                             gettingRange = False
                         End If
                     End If
@@ -262,15 +262,15 @@ Partial Public Class FP
                     searchState = 0
                     measureState = MEASURE_STATE.SEND_START
                     isStarted = False
-                    If av.ElapsedMilliseconds > 200 Then
+                    If pollTimer.ElapsedMilliseconds > 200 Then
                         If isCommandSending = False Then
                             dev.ClearBuffer()
                             If GetRmtStatus(True) Then
                                 SystemStatus = rmtStatus
                             End If
                         End If
-                        av.Reset()
-                        av.Start()
+                        pollTimer.Reset()
+                        pollTimer.Start()
                     End If
 
 
