@@ -363,7 +363,7 @@ Partial Public Class FP
     '引数 t -待機時間(mSec)
     Private Sub Wait(ByVal t As Integer)
         ' DoEvents lets UI events run during the wait, and they can call back into this class. A t
-        ' of zero or less still makes one pass. The parameter t hides the thread field t.
+        ' of zero or less still makes one pass.
         Dim sw As Stopwatch = Stopwatch.StartNew
         Do
             appBase.DoEvents()

@@ -45,7 +45,7 @@ Partial Public Class FP
     ''' The thread is created with the field and started in the constructor, so every instance runs
     ''' MainLoop from creation on.
     ''' </summary>
-    Private t As New Threading.Thread(AddressOf MainLoop)  'Cqフラグチェックスレッド
+    Private mainLoopThread As New Threading.Thread(AddressOf MainLoop)  'Cqフラグチェックスレッド
     Private isCommandSending As Boolean = False  'コマンド送信中フラグ
 
     Private sysStatus As SYSTEM_STATUS = SYSTEM_STATUS.UNDETERMINED 'FPステータスフラグ
@@ -102,14 +102,14 @@ Partial Public Class FP
 
     Public Sub New()
         dev = New FT.FT
-        t.Start()
+        mainLoopThread.Start()
     End Sub
 
     'FP 終了関数
     Public Sub StopLoop()
         endFlag = True
         ' Join blocks the caller until the thread started in New has ended.
-        t.Join()
+        mainLoopThread.Join()
     End Sub
 
     Public Function GetRmtAllError() As Boolean
