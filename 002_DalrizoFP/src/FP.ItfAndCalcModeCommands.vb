@@ -113,8 +113,7 @@ Partial Public Class FP
                 ' Single.TryParse writes straight into the table cell. If parsing fails, that
                 ' cell is left at 0, and cells read earlier in this call keep their new
                 ' values.
-                Dim ret As Boolean = Single.TryParse(value, dv.Itf_3x3_1(range, pos))
-                If Not ret Then
+                If Not Single.TryParse(value, dv.Itf_3x3_1(range, pos)) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_1_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -145,8 +144,7 @@ Partial Public Class FP
                     Return False
                 End If
                 Dim value As String = reply1.Substring(6)
-                Dim ret As Boolean = Single.TryParse(value, dv.Itf_3x3_2(range, pos))
-                If Not ret Then
+                If Not Single.TryParse(value, dv.Itf_3x3_2(range, pos)) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_2_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -177,8 +175,7 @@ Partial Public Class FP
                     Return False
                 End If
                 Dim value As String = reply1.Substring(6)
-                Dim ret As Boolean = Single.TryParse(value, dv.Itf_3x3_3(range, pos))
-                If Not ret Then
+                If Not Single.TryParse(value, dv.Itf_3x3_3(range, pos)) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_3_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -209,8 +206,7 @@ Partial Public Class FP
                     Return False
                 End If
                 Dim value As String = reply1.Substring(6)
-                Dim ret As Boolean = Single.TryParse(value, dv.Itf_3x3_4(range, pos))
-                If Not ret Then
+                If Not Single.TryParse(value, dv.Itf_3x3_4(range, pos)) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_4_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -407,8 +403,7 @@ Partial Public Class FP
                     Return False
                 End If
                 Dim value As String = reply1.Substring(9)
-                Dim ret As Boolean = Single.TryParse(value, dv.Itf_6x12(range, pos))
-                If Not ret Then
+                If Not Single.TryParse(value, dv.Itf_6x12(range, pos)) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GETITF_6X12_" & (CType(range, Integer) + 1).ToString & "_" & pos.ToString & ":" & reply1)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
@@ -489,8 +484,7 @@ Partial Public Class FP
                     Return False
                 End If
                 Dim p As String = reply.Substring(11)
-                Dim ret As Boolean = Integer.TryParse(p, dv.ZeroTuning(range, chIn))
-                If Not ret Then
+                If Not Integer.TryParse(p, dv.ZeroTuning(range, chIn)) Then
                     Trace.WriteLine("FP_" & dv.Serial.ToString("0000") & "_GET_ZEROTUNING_" & (CType(range, Integer) + 1).ToString & "_" & ch.ToString & ":" & reply)
                     Me.AddSystemError(ERR.REPLY_ERROR)
                     Return False
