@@ -538,9 +538,7 @@ Partial Public Class FP
         ' searchState to 0 when the status it set is handled.
         Select Case state
             Case 0
-                Dim searchOk As Boolean
-                searchOk = Search()
-                If searchOk Then
+                If Search() Then
                     state = state + 1
                 Else
 
@@ -550,9 +548,7 @@ Partial Public Class FP
                 End If
 
             Case 1
-                Dim usbInitOk As Boolean
-                usbInitOk = SetUSBParameters()
-                If usbInitOk Then
+                If SetUSBParameters() Then
                     state = state + 1
                 Else
                     SystemStatus = SYSTEM_STATUS.STATUS_ERROR
@@ -560,9 +556,7 @@ Partial Public Class FP
                 End If
 
             Case 2
-                Dim getRmtParamsOk As Boolean
-                getRmtParamsOk = GetRmtParameters()
-                If getRmtParamsOk Then
+                If GetRmtParameters() Then
                     ' With zero plates devices becomes Nothing, so the per-plate getters log
                     ' INDEX_ERROR and return their fallback values.
                     If Count > 0 Then
@@ -580,9 +574,7 @@ Partial Public Class FP
                 End If
 
             Case 3
-                Dim getDeviceParamsOk As Boolean
-                getDeviceParamsOk = GetDeviceParameters()
-                If getDeviceParamsOk Then
+                If GetDeviceParameters() Then
                     state = state + 1
                 Else
                     SystemStatus = SYSTEM_STATUS.STATUS_ERROR
@@ -591,9 +583,7 @@ Partial Public Class FP
 
             Case 4
 
-                Dim erroChkOk As Boolean
-                erroChkOk = GetRmtAllError()
-                If erroChkOk Then
+                If GetRmtAllError() Then
                     state = state + 1
                 Else
                     SystemStatus = SYSTEM_STATUS.STATUS_ERROR
