@@ -485,9 +485,9 @@ Partial Public Class FP
 
                     Dim sourceStartIndex As Integer = 0 'データコピー開始元インデックス
                     Dim destinationStartIndex As Integer = 0 'データコピー開始先インデックス
-                    Dim numOfFP As Integer
+                    Dim fpIndex As Integer
 
-                    For numOfFP = 0 To Count - 1
+                    For fpIndex = 0 To Count - 1
                         Try
                             Array.Copy(cmdBuffer, sourceStartIndex, _nowDataBuffer, destinationStartIndex, 12)
                         Catch ex As Exception
