@@ -481,7 +481,7 @@ Public Class FT
         Dim rxByteCnt As UInteger                       ' Количество байт в приемном буфере
         Dim sw As Stopwatch                             ' Секундомер
         Dim res As String                               ' Промежуточный результат
-        Dim replyByte As String                         ' Пришедший байт
+        Dim replyChunk As String                        ' Пришедший байт
         Dim termIndex As Integer                        ' обрабатываемое число
 
         SyncLock commandLock
@@ -512,12 +512,12 @@ Public Class FT
                 If rxByteCnt > 0 Then
 
                     ' Читаем строку 
-                    replyByte = ""
-                    If Not ReadString(replyByte) Then
+                    replyChunk = ""
+                    If Not ReadString(replyChunk) Then
                         Return False
                     End If
 
-                    res += replyByte
+                    res += replyChunk
                     termIndex = res.IndexOf(rxTermChar)
                     If termIndex >= 0 Then
 
@@ -548,7 +548,7 @@ Public Class FT
         Dim rxByteCnt As UInteger
         Dim sw As Stopwatch
         Dim res As String
-        Dim replyByte As String                         ' Пришедший байт
+        Dim replyChunk As String                        ' Пришедший байт
         Dim termIndex As Integer                        ' обрабатываемое число
 
         SyncLock commandLock
@@ -577,12 +577,12 @@ Public Class FT
                 If rxByteCnt > 0 Then
 
                     ' Читаем строку 
-                    replyByte = ""
-                    If Not ReadString(replyByte) Then
+                    replyChunk = ""
+                    If Not ReadString(replyChunk) Then
                         Return False
                     End If
 
-                    res += replyByte
+                    res += replyChunk
                     termIndex = res.IndexOf(rxTermChar)
                     If termIndex >= 0 Then
 
