@@ -85,13 +85,11 @@ internal class Module1 {
 	internal static unsafe sbyte* GetDLLVersion(dalriZoAPIWrapper* wrapper) {
 		// The returned pointer is a fresh HGlobal allocation owned by the caller. The caller must
 		// release it with Marshal.FreeHGlobal or the matching native LocalFree.
-		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).DLLVersion);
-		return (sbyte*)text.ToPointer();
+		return (sbyte*)System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).DLLVersion).ToPointer();
 	}
 	internal static unsafe sbyte* GetDeviceDriverVersion(dalriZoAPIWrapper* wrapper) {
 		// The caller owns the returned HGlobal string, as with GetDLLVersion.
-		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).DeviceDriverVersion);
-		return (sbyte*)text.ToPointer();
+		return (sbyte*)System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).DeviceDriverVersion).ToPointer();
 	}
 	[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.U1)]
 	internal static unsafe bool Start(dalriZoAPIWrapper* wrapper) {
@@ -138,17 +136,13 @@ internal class Module1 {
 	}
 	[return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.U1)]
 	internal static unsafe bool GetData(dalriZoAPIWrapper* wrapper, sbyte* cData, int iSize) {
-		System.IntPtr destination;
-		bool received;
 		// The managed buffer is sized by the caller, and cData must have room for iSize bytes. On
 		// a false result nothing is written to cData.
 		byte[] data = new byte[iSize];
 		// The library receives the array by ref and may replace it. If the returned array is
 		// shorter than iSize, Marshal.Copy throws ArgumentException.
-		received = GetTarget(*(GcRootFP**)wrapper).GetData(ref data);
-		if (received) {
-			destination = new System.IntPtr(cData);
-			System.Runtime.InteropServices.Marshal.Copy(data, 0, destination, iSize);
+		if (GetTarget(*(GcRootFP**)wrapper).GetData(ref data)) {
+			System.Runtime.InteropServices.Marshal.Copy(data, 0, new System.IntPtr(cData), iSize);
 			return true;
 		}
 		return false;
@@ -377,7 +371,6 @@ internal class Module1 {
 	}
 	internal static unsafe void GetRmtError(dalriZoAPIWrapper* wrapper, sbyte* value, int maxStringLength) {
 		sbyte* source;
-		System.IntPtr buffer;
 		// The string is converted into a temporary ANSI copy, at most maxStringLength bytes are
 		// copied into the caller's buffer, and the copy is freed at once. The caller owns only
 		// value.
@@ -387,8 +380,7 @@ internal class Module1 {
 		// terminating zero when the text has maxStringLength or more characters. For example,
 		// "1.2" with a limit of 8 gives "1.2" followed by five zero bytes.
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr(source);
-		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
+		System.Runtime.InteropServices.Marshal.FreeHGlobal(new System.IntPtr(source));
 	}
 	internal static unsafe int GetRemoteSerial(dalriZoAPIWrapper* wrapper) {
 		return GetTarget(*(GcRootFP**)wrapper).RemoteSerial;
@@ -398,51 +390,41 @@ internal class Module1 {
 	}
 	internal static unsafe void GetRemoteVersion(dalriZoAPIWrapper* wrapper, sbyte* value, int maxStringLength) {
 		sbyte* source;
-		System.IntPtr buffer;
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).RemoteVersion);
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr(source);
-		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
+		System.Runtime.InteropServices.Marshal.FreeHGlobal(new System.IntPtr(source));
 	}
 	internal static unsafe int GetFPErrorCount(dalriZoAPIWrapper* wrapper, int iDeviceIdx) {
 		return GetTarget(*(GcRootFP**)wrapper).get_FPErrorCount(iDeviceIdx);
 	}
 	internal static unsafe void GetFPError(dalriZoAPIWrapper* wrapper, int iDeviceIdx, sbyte* value, int maxStringLength) {
 		sbyte* source;
-		System.IntPtr buffer;
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPError(iDeviceIdx));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr(source);
-		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
+		System.Runtime.InteropServices.Marshal.FreeHGlobal(new System.IntPtr(source));
 	}
 	internal static unsafe void GetFPVersion(dalriZoAPIWrapper* wrapper, int iDeviceIdx, sbyte* value, int maxStringLength) {
 		sbyte* source;
-		System.IntPtr buffer;
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPVersion(iDeviceIdx));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr(source);
-		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
+		System.Runtime.InteropServices.Marshal.FreeHGlobal(new System.IntPtr(source));
 	}
 	internal static unsafe void GetFPRevision(dalriZoAPIWrapper* wrapper, int iDeviceId, sbyte* value, int maxStringLength) {
 		sbyte* source;
-		System.IntPtr buffer;
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPRevision(iDeviceId));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr(source);
-		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
+		System.Runtime.InteropServices.Marshal.FreeHGlobal(new System.IntPtr(source));
 	}
 	internal static unsafe void GetFPType(dalriZoAPIWrapper* wrapper, int iDeviceIdx, sbyte* value, int maxStringLength) {
 		sbyte* source;
-		System.IntPtr buffer;
 		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).get_FPType(iDeviceIdx));
 		source = (sbyte*)text.ToPointer();
 		strncpy(value, source, (ulong)maxStringLength);
-		buffer = new System.IntPtr(source);
-		System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer);
+		System.Runtime.InteropServices.Marshal.FreeHGlobal(new System.IntPtr(source));
 	}
 	/// <summary>
 	/// An unmapped channel returns -1f without querying the device.
@@ -536,13 +518,11 @@ internal class Module1 {
 	}
 	internal static unsafe sbyte* GetLibraryVersion(dalriZoAPIWrapper* wrapper) {
 		// The caller owns the returned HGlobal string, as with GetDLLVersion.
-		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).LibraryVersion);
-		return (sbyte*)text.ToPointer();
+		return (sbyte*)System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).LibraryVersion).ToPointer();
 	}
 	internal static unsafe sbyte* GetFTDLLVersion(dalriZoAPIWrapper* wrapper) {
 		// The caller owns the returned HGlobal string, as with GetDLLVersion.
-		System.IntPtr text = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).FTDLLVersion);
-		return (sbyte*)text.ToPointer();
+		return (sbyte*)System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(GetTarget(*(GcRootFP**)wrapper).FTDLLVersion).ToPointer();
 	}
 	internal static unsafe int GetMatome(dalriZoAPIWrapper* wrapper) {
 		return GetTarget(*(GcRootFP**)wrapper).Matome;
@@ -575,15 +555,9 @@ internal class Module1 {
 		// Reassigning the same object does nothing, so the device that is currently installed is
 		// never disposed.
 		if (GetTarget((GcRootFP*)root) != newTarget) {
-			int hasTarget;
-			if (GetTarget((GcRootFP*)root) == null) {
-				hasTarget = 0;
-			} else {
-				hasTarget = 1;
-			}
 			// The old target is disposed before it is replaced, but only when it implements
 			// IDisposable. A null old target is skipped.
-			if (hasTarget != 0) {
+			if (GetTarget((GcRootFP*)root) != null) {
 				System.IDisposable disposable = GetTarget((GcRootFP*)root) as System.IDisposable;
 				if (disposable != null) {
 					disposable.Dispose();
