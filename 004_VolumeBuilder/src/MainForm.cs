@@ -429,7 +429,7 @@ namespace VolumeBuilder {
         private void m_sliderFOVDistance_ValueChanged(object sender, EventArgs e)
         {
             // The slider range is 500 to 100000.
-            CortexDLL.MainDisplay_SetDrawingFieldOfViewDepth(Convert.ToInt32(m_sliderFOVDistance.Value));
+            CortexDLL.MainDisplay_SetDrawingFieldOfViewDepth(m_sliderFOVDistance.Value);
         }
 
 
