@@ -536,8 +536,8 @@ namespace VolumeBuilder {
             cbSceneFile.Items.Add("<NONE>");
             // Scenes next to the application are listed first, then those in the user files Scenes
             // folder.
-            string foreDir = System.Environment.CurrentDirectory;
-            RepopulateScenesList(foreDir);
+            string currentDir = System.Environment.CurrentDirectory;
+            RepopulateScenesList(currentDir);
             string userSceneDir = userDir + "\\Scenes\\";
             RepopulateScenesList(userSceneDir);
         }
