@@ -169,7 +169,7 @@ Partial Friend Class DriverSteps
                       box.Close()
                   End Sub)
         main.mnuUserGraphs_Print.PerformClick()
-        seen.Add("DrawCycles=" & Toggles(main.mnuUserGraphs_DrawCycles, "DrawCycles", 8))
+        seen.Add("DrawCycles=" & Toggles(main.mnuUserGraphs_DrawCycles, "DrawCycles", coRTex.GlobalScope.TYPE_PRESENTATION_GRAPHS))
 
         WhenFileDialogShown(Path.Combine(Path.GetTempPath(), "jobs_talk"))
         WhenMessageShown(seen, "ComposerSave")
