@@ -429,7 +429,7 @@ namespace VolumeBuilder {
         private void m_sliderFOVDistance_ValueChanged(object sender, EventArgs e)
         {
             // The slider range is 500 to 100000.
-            CortexDLL.MainDisplay_SetDrawingFieldOfViewDepth(Convert.ToInt32(m_sliderFOVDistance.Value));
+            CortexDLL.MainDisplay_SetDrawingFieldOfViewDepth(m_sliderFOVDistance.Value);
         }
 
 
@@ -536,8 +536,8 @@ namespace VolumeBuilder {
             cbSceneFile.Items.Add("<NONE>");
             // Scenes next to the application are listed first, then those in the user files Scenes
             // folder.
-            string foreDir = System.Environment.CurrentDirectory;
-            RepopulateScenesList(foreDir);
+            string currentDir = System.Environment.CurrentDirectory;
+            RepopulateScenesList(currentDir);
             string userSceneDir = userDir + "\\Scenes\\";
             RepopulateScenesList(userSceneDir);
         }
