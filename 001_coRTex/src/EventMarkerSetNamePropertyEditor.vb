@@ -4,7 +4,7 @@ Class EventMarkerSetNamePropertyEditor
     ''' <summary>
     ''' A new control is made per call; the descriptor and target are not used.
     ''' </summary>
-    Public Overloads Overrides Function CreateEditor(ByVal propertyDescriptor_Renamed As System.ComponentModel.PropertyDescriptor, ByVal targetObject As Object) As DevComponents.DotNetBar.IPropertyValueEditor
+    Public Overloads Overrides Function CreateEditor(ByVal propertyDescriptor As System.ComponentModel.PropertyDescriptor, ByVal targetObject As Object) As DevComponents.DotNetBar.IPropertyValueEditor
         Return New EventMarkerSetNamePropertyEditorControl()
     End Function
 End Class

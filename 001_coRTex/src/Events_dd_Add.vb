@@ -8,7 +8,7 @@ Friend Class EventScriptPropertyEditor
     End Sub
 
     Public Overrides Function CreateEditor( _
-    ByVal propertyDescriptor_Renamed As PropertyDescriptor, _
+    ByVal propertyDescriptor As PropertyDescriptor, _
     ByVal targetObject As Object) _
     As IPropertyValueEditor
         ' A new editor control is created on every call.

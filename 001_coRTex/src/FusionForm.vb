@@ -222,10 +222,10 @@ Friend Class FusionForm
 		Next 
 	End Sub
 	
-	Private Function FindObject(ByVal str_Renamed As String) As Integer
+	Private Function FindObject(ByVal strName As String) As Integer
         Dim iObject As Integer
         Dim strObject As String
-        strObject = LCase(str_Renamed)
+        strObject = LCase(strName)
 
         FindObject = -1
 
@@ -237,11 +237,11 @@ Friend Class FusionForm
         Next
     End Function
 	
-    Private Function FindInMRUList(ByVal str_Renamed As String) As Integer
+    Private Function FindInMRUList(ByVal strEntry As String) As Integer
         Dim iObject As Integer
         Dim strObject As String
 
-        strObject = LCase(str_Renamed)
+        strObject = LCase(strEntry)
 
         FindInMRUList = -1
 
@@ -266,10 +266,10 @@ Friend Class FusionForm
 	''' Keeps the most recent entry at index 0. An entry already at the top is left alone. One
 	''' further down is moved to the top. A new entry on a full list drops index 9 first.
 	''' </summary>
-	Private Sub AddToMRUList(ByVal str_Renamed As String, Optional ByVal selectItem As Object = Nothing)
+	Private Sub AddToMRUList(ByVal strEntry As String, Optional ByVal selectItem As Object = Nothing)
         Dim iObject As Integer
 
-        iObject = FindInMRUList(str_Renamed)
+        iObject = FindInMRUList(strEntry)
         ' Returns before the selection step, so selectItem has no effect when the entry is already
         ' first.
         If iObject = 0 Then
@@ -280,7 +280,7 @@ Friend Class FusionForm
         ElseIf cboMRU.Items.Count = MAX_MRU_SIZE Then
             cboMRU.Items.RemoveAt((MAX_MRU_SIZE - 1))
         End If
-        cboMRU.Items.Insert(0, str_Renamed)
+        cboMRU.Items.Insert(0, strEntry)
 		' Any non-Nothing value selects the top entry, including a boxed False.
 		If Not selectItem Is Nothing Then
 			SelectMRUIndex(0)
@@ -292,13 +292,13 @@ Friend Class FusionForm
 	''' .prj, .prop or .mars, or the file is missing. A name already listed is also ignored,
 	''' compared case-insensitively. Group files are never added here.
 	''' </summary>
-	Private Sub AddObject(ByVal str_Renamed As String, Optional ByVal bFullPath As Boolean = False)
+	Private Sub AddObject(ByVal strFileName As String, Optional ByVal bFullPath As Boolean = False)
         If listObjects.Items.Count >= iMax_Objects Then
             Exit Sub
         Else
-            If Not (StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.PROJECT)) Or _
-                    StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.PROP)) Or _
-                    StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.MARS))) Then
+            If Not (StringEndsWith(strFileName, m_strFileFilters(FileFilters.PROJECT)) Or _
+                    StringEndsWith(strFileName, m_strFileFilters(FileFilters.PROP)) Or _
+                    StringEndsWith(strFileName, m_strFileFilters(FileFilters.MARS))) Then
                 Exit Sub
             End If
         End If
@@ -307,13 +307,13 @@ Friend Class FusionForm
 		Dim strFName As String
 		
 		If bFullPath Then
-			strFullPath = str_Renamed
+			strFullPath = strFileName
 			' Keeps the text after the last backslash. With no backslash, LastIndexOf gives -1 and
 			' the whole string is kept.
-			strFName = str_Renamed.Substring(str_Renamed.LastIndexOf("\") + 1, str_Renamed.Length - (str_Renamed.LastIndexOf("\") + 1))
+			strFName = strFileName.Substring(strFileName.LastIndexOf("\") + 1, strFileName.Length - (strFileName.LastIndexOf("\") + 1))
 		Else
-            strFullPath = CurDir() & "\" & str_Renamed
-            strFName = str_Renamed
+            strFullPath = CurDir() & "\" & strFileName
+            strFName = strFileName
         End If
 		
         If Not File.Exists(strFullPath) Then
