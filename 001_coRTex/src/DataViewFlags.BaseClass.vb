@@ -38,11 +38,11 @@ Friend MustInherit Class DataViewFlags
             Dim typeCode As TypeCode = System.Type.GetTypeCode(parameters(0).ParameterType)
 
             ' change the type of the flagVal (again boolean probably) and invoke the set method
-            Dim bCorrectedBooleanVal = Convert.ChangeType(flagVal, typeCode)
+            Dim correctedVal = Convert.ChangeType(flagVal, typeCode)
             ' Convert.ChangeType above throws when flagVal does not convert to the first
             ' parameter's type, e.g. "yes" for a Boolean. The catch then returns False.
-            Dim aParrams As Object() = {bCorrectedBooleanVal, bNotifyDLL, bNotifyUI}
-            set_method.Invoke(Me, aParrams)
+            Dim aParams As Object() = {correctedVal, bNotifyDLL, bNotifyUI}
+            set_method.Invoke(Me, aParams)
         Catch ex As Exception
             ' error in reflection code
             MainForm.InternalError("Calling " & ToString() & "." & flagName & "(" & flagVal & ") failed: " & ex.ToString())

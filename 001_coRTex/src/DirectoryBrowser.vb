@@ -101,13 +101,13 @@ Friend Class DirectoryBrowser
 
         DirectoryTree.Nodes.Clear()
 
-        Dim Root0 As TreeNode
-        Root0 = DirectoryTree.Nodes.Add("My Folders")
+        Dim RootMyFolders As TreeNode
+        RootMyFolders = DirectoryTree.Nodes.Add("My Folders")
         Dim currentRoot As TreeNode
 
         For Each FullPath As String In m_MyFolders
             Dim dInfo As New DirectoryInfo(FullPath)
-            currentRoot = AddNode(dInfo, Root0.Nodes, dInfo.FullName)
+            currentRoot = AddNode(dInfo, RootMyFolders.Nodes, dInfo.FullName)
             m_SearchRoots.Add(currentRoot)
         Next
 

@@ -65,9 +65,9 @@ Friend MustInherit Class EventDef
     Public Overrides ReadOnly Property Name() As String
         Get
             'Name
-            Dim kind As Object = Nothing
-            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "Name", kind)
-            Return kind
+            Dim value As Object = Nothing
+            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "Name", value)
+            Return value
         End Get
     End Property
 
@@ -85,9 +85,9 @@ Friend MustInherit Class EventDef
     Public Property Description() As String
         Get
             'Description
-            Dim kind As Object = Nothing
-            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "Description", kind)
-            Return kind
+            Dim value As Object = Nothing
+            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "Description", value)
+            Return value
         End Get
         Set(ByVal Value As String)
             EVaRT_dll_Declarations.Events_SetEventProperty(m_Index, "Description", Value)
@@ -97,9 +97,9 @@ Friend MustInherit Class EventDef
     Public Overrides Property MarkerSet() As String
         Get
             ' MarkerSet
-            Dim kind As Object = Nothing
-            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "MarkerSet", kind)
-            Return kind
+            Dim value As Object = Nothing
+            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "MarkerSet", value)
+            Return value
         End Get
         Set(ByVal value As String)
             EVaRT_dll_Declarations.Events_SetEventProperty(m_Index, "MarkerSet", value)
@@ -133,9 +133,9 @@ Friend MustInherit Class EventDef
     <DisplayNameAttributeLocalizer("strEnabledForLiveMode")>
     Public Property EnabledForLive() As Boolean
         Get
-            Dim kind As Object = Nothing
-            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "EnabledInLive", kind)
-            Return kind
+            Dim value As Object = Nothing
+            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "EnabledInLive", value)
+            Return value
         End Get
         Set(ByVal value As Boolean)
             ' CInt(True) is -1 in VB, so the library receives -1 or 0, not 1 or 0.
@@ -157,9 +157,9 @@ Friend MustInherit Class EventDef
     <DisplayNameAttributeLocalizer("strEnabledForPostProcessing")>
     Public Property EnabledForPost() As Boolean
         Get
-            Dim kind As Object = Nothing
-            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "EnabledInPost", kind)
-            Return kind
+            Dim value As Object = Nothing
+            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "EnabledInPost", value)
+            Return value
         End Get
         Set(ByVal value As Boolean)
             ' As with the live flag, True is stored as -1.
@@ -215,11 +215,11 @@ Friend MustInherit Class EventDef
     <System.ComponentModel.MergableProperty(False)>
     Public Property Script() As String
         Get
-            Dim kind As Object = Nothing
-            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "Script", kind)
+            Dim value As Object = Nothing
+            EVaRT_dll_Declarations.Events_GetEventProperty(m_Index, "Script", value)
             ' The grid shows a relative path, but the setter stores only the path-symbol form,
             ' never the relative one.
-            Script = kind
+            Script = value
             Script = InsertPathSymbols(Script)
             Script = MakeRelative(Script)
             Return Script

@@ -110,16 +110,16 @@ Class FadeBox
 
         ' A Static local in an instance method is per box, so each box has at most one fade thread
         ' and a restart aborts the running one.
-        Static gn As Thread = Nothing
+        Static thrFade As Thread = Nothing
 
         Try
-            If Not gn Is Nothing Then
-                gn.Abort()
-                gn = Nothing
+            If Not thrFade Is Nothing Then
+                thrFade.Abort()
+                thrFade = Nothing
             End If
 
-            gn = New Thread(AddressOf Fade_ThreadFunc)
-            gn.Start()
+            thrFade = New Thread(AddressOf Fade_ThreadFunc)
+            thrFade.Start()
         Catch ex As Exception
         End Try
 
