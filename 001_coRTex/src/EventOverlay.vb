@@ -55,7 +55,7 @@ Friend Class EventOverlay
 
     End Sub
 
-    Private Shared Function GetEventInstaceBallRect(ByVal Ctrl As Control, ByVal iEvent As Int32, ByVal iInstance As Int32, ByRef InstanceFrame As Integer, ByRef InstancePixel As Integer) As Rectangle
+    Private Shared Function GetEventInstanceBallRect(ByVal Ctrl As Control, ByVal iEvent As Int32, ByVal iInstance As Int32, ByRef InstanceFrame As Integer, ByRef InstancePixel As Integer) As Rectangle
 
         InstanceFrame = EVaRT_dll_Declarations.Events_GetEventInstance(iEvent, iInstance)
 
@@ -65,7 +65,7 @@ Friend Class EventOverlay
         Return r
 
     End Function
-    Private Shared Function GetCycleInstaceRect(ByVal Ctrl As Control, ByVal iCycle As Int32, ByVal iInstance As Int32) As Rectangle
+    Private Shared Function GetCycleInstanceRect(ByVal Ctrl As Control, ByVal iCycle As Int32, ByVal iInstance As Int32) As Rectangle
         Dim lCycleStartFrame As Int32
         Dim lCycleStopFrame As Int32
         EVaRT_dll_Declarations.Events_GetCycleInstance(iCycle, iInstance, lCycleStartFrame, lCycleStopFrame)
@@ -81,16 +81,16 @@ Friend Class EventOverlay
         Return r
     End Function
 
-    Private Shared Function GetEventInstaceLArrowRect(ByVal Ctrl As Control, ByVal iEvent As Int32, ByVal iInstance As Int32, ByRef InstanceFrame As Integer, ByRef InstancePixel As Integer) As Rectangle
-        Dim r As Rectangle = GetEventInstaceBallRect(Ctrl, iEvent, iInstance, InstanceFrame, InstancePixel)
+    Private Shared Function GetEventInstanceLArrowRect(ByVal Ctrl As Control, ByVal iEvent As Int32, ByVal iInstance As Int32, ByRef InstanceFrame As Integer, ByRef InstancePixel As Integer) As Rectangle
+        Dim r As Rectangle = GetEventInstanceBallRect(Ctrl, iEvent, iInstance, InstanceFrame, InstancePixel)
         ' The arrow sits one sprite width to the left of the ball. The right arrow sits one sprite
         ' width to the right, so the two arrows never overlap.
         r.X -= SPRITE_SIZE
         Return r
     End Function
 
-    Private Shared Function GetEventInstaceRArrowRect(ByVal Ctrl As Control, ByVal iEvent As Int32, ByVal iInstance As Int32, ByRef InstanceFrame As Integer, ByRef InstancePixel As Integer) As Rectangle
-        Dim r As Rectangle = GetEventInstaceBallRect(Ctrl, iEvent, iInstance, InstanceFrame, InstancePixel)
+    Private Shared Function GetEventInstanceRArrowRect(ByVal Ctrl As Control, ByVal iEvent As Int32, ByVal iInstance As Int32, ByRef InstanceFrame As Integer, ByRef InstancePixel As Integer) As Rectangle
+        Dim r As Rectangle = GetEventInstanceBallRect(Ctrl, iEvent, iInstance, InstanceFrame, InstancePixel)
         r.X += SPRITE_SIZE
         Return r
 
@@ -110,7 +110,7 @@ Friend Class EventOverlay
             Dim iNumberOfEventInstances As Int32 = EVaRT_dll_Declarations.Events_GetNumberOfEventInstances(iEvent)
 
             For iEventInstance As Int32 = 0 To iNumberOfEventInstances - 1
-                Dim r As Rectangle = GetEventInstaceBallRect(ctrl, iEvent, iEventInstance, lInstanceFrame, lInstancePixel)
+                Dim r As Rectangle = GetEventInstanceBallRect(ctrl, iEvent, iEventInstance, lInstanceFrame, lInstancePixel)
                 If r.Contains(iClickedPixel) Then
                     ' Event rows are 10 px apart but sprites are 16 px tall, so neighbouring rows
                     ' overlap. The instance whose centre is horizontally closest wins. On a tie,
@@ -137,7 +137,7 @@ Friend Class EventOverlay
             Dim iNumberOfCycleInstances As Int32 = EVaRT_dll_Declarations.Events_GetNumberOfCycleInstances(iCycle)
 
             For iCycleInstance As Int32 = 0 To iNumberOfCycleInstances - 1
-                Dim r As Rectangle = GetCycleInstaceRect(ctrl, iCycle, iCycleInstance)
+                Dim r As Rectangle = GetCycleInstanceRect(ctrl, iCycle, iCycleInstance)
                 ' Overlapping cycle instances do not stop the search, so the last one in loop
                 ' order is picked.
                 If r.Contains(iClickedPixel) Then
@@ -204,7 +204,7 @@ Friend Class EventOverlay
 
     End Function
 
-    Public Shared Function MouseDown(ByVal ctrl As Control, ByVal e As MouseEventArgs, ByVal bManageFrameLine As Boolean, ByVal AllowEventSelection As Boolean, ByVal AllowCycleSelction As Boolean) As Boolean
+    Public Shared Function MouseDown(ByVal ctrl As Control, ByVal e As MouseEventArgs, ByVal bManageFrameLine As Boolean, ByVal AllowEventSelection As Boolean, ByVal AllowCycleSelection As Boolean) As Boolean
         If Not (e.Button = MouseButtons.Left) Then Return False
 
         Dim bIsCtrlKeyDown As Boolean = (Control.ModifierKeys And Keys.Control) = Keys.Control
@@ -229,14 +229,14 @@ Friend Class EventOverlay
             Dim InstanceFrame As Integer
             Dim InstancePixel As Integer
 
-            r = GetEventInstaceLArrowRect(ctrl, iSelectedEvent, iSelectedEventInstance, InstanceFrame, InstancePixel)
+            r = GetEventInstanceLArrowRect(ctrl, iSelectedEvent, iSelectedEventInstance, InstanceFrame, InstancePixel)
             If r.Contains(e.Location) Then
                 EVaRT_dll_Declarations.Events_SetEventInstance(iSelectedEvent, iSelectedEventInstance, InstanceFrame - 1)
                 SetFrameLine(InstanceFrame - 1, True)
                 bClickHandled = True
             End If
 
-            r = GetEventInstaceRArrowRect(ctrl, iSelectedEvent, iSelectedEventInstance, InstanceFrame, InstancePixel)
+            r = GetEventInstanceRArrowRect(ctrl, iSelectedEvent, iSelectedEventInstance, InstanceFrame, InstancePixel)
             If r.Contains(e.Location) Then
                 EVaRT_dll_Declarations.Events_SetEventInstance(iSelectedEvent, iSelectedEventInstance, InstanceFrame + 1)
                 SetFrameLine(InstanceFrame + 1, True)
@@ -275,7 +275,7 @@ Friend Class EventOverlay
         Dim ClickedCycleInstance As Int32
         If Not bClickHandled Then
 
-            If AllowCycleSelction Then
+            If AllowCycleSelection Then
                 PickCycleInstance(ctrl, e.Location, ClickedCycle, ClickedCycleInstance)
                 If Not ClickedCycleInstance = -1 Then
                     'If allowed, toggle the state of this cycle instance
