@@ -61,8 +61,7 @@ Friend Class EventOverlay
 
         InstancePixel = FrameToPixel(Ctrl, InstanceFrame)
 
-        Dim r As Rectangle = New Rectangle(New Point(InstancePixel - SPRITE_SIZE_2, 10 * iEvent + 2), New Size(SPRITE_SIZE, SPRITE_SIZE))
-        Return r
+        Return New Rectangle(New Point(InstancePixel - SPRITE_SIZE_2, 10 * iEvent + 2), New Size(SPRITE_SIZE, SPRITE_SIZE))
 
     End Function
     Private Shared Function GetCycleInstanceRect(ByVal Ctrl As Control, ByVal iCycle As Int32, ByVal iInstance As Int32) As Rectangle
@@ -77,8 +76,7 @@ Friend Class EventOverlay
         ' Cycle rows start one event row below the last event row and are 18 px apart. With 3
         ' events, cycle 0 sits at y = 42 and cycle 1 at y = 60.
         Dim lTopPixel As Int32 = 10 * (lNumberOfEvents + 1) + 2
-        Dim r As Rectangle = New Rectangle(New Point(lStartPix, lTopPixel + iCycle * 18), New Size(lStopPix - lStartPix + 1, SPRITE_SIZE))
-        Return r
+        Return New Rectangle(New Point(lStartPix, lTopPixel + iCycle * 18), New Size(lStopPix - lStartPix + 1, SPRITE_SIZE))
     End Function
 
     Private Shared Function GetEventInstanceLArrowRect(ByVal Ctrl As Control, ByVal iEvent As Int32, ByVal iInstance As Int32, ByRef InstanceFrame As Integer, ByRef InstancePixel As Integer) As Rectangle
