@@ -440,7 +440,7 @@ Friend Class DevicesControl
             Next
 
         Else
-            Dim filePath As New StringBuilder(260)
+            Dim filePath As New StringBuilder(MAX_PATH)
             MocapDevices_LoadModel(gloveID, filePath)
         End If
     End Sub

@@ -113,7 +113,7 @@ Partial Friend Class ExportOptionsForm
 
         ' Capacity 260 matches the Windows MAX_PATH limit. The same builder is reused, because
         ' ToString takes the filename out before the directory is written back into it.
-        Dim filenameBuffer As New StringBuilder(260)
+        Dim filenameBuffer As New StringBuilder(MAX_PATH)
 
         EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, filenameBuffer)
         EVaRT_dll_Declarations.Filename_GetDirectory(filenameBuffer.ToString(), filenameBuffer)

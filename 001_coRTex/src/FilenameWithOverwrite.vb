@@ -255,7 +255,7 @@ Partial Friend Class FilenameWithOverwrite
 
     Public Sub FileCombo_RefreshFilename()
         m_bRefreshing = True
-        Dim strFilename As New StringBuilder(260)
+        Dim strFilename As New StringBuilder(MAX_PATH)
         Dim res As Integer
         ' A nonzero result means a name was returned; with no capture name, fall back to the video
         ' filename.

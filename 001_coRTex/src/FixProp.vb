@@ -299,7 +299,7 @@ Friend Class FixProp
 
         'Retrieving information about the MS
         Dim sMarkerSetName As New StringBuilder(256)
-        Dim sMarkerSetFilename As New StringBuilder(260)
+        Dim sMarkerSetFilename As New StringBuilder(MAX_PATH)
         EVaRT_dll_Declarations.MarkerSet_GetName(m_iMarkerSet, sMarkerSetName)
         EVaRT_dll_Declarations.MarkerSet_GetFilename(m_iMarkerSet, sMarkerSetFilename)
         ' Name and filename are captured before Orion_RemoveMarkerSet is called. The filename is

@@ -396,7 +396,7 @@ Partial Module GlobalScope
         Dim answer As MsgBoxResult = MsgBoxResult.Yes
 
         If answer = MsgBoxResult.Yes Then
-            Dim calFilename As New System.Text.StringBuilder(260)
+            Dim calFilename As New System.Text.StringBuilder(MAX_PATH)
             Orion_GetSystemSetupFileName(calFilename, 1) ' unit_mm
             Calibration_Save(calFilename.ToString)
             SetStatusBarText("The System Setup has been saved")
@@ -965,8 +965,8 @@ Partial Module GlobalScope
         ' The marker set's own file name is preferred. If that call returns 0, the marker set name
         ' is used. If neither gives a name, the result is just "." plus the extension.
         Dim MarkerSetHandle As Integer = Orion_GetMainMarkerSet(CAP_POST, 0)
-        Dim ExportFileName As New System.Text.StringBuilder(260)
-        Dim TempStr As New System.Text.StringBuilder(260)
+        Dim ExportFileName As New System.Text.StringBuilder(MAX_PATH)
+        Dim TempStr As New System.Text.StringBuilder(MAX_PATH)
         Dim iRet As Integer = Orion_GetMarkerSetFileName(CAP_POST, MarkerSetHandle, TempStr)
 
         If iRet = 0 Then
@@ -989,8 +989,8 @@ Partial Module GlobalScope
         ' Builds "<capture>-<marker set>.<ext>". For example, "Walk1.cap" with the set "Body" and
         ' "trc" gives "Walk1-Body.trc".
         Dim MarkerSetHandle As Integer = Orion_GetMainMarkerSet(CAP_POST, 0)
-        Dim ExportFileName As New System.Text.StringBuilder(260)
-        Dim TempStr As New System.Text.StringBuilder(260)
+        Dim ExportFileName As New System.Text.StringBuilder(MAX_PATH)
+        Dim TempStr As New System.Text.StringBuilder(MAX_PATH)
         Dim iRet As Integer = Orion_GetCaptureFilename(CAP_POST, TempStr)
 
         Dim bLegacyNaming = (Orion_GetSingleMSLegacyNamingEnabled <> 0)
@@ -1024,7 +1024,7 @@ Partial Module GlobalScope
     Public Function BuildCaptureExportFileName(ByVal extension As String, ByVal FileNameOnly As Boolean) As String
         ' If there is no capture file name, the imported legacy name is used. Its suffix is kept,
         ' because the replace step below runs only when iRet is greater than 0.
-        Dim ExportFileName As New System.Text.StringBuilder(260)
+        Dim ExportFileName As New System.Text.StringBuilder(MAX_PATH)
         Dim iRet As Integer = Orion_GetCaptureFilename(CAP_POST, ExportFileName)
         If iRet = 0 Then
             ExportFileName.Append(g_ImportedLegacyTrxFileName)
@@ -1112,7 +1112,7 @@ Partial Module GlobalScope
     Private Function GetUserFilesFolderPath() As String
         ' Get the folder path for user files
         Dim strDir As String = ""
-        Dim userFilesPath As New System.Text.StringBuilder(260)
+        Dim userFilesPath As New System.Text.StringBuilder(MAX_PATH)
         GetUserFilesDir(userFilesPath)
         If userFilesPath.Length > 0 Then
             ' FileInfo.FullName turns the native result into an absolute path.
@@ -1132,13 +1132,13 @@ Partial Module GlobalScope
     ' Relative Path related functions
     ' --------------------------------------------------------------------
     Public Function InsertPathSymbols(ByVal fileName As String) As String
-        Dim Result As New System.Text.StringBuilder(260)
+        Dim Result As New System.Text.StringBuilder(MAX_PATH)
         Filename_InsertPathSymbols(fileName, Result)
         Return Result.ToString
     End Function
 
     Public Function RemovePathSymbols(ByVal fileName As String) As String
-        Dim Result As New System.Text.StringBuilder(260)
+        Dim Result As New System.Text.StringBuilder(MAX_PATH)
         Filename_RemovePathSymbols(fileName, Result)
         Return Result.ToString
     End Function
@@ -1151,7 +1151,7 @@ Partial Module GlobalScope
         If StrLen(fileName) = 0 Then
             Return ""
         End If
-        Dim Result As New System.Text.StringBuilder(260)
+        Dim Result As New System.Text.StringBuilder(MAX_PATH)
         Result.Append(fileName)
         Filename_MakeAbsolute(Result)
         Try
@@ -1162,14 +1162,14 @@ Partial Module GlobalScope
     End Function
 
     Public Function MakeRelative(ByVal fileName As String) As String
-        Dim Result As New System.Text.StringBuilder(260)
+        Dim Result As New System.Text.StringBuilder(MAX_PATH)
         Result.Append(fileName)
         Filename_MakeRelative(Result)
         Return Result.ToString
     End Function
 
     Public Function MakeRelativeTo(ByVal fileName As String, ByVal directory As String) As String
-        Dim Result As New System.Text.StringBuilder(260)
+        Dim Result As New System.Text.StringBuilder(MAX_PATH)
         Result.Append(fileName)
         Filename_MakeRelativeTo(Result, directory)
         Return Result.ToString

@@ -190,7 +190,7 @@ Class Cyberglove
             Dim num_dofs As Integer
             Dim num_sensors As Integer
             Dim bDisplayChange As Boolean = False
-            Dim BVHfilename As New System.Text.StringBuilder(260)
+            Dim BVHfilename As New System.Text.StringBuilder(MAX_PATH)
 
             ' A Nothing value skips every branch, so no API call is made and the panel is not
             ' refreshed.
@@ -492,7 +492,7 @@ Class ShapehandGlove
             Dim num_dofs As Integer
             Dim num_sensors As Integer
             Dim bDisplayChange As Boolean = False
-            Dim BVHfilename As New System.Text.StringBuilder(260)
+            Dim BVHfilename As New System.Text.StringBuilder(MAX_PATH)
 
             If Not value Is Nothing Then
 
