@@ -783,7 +783,7 @@ Friend Class DevicesControl
         RefreshDeviceStates()
     End Sub
 
-    Private Sub btnAddEncoder_Click_1(sender As Object, e As EventArgs) Handles btnAddEncoder.Click
+    Private Sub btnAddEncoder_Click(sender As Object, e As EventArgs) Handles btnAddEncoder.Click
         AsyncDevice_CreateDevice(AsyncDeviceType.COMEncoder, Nothing)
     End Sub
 

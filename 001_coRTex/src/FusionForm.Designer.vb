@@ -5,7 +5,7 @@ Partial Class FusionForm
         MyBase.New()
         'This call is required by the Windows Form Designer.
         InitializeComponent()
-        Form_Initialize_Renamed()
+        Form_Initialize()
     End Sub
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)

@@ -152,7 +152,7 @@ Friend Class FusionForm
 	''' stored. Both arrays must stay in step with the FileFilters values, or ActiveFileFilters
 	''' reads a Nothing check box.
 	''' </summary>
-	Private Sub Form_Initialize_Renamed()
+	Private Sub Form_Initialize()
         m_cbFileFilters(FileFilters.MARS) = _btnFileType_MARS
         m_cbFileFilters(FileFilters.PROP) = _btnFileType_PROP
         m_cbFileFilters(FileFilters.PROJECT) = _btnFileType_PRJ

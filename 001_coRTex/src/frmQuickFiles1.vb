@@ -99,7 +99,7 @@ Class frmQuickFiles1
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQuickFiles1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The order of this array is the priority in UpdateMultiFilter: with multi-filter off,
         ' only the first checked box in Cap, Mars, Cal, All order stays checked.
         filterCBs = New CheckBox() {CheckBoxCap, CheckBoxMars, CheckBoxCal, CheckBoxAll}
