@@ -184,11 +184,11 @@ Friend Class FootTrakControl
         If txtID.Text.Length = 0 Then errMsg &= "Enter valid subject ID" & vbNewLine
         Dim dDOB As DateTime = Nothing
         If Not DateTime.TryParse(txtDOB.Text, dDOB) Then errMsg &= "Invalid DOB entered" & vbNewLine
-        Dim iHeight As Double = 0
+        Dim dHeight As Double = 0
 
-        If Not Double.TryParse(txtHeight.Text, iHeight) Then errMsg &= "Invalid subject height entered" & vbNewLine
-        Dim iWeight As Double = 0
-        If Not Double.TryParse(txtWeight.Text, iWeight) Then errMsg &= "Invalid subject weight entered" & vbNewLine
+        If Not Double.TryParse(txtHeight.Text, dHeight) Then errMsg &= "Invalid subject height entered" & vbNewLine
+        Dim dWeight As Double = 0
+        If Not Double.TryParse(txtWeight.Text, dWeight) Then errMsg &= "Invalid subject weight entered" & vbNewLine
 
         ' Errors only block the save when bPopupErrors is True. Cleanup passes False, so
         ' incomplete or invalid entries are still written to the file.
@@ -241,13 +241,13 @@ Friend Class FootTrakControl
 
                 txtName.SetText(ary(0))
                 txtID.SetText(ary(1))
-                Dim iTmp As Double
-                ' If the value does not parse, iTmp stays 0 and the box shows "0". A parsed value
+                Dim dValue As Double
+                ' If the value does not parse, dValue stays 0 and the box shows "0". A parsed value
                 ' is shown in Double.ToString form, so "72.50" comes back as "72.5".
-                Double.TryParse(ary(2), iTmp)
-                txtHeight.SetText(iTmp.ToString())
-                Double.TryParse(ary(3), iTmp)
-                txtWeight.SetText(iTmp.ToString())
+                Double.TryParse(ary(2), dValue)
+                txtHeight.SetText(dValue.ToString())
+                Double.TryParse(ary(3), dValue)
+                txtWeight.SetText(dValue.ToString())
 
                 txtDOB.SetText(ary(4))
                 txtDate.SetText(ary(5))
