@@ -88,11 +88,11 @@ Friend Class EventGraphsPopup : Inherits SmartForm
         Next
         m_EventButtons.Clear()
 
-        Dim nMS As Integer = Orion_GetMainMarkerSet(-4, 0)
+        Dim nMS As Integer = Orion_GetMainMarkerSet(CAP_POST, 0)
         Dim sCurrentMarkerSet As String = "<" & My.Resources.strSELECTEDCAPS & ">"
         If nMS <> -1 Then
             Dim ssb As New System.Text.StringBuilder(256)
-            Orion_GetMarkerSetName(-4, nMS, ssb)
+            Orion_GetMarkerSetName(CAP_POST, nMS, ssb)
             sCurrentMarkerSet = ssb.ToString
         End If
 

@@ -132,12 +132,12 @@ Class EventMarkerSetNamePropertyEditorControl
         ' The placeholder is always first, so marker set i sits at Items index i + 1.
         txtMSet.Items.Add("<" & My.Resources.strSELECTEDCAPS & ">")
 
-        NumberofMarkerSets = Orion_GetNumberOfMarkerSets(-1)
+        NumberofMarkerSets = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
         'Get all marker sets if none are selected
         For i As Integer = 0 To NumberofMarkerSets - 1
             ' A fresh buffer per name means no text carries over from a longer earlier name.
             Dim sName1 As New Text.StringBuilder(256)
-            Orion_GetMarkerSetName(-1, i, sName1)
+            Orion_GetMarkerSetName(CONTEXT_THIS, i, sName1)
             txtMSet.Items.Add(sName1.ToString)
         Next
     End Sub

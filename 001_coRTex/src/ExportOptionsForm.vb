@@ -115,7 +115,7 @@ Partial Friend Class ExportOptionsForm
         ' ToString takes the filename out before the directory is written back into it.
         Dim filenameBuffer As New StringBuilder(MAX_PATH)
 
-        EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, filenameBuffer)
+        EVaRT_dll_Declarations.Orion_GetCaptureFilename(CAP_POST, filenameBuffer)
         EVaRT_dll_Declarations.Filename_GetDirectory(filenameBuffer.ToString(), filenameBuffer)
         OriginalDirLabel.Text = filenameBuffer.ToString()
         ExportDirLabel.Text = My.Forms.MainForm.ExportsDir

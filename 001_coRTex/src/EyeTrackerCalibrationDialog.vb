@@ -131,12 +131,12 @@ Friend Class EyeTrackerCalibrationDialog
             ' + 1.
             cboMarkerSet.Items.Add(New Tuple(Of String, Integer)("Select a MarkerSet", -1))
             ' First get the number of Marker Sets
-            Dim NumMarkerSets As Integer = Orion_GetNumberOfMarkerSets(-1)
+            Dim NumMarkerSets As Integer = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
 
             ' Loop through them and build a list to display in the picker.
             For msIdx As Integer = 0 To NumMarkerSets - 1
                 Dim msName As New StringBuilder(256) ' most of the string API's require a StringBuilder object (even for Many-In, One-Out).
-                Orion_GetMarkerSetName(-1, msIdx, msName)
+                Orion_GetMarkerSetName(CONTEXT_THIS, msIdx, msName)
 
                 Dim msItem As New Tuple(Of String, Integer)(msName.ToString(), msIdx) ' Making a "Tuple" [a small class that holds two variables] of [MS_Name, MS_Index]
                 cboMarkerSet.Items.Add(msItem)
@@ -238,12 +238,12 @@ Friend Class EyeTrackerCalibrationDialog
         cboMarkerSet.ValueMember = "Item1"
         cboMarkerSet.Items.Add(New Tuple(Of String, Integer)("Select a MarkerSet", -1))
         ' First get the number of Marker Sets
-        Dim NumMarkerSets As Integer = Orion_GetNumberOfMarkerSets(-1)
+        Dim NumMarkerSets As Integer = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
 
         ' Loop through them and build a list to display in the picker.
         For msIdx As Integer = 0 To NumMarkerSets - 1
             Dim msName As New StringBuilder(256) ' most of the string API's require a StringBuilder object (even for Many-In, One-Out).
-            Orion_GetMarkerSetName(-1, msIdx, msName)
+            Orion_GetMarkerSetName(CONTEXT_THIS, msIdx, msName)
 
             Dim msItem As New Tuple(Of String, Integer)(msName.ToString(), msIdx) ' Making a "Tuple" [a small class that holds two variables] of [MS_Name, MS_Index]
             cboMarkerSet.Items.Add(msItem)

@@ -96,7 +96,7 @@ Partial Friend Class FilenameWithOverwrite
         ' A missing file clears the loaded capture and hands empty text to the raw-video loader.
         If fInfo Is Nothing OrElse Not fInfo.Exists Then
             CaptureFileCombo.Text = ""
-            Orion_ClearCaptureFilename(-3)
+            Orion_ClearCaptureFilename(CAP_LIVE)
             My.Forms.MainForm.UseTheseRawVideoFiles(CaptureFileCombo.Text)
             m_Filename = ""
         Else
@@ -104,7 +104,7 @@ Partial Friend Class FilenameWithOverwrite
             ' match.
             Select Case fInfo.Extension
                 Case ".vc1"
-                    Orion_ClearCaptureFilename(-3)
+                    Orion_ClearCaptureFilename(CAP_LIVE)
                     ' Video files get the bare file name, captures below get the full path.
                     My.Forms.MainForm.UseTheseRawVideoFiles(fInfo.Name)
                 Case ".cap"
@@ -259,7 +259,7 @@ Partial Friend Class FilenameWithOverwrite
         Dim res As Integer
         ' A nonzero result means a name was returned; with no capture name, fall back to the video
         ' filename.
-        res = Orion_GetCaptureFilename(-3, strFilename)
+        res = Orion_GetCaptureFilename(CAP_LIVE, strFilename)
         If res = 0 Then
             res = GetVideoFilename(strFilename)
         End If

@@ -113,20 +113,20 @@ Friend Class FixEncoder
             ' CamTrackCal_GetEncoderName takes no marker set index, so each set is made the main
             ' one in turn before reading its encoder name. The original main set is restored
             ' afterwards.
-            Dim nActiveMS As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
-            For i As Integer = 0 To EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-1) - 1 Step 1
-                EVaRT_dll_Declarations.Orion_SetMainMarkerSet(-1, i)
+            Dim nActiveMS As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
+            For i As Integer = 0 To EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CONTEXT_THIS) - 1 Step 1
+                EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CONTEXT_THIS, i)
                 Dim sName As New StringBuilder(260)
                 EVaRT_dll_Declarations.CamTrackCal_GetEncoderName(sName)
 
                 ' Option Compare Text makes this match case-insensitive, and the first matching
                 ' set wins.
                 If sName.ToString = vstrComPort.ToString Then
-                    EVaRT_dll_Declarations.Orion_GetMarkerSetName(-1, i, sMarkerSetName)
+                    EVaRT_dll_Declarations.Orion_GetMarkerSetName(CONTEXT_THIS, i, sMarkerSetName)
                     Exit For
                 End If
             Next
-            EVaRT_dll_Declarations.Orion_SetMainMarkerSet(-1, nActiveMS)
+            EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CONTEXT_THIS, nActiveMS)
 
             'Destroy encoder
             Me.Invoke(Sub() m_lblProgressStatus.Text = sProgressPrefix + "Destroying interface...")

@@ -26,7 +26,7 @@ Friend Class FixProp
         m_iMarkerSet = MS
 
         ' Read once here; m_bIsProp decides whether the remeasure and rebuild steps are offered.
-        m_bIsProp = (EVaRT_dll_Declarations.MarkerSet_IsProp_Context(-3, MS) <> 0)
+        m_bIsProp = (EVaRT_dll_Declarations.MarkerSet_IsProp_Context(CAP_LIVE, MS) <> 0)
         m_bIsCamTrak = (EVaRT_dll_Declarations.MarkerSet_IsCamTrak(MS) <> 0)
 
         m_Diagnostic = Diag
@@ -43,7 +43,7 @@ Friend Class FixProp
 
         ' The chosen marker set is made the main one on every load or pop, before any repair step
         ' runs.
-        EVaRT_dll_Declarations.Orion_SetMainMarkerSet(-3, m_iMarkerSet)
+        EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CAP_LIVE, m_iMarkerSet)
 
         UpdateButtons(False, True, False)
 
@@ -233,14 +233,14 @@ Friend Class FixProp
             ' Remeasure is started and stopped only while playback is halted. The 2 s of playback
             ' between them supplies the frames it measures.
             Me.Invoke(Sub() BlockingStopPlayback())
-            EVaRT_dll_Declarations.MarkerSet_Prop_StartRemeasure(-3, m_iMarkerSet)
+            EVaRT_dll_Declarations.MarkerSet_Prop_StartRemeasure(CAP_LIVE, m_iMarkerSet)
 
             'Allow time for the remeasurement to occur
             Me.Invoke(Sub() MainForm.ctlLiveModeDashBoard.Play_Start())
             Sleep(2000)
 
             Me.Invoke(Sub() BlockingStopPlayback())
-            EVaRT_dll_Declarations.MarkerSet_Prop_StopRemeasure(-3, m_iMarkerSet)
+            EVaRT_dll_Declarations.MarkerSet_Prop_StopRemeasure(CAP_LIVE, m_iMarkerSet)
 
             'Reset the error range
             For i As Integer = 0 To nNumMarkers - 1 Step 1
@@ -310,7 +310,7 @@ Friend Class FixProp
         Me.Invoke(Sub() BlockingStopPlayback())
 
         'Now get rid of all internal references
-        EVaRT_dll_Declarations.Orion_RemoveMarkerSet(-3, m_iMarkerSet)
+        EVaRT_dll_Declarations.Orion_RemoveMarkerSet(CAP_LIVE, m_iMarkerSet)
 
         'Start up
         StartAnimation("Creating Prop...")
@@ -397,7 +397,7 @@ Friend Class FixProp
                 Next
 
                 ' A zero return is treated as success.
-                If (EVaRT_dll_Declarations.Orion_QuickProp(-3, 1, sMarkerSetName.ToString) = 0) Then
+                If (EVaRT_dll_Declarations.Orion_QuickProp(CAP_LIVE, 1, sMarkerSetName.ToString) = 0) Then
                     bIssueFixed = True
                     Exit For
                 End If
@@ -409,7 +409,7 @@ Friend Class FixProp
         If bIssueFixed = True Then
             ' The new set is taken to be the last one and is written to the original filename,
             ' replacing that file.
-            EVaRT_dll_Declarations.Orion_SaveMarkerSet(-3, EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-3) - 1, sMarkerSetFilename.ToString)
+            EVaRT_dll_Declarations.Orion_SaveMarkerSet(CAP_LIVE, EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_LIVE) - 1, sMarkerSetFilename.ToString)
             Me.Invoke(Sub() SetStatusBarText("Save MarkerSet", True))
             Me.Invoke(Sub() m_lblProgressStatus.Text = "")
             Me.Invoke(Sub() UpdateBody(Nothing, "Prop created"))
@@ -422,15 +422,15 @@ Friend Class FixProp
             Me.Invoke(Sub() UpdateWhatIsShowing(False, True, False))
 
             ' On failure, the original definition is reloaded from the filename captured above.
-            EVaRT_dll_Declarations.Orion_AddMarkerSet(-3, sMarkerSetFilename.ToString)
+            EVaRT_dll_Declarations.Orion_AddMarkerSet(CAP_LIVE, sMarkerSetFilename.ToString)
         End If
 
         'Get the number of MarkerSets
-        Dim nNumMarkersSets As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-3)
+        Dim nNumMarkersSets As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_LIVE)
         ' Either way, the set to place now sits at the last index. The target value is
         ' m_iMarkerSet minus that index. With 5 sets and m_iMarkerSet 1 it is -3, and 4 - 3 = 1,
         ' which is the set's former position.
-        EVaRT_dll_Declarations.Orion_MoveMarkerSet(-3, nNumMarkersSets - 1, m_iMarkerSet - nNumMarkersSets + 1)
+        EVaRT_dll_Declarations.Orion_MoveMarkerSet(CAP_LIVE, nNumMarkersSets - 1, m_iMarkerSet - nNumMarkersSets + 1)
 
         StopAnimation()
 

@@ -81,7 +81,7 @@ Class ForcePlateEditor
     End Sub
 
     Private Sub RepopulateTrackingLists(ByVal iSelectedObject As Integer, ByVal iSelectedSegment As Integer)
-        Dim iNumObjects As Integer = Orion_GetNumberOfMarkerSets(-1)
+        Dim iNumObjects As Integer = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
 
         ' An index beyond the current list becomes -1, which leaves the combo with no selection.
         If (iSelectedObject >= iNumObjects) Then iSelectedObject = -1
@@ -93,15 +93,15 @@ Class ForcePlateEditor
         Dim buf As New Text.StringBuilder(BUF_SIZE)
 
         For i As Integer = 0 To iNumObjects - 1
-            Orion_GetMarkerSetName(-1, i, buf)
+            Orion_GetMarkerSetName(CONTEXT_THIS, i, buf)
             Me.m_TrackingObjectInput.Items.Add(buf.ToString())
         Next
 
-        Dim iMainSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMainSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         ' Temporarily makes the chosen object the main marker set, so the segment names listed
         ' come from that object. The previous main set is restored afterwards. A selection of -1
         ' is passed through unchanged.
-        Orion_SetMainMarkerSet(-1, iSelectedObject)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iSelectedObject)
 
         Dim iNumSegments As Integer = ModelControl_GetNumberOfSegments()
 
@@ -112,7 +112,7 @@ Class ForcePlateEditor
 
         If (iSelectedSegment >= iNumSegments) Then iSelectedSegment = -1
 
-        Orion_SetMainMarkerSet(-1, iMainSet)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iMainSet)
 
         ' The handler is detached so that setting SelectedIndex does not call
         ' RepopulateTrackingLists again from inside itself.
@@ -466,7 +466,7 @@ Class ForcePlateEditor
         ' Every marker coordinate is multiplied by this factor before the origin, axes and sizes
         ' are computed.
         Dim dScale As Single = Calibration_GetUnitsFactor(Nothing) / 10
-        Dim iMainMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMainMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         ' -1 means no main marker set is selected.
         If (iMainMarkerSet = -1) Then

@@ -33,12 +33,12 @@ Friend Class FourMarkerSelector
         ' 3 and 4.
         MyBase.ResetUIToDefaults()
 
-        Dim nMainMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim nMainMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         ' -1 means there is no main marker set, and both lists are then filled without a name.
         If nMainMarkerSet <> -1 Then 'No main marker set? (ROM loaded)
             Dim sb As New System.Text.StringBuilder(256)
             ' The set name is written into this 256-character buffer.
-            Orion_GetMarkerSetName(-1, nMainMarkerSet, sb)
+            Orion_GetMarkerSetName(CONTEXT_THIS, nMainMarkerSet, sb)
             Me.RepopulateMarkerSetList(cboMarkerSet3, sb.ToString)
             Me.RepopulateMarkerSetList(cboMarkerSet4, sb.ToString)
         Else

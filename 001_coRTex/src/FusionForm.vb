@@ -640,7 +640,7 @@ ErrorHandler:
             End If
             If File.Exists(strFullPath) Then
                 Dim result As Integer
-                result = EVaRT_dll_Declarations.Orion_AddMarkerSet(-3, strFullPath)
+                result = EVaRT_dll_Declarations.Orion_AddMarkerSet(CAP_LIVE, strFullPath)
                 'success
                 If result = 0 Then
                     LoadObject = True
@@ -655,7 +655,7 @@ ErrorHandler:
     End Function
 	
 	Private Sub UnloadAllObjects()
-        EVaRT_dll_Declarations.Orion_RemoveAllMarkerSets(-3)
+        EVaRT_dll_Declarations.Orion_RemoveAllMarkerSets(CAP_LIVE)
         coRTex.Events.RaiseOnCaptureChanged()
         coRTex.Events.RaiseOnMainMarkerSetChanged()
         Me.Focus()

@@ -136,7 +136,7 @@ Class GraphProperties
                 Dim TheScript As SkyScript = ScriptInterop.GetScript(sScriptFile)
                 Dim bIsRealTime As Boolean = CBool(IsRealTime())
                 'extend functionality of the UserGraphs to Orion Additional Captures
-                Dim Orion_Additional_Capture_Count As Integer = Orion_AdditionalCapture_Count(-4)
+                Dim Orion_Additional_Capture_Count As Integer = Orion_AdditionalCapture_Count(CAP_POST)
                 ' The loop makes one pass more than the additional-capture count. Passes 0 to
                 ' Count-1 make each additional capture active by its handle, and the last pass
                 ' sets Nothing as active. With a count of 2 the passes are i = 0, 1 and 2; with a
@@ -146,7 +146,7 @@ Class GraphProperties
                     If i = Orion_Additional_Capture_Count Then
                         Orion_AdditionalCapture_SetAsActive(Nothing)
                     Else
-                        Dim handle As IntPtr = Orion_AdditionalCapture_GetHandle(-4, i)
+                        Dim handle As IntPtr = Orion_AdditionalCapture_GetHandle(CAP_POST, i)
                         Orion_AdditionalCapture_SetAsActive(handle)
                     End If
                     'Reset the variables

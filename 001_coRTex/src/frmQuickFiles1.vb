@@ -418,7 +418,7 @@ Class frmQuickFiles1
     End Sub
     Private Sub FileList_HighlightCurrentCapture()
         Dim capName As New StringBuilder(256)
-        Orion_GetCaptureFilename(-1, capName)
+        Orion_GetCaptureFilename(CAP_CURRENT, capName)
         ' The result is compared with FileInfo.Name, which has no folder part.
         Filename_MakeRelative(capName)
         Dim capString As String = capName.ToString()
