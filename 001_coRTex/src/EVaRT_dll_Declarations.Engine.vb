@@ -146,7 +146,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Calibration_LoadCustomSettings Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szCustomCalFileName As String) As Integer
     Public Declare Function Calibration_ProtectLensCorrection Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function Calibration_Save Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal sFileName As String) As Integer
-    Public Declare Function Calibration_SetAlternatePositionFlag Lib "Cortex.dll" (ByVal iCameraLoop As Integer, ByVal Option_Renamed As Integer) As Integer
+    Public Declare Function Calibration_SetAlternatePositionFlag Lib "Cortex.dll" (ByVal iCameraLoop As Integer, ByVal iOption As Integer) As Integer
     Public Declare Function Calibration_SetFloorMarkerDistance Lib "Cortex.dll" (ByVal fDist As Single) As Integer
     Public Declare Function Calibration_SetFloorMarkerSize Lib "Cortex.dll" (ByVal fValue As Single) As Integer
     Public Declare Function Calibration_SetFocalLength Lib "Cortex.dll" (ByVal iCameraLoop As Integer, ByVal CellValue As Double) As Integer
@@ -374,7 +374,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function DEV_GetName Lib "Cortex.dll" (ByVal dev As IntPtr, ByVal devName As StringBuilder) As Integer
     Public Declare Function DEV_GetPropertiesCount Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr) As Integer
     Public Declare Function DEV_GetPropertyIsReadonly Lib "Cortex.dll" (ByVal Device As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
-    Public Declare Function DEV_GetPropertyName Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal iValue As Integer, ByVal osb As StringBuilder) As Integer
+    Public Declare Function DEV_GetPropertyName Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, ByVal iValue As Integer, ByVal strName As StringBuilder) As Integer
     Public Declare Function DEV_GetPropertyNumberOfStandardValues Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal PropertyName As String) As Integer
     Public Declare Function DEV_GetPropertyStandardValue Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal PropertyName As String, ByVal iValue As Integer, ByVal sb As StringBuilder, <MarshalAs(UnmanagedType.Struct)> ByRef vValue As Object) As Integer
     Public Declare Function DEV_GetPropertyType Lib "Cortex.dll" (ByVal DeviceHandle As IntPtr, <MarshalAs(UnmanagedType.LPStr)> ByVal propName As String) As Integer
@@ -533,7 +533,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function FIFO_GetFrameNumber Lib "Cortex.dll" () As Integer
     Public Declare Function FIFO_SetFrameNumber Lib "Cortex.dll" (ByVal iFrameNumClicked As Integer) As Integer
 
-    Public Declare Function Filename_Exists Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal c As String) As Integer
+    Public Declare Function Filename_Exists Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
     Public Declare Function Filename_Exists_VC Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function Filename_GetDirectory Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFilename As String, ByVal outputdirectory As StringBuilder) As Integer
     Public Declare Function Filename_GetName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String, ByVal filedirectory As StringBuilder) As Integer
@@ -768,7 +768,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function LoadedAnalog_ReplaceSetup Lib "Cortex.dll" () As Integer
 
     Public Declare Function LoadedTracks_AdjustData Lib "Cortex.dll" (ByVal xt As Double, ByVal yt As Double, ByVal zt As Double, ByVal RotateX As Double, ByVal RotateY As Double, ByVal RotateZ As Double, ByVal GScale As Double) As Integer
-    Public Declare Function LoadedTracks_ExportAncFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal vbNullString As String) As Integer
+    Public Declare Function LoadedTracks_ExportAncFile Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
     Public Declare Function LoadedTracks_ExportMergedTrb Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
     Public Declare Function LoadedTracks_ExportMergedTrc Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
     Public Declare Function LoadedTracks_ExportTrb Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strFileName As String) As Integer
@@ -940,13 +940,13 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function MarkerSet_GetPersonHeight Lib "Cortex.dll" () As Single
     Public Declare Function MarkerSet_GetPersonName Lib "Cortex.dll" (ByVal buffer As StringBuilder) As Integer
     Public Declare Function MarkerSet_GetPersonWeight Lib "Cortex.dll" () As Single
-    Public Declare Function MarkerSet_GetPropExtraStretch Lib "Cortex.dll" (ByVal setd As Integer, ByVal ExtraStretch As Double) As Integer
-    Public Declare Function MarkerSet_GetPropIsPrecise Lib "Cortex.dll" (ByVal setd As Integer, ByVal IsPrecise As Boolean) As Integer
+    Public Declare Function MarkerSet_GetPropExtraStretch Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal ExtraStretch As Double) As Integer
+    Public Declare Function MarkerSet_GetPropIsPrecise Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal IsPrecise As Boolean) As Integer
     Public Declare Function MarkerSet_GetPropMarkerErrorRange Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal iMarker As Integer, ByVal ErrorRange As Double) As Integer
     Public Declare Function MarkerSet_GetPropMarkerMeasuredOffset Lib "Cortex.dll" (ByVal iMS As Integer, ByVal m As Integer, ByVal dValue As Double, ByVal dValue2 As Double, ByVal dValue3 As Double) As Integer
-    Public Declare Function MarkerSet_GetPropRotation Lib "Cortex.dll" (ByVal setd As Integer, ByVal Rotation() As Double) As Integer
-    Public Declare Function MarkerSet_GetPropRotationOrder Lib "Cortex.dll" (ByVal setd As Integer) As Integer
-    Public Declare Function MarkerSet_GetPropTranslation Lib "Cortex.dll" (ByVal setd As Integer, ByVal Translation() As Double) As Integer
+    Public Declare Function MarkerSet_GetPropRotation Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal Rotation() As Double) As Integer
+    Public Declare Function MarkerSet_GetPropRotationOrder Lib "Cortex.dll" (ByVal iMarkerSet As Integer) As Integer
+    Public Declare Function MarkerSet_GetPropTranslation Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal Translation() As Double) As Integer
     Public Declare Function MarkerSet_GetSkeletonType Lib "Cortex.dll" (ByVal set_num As Integer) As Integer
     Public Declare Function MarkerSet_GetVisible Lib "Cortex.dll" (ByVal iMarkerSet As Integer) As Integer
     Public Declare Function MarkerSet_IsCalcium Lib "Cortex.dll" (ByVal iIndex As Integer) As Integer
@@ -966,13 +966,13 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function MarkerSet_SetPersonHeight Lib "Cortex.dll" (ByVal SubjectHeight As Double) As Integer
     Public Declare Function MarkerSet_SetPersonName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal szText As String) As Integer
     Public Declare Function MarkerSet_SetPersonWeight Lib "Cortex.dll" (ByVal SubjectWeight As Double) As Integer
-    Public Declare Function MarkerSet_SetPropExtraStretch Lib "Cortex.dll" (ByVal setd As Integer, ByVal ExtraStretch As Double) As Integer
-    Public Declare Function MarkerSet_SetPropIsPrecise Lib "Cortex.dll" (ByVal setd As Integer, ByVal IsPrecise As Boolean) As Integer
+    Public Declare Function MarkerSet_SetPropExtraStretch Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal ExtraStretch As Double) As Integer
+    Public Declare Function MarkerSet_SetPropIsPrecise Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal IsPrecise As Boolean) As Integer
     Public Declare Function MarkerSet_SetPropMarkerErrorRange Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal iMarker As Integer, ByVal ErrorRange As Double) As Integer
     Public Declare Function MarkerSet_SetPropMarkerMeasuredOffset Lib "Cortex.dll" (ByVal iMS As Integer, ByVal m As Integer, ByVal dValue As Double, ByVal dValue2 As Double, ByVal dValue3 As Double) As Integer
-    Public Declare Function MarkerSet_SetPropRotation Lib "Cortex.dll" (ByVal setd As Integer, ByVal Rotation() As Double) As Integer
-    Public Declare Function MarkerSet_SetPropRotationOrder Lib "Cortex.dll" (ByVal setd As Integer, ByVal AngleOrder As Integer) As Integer
-    Public Declare Function MarkerSet_SetPropTranslation Lib "Cortex.dll" (ByVal setd As Integer, ByVal Translation() As Double) As Integer
+    Public Declare Function MarkerSet_SetPropRotation Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal Rotation() As Double) As Integer
+    Public Declare Function MarkerSet_SetPropRotationOrder Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal AngleOrder As Integer) As Integer
+    Public Declare Function MarkerSet_SetPropTranslation Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal Translation() As Double) As Integer
     Public Declare Function MarkerSet_SetVisible Lib "Cortex.dll" (ByVal iMarkerSet As Integer, ByVal iValue As Integer) As Integer
     Public Declare Function MarkerSet_Unload Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
 
@@ -995,7 +995,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function MocapDevices_GetCalMax Lib "Cortex.dll" (ByVal iDeviceID As Integer, ByVal iSensorIndex As Integer, ByVal iSubSensorIndex As Integer) As Double
     Public Declare Function MocapDevices_GetCalMin Lib "Cortex.dll" (ByVal iDeviceID As Integer, ByVal iSensorIndex As Integer, ByVal iSubSensorIndex As Integer) As Double
     Public Declare Function MocapDevices_GetDeviceName Lib "Cortex.dll" (ByVal nGloveIDX As Integer, ByVal GloveNameBuilder As StringBuilder) As Integer
-    Public Declare Function MocapDevices_GetDeviceTypeName Lib "Cortex.dll" (ByVal m_lID As Integer, ByVal sev As StringBuilder) As Integer
+    Public Declare Function MocapDevices_GetDeviceTypeName Lib "Cortex.dll" (ByVal m_lID As Integer, ByVal strName As StringBuilder) As Integer
     Public Declare Function MocapDevices_GetFramesPerSecond Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function MocapDevices_GetGloveDofCount Lib "Cortex.dll" (ByVal iDevTypeInd As Integer) As Integer
     Public Declare Function MocapDevices_GetGloveDriverAddress Lib "Cortex.dll" (ByVal nGloveIDX As Integer, ByVal IPAddressBuilder As StringBuilder) As Integer
@@ -1007,13 +1007,13 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function MocapDevices_GetModelDofValueAtCalMax Lib "Cortex.dll" (ByVal iGloveID As Integer, ByVal iDof As Integer, ByRef dValueAtMax As Double) As Integer
     Public Declare Function MocapDevices_GetModelDofValueAtCalMin Lib "Cortex.dll" (ByVal iGloveID As Integer, ByVal iDof As Integer, ByRef dValueAtMin As Double) As Integer
     Public Declare Function MocapDevices_GetNumberOfDevices Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
-    Public Declare Function MocapDevices_GetProperty Lib "Cortex.dll" (ByVal GetID As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal sev As StringBuilder) As Integer
+    Public Declare Function MocapDevices_GetProperty Lib "Cortex.dll" (ByVal GetID As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal szText As String, ByVal strValue As StringBuilder) As Integer
     Public Declare Function MocapDevices_GetRootNodeOffset Lib "Cortex.dll" (ByVal iValue As Integer, ByVal arg() As Double) As Integer
     Public Declare Function MocapDevices_GetSensorCalibrated Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal iValue3 As Integer, ByVal dValue As Double) As Double
-    Public Declare Function MocapDevices_GetSensorName Lib "Cortex.dll" (ByVal iGlove As Integer, ByVal iFinger As Integer, ByVal iSensor As Integer, ByVal sev As StringBuilder) As Integer
+    Public Declare Function MocapDevices_GetSensorName Lib "Cortex.dll" (ByVal iGlove As Integer, ByVal iFinger As Integer, ByVal iSensor As Integer, ByVal strName As StringBuilder) As Integer
     Public Declare Function MocapDevices_GetSensorRaw Lib "Cortex.dll" (ByVal iValue As Integer, ByVal iValue2 As Integer, ByVal iValue3 As Integer, ByVal dValue As Double) As Double
     Public Declare Function MocapDevices_GetSkeletonDofCount Lib "Cortex.dll" (ByVal gloveID As Integer) As Integer
-    Public Declare Function MocapDevices_GetSkeletonDofName Lib "Cortex.dll" (ByVal iGloveID As Integer, ByVal iDof As Integer, ByVal sev As StringBuilder) As Integer
+    Public Declare Function MocapDevices_GetSkeletonDofName Lib "Cortex.dll" (ByVal iGloveID As Integer, ByVal iDof As Integer, ByVal strName As StringBuilder) As Integer
     Public Declare Function MocapDevices_IsConnected Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function MocapDevices_IsEnabled Lib "Cortex.dll" (ByVal nGloveIDX As Integer) As Integer
     Public Declare Function MocapDevices_LoadCalibration Lib "Cortex.dll" (ByVal iValue As Integer, ByVal BVHfilename As StringBuilder) As Integer
@@ -1095,7 +1095,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function Model_SetLinkVisible Lib "Cortex.dll" (ByVal Index As Integer, ByVal bValue As Boolean) As Integer
     Public Declare Function Model_SetMarkerColorIndex Lib "Cortex.dll" (ByVal Index As Integer, ByVal iColorindex As Integer) As Integer
     Public Declare Function Model_SetMarkerFiltering Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function Model_SetMarkerName Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal str_Renamed As String) As Integer
+    Public Declare Function Model_SetMarkerName Lib "Cortex.dll" (ByVal Index As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal strName As String) As Integer
     Public Declare Function Model_SetMarkerOptional Lib "Cortex.dll" (ByVal Index As Integer, ByVal IsOptional As Integer) As Integer
     Public Declare Function Model_SetModelPoseMarker Lib "Cortex.dll" (ByVal iMarker As Integer, ByVal fValue As Single, ByVal fValue2 As Single, ByVal fValue3 As Single) As Integer
     Public Declare Function Model_SetName Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strName As String) As Integer
@@ -1444,7 +1444,7 @@ Partial Module EVaRT_dll_Declarations
     Public Declare Function SetSave_Duration Lib "Cortex.dll" (ByVal iValue As Double) As Integer
     Public Declare Function SetSave_EMG Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SetSave_EVT Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
-    Public Declare Function SetSave_Filename Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal tmp As String) As Integer
+    Public Declare Function SetSave_Filename Lib "Cortex.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
     Public Declare Function SetSave_GTR Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
     Public Declare Function SetSave_PostTriggerMode Lib "Cortex.dll" (ByVal bValue As Boolean) As Integer
     Public Declare Function SetSave_TRB Lib "Cortex.dll" (ByVal iValue As Integer) As Integer
