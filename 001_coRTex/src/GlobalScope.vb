@@ -344,7 +344,7 @@ Partial Module GlobalScope
 
     Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
-    Public Declare Sub CoTaskMemFree Lib "ole32" (ByVal pv_Renamed As Integer)
+    Public Declare Sub CoTaskMemFree Lib "ole32" (ByVal pv As Integer)
     Public Declare Function SHGetPathFromIDList Lib "shell32" Alias "SHGetPathFromIDListA" (ByVal pidl As Integer, ByVal pszPath As String) As Integer
     Public Declare Sub CopyMemory Lib "kernel32" Alias "RtlMoveMemory" (ByVal pDst As IntPtr, ByVal pSrc As String, ByVal ByteLen As Integer)
     Public Declare Function SHSimpleIDListFromPath Lib "shell32" Alias "#162" (ByVal szPath As String) As Integer
@@ -842,22 +842,22 @@ Partial Module GlobalScope
         Return My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & "MotionView\"
     End Function
 
-    Public Function IsCommand(ByRef str_Renamed As String) As Boolean
+    Public Function IsCommand(ByRef str As String) As Boolean
         IsCommand = False
-        If Left(str_Renamed, 8) = "command:" Then
+        If Left(str, 8) = "command:" Then
             IsCommand = True
         End If
     End Function
 
-    Public Function IsUrl(ByRef str_Renamed As String) As Boolean
+    Public Function IsUrl(ByRef str As String) As Boolean
         IsUrl = False
-        If Left(str_Renamed, 5) = "http:" Then
+        If Left(str, 5) = "http:" Then
             IsUrl = True
         End If
-        If Left(str_Renamed, 6) = "https:" Then
+        If Left(str, 6) = "https:" Then
             IsUrl = True
         End If
-        If Left(str_Renamed, 4) = "www." Then
+        If Left(str, 4) = "www." Then
             IsUrl = True
         End If
     End Function
