@@ -435,9 +435,9 @@ Friend Class DefGrid
         Dim defList As New List(Of Def)
 
         ' Add all the selected rows from first to last
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
-            If rowDef IsNot Nothing AndAlso iRow.Selected Then
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
+            If rowDef IsNot Nothing AndAlso row.Selected Then
                 defList.Add(rowDef)
             End If
         Next
@@ -448,11 +448,11 @@ Friend Class DefGrid
     ' Get the number of selected Defs using this list
     Public Function GetNumberOfSelectedDefs() As Integer
         Dim iCount As Integer = 0
-        Dim iRow As DataGridViewRow
+        Dim row As DataGridViewRow
 
-        For Each iRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
-            If rowDef IsNot Nothing AndAlso iRow.Selected Then
+        For Each row In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
+            If rowDef IsNot Nothing AndAlso row.Selected Then
                 iCount = iCount + 1
             End If
         Next
@@ -464,11 +464,11 @@ Friend Class DefGrid
         ' ind is zero-based among selected rows in grid order: ind 1 returns the second selected
         ' def, and Nothing when fewer are selected.
         Dim indSoFar As Integer = ind + 1
-        Dim iRow As DataGridViewRow
+        Dim row As DataGridViewRow
 
-        For Each iRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
-            If rowDef IsNot Nothing AndAlso iRow.Selected Then
+        For Each row In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
+            If rowDef IsNot Nothing AndAlso row.Selected Then
                 indSoFar -= 1
                 If indSoFar = 0 Then Return rowDef
             End If
@@ -485,8 +485,8 @@ Friend Class DefGrid
         End If
     End Function
     Private Sub SelectAll()
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
             If rowDef Is Nothing Then
                 ' This is a do nothing row; don't do anything.
             Else
@@ -521,8 +521,8 @@ Friend Class DefGrid
     End Sub
 
     Private Sub UnselectAll()
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
             If rowDef Is Nothing Then
                 'skip do nothing line
             Else
@@ -540,8 +540,8 @@ Friend Class DefGrid
         Dim num_unselected As Integer = 0
 
         ' calculate selected unselected 
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
             If rowDef Is Nothing Then
                 ' This is a do nothing row; just skip it!
             Else
@@ -551,7 +551,7 @@ Friend Class DefGrid
                     num_unselected += 1
                 End If
             End If
-        Next iRow
+        Next row
 
         ' if any are unselected select them all
         ' otherwise unselect them all
@@ -567,8 +567,8 @@ Friend Class DefGrid
 
     'set all in list not selected to selected and vice versa
     Private Sub ToggleAll()
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
             If rowDef Is Nothing Then
                 'skip do nothing row
             Else
@@ -592,13 +592,13 @@ Friend Class DefGrid
         End If
 
         Dim iPrevSelected As Integer = -1
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
             If rowDef Is Nothing Then
                 ' nop
             Else If rowDef.Selected Then
                 rowDef.Selected = False
-                iPrevSelected = iRow.Index
+                iPrevSelected = row.Index
             End If
         Next
 
@@ -709,11 +709,11 @@ Friend Class DefGrid
 
     Public Sub SetSelectionInDLL()
 
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
             If rowDef IsNot Nothing Then
                 ' With full-row selection the name cell's state matches the row's.
-                rowDef.Selected = iRow.Cells(1).Selected
+                rowDef.Selected = row.Cells(1).Selected
             End If
         Next
     End Sub
@@ -728,12 +728,12 @@ Friend Class DefGrid
         RemoveHandler Grid.SelectionChanged, AddressOf Grid_SelectionChanged
 
 
-        For Each iRow As DataGridViewRow In Grid.Rows
-            Dim rowDef As Def = GetRowDef(iRow)
+        For Each row As DataGridViewRow In Grid.Rows
+            Dim rowDef As Def = GetRowDef(row)
             If rowDef Is Nothing Then
                 'nop
             Else
-                iRow.Selected = rowDef.Selected
+                row.Selected = rowDef.Selected
             End If
         Next
 
