@@ -754,7 +754,7 @@ ErrorHandler:
             'external file drop
             Dim i As Integer
             Dim dotLoc As Integer
-            Dim strLen As Integer
+            Dim nLength As Integer
             Dim strExt As String
             Dim strFiles() As String
             strFiles = e.Data.GetData(DataFormats.FileDrop, True)
@@ -763,10 +763,10 @@ ErrorHandler:
                 Dim iLastFile As Integer = strFiles.Length - 1
                 For i = 0 To iLastFile
                     dotLoc = strFiles(i).LastIndexOf(".")
-                    strLen = strFiles(i).Length
+                    nLength = strFiles(i).Length
                     ' Text after the last dot. With no dot, dotLoc is -1 and the whole name is
                     ' compared.
-                    strExt = strFiles(i).Substring(dotLoc + 1, strLen - (dotLoc + 1))
+                    strExt = strFiles(i).Substring(dotLoc + 1, nLength - (dotLoc + 1))
                     ' External drops accept only .prj, .prop and .zin, compared without regard to
                     ' case.
                     Select Case UCase(strExt)
