@@ -1,7 +1,7 @@
 Partial Module GlobalScope
 #Region "Status Log Routines"
     '----------------------------------------------------------------------------------
-    Public Delegate Sub LogDelegate(ByVal mes As String)
+    Public Delegate Sub LogDelegate(ByVal message As String)
     '----------------------------------------------------------------------------------
 #End Region
     '----------------------------------------------------------------------------------
