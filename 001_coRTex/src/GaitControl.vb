@@ -111,14 +111,14 @@ Friend Class GaitControl
 
             '//3 over markers beside video
             My.Forms.MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.SplitTop, Nothing, 0)
-            My.Forms.MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-            My.Forms.MainForm.GraphicsControl.BindPane(3, 1, Nothing, "")
-            My.Forms.MainForm.GraphicsControl.BindPane(2, 8, Nothing, "") 'last pane should always be 8 (plot). Atomic changes are to be avoided (they may cause problems).
+            My.Forms.MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+            My.Forms.MainForm.GraphicsControl.BindPane(3, TYPE_AVI, Nothing, "")
+            My.Forms.MainForm.GraphicsControl.BindPane(2, TYPE_PRESENTATION_GRAPHS, Nothing, "") 'last pane should always be 8 (plot). Atomic changes are to be avoided (they may cause problems).
         Else
             '//1 over markers
             My.Forms.MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0)
-            My.Forms.MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-            My.Forms.MainForm.GraphicsControl.BindPane(3, 8, Nothing, "")
+            My.Forms.MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+            My.Forms.MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
 
         End If
 
@@ -216,8 +216,8 @@ Friend Class GaitControl
 
         '// Setup graphics windows
         My.Forms.MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0)
-        My.Forms.MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-        My.Forms.MainForm.GraphicsControl.BindPane(3, 8, Nothing, "")
+        My.Forms.MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        My.Forms.MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
 
         '// load the gait graphs file
         UserGraphs_Load(GetApplicationFolder() & "Gait.graphs")

@@ -129,8 +129,8 @@ Friend Class GolfTrakControl
 
         ' Set up the graphs for the visualization module
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0)
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-        MainForm.GraphicsControl.BindPane(3, 8, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
 
         UserGraphs_Load(ApplicationControl.GetApplicationFolder() & "GolfTrak.graphs")
 
