@@ -17,10 +17,10 @@ Class Cyberglove
     ''' </summary>
     Public Shared Shadows Function DeviceIsGlove(ByVal ID As Integer) As Boolean
         'make string buffer to pass to the dll
-        Dim sev As New System.Text.StringBuilder(256)
-        MocapDevices_GetDeviceTypeName(ID, sev)
+        Dim sbTypeName As New System.Text.StringBuilder(256)
+        MocapDevices_GetDeviceTypeName(ID, sbTypeName)
 
-        If sev.ToString = TYPE_NAME Then
+        If sbTypeName.ToString = TYPE_NAME Then
             Return True
         End If
 
@@ -38,14 +38,14 @@ Class Cyberglove
         MyBase.Refresh()
 
         'make string buffer to pass to the dll
-        Dim sev As New System.Text.StringBuilder(256)
+        Dim sbRightHanded As New System.Text.StringBuilder(256)
         'Variable to Get  the glove's Class property Right Handed
         Dim bFirstTimeFailure As Boolean
         ' The return value is not checked. If the buffer comes back empty, rhs is "" and the glove
         ' is treated as left-handed.
-        bFirstTimeFailure = MocapDevices_GetProperty(GetID, "RIGHT_HANDED", sev)
+        bFirstTimeFailure = MocapDevices_GetProperty(GetID, "RIGHT_HANDED", sbRightHanded)
         Dim rhs As String
-        rhs = sev.ToString
+        rhs = sbRightHanded.ToString
         ' Writing the current markerset back through the MarkerSet setter reruns the assignment.
         ' This reloads the model, calibration and mapping from the markerset's file and rebinds
         ' both sides.
@@ -292,10 +292,10 @@ Class ShapehandGlove
 
     Public Shared Shadows Function DeviceIsGlove(ByVal ID As Integer) As Boolean
         'make string buffer to pass to the dll
-        Dim sev As New System.Text.StringBuilder(256)
-        MocapDevices_GetDeviceTypeName(ID, sev)
+        Dim sbTypeName As New System.Text.StringBuilder(256)
+        MocapDevices_GetDeviceTypeName(ID, sbTypeName)
 
-        If sev.ToString = TYPE_NAME Then
+        If sbTypeName.ToString = TYPE_NAME Then
             Return True
         End If
 
@@ -313,15 +313,15 @@ Class ShapehandGlove
         MyBase.Refresh()
 
         'make string buffer to pass to the dll
-        Dim sev As New System.Text.StringBuilder(256)
+        Dim sbRightHanded As New System.Text.StringBuilder(256)
 
         'Variable to Get the GloveDevice's Enabled property
         m_bEnabled = MocapDevices_IsEnabled(GetID()) 'Get the Device EnabledStatus
         'Variable to Get  the glove's Class property Right Handed
         Dim bFirstTimeFailure As Boolean
-        bFirstTimeFailure = MocapDevices_GetProperty(GetID(), "RIGHT_HANDED", sev)
+        bFirstTimeFailure = MocapDevices_GetProperty(GetID(), "RIGHT_HANDED", sbRightHanded)
         Dim rhs As String 'variable which handles the glove's right handed property while manipulating
-        rhs = sev.ToString
+        rhs = sbRightHanded.ToString
         'Variable to Get/Set the Glove's Name
         Dim sDeviceName As New System.Text.StringBuilder(256)
         ' The name from the API replaces m_szName on every Refresh.
@@ -595,9 +595,9 @@ Class GloveModelDof
     Public ReadOnly Property Name() As String
         Get
             'Get the Name of the GloveDevice's Dof
-            Dim sev As New System.Text.StringBuilder(256)
-            MocapDevices_GetSkeletonDofName(m_iGloveID, m_iDof, sev)
-            Return sev.ToString
+            Dim sbDofName As New System.Text.StringBuilder(256)
+            MocapDevices_GetSkeletonDofName(m_iGloveID, m_iDof, sbDofName)
+            Return sbDofName.ToString
         End Get
     End Property
 
@@ -711,10 +711,10 @@ Class GloveSensor
     Public ReadOnly Property Name() As String
         Get
             'Get the sendor's given name
-            Dim sev As New System.Text.StringBuilder(256)
+            Dim sbSensorName As New System.Text.StringBuilder(256)
             ' The name is fetched from the API on every read, including every ToString call.
-            MocapDevices_GetSensorName(m_iGlove, m_iFinger, m_iSensor, sev)
-            Return sev.ToString
+            MocapDevices_GetSensorName(m_iGlove, m_iFinger, m_iSensor, sbSensorName)
+            Return sbSensorName.ToString
         End Get
     End Property
     ''' <summary>
