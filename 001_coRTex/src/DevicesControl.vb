@@ -216,10 +216,10 @@ Friend Class DevicesControl
             dev = ViewVideo_GetDeviceHandleFromIndex(i, DVDeviceType.AUDIO_RECORDER)
             If dev <> IntPtr.Zero Then
                 Dim AudioDeviceItem = New AudioCaptureDevice(dev)
-                Dim VideoDevNode = New TreeNode(AudioDeviceItem.Name)
-                VideoDevNode.Tag = AudioDeviceItem
-                AudioManager.AddItem(AudioDeviceItem.Name, VideoDevNode.Tag)
-                audioSources.Nodes.Add(VideoDevNode)
+                Dim AudioDevNode = New TreeNode(AudioDeviceItem.Name)
+                AudioDevNode.Tag = AudioDeviceItem
+                AudioManager.AddItem(AudioDeviceItem.Name, AudioDevNode.Tag)
+                audioSources.Nodes.Add(AudioDevNode)
             End If
         Next
 
@@ -253,8 +253,8 @@ Friend Class DevicesControl
 
             For i As Integer = 0 To count - 1
                 hr = MocapDevices_GetDeviceTypeName(i, devTypeBuffer)
-                Dim devName As String = devTypeBuffer.ToString()
-                If (devName = "Cybergloves") Then
+                Dim devTypeName As String = devTypeBuffer.ToString()
+                If (devTypeName = "Cybergloves") Then
 
                     hr = MocapDevices_GetDeviceName(i, devNameBuffer)
                     devNode = New TreeNode(devNameBuffer.ToString())
@@ -308,8 +308,8 @@ Friend Class DevicesControl
 
             For i As Integer = 0 To count - 1
                 hr = MocapDevices_GetDeviceTypeName(i, devTypeBuffer)
-                Dim devName As String = devTypeBuffer.ToString()
-                If (devName = "Shapehand Gloves") Then
+                Dim devTypeName As String = devTypeBuffer.ToString()
+                If (devTypeName = "Shapehand Gloves") Then
 
                     hr = MocapDevices_GetDeviceName(i, devNameBuffer)
                     devNode = New TreeNode(devNameBuffer.ToString())
