@@ -399,13 +399,13 @@ Friend Class DevicesControl
     ''' </summary>
     Private Function GetParentNodeIndexForAsyncDevice(iType As Integer) As Integer
         Select Case iType
-            Case 0
+            Case AsyncDeviceType.COMEncoder
                 Return topNodes.Encoders
-            Case 1, 2, 3, 9, 10
+            Case AsyncDeviceType.AMTIDigitalPlate, AsyncDeviceType.KistlerDigitalController, AsyncDeviceType.KistlerDigitalPlate, AsyncDeviceType.Async_DalriZoController, AsyncDeviceType.Async_DalriZoPlate
                 Return topNodes.ForcePlates
-            Case 6
+            Case AsyncDeviceType.TobiiEyeTracker
                 Return topNodes.EyeTrackers
-            Case 4, 5, 7, 8, 11, 12
+            Case AsyncDeviceType.ThreeSpaceSensorArray, AsyncDeviceType.ThreeSpaceSensor, AsyncDeviceType.DelsysTrignoBase, AsyncDeviceType.DelsysTrignoSensor, AsyncDeviceType.Async_NoraxonBase, AsyncDeviceType.Async_NoraxonSensor
                 Return topNodes.EMGsAndIMUs
         End Select
         Return topNodes.Encoders
