@@ -463,7 +463,7 @@ Class GraphProperties
         ' loaded.
         RegisterScripts()
 
-        MainForm.RedrawGraphics(8, 0)
+        MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
     End Sub
 
     Private Sub ButtonSaveLayout_Click(

@@ -1160,7 +1160,7 @@ Friend Class GraphicsDisplay
                     TwoDDisplay_Init(iWindow)
 
                     ' Redraw the graphicstwod display (which requires the updated window handle)
-                    MainForm.RedrawGraphics(2, 0)
+                    MainForm.RedrawGraphics(TYPE_2D, 0)
 
                 Case TYPE_3D, TYPE_3D_PERSPECTIVE
                     ' Set the main window handle (initialize the display)
@@ -1444,40 +1444,40 @@ Friend Class GraphicsDisplay
             Dim bAlt As Boolean = ((Control.ModifierKeys And Keys.Alt) = Keys.Alt)
             Dim iMajorType As Integer = GetMajorType(m_SelectedPane.m_dataType)
             ' 2D zooms when the pane has focus or Alt is held; the graph and video types need Alt.
-            If iMajorType = 2 Then
+            If iMajorType = TYPE_2D Then
                 If ((m_SelectedPane.Focused) Or bAlt) Then
                     Dim pt As Point
                     pt = m_SelectedPane.PointToClient(Cursor.Position)
                     TwoDDisplay_Zoom(pt.X, pt.Y, Math.Sign(e.Delta))
-                    MainForm.RedrawGraphics(2, 0)
+                    MainForm.RedrawGraphics(TYPE_2D, 0)
                 End If
 
-            ElseIf bAlt AndAlso iMajorType = 4 Then
+            ElseIf bAlt AndAlso iMajorType = TYPE_XYZ_GRAPHS Then
                 Dim pt As Point
                 pt = m_SelectedPane.PointToClient(Cursor.Position)
                 XYZGraphs_Zoom(Math.Sign(e.Delta), pt.X, pt.Y)
 
-            ElseIf bAlt AndAlso iMajorType = 8 Then
+            ElseIf bAlt AndAlso iMajorType = TYPE_PRESENTATION_GRAPHS Then
                 Dim pt As Point
                 pt = m_SelectedPane.PointToClient(Cursor.Position)
                 UserGraphs_Zoom(Math.Sign(e.Delta), pt.X, pt.Y)
 
-            ElseIf bAlt AndAlso iMajorType = 9 Then
+            ElseIf bAlt AndAlso iMajorType = TYPE_KINETICS_GRAPHS Then
                 Dim pt As Point
                 pt = m_SelectedPane.PointToClient(Cursor.Position)
                 KinGraphs_Zoom(Math.Sign(e.Delta), pt.X, pt.Y)
 
-            ElseIf bAlt AndAlso iMajorType = 5 Then
+            ElseIf bAlt AndAlso iMajorType = TYPE_ANALOG Then
                 Dim pt As Point
                 pt = m_SelectedPane.PointToClient(Cursor.Position)
                 AnalogGraphs_Zoom(Math.Sign(e.Delta), pt.X, pt.Y)
 
-            ElseIf bAlt AndAlso iMajorType = 15 Then
+            ElseIf bAlt AndAlso iMajorType = TYPE_ADD_GRAPHS Then
                 Dim pt As Point
                 pt = m_SelectedPane.PointToClient(Cursor.Position)
                 ADDGraphs_Zoom(Math.Sign(e.Delta), pt.X, pt.Y)
 
-            ElseIf bAlt AndAlso iMajorType = 1 Then
+            ElseIf bAlt AndAlso iMajorType = TYPE_AVI Then
                 Dim pt As Point
                 pt = m_SelectedPane.PointToClient(Cursor.Position)
                 ViewVideo_Zoom(pt.X, pt.Y, Math.Sign(e.Delta))

@@ -4,7 +4,7 @@ Module GraphicsDisplay_Misc
     MainForm.m_bGraphicsEnabled = True
     ' Set before the redraw so the redraw treats displayed data as invalid.
     bDisplayedDataInvalid = True
-    MainForm.RedrawGraphics(0, 4)
+    MainForm.RedrawGraphics(0, REASON_GRAPHICSENABLED)
     If g_videoWindow.Visible Then g_videoWindow.Refresh()
   End Sub
 
