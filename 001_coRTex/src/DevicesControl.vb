@@ -216,10 +216,10 @@ Friend Class DevicesControl
             dev = ViewVideo_GetDeviceHandleFromIndex(i, DVDeviceType.AUDIO_RECORDER)
             If dev <> IntPtr.Zero Then
                 Dim AudioDeviceItem = New AudioCaptureDevice(dev)
-                Dim VideoDevNode = New TreeNode(AudioDeviceItem.Name)
-                VideoDevNode.Tag = AudioDeviceItem
-                AudioManager.AddItem(AudioDeviceItem.Name, VideoDevNode.Tag)
-                audioSources.Nodes.Add(VideoDevNode)
+                Dim AudioDevNode = New TreeNode(AudioDeviceItem.Name)
+                AudioDevNode.Tag = AudioDeviceItem
+                AudioManager.AddItem(AudioDeviceItem.Name, AudioDevNode.Tag)
+                audioSources.Nodes.Add(AudioDevNode)
             End If
         Next
 
@@ -253,8 +253,8 @@ Friend Class DevicesControl
 
             For i As Integer = 0 To count - 1
                 hr = MocapDevices_GetDeviceTypeName(i, devTypeBuffer)
-                Dim devName As String = devTypeBuffer.ToString()
-                If (devName = "Cybergloves") Then
+                Dim devTypeName As String = devTypeBuffer.ToString()
+                If (devTypeName = "Cybergloves") Then
 
                     hr = MocapDevices_GetDeviceName(i, devNameBuffer)
                     devNode = New TreeNode(devNameBuffer.ToString())
@@ -308,8 +308,8 @@ Friend Class DevicesControl
 
             For i As Integer = 0 To count - 1
                 hr = MocapDevices_GetDeviceTypeName(i, devTypeBuffer)
-                Dim devName As String = devTypeBuffer.ToString()
-                If (devName = "Shapehand Gloves") Then
+                Dim devTypeName As String = devTypeBuffer.ToString()
+                If (devTypeName = "Shapehand Gloves") Then
 
                     hr = MocapDevices_GetDeviceName(i, devNameBuffer)
                     devNode = New TreeNode(devNameBuffer.ToString())
@@ -399,13 +399,13 @@ Friend Class DevicesControl
     ''' </summary>
     Private Function GetParentNodeIndexForAsyncDevice(iType As Integer) As Integer
         Select Case iType
-            Case 0
+            Case AsyncDeviceType.COMEncoder
                 Return topNodes.Encoders
-            Case 1, 2, 3, 9, 10
+            Case AsyncDeviceType.AMTIDigitalPlate, AsyncDeviceType.KistlerDigitalController, AsyncDeviceType.KistlerDigitalPlate, AsyncDeviceType.Async_DalriZoController, AsyncDeviceType.Async_DalriZoPlate
                 Return topNodes.ForcePlates
-            Case 6
+            Case AsyncDeviceType.TobiiEyeTracker
                 Return topNodes.EyeTrackers
-            Case 4, 5, 7, 8, 11, 12
+            Case AsyncDeviceType.ThreeSpaceSensorArray, AsyncDeviceType.ThreeSpaceSensor, AsyncDeviceType.DelsysTrignoBase, AsyncDeviceType.DelsysTrignoSensor, AsyncDeviceType.Async_NoraxonBase, AsyncDeviceType.Async_NoraxonSensor
                 Return topNodes.EMGsAndIMUs
         End Select
         Return topNodes.Encoders
@@ -440,7 +440,7 @@ Friend Class DevicesControl
             Next
 
         Else
-            Dim filePath As New StringBuilder(260)
+            Dim filePath As New StringBuilder(MAX_PATH)
             MocapDevices_LoadModel(gloveID, filePath)
         End If
     End Sub
@@ -783,7 +783,7 @@ Friend Class DevicesControl
         RefreshDeviceStates()
     End Sub
 
-    Private Sub btnAddEncoder_Click_1(sender As Object, e As EventArgs) Handles btnAddEncoder.Click
+    Private Sub btnAddEncoder_Click(sender As Object, e As EventArgs) Handles btnAddEncoder.Click
         AsyncDevice_CreateDevice(AsyncDeviceType.COMEncoder, Nothing)
     End Sub
 

@@ -152,7 +152,7 @@ Friend Class FusionForm
 	''' stored. Both arrays must stay in step with the FileFilters values, or ActiveFileFilters
 	''' reads a Nothing check box.
 	''' </summary>
-	Private Sub Form_Initialize_Renamed()
+	Private Sub Form_Initialize()
         m_cbFileFilters(FileFilters.MARS) = _btnFileType_MARS
         m_cbFileFilters(FileFilters.PROP) = _btnFileType_PROP
         m_cbFileFilters(FileFilters.PROJECT) = _btnFileType_PRJ
@@ -222,10 +222,10 @@ Friend Class FusionForm
 		Next 
 	End Sub
 	
-	Private Function FindObject(ByVal str_Renamed As String) As Integer
+	Private Function FindObject(ByVal strName As String) As Integer
         Dim iObject As Integer
         Dim strObject As String
-        strObject = LCase(str_Renamed)
+        strObject = LCase(strName)
 
         FindObject = -1
 
@@ -237,11 +237,11 @@ Friend Class FusionForm
         Next
     End Function
 	
-    Private Function FindInMRUList(ByVal str_Renamed As String) As Integer
+    Private Function FindInMRUList(ByVal strEntry As String) As Integer
         Dim iObject As Integer
         Dim strObject As String
 
-        strObject = LCase(str_Renamed)
+        strObject = LCase(strEntry)
 
         FindInMRUList = -1
 
@@ -266,10 +266,10 @@ Friend Class FusionForm
 	''' Keeps the most recent entry at index 0. An entry already at the top is left alone. One
 	''' further down is moved to the top. A new entry on a full list drops index 9 first.
 	''' </summary>
-	Private Sub AddToMRUList(ByVal str_Renamed As String, Optional ByVal selectItem As Object = Nothing)
+	Private Sub AddToMRUList(ByVal strEntry As String, Optional ByVal selectItem As Object = Nothing)
         Dim iObject As Integer
 
-        iObject = FindInMRUList(str_Renamed)
+        iObject = FindInMRUList(strEntry)
         ' Returns before the selection step, so selectItem has no effect when the entry is already
         ' first.
         If iObject = 0 Then
@@ -280,7 +280,7 @@ Friend Class FusionForm
         ElseIf cboMRU.Items.Count = MAX_MRU_SIZE Then
             cboMRU.Items.RemoveAt((MAX_MRU_SIZE - 1))
         End If
-        cboMRU.Items.Insert(0, str_Renamed)
+        cboMRU.Items.Insert(0, strEntry)
 		' Any non-Nothing value selects the top entry, including a boxed False.
 		If Not selectItem Is Nothing Then
 			SelectMRUIndex(0)
@@ -292,13 +292,13 @@ Friend Class FusionForm
 	''' .prj, .prop or .mars, or the file is missing. A name already listed is also ignored,
 	''' compared case-insensitively. Group files are never added here.
 	''' </summary>
-	Private Sub AddObject(ByVal str_Renamed As String, Optional ByVal bFullPath As Boolean = False)
+	Private Sub AddObject(ByVal strFileName As String, Optional ByVal bFullPath As Boolean = False)
         If listObjects.Items.Count >= iMax_Objects Then
             Exit Sub
         Else
-            If Not (StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.PROJECT)) Or _
-                    StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.PROP)) Or _
-                    StringEndsWith(str_Renamed, m_strFileFilters(FileFilters.MARS))) Then
+            If Not (StringEndsWith(strFileName, m_strFileFilters(FileFilters.PROJECT)) Or _
+                    StringEndsWith(strFileName, m_strFileFilters(FileFilters.PROP)) Or _
+                    StringEndsWith(strFileName, m_strFileFilters(FileFilters.MARS))) Then
                 Exit Sub
             End If
         End If
@@ -307,13 +307,13 @@ Friend Class FusionForm
 		Dim strFName As String
 		
 		If bFullPath Then
-			strFullPath = str_Renamed
+			strFullPath = strFileName
 			' Keeps the text after the last backslash. With no backslash, LastIndexOf gives -1 and
 			' the whole string is kept.
-			strFName = str_Renamed.Substring(str_Renamed.LastIndexOf("\") + 1, str_Renamed.Length - (str_Renamed.LastIndexOf("\") + 1))
+			strFName = strFileName.Substring(strFileName.LastIndexOf("\") + 1, strFileName.Length - (strFileName.LastIndexOf("\") + 1))
 		Else
-            strFullPath = CurDir() & "\" & str_Renamed
-            strFName = str_Renamed
+            strFullPath = CurDir() & "\" & strFileName
+            strFName = strFileName
         End If
 		
         If Not File.Exists(strFullPath) Then
@@ -640,7 +640,7 @@ ErrorHandler:
             End If
             If File.Exists(strFullPath) Then
                 Dim result As Integer
-                result = EVaRT_dll_Declarations.Orion_AddMarkerSet(-3, strFullPath)
+                result = EVaRT_dll_Declarations.Orion_AddMarkerSet(CAP_LIVE, strFullPath)
                 'success
                 If result = 0 Then
                     LoadObject = True
@@ -655,7 +655,7 @@ ErrorHandler:
     End Function
 	
 	Private Sub UnloadAllObjects()
-        EVaRT_dll_Declarations.Orion_RemoveAllMarkerSets(-3)
+        EVaRT_dll_Declarations.Orion_RemoveAllMarkerSets(CAP_LIVE)
         coRTex.Events.RaiseOnCaptureChanged()
         coRTex.Events.RaiseOnMainMarkerSetChanged()
         Me.Focus()
@@ -754,7 +754,7 @@ ErrorHandler:
             'external file drop
             Dim i As Integer
             Dim dotLoc As Integer
-            Dim strLen As Integer
+            Dim nLength As Integer
             Dim strExt As String
             Dim strFiles() As String
             strFiles = e.Data.GetData(DataFormats.FileDrop, True)
@@ -763,10 +763,10 @@ ErrorHandler:
                 Dim iLastFile As Integer = strFiles.Length - 1
                 For i = 0 To iLastFile
                     dotLoc = strFiles(i).LastIndexOf(".")
-                    strLen = strFiles(i).Length
+                    nLength = strFiles(i).Length
                     ' Text after the last dot. With no dot, dotLoc is -1 and the whole name is
                     ' compared.
-                    strExt = strFiles(i).Substring(dotLoc + 1, strLen - (dotLoc + 1))
+                    strExt = strFiles(i).Substring(dotLoc + 1, nLength - (dotLoc + 1))
                     ' External drops accept only .prj, .prop and .zin, compared without regard to
                     ' case.
                     Select Case UCase(strExt)

@@ -99,7 +99,7 @@ Class frmQuickFiles1
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQuickFiles1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The order of this array is the priority in UpdateMultiFilter: with multi-filter off,
         ' only the first checked box in Cap, Mars, Cal, All order stays checked.
         filterCBs = New CheckBox() {CheckBoxCap, CheckBoxMars, CheckBoxCal, CheckBoxAll}
@@ -418,7 +418,7 @@ Class frmQuickFiles1
     End Sub
     Private Sub FileList_HighlightCurrentCapture()
         Dim capName As New StringBuilder(256)
-        Orion_GetCaptureFilename(-1, capName)
+        Orion_GetCaptureFilename(CAP_CURRENT, capName)
         ' The result is compared with FileInfo.Name, which has no folder part.
         Filename_MakeRelative(capName)
         Dim capString As String = capName.ToString()
