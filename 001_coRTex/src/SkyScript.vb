@@ -330,9 +330,9 @@ Partial Friend Class SkyScript
                     ' script name and line. Example: the block "(40) : error BC30451: ...", "y = x
                     ' '__MacSkyLine Foo.sky 3", "~~~" becomes "Foo.sky(3) : error BC30451: ...",
                     ' "y = x ", "~~~".
-                    Dim sERor As String = lines(0).Substring(ipos)
-                    sERor = scriptname & "(" & linenum & ")" & sERor
-                    writer.WriteLine(sERor)
+                    Dim sError As String = lines(0).Substring(ipos)
+                    sError = scriptname & "(" & linenum & ")" & sError
+                    writer.WriteLine(sError)
                 End If
                 For i As Integer = 1 To lines.Count - 1
                     Dim l As String = lines(i)
@@ -506,7 +506,7 @@ Partial Friend Class SkyScript
                 ' source keep it, and that is how CleanupScriptError maps errors back. i is the
                 ' 1-based line in this file, so the third line of Foo.sky gets "'__MacSkyLine
                 ' Foo.sky 3".
-                If ShouldAddMeteData(strLine) Then
+                If ShouldAddMetaData(strLine) Then
                     strLine = strLine & MAC_ERR_LINE_COMMENT & strFileShort & " " & i
                 End If
                 strLine = ExtractNamespaceRefs(strLine)
@@ -524,7 +524,7 @@ Partial Friend Class SkyScript
         End Try
     End Function
 
-    Private Function ShouldAddMeteData(ByVal strLine As String) As Boolean
+    Private Function ShouldAddMetaData(ByVal strLine As String) As Boolean
         ' Include and Imports lines are consumed by ExtractIncludes and ExtractNamespaceRefs, and
         ' a marker there would become part of the file or namespace name. A line ending in "_"
         ' continues onto the next line, and a comment after the continuation character does not
@@ -854,7 +854,7 @@ Partial Friend Class SkyScript
                 Dim rettype As New CodeDom.CodeTypeReference(m.ReturnType.FullName)
 
                 'Map the reflected attributes back to CodeDom attributes
-                mm.Attributes = ReflectionAttribToCodeCOMAttrib(m.Attributes)
+                mm.Attributes = ReflectionAttribToCodeDomAttrib(m.Attributes)
                 mm.Attributes = (mm.Attributes And Not CodeDom.MemberAttributes.ScopeMask) Or CodeDom.MemberAttributes.Static 'All methods are going to be static
                 mm.ReturnType = rettype
                 mm.Statements.Add(csCodeSnippetStatementInstance)
@@ -881,7 +881,7 @@ Partial Friend Class SkyScript
         SkyNamespace.Types.Insert(0, sc)
     End Sub
 
-    Private Function ReflectionAttribToCodeCOMAttrib(ByVal ref As System.Reflection.MethodAttributes) As CodeDom.MemberAttributes
+    Private Function ReflectionAttribToCodeDomAttrib(ByVal ref As System.Reflection.MethodAttributes) As CodeDom.MemberAttributes
         Dim retnew As CodeDom.MemberAttributes
         If (ref And System.Reflection.MethodAttributes.Abstract) <> 0 Then
             retnew = retnew Or CodeDom.MemberAttributes.Abstract
