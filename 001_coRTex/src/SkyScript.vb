@@ -156,8 +156,6 @@ Partial Friend Class SkyScript
         SkyCodeTypeDeclaration.Members.Insert(1, SkyEntryPointMethod)
         SkyCodeTypeDeclaration.Members.Add(SkyCreateObjectsMethod)
 
-        Dim v As New System.CodeDom.CodeMemberField
-
     End Sub
 
     Private Sub AddPreamble()
@@ -230,8 +228,7 @@ Partial Friend Class SkyScript
             SkyCompilerParameters.GenerateExecutable = False
             ' The host executable is referenced so that generated code can use types defined in
             ' the host application.
-            Dim cur As String = Application.ExecutablePath
-            SkyCompilerParameters.ReferencedAssemblies.Add(cur)
+            SkyCompilerParameters.ReferencedAssemblies.Add(Application.ExecutablePath)
             AddDotNetReferences(SkyCompilerParameters)
             AddPluginReferences(SkyCompilerParameters)
             AddImportReferences(SkyCompilerParameters)
@@ -548,12 +545,10 @@ Partial Friend Class SkyScript
             If strCode.StartsWith("Imports") Then
                 strCodeNew = strCode.Replace("Imports ", "")
                 SkyNamespace.Imports.Add(New CodeDom.CodeNamespaceImport(strCodeNew))
-                Dim s2 As String
-                s2 = strCodeNew
                 ' Only BioFeedMedia gets an assembly reference. Any other imported namespace must
                 ' live in an assembly SetCompilerParameters already references. strImportsList
                 ' keeps its entries until Reset and is read on every compile.
-                If s2 = "BioFeedMedia" Then
+                If strCodeNew = "BioFeedMedia" Then
                     ReDim Preserve strImportsList(strImportsList.Length)
                     strImportsList(strImportsList.Length - 1) = My.Application.Info.DirectoryPath & "\\BioFeedMedia.dll"
                 Else
@@ -818,8 +813,7 @@ Partial Friend Class SkyScript
                     sCodeLine = m.Name & " =  " & objName & "." & m.Name & "("
                 End If
                 mm.Name = m.Name
-                Dim orgm As Reflection.MethodInfo = m
-                Dim pis() As Reflection.ParameterInfo = orgm.GetParameters()
+                Dim pis() As Reflection.ParameterInfo = m.GetParameters()
                 For Each pram As Reflection.ParameterInfo In pis
                     bHasParams = True
                     Dim par As CodeDom.CodeParameterDeclarationExpression
