@@ -125,9 +125,7 @@ Friend Class ScriptInterop
     End Function
 
     Private Shared Function GetScriptPath(ByVal scriptName As String) As String
-        Dim strKey As String = GlobalScope.MakeAbsolute(GlobalScope.RemovePathSymbols(scriptName))
-
-        Return strKey
+        Return GlobalScope.MakeAbsolute(GlobalScope.RemovePathSymbols(scriptName))
     End Function
 
     Public Shared Function CheckIfScriptShouldBeReCompiled(ByVal ScriptToCheck As String, ByVal ModifiedScript As String) As Boolean
