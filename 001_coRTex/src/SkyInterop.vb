@@ -91,23 +91,23 @@ Class SkyInterop
         Dim i As Integer = 0
         While i < Tokens.Length
             Dim arg = Tokens(i) : i += 1
-            Dim trim1 = Trim(arg)
+            Dim trimmedArg = Trim(arg)
             ' A token that opens a quote is joined with the following tokens until it ends in a
             ' quote or in quote-c. A lone quote counts as unclosed, so "a,b" stays one argument.
-            While trim1.StartsWith(Chr(34)) AndAlso (trim1.Length = 1 OrElse (Not trim1.EndsWith(Chr(34)) AndAlso Not trim1.EndsWith(Chr(34) & "c")))
+            While trimmedArg.StartsWith(Chr(34)) AndAlso (trimmedArg.Length = 1 OrElse (Not trimmedArg.EndsWith(Chr(34)) AndAlso Not trimmedArg.EndsWith(Chr(34) & "c")))
                 If i = Tokens.Length Then
                     Throw New Exception("The parameter list has a " & Chr(34) & " mistmatch")
                 End If
                 arg &= "," & Tokens(i)
-                trim1 = Trim(arg)
+                trimmedArg = Trim(arg)
                 i += 1
             End While
-            trim1 = Trim(arg)
+            trimmedArg = Trim(arg)
 
             ' Only fully quoted arguments lose their quotes. Unquoted arguments keep their
             ' surrounding spaces, so "1, 2" yields "1" and " 2".
-            If trim1.StartsWith(Chr(34)) AndAlso trim1.EndsWith(Chr(34)) Then
-                arg = trim1.Substring(1, trim1.Length - 2)
+            If trimmedArg.StartsWith(Chr(34)) AndAlso trimmedArg.EndsWith(Chr(34)) Then
+                arg = trimmedArg.Substring(1, trimmedArg.Length - 2)
             End If
 
             Args.Add(arg)
