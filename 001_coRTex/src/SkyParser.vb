@@ -45,11 +45,11 @@ Friend Class SkyParser
 
     'this enables know-functions to be lexed properly
     Protected Overrides Function IsIdentifierToken(token As Integer) As Boolean
-        Return MyBase.IsIdentifierToken(token) OrElse token = 235
+        Return MyBase.IsIdentifierToken(token) OrElse token = SkyLexerToken.KnownFunction
     End Function
 
     Protected Overrides Function GetLexerStyle(token As Integer) As Integer
-        If token = 235 Then
+        If token = SkyLexerToken.KnownFunction Then
             Return 2
         Else
             Return MyBase.GetLexerStyle(token)
