@@ -247,7 +247,7 @@ Public Class SkyHelper
     End Function
 
     Public Function DoRecord() As Integer
-        DoRecord = SendThisMessage(4, 0, 0)
+        DoRecord = SendThisMessage(WM_START_RECORD - WM_USER, 0, 0)
     End Function
     Public Sub DoRun()
 
@@ -417,7 +417,7 @@ PROC_ERR:
 
         'Start the process
 
-        ProcessID = Shell(strCommand, 1, False)
+        ProcessID = Shell(strCommand, AppWinStyle.NormalFocus, False)
 
         'Get the process handle
         hProcess = OpenProcess(PROCESS_QUERY_INFORMATION, 0, ProcessID)
@@ -532,7 +532,7 @@ error_handler:
                 oValue = strMessage
             End If
         End If
-        If iProgramState = 2 Then
+        If iProgramState = POSTPROCESSMODE Then
             frmSky.m_StoredObjects_Post(sValueName) = oValue
         Else
             frmSky.m_StoredObjects_Live(sValueName) = oValue
@@ -548,7 +548,7 @@ error_handler:
             iProgramState = g_ProgramMode
         End If
 
-        If iProgramState = 2 Then
+        If iProgramState = POSTPROCESSMODE Then
             Return (frmSky.m_StoredObjects_Post(sValueName))
         Else
             Return (frmSky.m_StoredObjects_Live(sValueName))
@@ -563,7 +563,7 @@ error_handler:
             iProgramState = g_ProgramMode
         End If
 
-        If iProgramState = 2 Then
+        If iProgramState = POSTPROCESSMODE Then
             frmSky.m_StoredObjects_Post.Remove(sValueName)
         Else
             frmSky.m_StoredObjects_Live.Remove(sValueName)
@@ -579,7 +579,7 @@ error_handler:
             iProgramState = g_ProgramMode
         End If
 
-        If iProgramState = 2 Then
+        If iProgramState = POSTPROCESSMODE Then
             frmSky.m_StoredObjects_Post.Clear()
         Else
             frmSky.m_StoredObjects_Live.Clear()

@@ -4716,7 +4716,7 @@ Partial Public Class swCortex
     Public Function swGetData_CameraCentroid(ByVal iCamera As Integer, ByVal iMarker As Integer, ByVal fPt() As Single) As Integer
         ' Camera centroids are only available in program mode 1. Other modes return -1 before any
         ' index check.
-        If (g_ProgramMode <> 1) Then
+        If (g_ProgramMode <> LIVEMODE) Then
             Return (-1)
         End If
 
@@ -4761,7 +4761,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swGetData_CameraResidual(ByVal iCamera As Integer, ByRef fResUV() As Single) As Integer
         ' Same program-mode 1 requirement as swGetData_CameraCentroid.
-        If (g_ProgramMode <> 1) Then
+        If (g_ProgramMode <> LIVEMODE) Then
             Return (-1)
         End If
         If (InvalidUserInput(iCamera, _
@@ -4779,7 +4779,7 @@ Partial Public Class swCortex
     'This function only applies for tracker mode.
     Public Function swGetData_CameraTriangulatedMarker(ByVal iCamera As Integer, ByVal iMarker As Integer) As Boolean
         ' For the wrong mode or a bad index the result is False.
-        If (g_ProgramMode <> 1) Then
+        If (g_ProgramMode <> LIVEMODE) Then
             Return (False)
         End If
         If (InvalidUserInput(iCamera, _
@@ -5080,7 +5080,7 @@ Partial Public Class swCortex
     Private Function isValidGraphMode() As Boolean
         Dim strErr As String
         strErr = "Graphing functions are not supported in the Live Mode"
-        If (g_ProgramMode = 1) Then
+        If (g_ProgramMode = LIVEMODE) Then
             Logger.StatusBarLogger.LogMessage(strErr)
             frmSky.Message(strErr)
             Return (False)
