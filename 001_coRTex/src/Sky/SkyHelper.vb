@@ -421,7 +421,7 @@ PROC_ERR:
 
         'Get the process handle
         hProcess = OpenProcess(PROCESS_QUERY_INFORMATION, 0, ProcessID)
-        Dim m_objFrmProgressBar As New frmProgressBar
+        Dim objFrmProgressBar As New frmProgressBar
         ' This polls until the exit code stops being STATUS_PENDING, which is the value Windows
         ' reports while the process is still running. DoEvents keeps the UI responsive. On timeout
         ' the loop only stops waiting, and the child process keeps running.
@@ -437,7 +437,7 @@ PROC_ERR:
             'If it has, then exit the loop.
 
             If TimeOutValue > 0 Then
-                m_objFrmProgressBar.timerCover.Start()
+                objFrmProgressBar.timerCover.Start()
                 If Microsoft.VisualBasic.DateAndTime.Timer > ExpireTime Then
                     If Expired Then
                         If Microsoft.VisualBasic.DateAndTime.Timer < CurTimerTime Then
@@ -456,16 +456,16 @@ PROC_ERR:
         ' True is returned both when the process ends and when the timeout expires. False comes
         ' only from a raised error.
         ShellandWait = True
-        m_objFrmProgressBar.Hide()
-        m_objFrmProgressBar.timerCover.Stop()
-        m_objFrmProgressBar.Dispose()
+        objFrmProgressBar.Hide()
+        objFrmProgressBar.timerCover.Stop()
+        objFrmProgressBar.Dispose()
         CloseHandle(hProcess)
         Exit Function
 
 error_handler:
         ShellandWait = False
         If hProcess <> 0 Then CloseHandle(hProcess)
-        If m_objFrmProgressBar IsNot Nothing Then m_objFrmProgressBar.Dispose()
+        If objFrmProgressBar IsNot Nothing Then objFrmProgressBar.Dispose()
 
     End Function
 
