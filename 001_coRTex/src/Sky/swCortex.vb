@@ -2831,34 +2831,34 @@ Partial Public Class swCortex
 
     Public Function swModel_GetPropTranslation(ByVal Translation() As Double) As Integer
         ' FILL IN TRANSLATION ARRAY WITH PROP TRANSLATION AMOUNT
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' Prop settings act on the main markerset. -1 means there is none, and the call returns -1
         ' without reaching the engine; the other prop functions below follow the same rule.
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropTranslation(setd, Translation))
+        Return (MarkerSet_GetPropTranslation(iMainMarkerSet, Translation))
     End Function
 
     Public Function swModel_SetPropTranslation(ByVal Translation() As Double) As Integer
         ' SET THE PROP TRANSLATION IN LAB COORDINATES, ON TOP OF THE COMPLETE PREVIOUS TRANSLATION
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropTranslation(setd, Translation))
+        Return (MarkerSet_SetPropTranslation(iMainMarkerSet, Translation))
     End Function
 
     Public Function swModel_GetPropRotationOrder(ByRef AngleOrder As RotationOrder) As Integer
         ' FILL IN ANGLEORDER WITH THE NUMBER OF THE ROTATION ORDER
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        AngleOrder = MarkerSet_GetPropRotationOrder(setd)
+        AngleOrder = MarkerSet_GetPropRotationOrder(iMainMarkerSet)
         ' Zero or a negative value is treated as failure. Valid orders are 1–12, as in
         ' RotationOrder.
         If (AngleOrder <= 0) Then
@@ -2869,95 +2869,95 @@ Partial Public Class swCortex
 
     Public Function swModel_SetPropRotationOrder(ByVal AngleOrder As RotationOrder) As Integer
         ' SET ROTATION ORDER TO ANGLEORDER (integer from 1 to 12)
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropRotationOrder(setd, AngleOrder))
+        Return (MarkerSet_SetPropRotationOrder(iMainMarkerSet, AngleOrder))
     End Function
 
     Public Function swModel_GetPropRotation(ByVal Rotation() As Double) As Integer
         ' FILL IN LABEL-ROTATION ARRAY WITH PROP ROTATION
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropRotation(setd, Rotation))
+        Return (MarkerSet_GetPropRotation(iMainMarkerSet, Rotation))
     End Function
 
     Public Function swModel_SetPropRotation(ByVal Rotation() As Double) As Integer
         ' SET PROP ROTATION TO MODEL FRAME TRANSLATION
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropRotation(setd, Rotation))
+        Return (MarkerSet_SetPropRotation(iMainMarkerSet, Rotation))
     End Function
 
     Public Function swModel_GetPropExtraStretch(ByRef ExtraStretch As Double) As Integer
         ' FILL EXTRASTRETCH WITH PROP EXTRA STRETCH 
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropExtraStretch(setd, ExtraStretch))
+        Return (MarkerSet_GetPropExtraStretch(iMainMarkerSet, ExtraStretch))
     End Function
 
     Public Function swModel_SetPropExtraStretch(ByVal ExtraStretch As Double) As Integer
         ' SET PROP EXTRA STRETCH TO EXTRASTRETCH
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropExtraStretch(setd, ExtraStretch))
+        Return (MarkerSet_SetPropExtraStretch(iMainMarkerSet, ExtraStretch))
     End Function
 
     Public Function swModel_GetPropMarkerErrorRange(ByVal iMarker As Integer, ByRef ErrorRange As Double) As Integer
         ' FILL IN ERRORRANGE WITH THE ERRORRANGE FOR PROP MARKER IMARKER
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' The marker index is checked before the markerset lookup, so a bad index fails even when
         ' a markerset exists.
         If (InvalidUserInput(iMarker, GetMaxNumberOfMarkers(), "swModel_GetPropMarkerErrorRange")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropMarkerErrorRange(setd, _
+        Return (MarkerSet_GetPropMarkerErrorRange(iMainMarkerSet, _
                                                   iMarker, _
                                                   ErrorRange))
     End Function
 
     Public Function swModel_SetPropMarkerErrorRange(ByVal iMarker As Integer, ByVal ErrorRange As Double) As Integer
         ' SET THE MEASUREMENT ERROR OF PROP MARKER IMARKER TO ERRORRANGE
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' The index is checked first, as in the getter; a rejected index changes nothing.
         If (InvalidUserInput(iMarker, _
                              GetMaxNumberOfMarkers(), _
                              "swModel_SetPropMarkerErrorRange")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropMarkerErrorRange(setd, _
+        Return (MarkerSet_SetPropMarkerErrorRange(iMainMarkerSet, _
                                                   iMarker, _
                                                   ErrorRange))
     End Function
 
     Public Function swModel_GetPropMarkerMeasuredOffset(ByVal iMarker As Integer, ByVal Offset() As Double) As Integer
         ' FILL IN OFFSET WITH THE MEASUREMENT OFFSET OF PROP MARKER IMARKER
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' Offset needs at least three elements, indexes 0–2.
         If (InvalidUserInput(iMarker, GetMaxNumberOfMarkers(), "swModel_GetPropMarkerMeasuredOffset")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropMarkerMeasuredOffset(setd, _
+        Return (MarkerSet_GetPropMarkerMeasuredOffset(iMainMarkerSet, _
                                                       iMarker, _
                                                       Offset(0), _
                                                       Offset(1), _
@@ -2966,17 +2966,17 @@ Partial Public Class swCortex
 
     Public Function swModel_SetPropMarkerMeasuredOffset(ByVal iMarker As Integer, ByVal Offset() As Double) As Integer
         ' SET THE MEASUREMENT OFFSET OF PROP MARKER IMARKER TO OFFSET(0..2)
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' Offset(0) through Offset(2) are the three values passed on, so the array needs at least
         ' three elements.
         If (InvalidUserInput(iMarker, _
                              GetMaxNumberOfMarkers(), _
                              "swModel_SetPropMarkerMeasuredOffset")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropMarkerMeasuredOffset(setd, _
+        Return (MarkerSet_SetPropMarkerMeasuredOffset(iMainMarkerSet, _
                                                       iMarker, _
                                                       Offset(0), _
                                                       Offset(1), _
@@ -2985,34 +2985,34 @@ Partial Public Class swCortex
 
     Public Function swModel_GetPropIsPrecise(ByRef IsPrecise As Boolean) As Integer
         ' FILL IN ISPRECISE WITH "BONE IS PRECISE FLAG"
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropIsPrecise(setd, IsPrecise))
+        Return (MarkerSet_GetPropIsPrecise(iMainMarkerSet, IsPrecise))
     End Function
 
     Public Function swModel_SetPropIsPrecise(ByVal IsPrecise As Boolean) As Integer
         ' SET "BONE IS PRECISE FLAG" TO ISPRECISE
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropIsPrecise(setd, IsPrecise))
+        Return (MarkerSet_SetPropIsPrecise(iMainMarkerSet, IsPrecise))
     End Function
 
     Public Function swModel_IsProp() As Integer
         ' RETURNS: -1 IF CURRENT MARKERSET IS THE PROP
         '           0 IF CURRENT MARKERSET IS A CHARACTER OR NO MARKERSET IS PRESENT
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             ' With no markerset the result is 0, the same as for a character markerset.
             Return (0)
         End If
-        Return MarkerSet_IsProp(setd)
+        Return MarkerSet_IsProp(iMainMarkerSet)
     End Function
 
     'BONE OR JC TEMPLATE REFIT SET
