@@ -1715,7 +1715,7 @@ Partial Public Class swCortex
         ' Pane type 3 is reported as ThreeD_Perspective (30), because DataView has no member 3.
         ' All other types pass through unchanged, including negative model-pose values.
         nViewType = My.Forms.MainForm.GraphicsControl.GetPaneDataType(iPane)
-        If (nViewType = 3) Then
+        If (nViewType = TYPE_3D) Then
             nViewType = DataView.ThreeD_Perspective
         End If
         Return nViewType
@@ -1749,7 +1749,7 @@ Partial Public Class swCortex
         mt = GetMajorType(iDataType)
 
         ' Ignore if not Motion Data View Type
-        If (mt = 3) Then
+        If (mt = TYPE_3D) Then
             ' Set iDataType negative/positive
             iDataType = Math.Abs(iDataType)
             ' Example: a type of 31 becomes -31 when model pose is requested, and -31 becomes 31
