@@ -33,7 +33,7 @@ Partial Friend Class SkyForm
 		'locate the File
 		Dim strPath As String = FindScript(strFile, Nothing)
 		' Buffer sized to 260 characters, the Windows MAX_PATH, for the native directory call.
-		Dim strNewPath As New Text.StringBuilder(260)
+		Dim strNewPath As New Text.StringBuilder(MAX_PATH)
 
 		If StrLen(strPath) = 0 Then
 			Message("Cannot find script " & strFile & " to compile.")

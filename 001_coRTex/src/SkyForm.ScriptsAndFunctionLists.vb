@@ -570,7 +570,7 @@ Partial Friend Class SkyForm
 
             If Editor.LoadedFileName IsNot Nothing Then
                 ' Set the parent folder of the current script as the current directory for the script
-                Dim filePath As New StringBuilder(260)
+                Dim filePath As New StringBuilder(MAX_PATH)
                 Filename_GetDirectory(Editor.LoadedFileName, filePath)
                 m_objScriptCtl.SetScriptDirectory(filePath.ToString())
             End If
@@ -620,7 +620,7 @@ Partial Friend Class SkyForm
             If IsNothing(strFileName) Then Return Nothing
 
             Dim strPath As String
-            Dim builder As New StringBuilder(260)
+            Dim builder As New StringBuilder(MAX_PATH)
             Filename_RemovePathSymbols(strFileName, builder)
             strPath = builder.ToString()
             If Not File.Exists(strPath) Then 'If the path is not valid

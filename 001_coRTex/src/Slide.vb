@@ -280,7 +280,7 @@ Friend Class Slide
                 ' Only calcium marker sets get a mod file, and SKELETON_CORTEXMEASUREMENTS sets
                 ' are excluded even when calcium.
                 If (MarkerSet_IsCalcium(set_num) <> 0 AndAlso MarkerSet_GetSkeletonType(set_num) <> ModelSkeleton.SKELETON_CORTEXMEASUREMENTS) Then
-                    Dim mstrFileName As New Text.StringBuilder(260)
+                    Dim mstrFileName As New Text.StringBuilder(MAX_PATH)
                     Call Orion_GetMarkerSetFileName(-4, set_num, mstrFileName)
                     ' Saved before the buffer is reused below, so the solver receives the name as
                     ' Orion_GetMarkerSetFileName returned it.

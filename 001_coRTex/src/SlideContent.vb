@@ -71,7 +71,7 @@ Friend Class SlideContent
     ''' keeps its previous value.
     ''' </summary>
     Private Sub StoreFiles(maintainUserAdded As Boolean)
-        Dim buffer As StringBuilder = New StringBuilder(260)
+        Dim buffer As StringBuilder = New StringBuilder(MAX_PATH)
         Orion_GetCaptureFilename(-4, buffer)
         m_CaptureFile = buffer.ToString()
         ' check the file exists and if not then delete them

@@ -127,7 +127,7 @@ Friend Class SoundManager
         Dim i As Integer
         Dim sounds As Integer
         Dim sName As StringBuilder = New StringBuilder(260)
-        Dim sPath As StringBuilder = New StringBuilder(260)
+        Dim sPath As StringBuilder = New StringBuilder(MAX_PATH)
         Dim group As String
         Dim Sound As IntPtr
 
@@ -225,7 +225,7 @@ Friend Class SoundManager
 
 
             Dim sName As StringBuilder = New StringBuilder(260)
-            Dim sPath As StringBuilder = New StringBuilder(260)
+            Dim sPath As StringBuilder = New StringBuilder(MAX_PATH)
 
             Call BioFeedMedia_GetName(SelectedWavSound, sName, sName.Capacity - 1)
             Call BioFeedMedia_GetFileName(SelectedWavSound, sPath, sPath.Capacity - 1)

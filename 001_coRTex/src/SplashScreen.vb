@@ -418,7 +418,7 @@ Friend NotInheritable Class SplashScreen
             ReDim m_LiveSessionMarkerSets(m_nLiveSessionMarkerSets - 1)
 
             Dim I As Integer
-            Dim out As New System.Text.StringBuilder(260)
+            Dim out As New System.Text.StringBuilder(MAX_PATH)
             For I = 0 To m_nLiveSessionMarkerSets - 1
                 EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(-3, I, out)
                 m_LiveSessionMarkerSets(I) = out.ToString
@@ -453,7 +453,7 @@ Friend NotInheritable Class SplashScreen
         Try
             m_bPostApp = False
 
-            Dim out As New System.Text.StringBuilder(260)
+            Dim out As New System.Text.StringBuilder(MAX_PATH)
             EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, out)
             m_LastLoadedCapture = out.ToString
 

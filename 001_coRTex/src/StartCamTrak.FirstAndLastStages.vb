@@ -3,7 +3,7 @@ Partial Class StartCamTrak
     ' The first and last stages of the start-up, as StartLiveStream runs them.
 
     Private Sub SaveSystemCal()
-        Dim setupFile As New System.Text.StringBuilder(260)
+        Dim setupFile As New System.Text.StringBuilder(MAX_PATH)
         ' A positive return means a setup file is loaded; it is then saved as the system setup.
         If EVaRT_dll_Declarations.Orion_GetLoadedSetupFileName(setupFile) > 0 Then
             Dim setupFileNoPath As New System.Text.StringBuilder(260)

@@ -145,7 +145,7 @@ Friend Class StartLiveStream
     ''' again. It moves on whether or not a file was loaded.
     ''' </summary>
     Private Sub SaveSystemCal()
-        Dim SetupFile As New System.Text.StringBuilder(260)
+        Dim SetupFile As New System.Text.StringBuilder(MAX_PATH)
         Dim retCode As Integer = EVaRT_dll_Declarations.Orion_GetLoadedSetupFileName(SetupFile)
         ' A positive return means a setup file is loaded. Zero or less skips the save.
         Dim bHasSetupFile As Boolean = retCode > 0

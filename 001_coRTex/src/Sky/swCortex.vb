@@ -748,7 +748,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swSetup_GetName() As String
         ' 260 characters matches the Windows MAX_PATH length for file names.
-        Dim FileNameBuff As New System.Text.StringBuilder(260)
+        Dim FileNameBuff As New System.Text.StringBuilder(MAX_PATH)
 
         Orion_GetLoadedSetupFileName(FileNameBuff)
         Return FileNameBuff.ToString()
@@ -794,7 +794,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCapture_GetName() As String
         Dim Length As Short
-        Dim FileNameBuff As New System.Text.StringBuilder(260)
+        Dim FileNameBuff As New System.Text.StringBuilder(MAX_PATH)
 
         ' Trimmed to the length the call reports, as with the other string getters.
         Length = Orion_GetCaptureFilename(-1, FileNameBuff)
@@ -1059,7 +1059,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iIndex, _
                              Orion_GetNumberOfMarkerSets(-1), _
                              "swCapture_GetMarkersetFileName") = False) Then
-            Dim strBuff As New System.Text.StringBuilder(260)
+            Dim strBuff As New System.Text.StringBuilder(MAX_PATH)
             Call Orion_GetMarkerSetFileName(-1, iIndex, strBuff)
             Return strBuff.ToString
         End If
@@ -5323,14 +5323,14 @@ Partial Public Class swCortex
 
 #Region "System info"
     Public Function swSystem_GetUserFilesDir() As String
-        Dim bb As New System.Text.StringBuilder(260)
+        Dim bb As New System.Text.StringBuilder(MAX_PATH)
         ' 260 characters matches the Windows MAX_PATH length.
         GetUserFilesDir(bb)
         Return bb.ToString()
     End Function
 
     Public Function swSystem_GetMySkyScriptsDir() As String
-        Dim bb As New System.Text.StringBuilder(260)
+        Dim bb As New System.Text.StringBuilder(MAX_PATH)
         ' Same 260-character buffer as for the user files directory.
         GetMySkyScriptsDir(bb)
         Return bb.ToString()
