@@ -284,12 +284,12 @@ Friend Class Slide
                     Call Orion_GetMarkerSetFileName(-4, set_num, mstrFileName)
                     ' Saved before the buffer is reused below, so the solver receives the name as
                     ' Orion_GetMarkerSetFileName returned it.
-                    Dim mstrFileNameNoPath As String = mstrFileName.ToString()
+                    Dim markerSetFileName As String = mstrFileName.ToString()
 
                     Filename_GetName(mstrFileName.ToString(), mstrFileName)
                     Filename_ReplaceSuffix(mstrFileName, "mod")
                     Dim modFileName As String = PackAndGoFolder & System.IO.Path.DirectorySeparatorChar & mstrFileName.ToString()
-                    Dim ret3 As Integer = Solver_WriteModFileFromMarkerSetFile(mstrFileNameNoPath, modFileName)
+                    Dim ret3 As Integer = Solver_WriteModFileFromMarkerSetFile(markerSetFileName, modFileName)
                     ' A failed export is logged but not added to nErrors.
                     If (ret3 = 0) Then
                         Log.LogMessage("Exported " & modFileName)
