@@ -345,8 +345,6 @@ Friend NotInheritable Class SplashScreen
     ''' </summary>
     Public Shared Sub SessionInfo_Write()
 
-        Dim bUseAllUsersDir As Boolean = True
-
         Dim sw As System.IO.StreamWriter
         Dim fi As System.IO.FileInfo = Nothing
 
@@ -474,7 +472,6 @@ Friend NotInheritable Class SplashScreen
 
             ReDim m_NewSessionMarkerSets(m_nNewSessionMarkerSets - 1)
 
-            Dim out As New System.Text.StringBuilder(260)
             Dim I As Integer
             I = 0
             For Each mf As Object In List
