@@ -352,7 +352,7 @@ Friend NotInheritable Class SplashScreen
         fi = New System.IO.FileInfo(SessionInfoFile)
         sw = fi.CreateText()
 
-        Dim nMarkerSets As Integer
+        Dim iMarkerSet As Integer
         ' Start New Live Session is never written as the last option; the previous option is kept
         ' instead. Worked example: if the file said ResumeLiveSession and the user now starts a
         ' new session, the file still says ResumeLiveSession. m_StartupOption itself is
@@ -379,9 +379,9 @@ Friend NotInheritable Class SplashScreen
         If m_bLiveApp Then
             sw.WriteLine("LiveAppName=" + m_LiveAppName)
         Else
-            For nMarkerSets = 0 To m_nLiveSessionMarkerSets - 1
+            For iMarkerSet = 0 To m_nLiveSessionMarkerSets - 1
 
-                sw.WriteLine("LiveSessionMarkerSet=" & m_LiveSessionMarkerSets(nMarkerSets))
+                sw.WriteLine("LiveSessionMarkerSet=" & m_LiveSessionMarkerSets(iMarkerSet))
             Next
 
         End If
@@ -398,9 +398,9 @@ Friend NotInheritable Class SplashScreen
 
         sw.WriteLine("#")
         sw.WriteLine("#NewSession Option")
-        For nMarkerSets = 0 To m_nNewSessionMarkerSets - 1
+        For iMarkerSet = 0 To m_nNewSessionMarkerSets - 1
 
-            sw.WriteLine("NewSessionMarkerSet=" & m_NewSessionMarkerSets(nMarkerSets))
+            sw.WriteLine("NewSessionMarkerSet=" & m_NewSessionMarkerSets(iMarkerSet))
         Next
 
         sw.Close()
