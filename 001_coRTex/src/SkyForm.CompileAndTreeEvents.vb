@@ -29,7 +29,6 @@ Partial Friend Class SkyForm
 		End If
 
 		Dim objSkyScript As New SkyScript("VBScript")
-		Dim iOK As Integer = 0
 		'locate the File
 		Dim strPath As String = FindScript(strFile, Nothing)
 		' Buffer sized to 260 characters, the Windows MAX_PATH, for the native directory call.
@@ -62,7 +61,6 @@ Partial Friend Class SkyForm
 						Message(objSkyScript.DeprecationWarnings)
 					End If
 
-					iOK = 1
 				Catch ex As Exception
 					Message("Unable To compile script: " & strFile)
 					Message(objSkyScript.ScriptError)
@@ -431,7 +429,6 @@ Partial Friend Class SkyForm
 				Dim strSourceTree As String = dragSrc.Tag.ToString
 				Dim bSameTrees As Boolean = IIf(dropTarget Is dragSrc, True, False)
 
-				Dim filInfo As FileInfo = Nothing
 				Dim strDestFile As String = ""
 				' Target folder rules: empty space drops into the tree's root folder (its Tag). A
 				' path node takes the file inside it. A file node drops into its parent's folder,
