@@ -427,7 +427,7 @@ Partial Friend Class SkyForm
 
 				Dim dragSrc As TreeView = ScriptTreeContextMenu.Tag
 				Dim strSourceTree As String = dragSrc.Tag.ToString
-				Dim bSameTrees As Boolean = IIf(dropTarget Is dragSrc, True, False)
+				Dim bSameTrees As Boolean = dropTarget Is dragSrc
 
 				Dim strDestFile As String = ""
 				' Target folder rules: empty space drops into the tree's root folder (its Tag). A
