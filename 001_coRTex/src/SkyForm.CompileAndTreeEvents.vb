@@ -377,8 +377,8 @@ Partial Friend Class SkyForm
 			' sets it. Path nodes (SelectedImageIndex 1) cannot be dragged.
 			If TypeOf (m_DragStartedBy) Is TreeView Then
 				If e.Button = System.Windows.Forms.MouseButtons.Left Then
-					Dim dragNode As TreeView = m_DragStartedBy
-					Dim selNode As TreeNode = dragNode.SelectedNode
+					Dim dragTree As TreeView = m_DragStartedBy
+					Dim selNode As TreeNode = dragTree.SelectedNode
 					If selNode Is Nothing Then
 						Exit Sub
 					End If
@@ -392,7 +392,7 @@ Partial Friend Class SkyForm
 					Dim dataObj As New DataObject("TreeNode", selNode)
 
 					' Drag node.
-					dragNode.DoDragDrop(dataObj, DragDropEffects.All)
+					dragTree.DoDragDrop(dataObj, DragDropEffects.All)
 				End If
 			End If
 		End If
