@@ -146,7 +146,7 @@ Partial Friend Class SkyForm
 
         ConfigureEditorReadonly()
 
-        UpdateLoadedDocuemntsForFileSystemChange()
+        UpdateLoadedDocumentsForFileSystemChange()
     End Sub
 
     Private Sub FileSystemWatcher_Global_Notified(sender As Object, e As FileSystemEventArgs) Handles _
@@ -155,7 +155,7 @@ Partial Friend Class SkyForm
         HighlightSkyList()
 
         ConfigureEditorReadonly()
-        UpdateLoadedDocuemntsForFileSystemChange()
+        UpdateLoadedDocumentsForFileSystemChange()
     End Sub
 
     Private Sub FileSystemWatcher_Network_Notified(sender As Object, e As FileSystemEventArgs) Handles _
@@ -164,10 +164,10 @@ Partial Friend Class SkyForm
         HighlightSkyList()
 
         ConfigureEditorReadonly()
-        UpdateLoadedDocuemntsForFileSystemChange()
+        UpdateLoadedDocumentsForFileSystemChange()
     End Sub
 
-    Private Sub UpdateLoadedDocuemntsForFileSystemChange()
+    Private Sub UpdateLoadedDocumentsForFileSystemChange()
         Dim i As Integer, sPath As String
         Dim numScripts As Integer
         Dim bRemoved As Boolean = False
@@ -415,7 +415,7 @@ Partial Friend Class SkyForm
         OutputText.Clear()
     End Sub
 
-    Private Sub SkyFilesNetworkTreeView_DragLeave(sender As Object, e As EventArgs) Handles SkyFilesTreeView.DragLeave, SkyFilesGlobalTreeView.DragLeave, SkyFilesNetworkTreeView.DragLeave
+    Private Sub TreeView_DragLeave(sender As Object, e As EventArgs) Handles SkyFilesTreeView.DragLeave, SkyFilesGlobalTreeView.DragLeave, SkyFilesNetworkTreeView.DragLeave
         m_DragEntered = False
     End Sub
 
