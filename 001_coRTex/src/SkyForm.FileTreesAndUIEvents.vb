@@ -31,7 +31,7 @@ Partial Friend Class SkyForm
         Dim fiNode As TreeNode
         ' Option Compare Text makes this and the folder-name tests below case-insensitive. Only
         ' the top-level global folder matches, so recursive calls for its subfolders get False.
-        Dim bIsGlobal As Boolean = CBool(IIf(path = m_strGlobalSkyFolder, True, False))
+        Dim bIsGlobal As Boolean = path = m_strGlobalSkyFolder
 
         ' A missing folder empties the collection. In a recursive call, this clears the children
         ' of a subfolder that has vanished.
