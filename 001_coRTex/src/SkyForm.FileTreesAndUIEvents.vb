@@ -284,7 +284,6 @@ Partial Friend Class SkyForm
     End Sub
 
     Private Sub NewFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewFolderToolStripMenuItem.Click
-        Dim dir As DirectoryInfo = Nothing
         Dim fi As FileInfo = Nothing
         Dim strNewDir As String
         Dim inode As TreeNode
@@ -626,7 +625,6 @@ Partial Friend Class SkyForm
     Private Sub m_DocumentTabs_SelectedTabChanged(sender As Object, e As DevComponents.DotNetBar.TabStripTabChangedEventArgs) Handles m_DocumentTabs.SelectedTabChanged
         Dim syntaxEditor As SkyEditor = GetSelectedEditor()
         If syntaxEditor Is Nothing Then Return
-        Dim loadName As String = syntaxEditor.LoadedFileName
 
         'updating the selection in the launch pad is a little tricky. We need to see if we can find the needed item...
         SkyFilesTreeView.SelectedNode = Nothing
