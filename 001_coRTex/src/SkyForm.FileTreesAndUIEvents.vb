@@ -675,23 +675,23 @@ Partial Friend Class SkyForm
     Private Sub RefreshTab(Tab As DevComponents.DotNetBar.TabItem)
         Dim syntaxEditor As SkyEditor = CType(Tab.AttachedControl, SkyEditor)
         Dim sPath As String = syntaxEditor.LoadedFileName
-        Dim sShort As String = sPath
-        If StrLen(sShort) = 0 Then
+        Dim sFullPath As String = sPath
+        If StrLen(sFullPath) = 0 Then
             Tab.Image = Nothing
             Tab.Text = "<untitled>"
         Else
-            sShort = MakeAbsolute(RemovePathSymbols(sPath))
+            sFullPath = MakeAbsolute(RemovePathSymbols(sPath))
             ' The network folder is tested before the global one, so a file under both gets the
             ' star icon. StartsWith here is case-sensitive.
-            If (StrLen(m_strNetworkSkyFolder) > 0) AndAlso sShort.StartsWith(m_strNetworkSkyFolder) Then
+            If (StrLen(m_strNetworkSkyFolder) > 0) AndAlso sFullPath.StartsWith(m_strNetworkSkyFolder) Then
                 Tab.Image = My.Resources.star16
-                Tab.Text = MakeRelativeTo(sShort, m_strNetworkSkyFolder)
-            ElseIf (StrLen(m_strGlobalSkyFolder) > 0) AndAlso sShort.StartsWith(m_strGlobalSkyFolder) Then
+                Tab.Text = MakeRelativeTo(sFullPath, m_strNetworkSkyFolder)
+            ElseIf (StrLen(m_strGlobalSkyFolder) > 0) AndAlso sFullPath.StartsWith(m_strGlobalSkyFolder) Then
                 Tab.Image = My.Resources.globe16
-                Tab.Text = MakeRelativeTo(sShort, m_strGlobalSkyFolder)
+                Tab.Text = MakeRelativeTo(sFullPath, m_strGlobalSkyFolder)
             Else
                 Tab.Image = Nothing
-                Tab.Text = MakeRelative(sShort)
+                Tab.Text = MakeRelative(sFullPath)
             End If
         End If
     End Sub
