@@ -15,17 +15,17 @@ Partial Friend Class SkyForm
     ''' </summary>
     Private Sub AssignFunctionToTreeNode(sName As String)
         Dim bIsMember As Boolean = False
-        Dim iNode As Integer
-        Dim sNodeName As String
+        Dim iSearchLength As Integer
+        Dim sSearchString As String
         Dim NodeMaster As TreeNode
         Dim NewNode As TreeNode
         For i As Integer = 0 To NodeMasters.Length - 1
-            sNodeName = NodeMasters(i).FunctionSearchString
-            iNode = sNodeName.Length
+            sSearchString = NodeMasters(i).FunctionSearchString
+            iSearchLength = sSearchString.Length
             ' A search string longer than the name skips this category, which also keeps the
             ' Substring calls below in range. NOWHERE and NOT_AT_START therefore never match a
             ' name shorter than their search string.
-            If iNode > sName.Length Then Continue For
+            If iSearchLength > sName.Length Then Continue For
 
             Select Case NodeMasters(i).Condition
 
@@ -34,14 +34,14 @@ Partial Friend Class SkyForm
                     Exit Select
 
                 Case SearchCondition.END_OF_NAME
-                    ' Compares the last iNode characters. For example, the search string "Data" (4
+                    ' Compares the last iSearchLength characters. For example, the search string "Data" (4
                     ' characters) and the name "GetData" (7 characters) give Substring(3, 4) =
                     ' "data", which matches.
-                    If sName.ToLower.Substring(sName.Length - iNode, iNode) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
+                    If sName.ToLower.Substring(sName.Length - iSearchLength, iSearchLength) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
                     Exit Select
 
                 Case SearchCondition.NOT_AT_START
-                    If sName.ToLower.Substring(0, iNode) <> NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
+                    If sName.ToLower.Substring(0, iSearchLength) <> NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
                     Exit Select
 
                 Case SearchCondition.NOWHERE
@@ -49,7 +49,7 @@ Partial Friend Class SkyForm
                     Exit Select
 
                 Case SearchCondition.START_OF_NAME
-                    If sName.ToLower.Substring(0, iNode) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
+                    If sName.ToLower.Substring(0, iSearchLength) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
                     Exit Select
             End Select
 
