@@ -575,9 +575,7 @@ Partial Friend Class SkyForm
                 m_objScriptCtl.SetScriptDirectory(filePath.ToString())
             End If
 
-            Dim ScriptText As String = Editor.ScriptCode
-
-            m_objScriptCtl.AddCode(ScriptText, Editor.LoadedFileName)
+            m_objScriptCtl.AddCode(Editor.ScriptCode, Editor.LoadedFileName)
             m_objScriptCtl.Run("", Nothing)
 
             ' The control is reset after reporting, so a stale error or warning is not shown again
