@@ -376,19 +376,19 @@ Partial Friend Class SkyForm
             ' The filter is a case-insensitive substring match. An empty filter shows every
             ' function.
             Dim Filter As String = cbSkyFunctionFilter.Text.ToLower
-            Dim PluginFunctionsList As TreeNode = New TreeNode("Plugin Functions")
-            PluginFunctionsList.Name = "Plugin Functions"
+            Dim PluginFunctionsNode As TreeNode = New TreeNode("Plugin Functions")
+            PluginFunctionsNode.Name = "Plugin Functions"
             For Each strFunction As String In m_PluginFunctionList
                 If strFunction.ToLower.Contains(Filter) Then 'If the filter will allow this node
                     Dim Node = New TreeNode(strFunction)
                     Node.Name = strFunction
-                    PluginFunctionsList.Nodes.Add(Node)
+                    PluginFunctionsNode.Nodes.Add(Node)
                 End If
             Next
 
             ' The plugin category is only shown when at least one plugin function passes the
             ' filter.
-            If PluginFunctionsList.Nodes.Count > 0 Then TreeViewSkyFunctions.Nodes.Add(PluginFunctionsList)
+            If PluginFunctionsNode.Nodes.Count > 0 Then TreeViewSkyFunctions.Nodes.Add(PluginFunctionsNode)
 
             ' Every category node is created even when it stays empty, so that
             ' AssignFunctionToTreeNode can find it. "Other Functions" is added after them and so
@@ -405,7 +405,7 @@ Partial Friend Class SkyForm
             Others.Name = "Other Functions"
             TreeViewSkyFunctions.Nodes.Add(Others)
 
-            Dim iShown As Integer = PluginFunctionsList.Nodes.Count
+            Dim iShown As Integer = PluginFunctionsNode.Nodes.Count
             For Each strFunction As String In m_SkyFunctionList
                 If strFunction.ToLower.Contains(Filter) Then 'If the filter will allow this node
                     AssignFunctionToTreeNode(strFunction)
