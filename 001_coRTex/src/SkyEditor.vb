@@ -125,8 +125,7 @@ Friend Class SkyEditor
             Dim node As TreeNode = CType(e.Data.GetData("TreeNode", True), TreeNode)
             InputText.Selection.InsertString("SourceScript(""" + node.Name + """)")
         ElseIf e.Data.GetDataPresent("SkyFunction") Then
-            Dim skysub As String = CStr(e.Data.GetData("SkyFunction", True))
-            InputText.Selection.InsertString(skysub)
+            InputText.Selection.InsertString(CStr(e.Data.GetData("SkyFunction", True)))
         End If
 
         InputText.Focus()
