@@ -110,11 +110,11 @@ Friend Class SegmentDef
     Public Overrides ReadOnly Property TypeId() As Integer
         Get
             ' This must stay equal to the value IsType accepts.
-            Return 4
+            Return EditorTypes.Segment
         End Get
     End Property           'segment id
     Public Overrides Function IsType(ByVal iType As Integer) As Boolean
-        Return iType = 4
+        Return iType = EditorTypes.Segment
     End Function
 
     ''' ----------------------------------------------------------------------------
