@@ -775,12 +775,10 @@ Friend Class EllipsisAttachment
     '''
     Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
         'The 'value' is the value of the attachment cell double-click upon.
-        Dim instance As Object
-        instance = context.Instance
         Dim segdef As SegmentDef
         ' Attachments is not mergable, so the grid shows it only for a single selected object. The
         ' instance is then one SegmentDef, which is what DirectCast needs here.
-        segdef = DirectCast(instance, SegmentDef)
+        segdef = DirectCast(context.Instance, SegmentDef)
 
         MainForm.TakeFocus() ' to force any tracker changes to be made before displaying and graphing the form.
 
@@ -807,9 +805,7 @@ Friend Class SegmentDefConverter
         ' global entry (-1), and slots 1 to 3 hold segments 0 to 2.
         Static aoDefList(0) As SegmentDef
         Dim iNumSkeleton As Integer
-        Dim sbNameSpace As StringBuilder
         Dim n As Integer
-        sbNameSpace = New StringBuilder(128)
         iNumSkeleton = ModelControl_GetNumberOfSegments()
         ' ReDim aoDefList(iNumSkeleton) gives an upper bound of iNumSkeleton, so its length is
         ' iNumSkeleton + 1. That is why the check compares against iNumSkeleton + 1.
