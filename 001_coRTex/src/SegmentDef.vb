@@ -804,17 +804,17 @@ Friend Class SegmentDefConverter
         ' SegmentDefs on each call. For example, with 3 segments it has length 4: slot 0 holds the
         ' global entry (-1), and slots 1 to 3 hold segments 0 to 2.
         Static aoDefList(0) As SegmentDef
-        Dim iNumSkeleton As Integer
+        Dim iNumSegments As Integer
         Dim n As Integer
-        iNumSkeleton = ModelControl_GetNumberOfSegments()
-        ' ReDim aoDefList(iNumSkeleton) gives an upper bound of iNumSkeleton, so its length is
-        ' iNumSkeleton + 1. That is why the check compares against iNumSkeleton + 1.
-        If aoDefList.GetLength(0) <> iNumSkeleton + 1 Then
-            ReDim aoDefList(iNumSkeleton)
+        iNumSegments = ModelControl_GetNumberOfSegments()
+        ' ReDim aoDefList(iNumSegments) gives an upper bound of iNumSegments, so its length is
+        ' iNumSegments + 1. That is why the check compares against iNumSegments + 1.
+        If aoDefList.GetLength(0) <> iNumSegments + 1 Then
+            ReDim aoDefList(iNumSegments)
             aoDefList(0) = New SegmentDef(-1)
         End If
         ' Slot n holds zero-based segment n - 1, because slot 0 is taken by the global entry.
-        For n = 1 To iNumSkeleton
+        For n = 1 To iNumSegments
             aoDefList(n) = New SegmentDef(n - 1)
         Next n
         GetStandardValues = New StandardValuesCollection(aoDefList)
