@@ -145,8 +145,7 @@ Friend Class SegmentAttachmentDef
     CategoryAttributeLocalizer(SegmentAttachmentDefResourceStrings.SegmentAttachmentCategory)>
     Public Property Weight() As Double
         Get
-            Dim currAtt As DataTypes.SolverAttachment = m_Parent.GetAttachment(Index)
-            Return currAtt.Weight
+            Return m_Parent.GetAttachment(Index).Weight
         End Get
         Set(ByVal Value As Double)
             ' Writes go through the parent segment, keyed by this attachment's index.
@@ -162,8 +161,7 @@ Friend Class SegmentAttachmentDef
     CategoryAttributeLocalizer(SegmentAttachmentDefResourceStrings.SegmentAttachmentCategory)>
     Public ReadOnly Property ReadOnly_Weight() As Double
         Get
-            Dim currAtt As DataTypes.SolverAttachment = m_Parent.GetAttachment(Index)
-            Return currAtt.Weight
+            Return m_Parent.GetAttachment(Index).Weight
         End Get
     End Property
 
