@@ -5,7 +5,6 @@ Friend Class SegmentRotationSelector
     End Sub
 
     Private Sub UpdateAngleCombo()
-        Dim intRotation As Integer = cboAngleOrder.SelectedIndex
         Dim strXYZOrder(11, 2) As String
         strXYZOrder(0, 0) = "Z"
         strXYZOrder(0, 1) = "Y"
