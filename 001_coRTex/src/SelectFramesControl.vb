@@ -127,11 +127,11 @@ Friend Class SelectFramesControl
             End Select
 
             MainForm.ctlPostProcessDashBoard.RefreshMe(False)
-            MainForm.RedrawGraphics(4, 0)
-            MainForm.RedrawGraphics(3, 0)
-            MainForm.RedrawGraphics(9, 0)
-            MainForm.RedrawGraphics(10, 0)
-            MainForm.RedrawGraphics(15, 0)
+            MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
+            MainForm.RedrawGraphics(TYPE_3D, 0)
+            MainForm.RedrawGraphics(TYPE_KINETICS_GRAPHS, 0)
+            MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
+            MainForm.RedrawGraphics(TYPE_ADD_GRAPHS, 0)
 
         Catch ex As Exception
 
