@@ -73,7 +73,7 @@ Friend Class SelectFramesControl
     End Sub
 
     Public Sub UnselectAll()
-        For index As Integer = 0 To 4
+        For index As Integer = 0 To NUMSELBUTTONS - 1
             m_SelectFrames(index).Checked = False
         Next
 
@@ -88,7 +88,7 @@ Friend Class SelectFramesControl
         Try
 
             'first unCheck everything
-            For i As Integer = 0 To 4
+            For i As Integer = 0 To NUMSELBUTTONS - 1
                 ' Unchecking raises CheckedChanged too, but each handler exits at once when its
                 ' button is not checked.
                 m_SelectFrames(i).Checked = False
