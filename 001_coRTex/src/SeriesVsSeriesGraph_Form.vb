@@ -19,11 +19,9 @@ Friend Class SeriesVsSeriesGraph_Form
         BuildTree(Nothing)
         RefreshSelectors()
 
-        Dim hWnd As IntPtr
         ' Reading Handle creates the panel's window if needed, so the graphs have a real window to
         ' draw into.
-        hWnd = Panel1.Handle
-        UserGraphs_XY_SetWindow(hWnd)
+        UserGraphs_XY_SetWindow(Panel1.Handle)
     End Sub
     Private m_LoadedFileName As String = Nothing
 
