@@ -15,7 +15,6 @@ Friend Class ShapehandCalibration
         ' The glove is fixed for the life of this dialog. Another glove needs a close and a
         ' relaunch.
         Me.CurrentGlove = glove
-        Dim iGloveID As Integer = 0
         Me.RefreshForNewGlove()
 
         Return Me.LoadOrPopDialog()
@@ -23,7 +22,6 @@ Friend Class ShapehandCalibration
 
     Private Sub RefreshForNewGlove()
         Dim glove As ShapehandGlove = Me.CurrentGlove
-        Dim bGlovechanged As Boolean = False
         If (glove Is Nothing) Then
             Me.Text = "Glove Calibration - NONE SELECTED"
             Me.iLastGloveID = -1
