@@ -584,7 +584,7 @@ Friend Class Show3DSettings
     ''' button is checked at that moment. If none is checked, nothing is sent. This handler has the
     ''' Initialized and refresh checks, so changes made by RefreshDistortionOption send nothing.
     ''' </summary>
-    Private Sub rbDistortionOpiton_CheckedChanged(sender As Object, e As EventArgs) Handles rbNoDistortion.CheckedChanged, rbDistortGraphics.CheckedChanged, rbCorrectVideo.CheckedChanged
+    Private Sub rbDistortionOption_CheckedChanged(sender As Object, e As EventArgs) Handles rbNoDistortion.CheckedChanged, rbDistortGraphics.CheckedChanged, rbCorrectVideo.CheckedChanged
         If Not Initialized Then Return
         If m_bRefreshing Then Return
 
