@@ -78,11 +78,11 @@ Friend Class SkinTypeConverter
     Private Sub PopulateSkinsList(ByVal dir As String)
         ' A missing folder adds nothing and raises no error.
         If IO.Directory.Exists(dir) Then
-            Dim f_NAME As String = InsertPathSymbols(dir)
+            Dim sPathPrefix As String = InsertPathSymbols(dir)
             ' Option Compare Text makes this comparison case-insensitive. Files from the current
             ' directory get bare names, and others get the prefix from InsertPathSymbols.
-            If (f_NAME = CurDir()) Then
-                f_NAME = ""
+            If (sPathPrefix = CurDir()) Then
+                sPathPrefix = ""
             End If
             Dim folderInfo As IO.DirectoryInfo = _
                New IO.DirectoryInfo(dir)
@@ -93,18 +93,18 @@ Friend Class SkinTypeConverter
                 ' True makes the extension test case-insensitive, so .FBX also matches. Nothing
                 ' means the current culture is used.
                 If fileInfo.Name.EndsWith(".fbx", True, Nothing) Then
-                    m_List.Add(f_NAME + fileInfo.Name)
+                    m_List.Add(sPathPrefix + fileInfo.Name)
                 End If
             Next
 
             For Each fileInfo As IO.FileInfo In fileArray
                 If fileInfo.Name.EndsWith(".dae", True, Nothing) Then
-                    m_List.Add(f_NAME + fileInfo.Name)
+                    m_List.Add(sPathPrefix + fileInfo.Name)
                 End If
             Next
             For Each fileInfo As IO.FileInfo In fileArray
                 If fileInfo.Name.EndsWith(".obj", True, Nothing) Then
-                    m_List.Add(f_NAME + fileInfo.Name)
+                    m_List.Add(sPathPrefix + fileInfo.Name)
                 End If
             Next
         End If
