@@ -66,10 +66,9 @@ Friend Class SkinTypeConverter
         ' files exist.
         m_List.Add("<" & My.Resources.strNONECAPS & ">")
 
-        Dim currentDir As String = CurDir()
         ' The current directory is scanned first, then the user Skins folder. Within each folder
         ' the files are grouped by extension, .fbx then .dae then .obj, not sorted alphabetically.
-        PopulateSkinsList(currentDir)
+        PopulateSkinsList(CurDir())
         PopulateSkinsList(g_UserFilesDir + "\Skins\")
 
         m_defaultItem = m_List(0)
