@@ -108,12 +108,12 @@ Public Class SkinDebugForm
             ModelControl_GetSkinNode(iNode, Name, parent, m_AngleOrder, m_HTR, m_GTR)
             m_Name = Name.ToString()
             Dim order As Integer
-            Dim order0 As Integer
+            Dim grandParent As Integer
             ' Roots leave m_Parent as Nothing. The second lookup only reuses Name for the parent's
             ' name and discards its other outputs.
             If (parent <> -1) Then
                 Dim pHTR(8), pGTR(8) As Single
-                ModelControl_GetSkinNode(parent, Name, order0, order, pHTR, pGTR)
+                ModelControl_GetSkinNode(parent, Name, grandParent, order, pHTR, pGTR)
                 m_Parent = Name.ToString()
             End If
         End Sub
