@@ -118,8 +118,7 @@ Friend Class Slide
 
         Dim output As New List(Of String)
         For i As Integer = 0 To 3
-            Dim viewName As String = ViewTypeToString(m_Layout.GetPaneViewType(i), CStr(m_Layout.GetPaneViewTypeEx(i)))
-            output.Add(viewName)
+            output.Add(ViewTypeToString(m_Layout.GetPaneViewType(i), CStr(m_Layout.GetPaneViewTypeEx(i))))
         Next
 
         Return output
