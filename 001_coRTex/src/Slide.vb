@@ -429,10 +429,9 @@ Friend Class Slide
 
     Public Function Read(ByVal reader As ConfigFileReader, ByVal iGroup As Integer) As Boolean
 
-        Dim groupName As String = reader.GetGroupName(iGroup)
         ' Option Compare Text makes this comparison case-insensitive, so a group named "slide" is
         ' accepted too. On a mismatch the group is not entered.
-        If groupName <> "Slide" Then Return False
+        If reader.GetGroupName(iGroup) <> "Slide" Then Return False
 
         reader.EnterGroup(iGroup)
 
