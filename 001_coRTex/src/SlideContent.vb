@@ -160,7 +160,7 @@ Friend Class SlideContent
             newPage.Title = buffer.ToString()
             ' Channel indices 0 to 319 are scanned. A channel is stored only when it is enabled
             ' and also graphed on the selected page.
-            For n As Integer = 0 To 319
+            For n As Integer = 0 To MAX_ANA_CHANNELS - 1
                 Dim bEnabled As Boolean = Analog_GetEnabled(n, 0) <> 0
                 Context_GetAnalogChannelName(n, buffer)
                 Dim channelName As String = buffer.ToString()

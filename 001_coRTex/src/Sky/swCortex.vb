@@ -688,7 +688,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swImport_C3D_SetAnalogChannelGain(ByVal iChannel As Integer, ByVal iGain As swCortex.AnalogChannelGain) As Integer
         ' Channel index 0–319. The limit 320 matches swContext_GetMaxNumberOfAnalogChannels.
-        If (iChannel < 0) OrElse (iChannel >= 320) Then
+        If (iChannel < 0) OrElse (iChannel >= MAX_ANA_CHANNELS) Then
             Return -1
         End If
         Dim importData As DataTypes.structC3DImportData = My.Forms.C3DImportDialog.ImportData
@@ -1126,7 +1126,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Function swContext_GetMaxNumberOfAnalogChannels() As Integer
         ' Fixed at 320, the same channel limit that swImport_C3D_SetAnalogChannelGain enforces.
-        Return 320
+        Return MAX_ANA_CHANNELS
     End Function
 
     'DEPRECATED
