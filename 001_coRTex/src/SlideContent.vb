@@ -499,13 +499,13 @@ Friend Class SlideContent
     Private Sub ReadCSVString(Of T)(ByVal reader As coRTex.ConfigFileReader, ByVal valueName As String, ByVal list As List(Of T), ByVal converter As Converter(Of String, T), Optional ByVal bAllowEmpties As Boolean = False)
         list.Clear()
 
-        Dim item As String = reader.ReadValue(valueName, "")
+        Dim csvValue As String = reader.ReadValue(valueName, "")
         ' Items are split on every comma with no escaping. A value that itself contains a comma
         ' reads back as several items.
-        Dim groupOfItems() As String = item.Split(","c)
-        For Each indicalItem As String In groupOfItems
-            If bAllowEmpties OrElse indicalItem.Length > 0 Then
-                list.Add(converter.Invoke(indicalItem))
+        Dim groupOfItems() As String = csvValue.Split(","c)
+        For Each csvItem As String In groupOfItems
+            If bAllowEmpties OrElse csvItem.Length > 0 Then
+                list.Add(converter.Invoke(csvItem))
             End If
         Next
     End Sub
