@@ -202,19 +202,19 @@ Friend Class SlideView : Inherits MyUserControl
 		Dim index As Integer
 		Dim slide As Slide
 		If m_SlideList.Count >= 1 Then
-			Dim yZero As Integer
-			yZero = SlideFrame.PointToClient(loc).Y
+			Dim yClick As Integer
+			yClick = SlideFrame.PointToClient(loc).Y
 
 			index = -1
 			Dim y As Integer = Y_SLIDE_MARGIN
 			For i As Integer = 0 To m_SlideList.Count - 1
 				slide = m_SlideList.Item(i)
-				Dim thumbnailHeight As Integer = y + slide.GetThumbnail().Height
-				If y <= yZero AndAlso yZero <= thumbnailHeight Then
+				Dim thumbnailBottom As Integer = y + slide.GetThumbnail().Height
+				If y <= yClick AndAlso yClick <= thumbnailBottom Then
 					index = i
 					Exit For
 				End If
-				y = thumbnailHeight + Y_SLIDE_MARGIN
+				y = thumbnailBottom + Y_SLIDE_MARGIN
 			Next i
 			Return index
 		Else
