@@ -15,55 +15,31 @@ Public Class SmartFormColorManager
         If ctl.Name = "ctlLiveModeDashBoard" Then
             ColorLiveModeDashBoard(ctl)
         ElseIf TypeOf ctl Is DataGridView Then
-            Dim DataGridViewCtl As DataGridView
-            DataGridViewCtl = TryCast(ctl, DataGridView)
-            ColorDataGridView(DataGridViewCtl)
+            ColorDataGridView(TryCast(ctl, DataGridView))
         ElseIf TypeOf ctl Is Button Then
-            Dim buttonCtl As Button
-            buttonCtl = TryCast(ctl, Button)
-            ColorButton(buttonCtl)
+            ColorButton(TryCast(ctl, Button))
         ElseIf TypeOf ctl Is GroupBox Then
-            Dim grpBxCtl As GroupBox
-            grpBxCtl = TryCast(ctl, GroupBox)
-            ColorGroupBox(grpBxCtl)
+            ColorGroupBox(TryCast(ctl, GroupBox))
         ElseIf TypeOf ctl Is CheckBox Then
-            Dim checkBoxCtl As CheckBox
-            checkBoxCtl = TryCast(ctl, CheckBox)
-            ColorCheckbox(checkBoxCtl)
+            ColorCheckbox(TryCast(ctl, CheckBox))
         ElseIf TypeOf (ctl) Is DevComponents.DotNetBar.TabControl Then
-            Dim devCompTabCtl As DevComponents.DotNetBar.TabControl
-            devCompTabCtl = TryCast(ctl, DevComponents.DotNetBar.TabControl)
-            ColorDevCompTabControl(devCompTabCtl)
+            ColorDevCompTabControl(TryCast(ctl, DevComponents.DotNetBar.TabControl))
         ElseIf TypeOf ctl Is TabControl Then
-            Dim tabCtl As TabControl
-            tabCtl = TryCast(ctl, TabControl)
-            ColorTabControl(tabCtl)
+            ColorTabControl(TryCast(ctl, TabControl))
         ElseIf TypeOf (ctl) Is DevComponents.DotNetBar.PanelEx Then
-            Dim pnlEx As DevComponents.DotNetBar.PanelEx
-            pnlEx = TryCast(ctl, DevComponents.DotNetBar.PanelEx)
-            ColorPanelEx(pnlEx)
+            ColorPanelEx(TryCast(ctl, DevComponents.DotNetBar.PanelEx))
         ElseIf TypeOf ctl Is Label Then
-            Dim labelCtl As Label
-            labelCtl = TryCast(ctl, Label)
-            ColorLabel(labelCtl)
+            ColorLabel(TryCast(ctl, Label))
         ElseIf TypeOf ctl Is ToolStripPanel Then
-            Dim toolStripPanel As ToolStripPanel
-            toolStripPanel = TryCast(ctl, ToolStripPanel)
-            ColorToolStripPanel(toolStripPanel)
+            ColorToolStripPanel(TryCast(ctl, ToolStripPanel))
         ElseIf TypeOf ctl Is ToolStrip Then
-            Dim toolStripCtl As ToolStrip
-            toolStripCtl = TryCast(ctl, ToolStrip)
-            ColorToolStrip(toolStripCtl)
+            ColorToolStrip(TryCast(ctl, ToolStrip))
         ElseIf TypeOf ctl Is TableLayoutPanel Then
-            Dim tblLayoutPanel As TableLayoutPanel
-            tblLayoutPanel = TryCast(ctl, TableLayoutPanel)
-            ColorTableLayoutPanel(tblLayoutPanel)
+            ColorTableLayoutPanel(TryCast(ctl, TableLayoutPanel))
         ElseIf TypeOf ctl Is DevComponents.DotNetBar.Controls.DataGridViewX Then
             ctl.ForeColor = DarkModePrimaryTextColor
         ElseIf TypeOf (ctl) Is CheckBoxX Then
-            Dim chkBX As CheckBoxX
-            chkBX = TryCast(ctl, CheckBoxX)
-            ColorCheckBoxX(chkBX)
+            ColorCheckBoxX(TryCast(ctl, CheckBoxX))
         Else
             ColorControl(ctl)
         End If
