@@ -516,7 +516,7 @@ Friend Class SnapToVMform
 
     Public Function Image_MouseDown(ByVal e As MouseEventInfo) As Boolean
         Dim iTrack As Integer
-        Dim iret As Integer
+        Dim iSelectedIndex As Integer
         Dim iType As Integer
         Dim ithMarkerType(8) As Integer
 
@@ -536,19 +536,19 @@ Friend Class SnapToVMform
             Image_MouseDown = True
 
             iType = MainDisplay_PickNearestOfThese(e.X, e.Y, ithMarkerType)
-            iret = MainDisplay_GetSelectedIndex()
+            iSelectedIndex = MainDisplay_GetSelectedIndex()
             If iType = 1 Then
                 ' A tracking marker outside the named range, or the marker being joined itself, is
                 ' refused with a beep, but the click still counts as handled.
-                If iret < 0 Or iret >= nNamedMarkers Or iret = iMarkerToJoin Then
+                If iSelectedIndex < 0 Or iSelectedIndex >= nNamedMarkers Or iSelectedIndex = iMarkerToJoin Then
                     Beep()
                     Exit Function
                 End If
-                iTrack = iret 'Tracking markers are not numbered with prefix offset
+                iTrack = iSelectedIndex 'Tracking markers are not numbered with prefix offset
             ElseIf iType = 2 Then
                 ' Virtual markers follow the named markers in one index space; with 40 named
                 ' markers, virtual marker 3 becomes 43.
-                iTrack = nNamedMarkers + iret   'Prefix offset for virtual markers
+                iTrack = nNamedMarkers + iSelectedIndex   'Prefix offset for virtual markers
             Else
                 Beep()
                 Exit Function
