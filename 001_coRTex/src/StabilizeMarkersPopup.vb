@@ -48,9 +48,9 @@ Partial Friend Class StabilizeMarkersPopup
     Private Sub btnStabilize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStabilize.Click
 
         ' Combo positions equal segment indices because items are added in order from 0 to N-1.
-        Dim iSegName As Integer = cbSegments.SelectedIndex
+        Dim iSegment As Integer = cbSegments.SelectedIndex
 
-        If iSegName = -1 Then
+        If iSegment = -1 Then
             MsgBox("Select a segment to stabilize with respect to")
             Exit Sub
         End If
@@ -62,7 +62,7 @@ Partial Friend Class StabilizeMarkersPopup
 
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' Only a status of 0 counts as success.
-        Dim Status As Integer = Post_StabalizeSelectedMarkers(iSegName)
+        Dim Status As Integer = Post_StabalizeSelectedMarkers(iSegment)
         Windows.Forms.Cursor.Current = Cursors.Default
 
         If Status = 0 Then
