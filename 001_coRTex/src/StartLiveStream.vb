@@ -352,7 +352,7 @@ Friend Class StartLiveStream
     ''' Each time the dialog becomes visible, old definitions and graphs are cleared and the
     ''' sequence resumes from the current m_iStage.
     ''' </summary>
-    Private Sub StartCamTrak_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub StartLiveStream_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then
             '################################################################################
             '### Get rid of old definitions, variables, user graphs
