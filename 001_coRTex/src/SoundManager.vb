@@ -104,11 +104,11 @@ Friend Class SoundManager
                 If sValue(2) <> "" Then
                     ' Parsed with the current culture, the same culture ToString used when
                     ' writing. A non-numeric value throws here.
-                    BioFeedMedia_SetBaseVolume(sound, CType(sValue(2).ToString, Single))
+                    BioFeedMedia_SetBaseVolume(sound, CType(sValue(2), Single))
                 End If
 
                 If sValue(3) <> "" Then
-                    BioFeedMedia_SetBasePitch(sound, CType(sValue(3).ToString, Single))
+                    BioFeedMedia_SetBasePitch(sound, CType(sValue(3), Single))
                 End If
             End If
 
