@@ -134,7 +134,6 @@ Friend Class SoundManager
         sounds = BioFeedMedia_GetNumberOfSounds()
 
         For i = 0 To sounds - 1
-            Dim sValue(1) As String
 
             group = "Sound-" + i.ToString
 
@@ -301,9 +300,7 @@ Friend Class SoundManager
         End If
         ' The proposed name is the last path segment minus ".wav". String.Replace is
         ' case-sensitive, so ".WAV" stays in the name.
-        Dim sPropose As String = InputBox("Enter a name for your new sound:", "Create a new sound", sFile(sFile.Length - 1).Replace(".wav", ""))
-
-        TextBoxRefName.Text = sPropose
+        TextBoxRefName.Text = InputBox("Enter a name for your new sound:", "Create a new sound", sFile(sFile.Length - 1).Replace(".wav", ""))
 
         SelectedWavSound = BioFeedMedia_MakeSound(TextBoxRefName.Text, TextBoxWavFile.Text)
 
