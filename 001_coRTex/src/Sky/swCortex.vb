@@ -5323,17 +5323,17 @@ Partial Public Class swCortex
 
 #Region "System info"
     Public Function swSystem_GetUserFilesDir() As String
-        Dim bb As New System.Text.StringBuilder(MAX_PATH)
+        Dim sbDir As New System.Text.StringBuilder(MAX_PATH)
         ' 260 characters matches the Windows MAX_PATH length.
-        GetUserFilesDir(bb)
-        Return bb.ToString()
+        GetUserFilesDir(sbDir)
+        Return sbDir.ToString()
     End Function
 
     Public Function swSystem_GetMySkyScriptsDir() As String
-        Dim bb As New System.Text.StringBuilder(MAX_PATH)
+        Dim sbDir As New System.Text.StringBuilder(MAX_PATH)
         ' Same 260-character buffer as for the user files directory.
-        GetMySkyScriptsDir(bb)
-        Return bb.ToString()
+        GetMySkyScriptsDir(sbDir)
+        Return sbDir.ToString()
     End Function
 #End Region
 
