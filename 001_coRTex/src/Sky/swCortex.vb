@@ -2344,8 +2344,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Function swModel_SetLinkExtraStretch(ByVal iLink As Integer, ByVal fFudgeFactor As Single) As Integer
         If (InvalidUserInput(iLink, Model_GetNumberOfLinks(), "swModel_SetLinkExtraStretch") = False) Then
-            Dim iRet As Object
-            iRet = Model_SetLinkFudgeFactor(iLink, fFudgeFactor)
+            Call Model_SetLinkFudgeFactor(iLink, fFudgeFactor)
         Else
             Return (-1)
         End If
