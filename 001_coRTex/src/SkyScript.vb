@@ -625,7 +625,6 @@ Partial Friend Class SkyScript
         Dim strCode As String = ""
         Dim alternatescriptname As String
         Dim strRealFile As String = strFile
-        Dim ipos As Integer = 0
         Try
             ' Search order: the name as given, then the folder set by SetScriptDirectory, then the
             ' global Sky folder, then the network Sky folder. The network path is taken without an
@@ -955,7 +954,6 @@ Partial Friend Class SkyScript
 
     Private Function CleanupErrorDetail(ByVal strErrorDetail As Collections.Specialized.StringCollection) As String
         Dim strDetailOut As String
-        Dim strFunctionLine As String
         Dim strLastFilename As String
         Dim strErrorDetailLine As String
         Dim bLineOne As Boolean

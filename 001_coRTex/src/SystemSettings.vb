@@ -350,7 +350,6 @@ Friend Class SystemSettings
         End If
         Dim itemText As String = IPAddressCombo.Items.Item(e.Index).ToString()
         Dim itemBrush As SolidBrush = New SolidBrush(Color.Black)
-        Dim itemColor As Color = New Color()
         Dim selText As String = ""
         If m_Me.IPAddressCombo.SelectedIndex = -1 Then
             selText = m_Me.IPAddressCombo.SelectedText
