@@ -110,11 +110,11 @@ Friend Class SegmentDef
     Public Overrides ReadOnly Property TypeId() As Integer
         Get
             ' This must stay equal to the value IsType accepts.
-            Return 4
+            Return EditorTypes.Segment
         End Get
     End Property           'segment id
     Public Overrides Function IsType(ByVal iType As Integer) As Boolean
-        Return iType = 4
+        Return iType = EditorTypes.Segment
     End Function
 
     ''' ----------------------------------------------------------------------------
@@ -775,12 +775,10 @@ Friend Class EllipsisAttachment
     '''
     Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
         'The 'value' is the value of the attachment cell double-click upon.
-        Dim instance As Object
-        instance = context.Instance
         Dim segdef As SegmentDef
         ' Attachments is not mergable, so the grid shows it only for a single selected object. The
         ' instance is then one SegmentDef, which is what DirectCast needs here.
-        segdef = DirectCast(instance, SegmentDef)
+        segdef = DirectCast(context.Instance, SegmentDef)
 
         MainForm.TakeFocus() ' to force any tracker changes to be made before displaying and graphing the form.
 
@@ -806,19 +804,17 @@ Friend Class SegmentDefConverter
         ' SegmentDefs on each call. For example, with 3 segments it has length 4: slot 0 holds the
         ' global entry (-1), and slots 1 to 3 hold segments 0 to 2.
         Static aoDefList(0) As SegmentDef
-        Dim iNumSkeleton As Integer
-        Dim sbNameSpace As StringBuilder
+        Dim iNumSegments As Integer
         Dim n As Integer
-        sbNameSpace = New StringBuilder(128)
-        iNumSkeleton = ModelControl_GetNumberOfSegments()
-        ' ReDim aoDefList(iNumSkeleton) gives an upper bound of iNumSkeleton, so its length is
-        ' iNumSkeleton + 1. That is why the check compares against iNumSkeleton + 1.
-        If aoDefList.GetLength(0) <> iNumSkeleton + 1 Then
-            ReDim aoDefList(iNumSkeleton)
+        iNumSegments = ModelControl_GetNumberOfSegments()
+        ' ReDim aoDefList(iNumSegments) gives an upper bound of iNumSegments, so its length is
+        ' iNumSegments + 1. That is why the check compares against iNumSegments + 1.
+        If aoDefList.GetLength(0) <> iNumSegments + 1 Then
+            ReDim aoDefList(iNumSegments)
             aoDefList(0) = New SegmentDef(-1)
         End If
         ' Slot n holds zero-based segment n - 1, because slot 0 is taken by the global entry.
-        For n = 1 To iNumSkeleton
+        For n = 1 To iNumSegments
             aoDefList(n) = New SegmentDef(n - 1)
         Next n
         GetStandardValues = New StandardValuesCollection(aoDefList)

@@ -73,7 +73,7 @@ Friend Class SelectFramesControl
     End Sub
 
     Public Sub UnselectAll()
-        For index As Integer = 0 To 4
+        For index As Integer = 0 To NUMSELBUTTONS - 1
             m_SelectFrames(index).Checked = False
         Next
 
@@ -88,7 +88,7 @@ Friend Class SelectFramesControl
         Try
 
             'first unCheck everything
-            For i As Integer = 0 To 4
+            For i As Integer = 0 To NUMSELBUTTONS - 1
                 ' Unchecking raises CheckedChanged too, but each handler exits at once when its
                 ' button is not checked.
                 m_SelectFrames(i).Checked = False
@@ -127,11 +127,11 @@ Friend Class SelectFramesControl
             End Select
 
             MainForm.ctlPostProcessDashBoard.RefreshMe(False)
-            MainForm.RedrawGraphics(4, 0)
-            MainForm.RedrawGraphics(3, 0)
-            MainForm.RedrawGraphics(9, 0)
-            MainForm.RedrawGraphics(10, 0)
-            MainForm.RedrawGraphics(15, 0)
+            MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
+            MainForm.RedrawGraphics(TYPE_3D, 0)
+            MainForm.RedrawGraphics(TYPE_KINETICS_GRAPHS, 0)
+            MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
+            MainForm.RedrawGraphics(TYPE_ADD_GRAPHS, 0)
 
         Catch ex As Exception
 

@@ -29,11 +29,10 @@ Partial Friend Class SkyForm
 		End If
 
 		Dim objSkyScript As New SkyScript("VBScript")
-		Dim iOK As Integer = 0
 		'locate the File
 		Dim strPath As String = FindScript(strFile, Nothing)
 		' Buffer sized to 260 characters, the Windows MAX_PATH, for the native directory call.
-		Dim strNewPath As New Text.StringBuilder(260)
+		Dim strNewPath As New Text.StringBuilder(MAX_PATH)
 
 		If StrLen(strPath) = 0 Then
 			Message("Cannot find script " & strFile & " to compile.")
@@ -62,7 +61,6 @@ Partial Friend Class SkyForm
 						Message(objSkyScript.DeprecationWarnings)
 					End If
 
-					iOK = 1
 				Catch ex As Exception
 					Message("Unable To compile script: " & strFile)
 					Message(objSkyScript.ScriptError)
@@ -379,8 +377,8 @@ Partial Friend Class SkyForm
 			' sets it. Path nodes (SelectedImageIndex 1) cannot be dragged.
 			If TypeOf (m_DragStartedBy) Is TreeView Then
 				If e.Button = System.Windows.Forms.MouseButtons.Left Then
-					Dim dragNode As TreeView = m_DragStartedBy
-					Dim selNode As TreeNode = dragNode.SelectedNode
+					Dim dragTree As TreeView = m_DragStartedBy
+					Dim selNode As TreeNode = dragTree.SelectedNode
 					If selNode Is Nothing Then
 						Exit Sub
 					End If
@@ -394,7 +392,7 @@ Partial Friend Class SkyForm
 					Dim dataObj As New DataObject("TreeNode", selNode)
 
 					' Drag node.
-					dragNode.DoDragDrop(dataObj, DragDropEffects.All)
+					dragTree.DoDragDrop(dataObj, DragDropEffects.All)
 				End If
 			End If
 		End If
@@ -429,9 +427,8 @@ Partial Friend Class SkyForm
 
 				Dim dragSrc As TreeView = ScriptTreeContextMenu.Tag
 				Dim strSourceTree As String = dragSrc.Tag.ToString
-				Dim bSameTrees As Boolean = IIf(dropTarget Is dragSrc, True, False)
+				Dim bSameTrees As Boolean = dropTarget Is dragSrc
 
-				Dim filInfo As FileInfo = Nothing
 				Dim strDestFile As String = ""
 				' Target folder rules: empty space drops into the tree's root folder (its Tag). A
 				' path node takes the file inside it. A file node drops into its parent's folder,

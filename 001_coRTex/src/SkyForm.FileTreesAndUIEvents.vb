@@ -31,7 +31,7 @@ Partial Friend Class SkyForm
         Dim fiNode As TreeNode
         ' Option Compare Text makes this and the folder-name tests below case-insensitive. Only
         ' the top-level global folder matches, so recursive calls for its subfolders get False.
-        Dim bIsGlobal As Boolean = CBool(IIf(path = m_strGlobalSkyFolder, True, False))
+        Dim bIsGlobal As Boolean = path = m_strGlobalSkyFolder
 
         ' A missing folder empties the collection. In a recursive call, this clears the children
         ' of a subfolder that has vanished.
@@ -146,7 +146,7 @@ Partial Friend Class SkyForm
 
         ConfigureEditorReadonly()
 
-        UpdateLoadedDocuemntsForFileSystemChange()
+        UpdateLoadedDocumentsForFileSystemChange()
     End Sub
 
     Private Sub FileSystemWatcher_Global_Notified(sender As Object, e As FileSystemEventArgs) Handles _
@@ -155,7 +155,7 @@ Partial Friend Class SkyForm
         HighlightSkyList()
 
         ConfigureEditorReadonly()
-        UpdateLoadedDocuemntsForFileSystemChange()
+        UpdateLoadedDocumentsForFileSystemChange()
     End Sub
 
     Private Sub FileSystemWatcher_Network_Notified(sender As Object, e As FileSystemEventArgs) Handles _
@@ -164,10 +164,10 @@ Partial Friend Class SkyForm
         HighlightSkyList()
 
         ConfigureEditorReadonly()
-        UpdateLoadedDocuemntsForFileSystemChange()
+        UpdateLoadedDocumentsForFileSystemChange()
     End Sub
 
-    Private Sub UpdateLoadedDocuemntsForFileSystemChange()
+    Private Sub UpdateLoadedDocumentsForFileSystemChange()
         Dim i As Integer, sPath As String
         Dim numScripts As Integer
         Dim bRemoved As Boolean = False
@@ -284,7 +284,6 @@ Partial Friend Class SkyForm
     End Sub
 
     Private Sub NewFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewFolderToolStripMenuItem.Click
-        Dim dir As DirectoryInfo = Nothing
         Dim fi As FileInfo = Nothing
         Dim strNewDir As String
         Dim inode As TreeNode
@@ -415,7 +414,7 @@ Partial Friend Class SkyForm
         OutputText.Clear()
     End Sub
 
-    Private Sub SkyFilesNetworkTreeView_DragLeave(sender As Object, e As EventArgs) Handles SkyFilesTreeView.DragLeave, SkyFilesGlobalTreeView.DragLeave, SkyFilesNetworkTreeView.DragLeave
+    Private Sub TreeView_DragLeave(sender As Object, e As EventArgs) Handles SkyFilesTreeView.DragLeave, SkyFilesGlobalTreeView.DragLeave, SkyFilesNetworkTreeView.DragLeave
         m_DragEntered = False
     End Sub
 
@@ -626,7 +625,6 @@ Partial Friend Class SkyForm
     Private Sub m_DocumentTabs_SelectedTabChanged(sender As Object, e As DevComponents.DotNetBar.TabStripTabChangedEventArgs) Handles m_DocumentTabs.SelectedTabChanged
         Dim syntaxEditor As SkyEditor = GetSelectedEditor()
         If syntaxEditor Is Nothing Then Return
-        Dim loadName As String = syntaxEditor.LoadedFileName
 
         'updating the selection in the launch pad is a little tricky. We need to see if we can find the needed item...
         SkyFilesTreeView.SelectedNode = Nothing
@@ -677,23 +675,23 @@ Partial Friend Class SkyForm
     Private Sub RefreshTab(Tab As DevComponents.DotNetBar.TabItem)
         Dim syntaxEditor As SkyEditor = CType(Tab.AttachedControl, SkyEditor)
         Dim sPath As String = syntaxEditor.LoadedFileName
-        Dim sShort As String = sPath
-        If StrLen(sShort) = 0 Then
+        Dim sFullPath As String = sPath
+        If StrLen(sFullPath) = 0 Then
             Tab.Image = Nothing
             Tab.Text = "<untitled>"
         Else
-            sShort = MakeAbsolute(RemovePathSymbols(sPath))
+            sFullPath = MakeAbsolute(RemovePathSymbols(sPath))
             ' The network folder is tested before the global one, so a file under both gets the
             ' star icon. StartsWith here is case-sensitive.
-            If (StrLen(m_strNetworkSkyFolder) > 0) AndAlso sShort.StartsWith(m_strNetworkSkyFolder) Then
+            If (StrLen(m_strNetworkSkyFolder) > 0) AndAlso sFullPath.StartsWith(m_strNetworkSkyFolder) Then
                 Tab.Image = My.Resources.star16
-                Tab.Text = MakeRelativeTo(sShort, m_strNetworkSkyFolder)
-            ElseIf (StrLen(m_strGlobalSkyFolder) > 0) AndAlso sShort.StartsWith(m_strGlobalSkyFolder) Then
+                Tab.Text = MakeRelativeTo(sFullPath, m_strNetworkSkyFolder)
+            ElseIf (StrLen(m_strGlobalSkyFolder) > 0) AndAlso sFullPath.StartsWith(m_strGlobalSkyFolder) Then
                 Tab.Image = My.Resources.globe16
-                Tab.Text = MakeRelativeTo(sShort, m_strGlobalSkyFolder)
+                Tab.Text = MakeRelativeTo(sFullPath, m_strGlobalSkyFolder)
             Else
                 Tab.Image = Nothing
-                Tab.Text = MakeRelative(sShort)
+                Tab.Text = MakeRelative(sFullPath)
             End If
         End If
     End Sub

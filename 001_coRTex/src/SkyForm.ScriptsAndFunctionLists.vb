@@ -15,17 +15,17 @@ Partial Friend Class SkyForm
     ''' </summary>
     Private Sub AssignFunctionToTreeNode(sName As String)
         Dim bIsMember As Boolean = False
-        Dim iNode As Integer
-        Dim sNodeName As String
+        Dim iSearchLength As Integer
+        Dim sSearchString As String
         Dim NodeMaster As TreeNode
         Dim NewNode As TreeNode
         For i As Integer = 0 To NodeMasters.Length - 1
-            sNodeName = NodeMasters(i).FunctionSearchString
-            iNode = sNodeName.Length
+            sSearchString = NodeMasters(i).FunctionSearchString
+            iSearchLength = sSearchString.Length
             ' A search string longer than the name skips this category, which also keeps the
             ' Substring calls below in range. NOWHERE and NOT_AT_START therefore never match a
             ' name shorter than their search string.
-            If iNode > sName.Length Then Continue For
+            If iSearchLength > sName.Length Then Continue For
 
             Select Case NodeMasters(i).Condition
 
@@ -34,14 +34,14 @@ Partial Friend Class SkyForm
                     Exit Select
 
                 Case SearchCondition.END_OF_NAME
-                    ' Compares the last iNode characters. For example, the search string "Data" (4
+                    ' Compares the last iSearchLength characters. For example, the search string "Data" (4
                     ' characters) and the name "GetData" (7 characters) give Substring(3, 4) =
                     ' "data", which matches.
-                    If sName.ToLower.Substring(sName.Length - iNode, iNode) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
+                    If sName.ToLower.Substring(sName.Length - iSearchLength, iSearchLength) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
                     Exit Select
 
                 Case SearchCondition.NOT_AT_START
-                    If sName.ToLower.Substring(0, iNode) <> NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
+                    If sName.ToLower.Substring(0, iSearchLength) <> NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
                     Exit Select
 
                 Case SearchCondition.NOWHERE
@@ -49,7 +49,7 @@ Partial Friend Class SkyForm
                     Exit Select
 
                 Case SearchCondition.START_OF_NAME
-                    If sName.ToLower.Substring(0, iNode) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
+                    If sName.ToLower.Substring(0, iSearchLength) = NodeMasters(i).FunctionSearchString.ToLower Then bIsMember = True
                     Exit Select
             End Select
 
@@ -376,19 +376,19 @@ Partial Friend Class SkyForm
             ' The filter is a case-insensitive substring match. An empty filter shows every
             ' function.
             Dim Filter As String = cbSkyFunctionFilter.Text.ToLower
-            Dim PluginFunctionsList As TreeNode = New TreeNode("Plugin Functions")
-            PluginFunctionsList.Name = "Plugin Functions"
+            Dim PluginFunctionsNode As TreeNode = New TreeNode("Plugin Functions")
+            PluginFunctionsNode.Name = "Plugin Functions"
             For Each strFunction As String In m_PluginFunctionList
                 If strFunction.ToLower.Contains(Filter) Then 'If the filter will allow this node
                     Dim Node = New TreeNode(strFunction)
                     Node.Name = strFunction
-                    PluginFunctionsList.Nodes.Add(Node)
+                    PluginFunctionsNode.Nodes.Add(Node)
                 End If
             Next
 
             ' The plugin category is only shown when at least one plugin function passes the
             ' filter.
-            If PluginFunctionsList.Nodes.Count > 0 Then TreeViewSkyFunctions.Nodes.Add(PluginFunctionsList)
+            If PluginFunctionsNode.Nodes.Count > 0 Then TreeViewSkyFunctions.Nodes.Add(PluginFunctionsNode)
 
             ' Every category node is created even when it stays empty, so that
             ' AssignFunctionToTreeNode can find it. "Other Functions" is added after them and so
@@ -405,7 +405,7 @@ Partial Friend Class SkyForm
             Others.Name = "Other Functions"
             TreeViewSkyFunctions.Nodes.Add(Others)
 
-            Dim iShown As Integer = PluginFunctionsList.Nodes.Count
+            Dim iShown As Integer = PluginFunctionsNode.Nodes.Count
             For Each strFunction As String In m_SkyFunctionList
                 If strFunction.ToLower.Contains(Filter) Then 'If the filter will allow this node
                     AssignFunctionToTreeNode(strFunction)
@@ -570,14 +570,12 @@ Partial Friend Class SkyForm
 
             If Editor.LoadedFileName IsNot Nothing Then
                 ' Set the parent folder of the current script as the current directory for the script
-                Dim filePath As New StringBuilder(260)
+                Dim filePath As New StringBuilder(MAX_PATH)
                 Filename_GetDirectory(Editor.LoadedFileName, filePath)
                 m_objScriptCtl.SetScriptDirectory(filePath.ToString())
             End If
 
-            Dim ScriptText As String = Editor.ScriptCode
-
-            m_objScriptCtl.AddCode(ScriptText, Editor.LoadedFileName)
+            m_objScriptCtl.AddCode(Editor.ScriptCode, Editor.LoadedFileName)
             m_objScriptCtl.Run("", Nothing)
 
             ' The control is reset after reporting, so a stale error or warning is not shown again
@@ -620,7 +618,7 @@ Partial Friend Class SkyForm
             If IsNothing(strFileName) Then Return Nothing
 
             Dim strPath As String
-            Dim builder As New StringBuilder(260)
+            Dim builder As New StringBuilder(MAX_PATH)
             Filename_RemovePathSymbols(strFileName, builder)
             strPath = builder.ToString()
             If Not File.Exists(strPath) Then 'If the path is not valid

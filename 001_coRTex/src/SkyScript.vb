@@ -156,8 +156,6 @@ Partial Friend Class SkyScript
         SkyCodeTypeDeclaration.Members.Insert(1, SkyEntryPointMethod)
         SkyCodeTypeDeclaration.Members.Add(SkyCreateObjectsMethod)
 
-        Dim v As New System.CodeDom.CodeMemberField
-
     End Sub
 
     Private Sub AddPreamble()
@@ -230,8 +228,7 @@ Partial Friend Class SkyScript
             SkyCompilerParameters.GenerateExecutable = False
             ' The host executable is referenced so that generated code can use types defined in
             ' the host application.
-            Dim cur As String = Application.ExecutablePath
-            SkyCompilerParameters.ReferencedAssemblies.Add(cur)
+            SkyCompilerParameters.ReferencedAssemblies.Add(Application.ExecutablePath)
             AddDotNetReferences(SkyCompilerParameters)
             AddPluginReferences(SkyCompilerParameters)
             AddImportReferences(SkyCompilerParameters)
@@ -330,9 +327,9 @@ Partial Friend Class SkyScript
                     ' script name and line. Example: the block "(40) : error BC30451: ...", "y = x
                     ' '__MacSkyLine Foo.sky 3", "~~~" becomes "Foo.sky(3) : error BC30451: ...",
                     ' "y = x ", "~~~".
-                    Dim sERor As String = lines(0).Substring(ipos)
-                    sERor = scriptname & "(" & linenum & ")" & sERor
-                    writer.WriteLine(sERor)
+                    Dim sError As String = lines(0).Substring(ipos)
+                    sError = scriptname & "(" & linenum & ")" & sError
+                    writer.WriteLine(sError)
                 End If
                 For i As Integer = 1 To lines.Count - 1
                     Dim l As String = lines(i)
@@ -506,7 +503,7 @@ Partial Friend Class SkyScript
                 ' source keep it, and that is how CleanupScriptError maps errors back. i is the
                 ' 1-based line in this file, so the third line of Foo.sky gets "'__MacSkyLine
                 ' Foo.sky 3".
-                If ShouldAddMeteData(strLine) Then
+                If ShouldAddMetaData(strLine) Then
                     strLine = strLine & MAC_ERR_LINE_COMMENT & strFileShort & " " & i
                 End If
                 strLine = ExtractNamespaceRefs(strLine)
@@ -524,7 +521,7 @@ Partial Friend Class SkyScript
         End Try
     End Function
 
-    Private Function ShouldAddMeteData(ByVal strLine As String) As Boolean
+    Private Function ShouldAddMetaData(ByVal strLine As String) As Boolean
         ' Include and Imports lines are consumed by ExtractIncludes and ExtractNamespaceRefs, and
         ' a marker there would become part of the file or namespace name. A line ending in "_"
         ' continues onto the next line, and a comment after the continuation character does not
@@ -548,12 +545,10 @@ Partial Friend Class SkyScript
             If strCode.StartsWith("Imports") Then
                 strCodeNew = strCode.Replace("Imports ", "")
                 SkyNamespace.Imports.Add(New CodeDom.CodeNamespaceImport(strCodeNew))
-                Dim s2 As String
-                s2 = strCodeNew
                 ' Only BioFeedMedia gets an assembly reference. Any other imported namespace must
                 ' live in an assembly SetCompilerParameters already references. strImportsList
                 ' keeps its entries until Reset and is read on every compile.
-                If s2 = "BioFeedMedia" Then
+                If strCodeNew = "BioFeedMedia" Then
                     ReDim Preserve strImportsList(strImportsList.Length)
                     strImportsList(strImportsList.Length - 1) = My.Application.Info.DirectoryPath & "\\BioFeedMedia.dll"
                 Else
@@ -630,7 +625,6 @@ Partial Friend Class SkyScript
         Dim strCode As String = ""
         Dim alternatescriptname As String
         Dim strRealFile As String = strFile
-        Dim ipos As Integer = 0
         Try
             ' Search order: the name as given, then the folder set by SetScriptDirectory, then the
             ' global Sky folder, then the network Sky folder. The network path is taken without an
@@ -818,8 +812,7 @@ Partial Friend Class SkyScript
                     sCodeLine = m.Name & " =  " & objName & "." & m.Name & "("
                 End If
                 mm.Name = m.Name
-                Dim orgm As Reflection.MethodInfo = m
-                Dim pis() As Reflection.ParameterInfo = orgm.GetParameters()
+                Dim pis() As Reflection.ParameterInfo = m.GetParameters()
                 For Each pram As Reflection.ParameterInfo In pis
                     bHasParams = True
                     Dim par As CodeDom.CodeParameterDeclarationExpression
@@ -854,7 +847,7 @@ Partial Friend Class SkyScript
                 Dim rettype As New CodeDom.CodeTypeReference(m.ReturnType.FullName)
 
                 'Map the reflected attributes back to CodeDom attributes
-                mm.Attributes = ReflectionAttribToCodeCOMAttrib(m.Attributes)
+                mm.Attributes = ReflectionAttribToCodeDomAttrib(m.Attributes)
                 mm.Attributes = (mm.Attributes And Not CodeDom.MemberAttributes.ScopeMask) Or CodeDom.MemberAttributes.Static 'All methods are going to be static
                 mm.ReturnType = rettype
                 mm.Statements.Add(csCodeSnippetStatementInstance)
@@ -881,7 +874,7 @@ Partial Friend Class SkyScript
         SkyNamespace.Types.Insert(0, sc)
     End Sub
 
-    Private Function ReflectionAttribToCodeCOMAttrib(ByVal ref As System.Reflection.MethodAttributes) As CodeDom.MemberAttributes
+    Private Function ReflectionAttribToCodeDomAttrib(ByVal ref As System.Reflection.MethodAttributes) As CodeDom.MemberAttributes
         Dim retnew As CodeDom.MemberAttributes
         If (ref And System.Reflection.MethodAttributes.Abstract) <> 0 Then
             retnew = retnew Or CodeDom.MemberAttributes.Abstract
@@ -961,7 +954,6 @@ Partial Friend Class SkyScript
 
     Private Function CleanupErrorDetail(ByVal strErrorDetail As Collections.Specialized.StringCollection) As String
         Dim strDetailOut As String
-        Dim strFunctionLine As String
         Dim strLastFilename As String
         Dim strErrorDetailLine As String
         Dim bLineOne As Boolean

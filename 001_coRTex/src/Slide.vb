@@ -118,8 +118,7 @@ Friend Class Slide
 
         Dim output As New List(Of String)
         For i As Integer = 0 To 3
-            Dim viewName As String = ViewTypeToString(m_Layout.GetPaneViewType(i), CStr(m_Layout.GetPaneViewTypeEx(i)))
-            output.Add(viewName)
+            output.Add(ViewTypeToString(m_Layout.GetPaneViewType(i), CStr(m_Layout.GetPaneViewTypeEx(i))))
         Next
 
         Return output
@@ -280,16 +279,16 @@ Friend Class Slide
                 ' Only calcium marker sets get a mod file, and SKELETON_CORTEXMEASUREMENTS sets
                 ' are excluded even when calcium.
                 If (MarkerSet_IsCalcium(set_num) <> 0 AndAlso MarkerSet_GetSkeletonType(set_num) <> ModelSkeleton.SKELETON_CORTEXMEASUREMENTS) Then
-                    Dim mstrFileName As New Text.StringBuilder(260)
+                    Dim mstrFileName As New Text.StringBuilder(MAX_PATH)
                     Call Orion_GetMarkerSetFileName(-4, set_num, mstrFileName)
                     ' Saved before the buffer is reused below, so the solver receives the name as
                     ' Orion_GetMarkerSetFileName returned it.
-                    Dim mstrFileNameNoPath As String = mstrFileName.ToString()
+                    Dim markerSetFileName As String = mstrFileName.ToString()
 
                     Filename_GetName(mstrFileName.ToString(), mstrFileName)
                     Filename_ReplaceSuffix(mstrFileName, "mod")
                     Dim modFileName As String = PackAndGoFolder & System.IO.Path.DirectorySeparatorChar & mstrFileName.ToString()
-                    Dim ret3 As Integer = Solver_WriteModFileFromMarkerSetFile(mstrFileNameNoPath, modFileName)
+                    Dim ret3 As Integer = Solver_WriteModFileFromMarkerSetFile(markerSetFileName, modFileName)
                     ' A failed export is logged but not added to nErrors.
                     If (ret3 = 0) Then
                         Log.LogMessage("Exported " & modFileName)
@@ -430,10 +429,9 @@ Friend Class Slide
 
     Public Function Read(ByVal reader As ConfigFileReader, ByVal iGroup As Integer) As Boolean
 
-        Dim groupName As String = reader.GetGroupName(iGroup)
         ' Option Compare Text makes this comparison case-insensitive, so a group named "slide" is
         ' accepted too. On a mismatch the group is not entered.
-        If groupName <> "Slide" Then Return False
+        If reader.GetGroupName(iGroup) <> "Slide" Then Return False
 
         reader.EnterGroup(iGroup)
 

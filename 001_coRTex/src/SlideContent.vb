@@ -71,7 +71,7 @@ Friend Class SlideContent
     ''' keeps its previous value.
     ''' </summary>
     Private Sub StoreFiles(maintainUserAdded As Boolean)
-        Dim buffer As StringBuilder = New StringBuilder(260)
+        Dim buffer As StringBuilder = New StringBuilder(MAX_PATH)
         Orion_GetCaptureFilename(-4, buffer)
         m_CaptureFile = buffer.ToString()
         ' check the file exists and if not then delete them
@@ -160,7 +160,7 @@ Friend Class SlideContent
             newPage.Title = buffer.ToString()
             ' Channel indices 0 to 319 are scanned. A channel is stored only when it is enabled
             ' and also graphed on the selected page.
-            For n As Integer = 0 To 319
+            For n As Integer = 0 To MAX_ANA_CHANNELS - 1
                 Dim bEnabled As Boolean = Analog_GetEnabled(n, 0) <> 0
                 Context_GetAnalogChannelName(n, buffer)
                 Dim channelName As String = buffer.ToString()
@@ -499,13 +499,13 @@ Friend Class SlideContent
     Private Sub ReadCSVString(Of T)(ByVal reader As coRTex.ConfigFileReader, ByVal valueName As String, ByVal list As List(Of T), ByVal converter As Converter(Of String, T), Optional ByVal bAllowEmpties As Boolean = False)
         list.Clear()
 
-        Dim item As String = reader.ReadValue(valueName, "")
+        Dim csvValue As String = reader.ReadValue(valueName, "")
         ' Items are split on every comma with no escaping. A value that itself contains a comma
         ' reads back as several items.
-        Dim groupOfItems() As String = item.Split(","c)
-        For Each indicalItem As String In groupOfItems
-            If bAllowEmpties OrElse indicalItem.Length > 0 Then
-                list.Add(converter.Invoke(indicalItem))
+        Dim groupOfItems() As String = csvValue.Split(","c)
+        For Each csvItem As String In groupOfItems
+            If bAllowEmpties OrElse csvItem.Length > 0 Then
+                list.Add(converter.Invoke(csvItem))
             End If
         Next
     End Sub

@@ -104,11 +104,11 @@ Friend Class SoundManager
                 If sValue(2) <> "" Then
                     ' Parsed with the current culture, the same culture ToString used when
                     ' writing. A non-numeric value throws here.
-                    BioFeedMedia_SetBaseVolume(sound, CType(sValue(2).ToString, Single))
+                    BioFeedMedia_SetBaseVolume(sound, CType(sValue(2), Single))
                 End If
 
                 If sValue(3) <> "" Then
-                    BioFeedMedia_SetBasePitch(sound, CType(sValue(3).ToString, Single))
+                    BioFeedMedia_SetBasePitch(sound, CType(sValue(3), Single))
                 End If
             End If
 
@@ -127,14 +127,13 @@ Friend Class SoundManager
         Dim i As Integer
         Dim sounds As Integer
         Dim sName As StringBuilder = New StringBuilder(260)
-        Dim sPath As StringBuilder = New StringBuilder(260)
+        Dim sPath As StringBuilder = New StringBuilder(MAX_PATH)
         Dim group As String
         Dim Sound As IntPtr
 
         sounds = BioFeedMedia_GetNumberOfSounds()
 
         For i = 0 To sounds - 1
-            Dim sValue(1) As String
 
             group = "Sound-" + i.ToString
 
@@ -225,7 +224,7 @@ Friend Class SoundManager
 
 
             Dim sName As StringBuilder = New StringBuilder(260)
-            Dim sPath As StringBuilder = New StringBuilder(260)
+            Dim sPath As StringBuilder = New StringBuilder(MAX_PATH)
 
             Call BioFeedMedia_GetName(SelectedWavSound, sName, sName.Capacity - 1)
             Call BioFeedMedia_GetFileName(SelectedWavSound, sPath, sPath.Capacity - 1)
@@ -301,9 +300,7 @@ Friend Class SoundManager
         End If
         ' The proposed name is the last path segment minus ".wav". String.Replace is
         ' case-sensitive, so ".WAV" stays in the name.
-        Dim sPropose As String = InputBox("Enter a name for your new sound:", "Create a new sound", sFile(sFile.Length - 1).Replace(".wav", ""))
-
-        TextBoxRefName.Text = sPropose
+        TextBoxRefName.Text = InputBox("Enter a name for your new sound:", "Create a new sound", sFile(sFile.Length - 1).Replace(".wav", ""))
 
         SelectedWavSound = BioFeedMedia_MakeSound(TextBoxRefName.Text, TextBoxWavFile.Text)
 

@@ -345,8 +345,6 @@ Friend NotInheritable Class SplashScreen
     ''' </summary>
     Public Shared Sub SessionInfo_Write()
 
-        Dim bUseAllUsersDir As Boolean = True
-
         Dim sw As System.IO.StreamWriter
         Dim fi As System.IO.FileInfo = Nothing
 
@@ -354,7 +352,7 @@ Friend NotInheritable Class SplashScreen
         fi = New System.IO.FileInfo(SessionInfoFile)
         sw = fi.CreateText()
 
-        Dim nMarkerSets As Integer
+        Dim iMarkerSet As Integer
         ' Start New Live Session is never written as the last option; the previous option is kept
         ' instead. Worked example: if the file said ResumeLiveSession and the user now starts a
         ' new session, the file still says ResumeLiveSession. m_StartupOption itself is
@@ -381,9 +379,9 @@ Friend NotInheritable Class SplashScreen
         If m_bLiveApp Then
             sw.WriteLine("LiveAppName=" + m_LiveAppName)
         Else
-            For nMarkerSets = 0 To m_nLiveSessionMarkerSets - 1
+            For iMarkerSet = 0 To m_nLiveSessionMarkerSets - 1
 
-                sw.WriteLine("LiveSessionMarkerSet=" & m_LiveSessionMarkerSets(nMarkerSets))
+                sw.WriteLine("LiveSessionMarkerSet=" & m_LiveSessionMarkerSets(iMarkerSet))
             Next
 
         End If
@@ -400,9 +398,9 @@ Friend NotInheritable Class SplashScreen
 
         sw.WriteLine("#")
         sw.WriteLine("#NewSession Option")
-        For nMarkerSets = 0 To m_nNewSessionMarkerSets - 1
+        For iMarkerSet = 0 To m_nNewSessionMarkerSets - 1
 
-            sw.WriteLine("NewSessionMarkerSet=" & m_NewSessionMarkerSets(nMarkerSets))
+            sw.WriteLine("NewSessionMarkerSet=" & m_NewSessionMarkerSets(iMarkerSet))
         Next
 
         sw.Close()
@@ -418,7 +416,7 @@ Friend NotInheritable Class SplashScreen
             ReDim m_LiveSessionMarkerSets(m_nLiveSessionMarkerSets - 1)
 
             Dim I As Integer
-            Dim out As New System.Text.StringBuilder(260)
+            Dim out As New System.Text.StringBuilder(MAX_PATH)
             For I = 0 To m_nLiveSessionMarkerSets - 1
                 EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(-3, I, out)
                 m_LiveSessionMarkerSets(I) = out.ToString
@@ -453,7 +451,7 @@ Friend NotInheritable Class SplashScreen
         Try
             m_bPostApp = False
 
-            Dim out As New System.Text.StringBuilder(260)
+            Dim out As New System.Text.StringBuilder(MAX_PATH)
             EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, out)
             m_LastLoadedCapture = out.ToString
 
@@ -474,7 +472,6 @@ Friend NotInheritable Class SplashScreen
 
             ReDim m_NewSessionMarkerSets(m_nNewSessionMarkerSets - 1)
 
-            Dim out As New System.Text.StringBuilder(260)
             Dim I As Integer
             I = 0
             For Each mf As Object In List

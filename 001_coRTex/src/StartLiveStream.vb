@@ -145,7 +145,7 @@ Friend Class StartLiveStream
     ''' again. It moves on whether or not a file was loaded.
     ''' </summary>
     Private Sub SaveSystemCal()
-        Dim SetupFile As New System.Text.StringBuilder(260)
+        Dim SetupFile As New System.Text.StringBuilder(MAX_PATH)
         Dim retCode As Integer = EVaRT_dll_Declarations.Orion_GetLoadedSetupFileName(SetupFile)
         ' A positive return means a setup file is loaded. Zero or less skips the save.
         Dim bHasSetupFile As Boolean = retCode > 0
@@ -352,7 +352,7 @@ Friend Class StartLiveStream
     ''' Each time the dialog becomes visible, old definitions and graphs are cleared and the
     ''' sequence resumes from the current m_iStage.
     ''' </summary>
-    Private Sub StartCamTrak_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub StartLiveStream_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then
             '################################################################################
             '### Get rid of old definitions, variables, user graphs

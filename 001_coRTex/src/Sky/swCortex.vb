@@ -688,7 +688,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swImport_C3D_SetAnalogChannelGain(ByVal iChannel As Integer, ByVal iGain As swCortex.AnalogChannelGain) As Integer
         ' Channel index 0–319. The limit 320 matches swContext_GetMaxNumberOfAnalogChannels.
-        If (iChannel < 0) OrElse (iChannel >= 320) Then
+        If (iChannel < 0) OrElse (iChannel >= MAX_ANA_CHANNELS) Then
             Return -1
         End If
         Dim importData As DataTypes.structC3DImportData = My.Forms.C3DImportDialog.ImportData
@@ -748,7 +748,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swSetup_GetName() As String
         ' 260 characters matches the Windows MAX_PATH length for file names.
-        Dim FileNameBuff As New System.Text.StringBuilder(260)
+        Dim FileNameBuff As New System.Text.StringBuilder(MAX_PATH)
 
         Orion_GetLoadedSetupFileName(FileNameBuff)
         Return FileNameBuff.ToString()
@@ -794,7 +794,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCapture_GetName() As String
         Dim Length As Short
-        Dim FileNameBuff As New System.Text.StringBuilder(260)
+        Dim FileNameBuff As New System.Text.StringBuilder(MAX_PATH)
 
         ' Trimmed to the length the call reports, as with the other string getters.
         Length = Orion_GetCaptureFilename(-1, FileNameBuff)
@@ -1059,7 +1059,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iIndex, _
                              Orion_GetNumberOfMarkerSets(-1), _
                              "swCapture_GetMarkersetFileName") = False) Then
-            Dim strBuff As New System.Text.StringBuilder(260)
+            Dim strBuff As New System.Text.StringBuilder(MAX_PATH)
             Call Orion_GetMarkerSetFileName(-1, iIndex, strBuff)
             Return strBuff.ToString
         End If
@@ -1126,7 +1126,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Function swContext_GetMaxNumberOfAnalogChannels() As Integer
         ' Fixed at 320, the same channel limit that swImport_C3D_SetAnalogChannelGain enforces.
-        Return 320
+        Return MAX_ANA_CHANNELS
     End Function
 
     'DEPRECATED
@@ -1715,7 +1715,7 @@ Partial Public Class swCortex
         ' Pane type 3 is reported as ThreeD_Perspective (30), because DataView has no member 3.
         ' All other types pass through unchanged, including negative model-pose values.
         nViewType = My.Forms.MainForm.GraphicsControl.GetPaneDataType(iPane)
-        If (nViewType = 3) Then
+        If (nViewType = TYPE_3D) Then
             nViewType = DataView.ThreeD_Perspective
         End If
         Return nViewType
@@ -1749,7 +1749,7 @@ Partial Public Class swCortex
         mt = GetMajorType(iDataType)
 
         ' Ignore if not Motion Data View Type
-        If (mt = 3) Then
+        If (mt = TYPE_3D) Then
             ' Set iDataType negative/positive
             iDataType = Math.Abs(iDataType)
             ' Example: a type of 31 becomes -31 when model pose is requested, and -31 becomes 31
@@ -2344,8 +2344,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Function swModel_SetLinkExtraStretch(ByVal iLink As Integer, ByVal fFudgeFactor As Single) As Integer
         If (InvalidUserInput(iLink, Model_GetNumberOfLinks(), "swModel_SetLinkExtraStretch") = False) Then
-            Dim iRet As Object
-            iRet = Model_SetLinkFudgeFactor(iLink, fFudgeFactor)
+            Call Model_SetLinkFudgeFactor(iLink, fFudgeFactor)
         Else
             Return (-1)
         End If
@@ -2831,34 +2830,34 @@ Partial Public Class swCortex
 
     Public Function swModel_GetPropTranslation(ByVal Translation() As Double) As Integer
         ' FILL IN TRANSLATION ARRAY WITH PROP TRANSLATION AMOUNT
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' Prop settings act on the main markerset. -1 means there is none, and the call returns -1
         ' without reaching the engine; the other prop functions below follow the same rule.
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropTranslation(setd, Translation))
+        Return (MarkerSet_GetPropTranslation(iMainMarkerSet, Translation))
     End Function
 
     Public Function swModel_SetPropTranslation(ByVal Translation() As Double) As Integer
         ' SET THE PROP TRANSLATION IN LAB COORDINATES, ON TOP OF THE COMPLETE PREVIOUS TRANSLATION
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropTranslation(setd, Translation))
+        Return (MarkerSet_SetPropTranslation(iMainMarkerSet, Translation))
     End Function
 
     Public Function swModel_GetPropRotationOrder(ByRef AngleOrder As RotationOrder) As Integer
         ' FILL IN ANGLEORDER WITH THE NUMBER OF THE ROTATION ORDER
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        AngleOrder = MarkerSet_GetPropRotationOrder(setd)
+        AngleOrder = MarkerSet_GetPropRotationOrder(iMainMarkerSet)
         ' Zero or a negative value is treated as failure. Valid orders are 1–12, as in
         ' RotationOrder.
         If (AngleOrder <= 0) Then
@@ -2869,95 +2868,95 @@ Partial Public Class swCortex
 
     Public Function swModel_SetPropRotationOrder(ByVal AngleOrder As RotationOrder) As Integer
         ' SET ROTATION ORDER TO ANGLEORDER (integer from 1 to 12)
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropRotationOrder(setd, AngleOrder))
+        Return (MarkerSet_SetPropRotationOrder(iMainMarkerSet, AngleOrder))
     End Function
 
     Public Function swModel_GetPropRotation(ByVal Rotation() As Double) As Integer
         ' FILL IN LABEL-ROTATION ARRAY WITH PROP ROTATION
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropRotation(setd, Rotation))
+        Return (MarkerSet_GetPropRotation(iMainMarkerSet, Rotation))
     End Function
 
     Public Function swModel_SetPropRotation(ByVal Rotation() As Double) As Integer
         ' SET PROP ROTATION TO MODEL FRAME TRANSLATION
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropRotation(setd, Rotation))
+        Return (MarkerSet_SetPropRotation(iMainMarkerSet, Rotation))
     End Function
 
     Public Function swModel_GetPropExtraStretch(ByRef ExtraStretch As Double) As Integer
         ' FILL EXTRASTRETCH WITH PROP EXTRA STRETCH 
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropExtraStretch(setd, ExtraStretch))
+        Return (MarkerSet_GetPropExtraStretch(iMainMarkerSet, ExtraStretch))
     End Function
 
     Public Function swModel_SetPropExtraStretch(ByVal ExtraStretch As Double) As Integer
         ' SET PROP EXTRA STRETCH TO EXTRASTRETCH
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropExtraStretch(setd, ExtraStretch))
+        Return (MarkerSet_SetPropExtraStretch(iMainMarkerSet, ExtraStretch))
     End Function
 
     Public Function swModel_GetPropMarkerErrorRange(ByVal iMarker As Integer, ByRef ErrorRange As Double) As Integer
         ' FILL IN ERRORRANGE WITH THE ERRORRANGE FOR PROP MARKER IMARKER
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' The marker index is checked before the markerset lookup, so a bad index fails even when
         ' a markerset exists.
         If (InvalidUserInput(iMarker, GetMaxNumberOfMarkers(), "swModel_GetPropMarkerErrorRange")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropMarkerErrorRange(setd, _
+        Return (MarkerSet_GetPropMarkerErrorRange(iMainMarkerSet, _
                                                   iMarker, _
                                                   ErrorRange))
     End Function
 
     Public Function swModel_SetPropMarkerErrorRange(ByVal iMarker As Integer, ByVal ErrorRange As Double) As Integer
         ' SET THE MEASUREMENT ERROR OF PROP MARKER IMARKER TO ERRORRANGE
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' The index is checked first, as in the getter; a rejected index changes nothing.
         If (InvalidUserInput(iMarker, _
                              GetMaxNumberOfMarkers(), _
                              "swModel_SetPropMarkerErrorRange")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropMarkerErrorRange(setd, _
+        Return (MarkerSet_SetPropMarkerErrorRange(iMainMarkerSet, _
                                                   iMarker, _
                                                   ErrorRange))
     End Function
 
     Public Function swModel_GetPropMarkerMeasuredOffset(ByVal iMarker As Integer, ByVal Offset() As Double) As Integer
         ' FILL IN OFFSET WITH THE MEASUREMENT OFFSET OF PROP MARKER IMARKER
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' Offset needs at least three elements, indexes 0–2.
         If (InvalidUserInput(iMarker, GetMaxNumberOfMarkers(), "swModel_GetPropMarkerMeasuredOffset")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropMarkerMeasuredOffset(setd, _
+        Return (MarkerSet_GetPropMarkerMeasuredOffset(iMainMarkerSet, _
                                                       iMarker, _
                                                       Offset(0), _
                                                       Offset(1), _
@@ -2966,17 +2965,17 @@ Partial Public Class swCortex
 
     Public Function swModel_SetPropMarkerMeasuredOffset(ByVal iMarker As Integer, ByVal Offset() As Double) As Integer
         ' SET THE MEASUREMENT OFFSET OF PROP MARKER IMARKER TO OFFSET(0..2)
-        Dim setd As Integer
+        Dim iMainMarkerSet As Integer
         ' Offset(0) through Offset(2) are the three values passed on, so the array needs at least
         ' three elements.
         If (InvalidUserInput(iMarker, _
                              GetMaxNumberOfMarkers(), _
                              "swModel_SetPropMarkerMeasuredOffset")) Then Return (-1)
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropMarkerMeasuredOffset(setd, _
+        Return (MarkerSet_SetPropMarkerMeasuredOffset(iMainMarkerSet, _
                                                       iMarker, _
                                                       Offset(0), _
                                                       Offset(1), _
@@ -2985,34 +2984,34 @@ Partial Public Class swCortex
 
     Public Function swModel_GetPropIsPrecise(ByRef IsPrecise As Boolean) As Integer
         ' FILL IN ISPRECISE WITH "BONE IS PRECISE FLAG"
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_GetPropIsPrecise(setd, IsPrecise))
+        Return (MarkerSet_GetPropIsPrecise(iMainMarkerSet, IsPrecise))
     End Function
 
     Public Function swModel_SetPropIsPrecise(ByVal IsPrecise As Boolean) As Integer
         ' SET "BONE IS PRECISE FLAG" TO ISPRECISE
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
-        Return (MarkerSet_SetPropIsPrecise(setd, IsPrecise))
+        Return (MarkerSet_SetPropIsPrecise(iMainMarkerSet, IsPrecise))
     End Function
 
     Public Function swModel_IsProp() As Integer
         ' RETURNS: -1 IF CURRENT MARKERSET IS THE PROP
         '           0 IF CURRENT MARKERSET IS A CHARACTER OR NO MARKERSET IS PRESENT
-        Dim setd As Integer
-        setd = Orion_GetMainMarkerSet(-1, 0)
-        If (setd = -1) Then
+        Dim iMainMarkerSet As Integer
+        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        If (iMainMarkerSet = -1) Then
             ' With no markerset the result is 0, the same as for a character markerset.
             Return (0)
         End If
-        Return MarkerSet_IsProp(setd)
+        Return MarkerSet_IsProp(iMainMarkerSet)
     End Function
 
     'BONE OR JC TEMPLATE REFIT SET
@@ -4716,7 +4715,7 @@ Partial Public Class swCortex
     Public Function swGetData_CameraCentroid(ByVal iCamera As Integer, ByVal iMarker As Integer, ByVal fPt() As Single) As Integer
         ' Camera centroids are only available in program mode 1. Other modes return -1 before any
         ' index check.
-        If (g_ProgramMode <> 1) Then
+        If (g_ProgramMode <> LIVEMODE) Then
             Return (-1)
         End If
 
@@ -4761,7 +4760,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swGetData_CameraResidual(ByVal iCamera As Integer, ByRef fResUV() As Single) As Integer
         ' Same program-mode 1 requirement as swGetData_CameraCentroid.
-        If (g_ProgramMode <> 1) Then
+        If (g_ProgramMode <> LIVEMODE) Then
             Return (-1)
         End If
         If (InvalidUserInput(iCamera, _
@@ -4779,7 +4778,7 @@ Partial Public Class swCortex
     'This function only applies for tracker mode.
     Public Function swGetData_CameraTriangulatedMarker(ByVal iCamera As Integer, ByVal iMarker As Integer) As Boolean
         ' For the wrong mode or a bad index the result is False.
-        If (g_ProgramMode <> 1) Then
+        If (g_ProgramMode <> LIVEMODE) Then
             Return (False)
         End If
         If (InvalidUserInput(iCamera, _
@@ -5080,7 +5079,7 @@ Partial Public Class swCortex
     Private Function isValidGraphMode() As Boolean
         Dim strErr As String
         strErr = "Graphing functions are not supported in the Live Mode"
-        If (g_ProgramMode = 1) Then
+        If (g_ProgramMode = LIVEMODE) Then
             Logger.StatusBarLogger.LogMessage(strErr)
             frmSky.Message(strErr)
             Return (False)
@@ -5323,17 +5322,17 @@ Partial Public Class swCortex
 
 #Region "System info"
     Public Function swSystem_GetUserFilesDir() As String
-        Dim bb As New System.Text.StringBuilder(260)
+        Dim sbDir As New System.Text.StringBuilder(MAX_PATH)
         ' 260 characters matches the Windows MAX_PATH length.
-        GetUserFilesDir(bb)
-        Return bb.ToString()
+        GetUserFilesDir(sbDir)
+        Return sbDir.ToString()
     End Function
 
     Public Function swSystem_GetMySkyScriptsDir() As String
-        Dim bb As New System.Text.StringBuilder(260)
+        Dim sbDir As New System.Text.StringBuilder(MAX_PATH)
         ' Same 260-character buffer as for the user files directory.
-        GetMySkyScriptsDir(bb)
-        Return bb.ToString()
+        GetMySkyScriptsDir(sbDir)
+        Return sbDir.ToString()
     End Function
 #End Region
 
