@@ -107,8 +107,8 @@ Class PitchTrakControl
 
         My.Forms.MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0)
 
-        My.Forms.MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-        My.Forms.MainForm.GraphicsControl.BindPane(3, 8, Nothing, "")
+        My.Forms.MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        My.Forms.MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
 
         EVaRT_dll_Declarations.UserGraphs_Load(ApplicationControl.GetApplicationFolder() & "pitching.graphs")
         g_GraphProperties.m_DescFilename = ApplicationControl.GetApplicationFolder() & "pitching.graphs"

@@ -80,7 +80,7 @@ Friend Class PlaybackSettings
         EVaRT_dll_Declarations.ViewVideo_SetFrameOffset(val)
         ' Only the AVI offset is also stored in the layout under "FrameOffset"; the WAV offset
         ' goes to the DLL alone.
-        m_LayoutManager.SetFlagValue(1, "FrameOffset", val, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_AVI, "FrameOffset", val, "UI")
     End Sub
 
     Public Shared Sub SetWAVFrameOffset(ByVal val As Short)

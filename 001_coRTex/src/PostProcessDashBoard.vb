@@ -908,14 +908,14 @@ Friend Class PostProcessDashBoard
 
 
                 If MainForm.GraphicsControl.DataTypeIsDisplayed(TYPE_AVI) Then
-                    MainForm.RedrawGraphics(1, 0)
+                    MainForm.RedrawGraphics(TYPE_AVI, 0)
 
                 Else
                     EVaRT_dll_Declarations.ViewVideo_DrawFrame(iFrame)
                 End If
 
-                MainForm.RedrawGraphics(3, 0)
-                MainForm.RedrawGraphics(2, 0)
+                MainForm.RedrawGraphics(TYPE_3D, 0)
+                MainForm.RedrawGraphics(TYPE_2D, 0)
 
                 If ForcesForm.Visible Then
                     ForcesForm.UpdateData()

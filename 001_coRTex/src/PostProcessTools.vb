@@ -562,9 +562,9 @@ Module PostProcessTools
 						If frm3DPopup.CheckKeepCentered.Checked = True Or PostSettings.AutoCenter3D Then
 							MainDisplay_KeepCentered(1)
 							LoadedTracks_SetFrameNumber(iFrameNum - 1)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							LoadedTracks_SetFrameNumber(iFrameNum)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							' Auto-centre from settings only turns centring on for this jump. It
 							' is switched off again unless the 3D popup checkbox asks for it.
 							If frm3DPopup.CheckKeepCentered.Checked = False Then
@@ -585,9 +585,9 @@ Module PostProcessTools
 						If frm3DPopup.CheckKeepCentered.Checked = True Or PostSettings.AutoCenter3D Then
 							MainDisplay_KeepCentered(1)
 							LoadedTracks_SetFrameNumber(iFrameNum + 1)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							LoadedTracks_SetFrameNumber(iFrameNum)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							If frm3DPopup.CheckKeepCentered.Checked = False Then
 								MainDisplay_KeepCentered(0)
 							End If
@@ -683,11 +683,11 @@ Module PostProcessTools
 
 	Public Sub PPT_UpdateDisplays()
 		Try
-			MainForm.RedrawGraphics(4, 0)
-			MainForm.RedrawGraphics(3, 0)
-			MainForm.RedrawGraphics(8, 0)
-			MainForm.RedrawGraphics(10, 0)
-			MainForm.RedrawGraphics(15, 0)
+			MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
+			MainForm.RedrawGraphics(TYPE_3D, 0)
+			MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
+			MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
+			MainForm.RedrawGraphics(TYPE_ADD_GRAPHS, 0)
 			' The Undo button is enabled exactly when at least one undo step is available.
 			MainForm.PPToolStrip.UndoEnabled = CBool(PostUndo_GetNumberAvailable())
 			' These forms are refreshed only while they are visible.

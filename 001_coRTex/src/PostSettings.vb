@@ -236,7 +236,7 @@ Partial Friend Class PostSettings
             ' pattern is used for switches and big accelerations.
             m_sngSizeOfSpikes = Value
             XYZGraphs_SetSizeOfSpikes(m_sngSizeOfSpikes)
-            MainForm.RedrawGraphics(4, 0)
+            MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
         End Set
     End Property
     Public Shared Property SearchForSwitches() As Boolean
@@ -260,7 +260,7 @@ Partial Friend Class PostSettings
         Set(Value As Single)
             m_sngSizeOfSwitches = Value
             XYZGraphs_SetSizeOfSwitches(m_sngSizeOfSwitches)
-            MainForm.RedrawGraphics(4, 0)
+            MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
         End Set
     End Property
     Public Shared Property SearchForBigAccel() As Boolean
@@ -284,7 +284,7 @@ Partial Friend Class PostSettings
         Set(Value As Single)
             m_sngSizeOfBigAccel = Value
             XYZGraphs_SetAccelForSpikes(m_sngSizeOfBigAccel)
-            MainForm.RedrawGraphics(4, 0)
+            MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
         End Set
     End Property
     Public Shared Property SearchAllMarkers() As Boolean

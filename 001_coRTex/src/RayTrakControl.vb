@@ -120,8 +120,8 @@ Friend Class RayTrakControl
     Private Sub MarkerSetDiagnostic_Refit(ByVal Sender As LiveStreamDiagnostic, ByVal Args As LiveStreamDiagnostic.EventArgs)
         ' Setup two pane display
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.LeftRight, Nothing, 0)
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-        MainForm.GraphicsControl.BindPane(3, -3, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, -TYPE_3D, Nothing, "")
 
         ' Set new markerset as main markerset
         Orion_SetMainMarkerSet(-1, CInt(Args.CallbackData))
@@ -150,8 +150,8 @@ Friend Class RayTrakControl
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.LeftRight, Nothing, 0)
         ' The two-pane layout is applied again after NewSubject closes, just before the refit
         ' dialog opens.
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-        MainForm.GraphicsControl.BindPane(3, -3, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, -TYPE_3D, Nothing, "")
 
         ' Open the segment editor
         m_RefitSkeletonDialog.LoadOrPop()
@@ -163,7 +163,7 @@ Friend Class RayTrakControl
     Private Sub RefitSkeletonDialog_Closing(ByVal Sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles m_RefitSkeletonDialog.Closing
         ' Change display mode back
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.SinglePane, Nothing, 0)
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
     End Sub
 
     ''' <summary>

@@ -33,9 +33,9 @@ Partial Friend Class ThreeDPopup
             Dim viewTypeResult As Integer = IIf(cbModelPose.Checked, -1, 1)
             ' With no device chosen, the pane is bound with an empty device ID.
             If selectedDevice Is Nothing Then
-                MainForm.GraphicsControl.BindPane(0, viewTypeResult * 37, "", "")
+                MainForm.GraphicsControl.BindPane(0, viewTypeResult * TYPE_3D_REFCAMERA, "", "")
             Else
-                MainForm.GraphicsControl.BindPane(0, viewTypeResult * 37, selectedDevice.DeviceID, "")
+                MainForm.GraphicsControl.BindPane(0, viewTypeResult * TYPE_3D_REFCAMERA, selectedDevice.DeviceID, "")
             End If
             ' If BindPane throws, the Catch skips these two steps, so the text is not refreshed
             ' and the selector stays open.
@@ -211,144 +211,144 @@ Partial Friend Class ThreeDPopup
     ''' </summary>
     Private Sub CheckLinearVel_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckLinearVel.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSegCOMLinearVel", CBool(CheckLinearVel.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMLinearVel", CBool(CheckLinearVel.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckLinearAcc_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckLinearAcc.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSegCOMLinearAcc", CBool(CheckLinearAcc.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMLinearAcc", CBool(CheckLinearAcc.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckAngularVel_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckAngularVel.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSegCOMAngularVel", CBool(CheckAngularVel.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMAngularVel", CBool(CheckAngularVel.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckAngularAcc_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckAngularAcc.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSegCOMAngularAcc", CBool(CheckAngularAcc.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMAngularAcc", CBool(CheckAngularAcc.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckGravityVector_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckGravityVector.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSegCOMGravityVector", CBool(CheckGravityVector.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSegCOMGravityVector", CBool(CheckGravityVector.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckJointForces_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckJointForces.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowJointForces", CBool(CheckJointForces.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowJointForces", CBool(CheckJointForces.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckJointMoments_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckJointMoments.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowJointMoments", CBool(CheckJointMoments.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowJointMoments", CBool(CheckJointMoments.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckGlobalCOM_CheckedStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckGlobalCOM.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowGlobalCOM", CBool(CheckGlobalCOM.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowGlobalCOM", CBool(CheckGlobalCOM.CheckState), "UI")
         End If
     End Sub
     Private Sub CheckMarkers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckMarkers.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowMarkers", CBool(CheckMarkers.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowMarkers", CBool(CheckMarkers.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckLinks_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckLinks.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowLinks", CBool(CheckLinks.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowLinks", CBool(CheckLinks.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckSubregions_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckSubregions.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSubregions", CBool(CheckSubregions.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSubregions", CBool(CheckSubregions.CheckState), "UI")
         End If
     End Sub
     Private Sub CheckMarkerSetNames_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckMarkerSetNames.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowMarkerSetNames", CBool(CheckMarkerSetNames.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowMarkerSetNames", CBool(CheckMarkerSetNames.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckMarkerNumbers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckMarkerNumbers.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowMarkerNumbers", CBool(CheckMarkerNumbers.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowMarkerNumbers", CBool(CheckMarkerNumbers.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckTrajectories_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckTrajectories.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowTrajectories", CBool(CheckTrajectories.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowTrajectories", CBool(CheckTrajectories.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckVirtualMarkers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckVirtualMarkers.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowVirtualMarkers", CBool(CheckVirtualMarkers.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowVirtualMarkers", CBool(CheckVirtualMarkers.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckUnnamedMarkers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckUnnamedMarkers.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowUnnamed", CBool(CheckUnnamedMarkers.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowUnnamed", CBool(CheckUnnamedMarkers.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckSkeleton_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckSkeleton.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSkeleton", CBool(CheckSkeleton.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSkeleton", CBool(CheckSkeleton.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckSkin_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckSkin.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSkin", CBool(CheckSkin.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSkin", CBool(CheckSkin.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckScene_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckScene.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowScene", CBool(CheckScene.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowScene", CBool(CheckScene.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckSkeletonAxes_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckSkeletonAxes.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowSkeletonAxes", CBool(CheckSkeletonAxes.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowSkeletonAxes", CBool(CheckSkeletonAxes.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckForces_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckForces.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowForces", CBool(CheckForces.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowForces", CBool(CheckForces.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckForceplateMoments_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckForceplateMoments.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowForceplateMoments", CBool(CheckForceplateMoments.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowForceplateMoments", CBool(CheckForceplateMoments.CheckState), "UI")
         End If
 
     End Sub
 
     Private Sub CheckForceplateNumbers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckForceplateNumbers.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowForceplateNumbers", CBool(CheckForceplateNumbers.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowForceplateNumbers", CBool(CheckForceplateNumbers.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckBackCalcMarkers_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckBackCalcMarkers.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowBackCalcMarkers", CBool(CheckBackCalcMarkers.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowBackCalcMarkers", CBool(CheckBackCalcMarkers.CheckState), "UI")
         End If
     End Sub
 
@@ -357,55 +357,55 @@ Partial Friend Class ThreeDPopup
     ''' </summary>
     Private Sub CheckButterflying_CheckStateChanged(sender As Object, e As EventArgs) Handles CheckButterflying.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowMotionTrails", CBool(CheckButterflying.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowMotionTrails", CBool(CheckButterflying.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckCameras_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckCameras.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowCameras", CBool(CheckCameras.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowCameras", CBool(CheckCameras.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckCameraRays_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckCameraRays.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowCameraRays", CBool(CheckCameraRays.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowCameraRays", CBool(CheckCameraRays.CheckState), "UI")
         End If
     End Sub
 
 
     Private Sub CheckCameraFieldOfView_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckCameraFieldOfView.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowCameraFieldOfView", CBool(CheckCameraFieldOfView.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowCameraFieldOfView", CBool(CheckCameraFieldOfView.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckStudioCameraFieldOfView_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckStudioCameraFieldOfView.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowStudioCameraFieldOfView", CBool(CheckStudioCameraFieldOfView.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowStudioCameraFieldOfView", CBool(CheckStudioCameraFieldOfView.CheckState), "UI")
         End If
     End Sub
     Private Sub CheckVolume_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckVolume.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowVolume", CBool(CheckVolume.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowVolume", CBool(CheckVolume.CheckState), "UI")
         End If
     End Sub
 
     Public Sub CheckKeepCentered_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckKeepCentered.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "KeepCentered", CBool(CheckKeepCentered.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "KeepCentered", CBool(CheckKeepCentered.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckMirrored_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckMirrored.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "Mirrored", CBool(CheckMirrored.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "Mirrored", CBool(CheckMirrored.CheckState), "UI")
         End If
     End Sub
 
     Private Sub CheckAutoRotate_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckAutoRotate.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "AutoRotate", CBool(CheckAutoRotate.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "AutoRotate", CBool(CheckAutoRotate.CheckState), "UI")
         End If
     End Sub
 
@@ -436,7 +436,7 @@ Partial Friend Class ThreeDPopup
 
         If eventSender Is _RadioView_0 Then
             If _RadioView_0.Checked Then
-                MainForm.GraphicsControl.BindPane(0, viewTypeResult * 30, "Current", "")
+                MainForm.GraphicsControl.BindPane(0, viewTypeResult * TYPE_3D_PERSPECTIVE, "Current", "")
                 _ComboOrthoView.Enabled = False
                 txtBackdrop.Enabled = False
             End If
@@ -444,20 +444,20 @@ Partial Friend Class ThreeDPopup
             If _RadioView_1.Checked Then
                 ' Ortho views are coded 31 to 36 in combo order, so the combo index must stay in
                 ' step with that range. Index 0 gives 31 and index 5 gives 36.
-                MainForm.GraphicsControl.BindPane(0, viewTypeResult * (_ComboOrthoView.SelectedIndex() + 31), "Current", "")
+                MainForm.GraphicsControl.BindPane(0, viewTypeResult * (_ComboOrthoView.SelectedIndex() + TYPE_3D_ORTHO_MINUS_X), "Current", "")
                 _ComboOrthoView.Enabled = True
                 txtBackdrop.Enabled = False
             End If
         ElseIf eventSender Is _RadioView_2 Then
             If _RadioView_2.Checked Then
-                MainForm.GraphicsControl.BindPane(0, viewTypeResult * 37, "Current", "")
+                MainForm.GraphicsControl.BindPane(0, viewTypeResult * TYPE_3D_REFCAMERA, "Current", "")
                 _ComboOrthoView.Enabled = False
                 txtBackdrop.Enabled = True
                 VideoDeviceSelectorPopup.SelectFirst(True)
             End If
         ElseIf eventSender Is _RadioView_3 Then
             If _RadioView_3.Checked Then
-                MainForm.GraphicsControl.BindPane(0, viewTypeResult * 38, "Current", "")
+                MainForm.GraphicsControl.BindPane(0, viewTypeResult * TYPE_3D_CAMERA, "Current", "")
                 _ComboOrthoView.Enabled = False
                 txtBackdrop.Enabled = False
             End If
@@ -471,11 +471,11 @@ Partial Friend Class ThreeDPopup
 
         Dim viewTypeResult As Integer = IIf(cbModelPose.Checked, -1, 1)
 
-        MainForm.GraphicsControl.BindPane(0, viewTypeResult * (_ComboOrthoView.SelectedIndex() + 31), "Current", "")
+        MainForm.GraphicsControl.BindPane(0, viewTypeResult * (_ComboOrthoView.SelectedIndex() + TYPE_3D_ORTHO_MINUS_X), "Current", "")
     End Sub
     Private Sub CheckFloor_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckFloor.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowFloor", CBool(CheckFloor.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowFloor", CBool(CheckFloor.CheckState), "UI")
         End If
     End Sub
     ''' <summary>
@@ -487,7 +487,7 @@ Partial Friend Class ThreeDPopup
     End Sub
     Private Sub CheckMarkerNames_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckMarkerNames.CheckStateChanged
         If Not bInitializing Then
-            m_LayoutManager.SetFlagValue(3, "ShowMarkerNames", CBool(CheckMarkerNames.CheckState), "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "ShowMarkerNames", CBool(CheckMarkerNames.CheckState), "UI")
         End If
     End Sub
 
@@ -515,26 +515,26 @@ Partial Friend Class ThreeDPopup
         ' setting the controls here does not rebind the pane.
         bUpdatingView = True  ' avoid loops
         Select Case Math.Abs(viewTypeResult)
-            Case 3, 30
+            Case TYPE_3D, TYPE_3D_PERSPECTIVE
                 ' a 3D view.
                 gbView.Enabled = True
                 _RadioView_0.Checked = True
                 _ComboOrthoView.Enabled = False
                 txtBackdrop.Enabled = False
-            Case 31 To 36
+            Case TYPE_3D_ORTHO_MINUS_X To TYPE_3D_ORTHO_PLUS_Z
                 gbView.Enabled = True
                 _RadioView_1.Checked = True
                 _ComboOrthoView.Enabled = True
                 ' This is the reverse of the +31 offset used when binding. For example, type 34
                 ' selects combo index 3.
-                _ComboOrthoView.SelectedIndex = Math.Abs(viewTypeResult) - 31
+                _ComboOrthoView.SelectedIndex = Math.Abs(viewTypeResult) - TYPE_3D_ORTHO_MINUS_X
                 txtBackdrop.Enabled = False
-            Case 37
+            Case TYPE_3D_REFCAMERA
                 gbView.Enabled = True
                 _RadioView_2.Checked = True
                 _ComboOrthoView.Enabled = False
                 txtBackdrop.Enabled = True
-            Case 38
+            Case TYPE_3D_CAMERA
                 gbView.Enabled = True
                 _RadioView_3.Checked = True
                 _ComboOrthoView.Enabled = False
@@ -655,7 +655,7 @@ Partial Friend Class ThreeDPopup
         Dim paneType As String = MainForm.GraphicsControl.GetPaneDataTypeExtension(0)
         ' Only major type 3 panes carry the pose sign. Negating keeps the view code and flips the
         ' pose, e.g. 33 becomes -33. The type extension is passed back unchanged.
-        If GetMajorType(viewTypeResult) = 3 Then
+        If GetMajorType(viewTypeResult) = TYPE_3D Then
             ' force it to change, then bind the right base data type.
             viewTypeResult = viewTypeResult * -1
 
@@ -682,7 +682,7 @@ Partial Friend Class ThreeDPopup
         ' CSng throws on text it cannot convert, and nothing in this handler catches it. The flag
         ' and the display factor are set only after a successful conversion.
         fForceFactor = CSng(ForceVectorScaleTextEdit.Text)
-        m_LayoutManager.SetFlagValue(3, "ForceVectorScale", fForceFactor, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "ForceVectorScale", fForceFactor, "UI")
         MainDisplay_SetForceFactor(fForceFactor)
         ' Force the change immediately
         MainDisplay_RequestRedraw(-1)
@@ -695,7 +695,7 @@ Partial Friend Class ThreeDPopup
         ' depth in use stays the last one set while it was checked.
         If CheckCameraFieldOfView.Checked Then
             iSceneDof = CInt(CamDOFUpDown.Value)
-            m_LayoutManager.SetFlagValue(3, "CameraDepthOfField", iSceneDof, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "CameraDepthOfField", iSceneDof, "UI")
             MainDisplay_SetDrawingFieldOfViewDepth(iSceneDof)
             ' Force the change immediately
             MainDisplay_RequestRedraw(-1)
@@ -709,7 +709,7 @@ Partial Friend Class ThreeDPopup
         ' checked.
         If CheckStudioCameraFieldOfView.Checked Then
             iSceneDof = CInt(StudioCamDOFUpDown.Value)
-            m_LayoutManager.SetFlagValue(3, "StudioCameraDepthOfField", iSceneDof, "UI")
+            m_LayoutManager.SetFlagValue(TYPE_3D, "StudioCameraDepthOfField", iSceneDof, "UI")
             MainDisplay_SetStudioCamDrawingFieldOfViewDepth(iSceneDof)
             ' Force the change immediately
             MainDisplay_RequestRedraw(-1)
@@ -721,7 +721,7 @@ Partial Friend Class ThreeDPopup
         ' The value is truncated to a whole camera count before it is stored as
         ' "CamCoverageNumReq".
         iNumCam = CInt(NumCamerasUpDown.Value)
-        m_LayoutManager.SetFlagValue(3, "CamCoverageNumReq", iNumCam, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_3D, "CamCoverageNumReq", iNumCam, "UI")
         MainDisplay_ShowCameraCoverageMinCameras(iNumCam)
         ' Force the change immediately
         MainDisplay_RequestRedraw(-1)

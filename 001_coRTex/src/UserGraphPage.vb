@@ -58,7 +58,7 @@ Friend Class UserGraphPage
             UserGraphs_SetProperty("ShowValues", Value)
             ' A redraw happens here, but the print, border, margin and scale setters store their
             ' values without redrawing.
-            MainForm.RedrawGraphics(8, 0)
+            MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
         End Set
     End Property
 
@@ -174,7 +174,7 @@ Friend Class UserGraphPage
                 UserGraphs_SetProperty("ScriptFile", FullSpec)
                 ' Registration happens after the store is updated and before the redraw.
                 ScriptInterop.RegisterScript(FullSpec)
-                MainForm.RedrawGraphics(8, 0)
+                MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
                 frmSky.SkyForm_Show(Value)
             End If
         End Set
@@ -219,7 +219,7 @@ Friend Class UserGraphPage
             ' stored with path symbols inserted.
             Dim sFullSpec As String = InsertPathSymbols(Value)
             UserGraphs_SetProperty("NormalRange_File", sFullSpec)
-            MainForm.RedrawGraphics(8, 0)
+            MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
         End Set
     End Property
 
