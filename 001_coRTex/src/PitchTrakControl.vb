@@ -25,7 +25,7 @@ Class PitchTrakControl
     End Sub
 
     Public Overrides Function GetApplicationProgramMode() As Integer
-        Return 2
+        Return POSTPROCESSMODE
     End Function
 
     Protected Overrides Function GetApplicationName() As String

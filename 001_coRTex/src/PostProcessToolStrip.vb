@@ -11,7 +11,7 @@ Friend Class PostProcessToolStrip
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        InitToolStrip(ToolStripPostProcessTools, "PostProcessToolStripSettings", 2, AddressOf ShowSettings, True)
+        InitToolStrip(ToolStripPostProcessTools, "PostProcessToolStripSettings", POSTPROCESSMODE, AddressOf ShowSettings, True)
     End Sub
     ''' <summary>
     ''' The post settings popup is loaded or raised first, then PostSettings is switched to tab 3.

@@ -507,7 +507,7 @@ Module PostProcessTools
 
 		' This restore sits outside the Try, so the saved quiet mode comes back even when a
 		' calculation throws, because the Catch swallows it.
-		If g_ProgramMode = 3 Then Popups_SetQuietMode(iOldMarkerSetPopupState)
+		If g_ProgramMode = PRESENTATIONMODE Then Popups_SetQuietMode(iOldMarkerSetPopupState)
 	End Sub
 
 	'================================================================================================================================

@@ -395,16 +395,16 @@ Public Class WorkflowControl
 
     Private Sub BgWrkrDoWorkAllCaptures(ByVal e As System.ComponentModel.DoWorkEventArgs)
         ' CaptureList is built when the box is checked, not when Go is pressed, so files added to
-        ' the folder after that are left out. Only g_ProgramMode 1 and 2 load anything; with any
+        ' the folder after that are left out. Only LIVEMODE and POSTPROCESSMODE load anything; with any
         ' other value every file is skipped.
         For Each item As String In CaptureList
-            If (g_ProgramMode = 2) Then
+            If (g_ProgramMode = POSTPROCESSMODE) Then
                 Orion_Post_LoadCapture(item, 1)
                 MainDisplay_ShowingLoadedTracks()
                 If (Orion_Post_CaptureIsLoaded() <> 0) Then
                     BgWrkrDoWork(e)
                 End If
-            ElseIf (g_ProgramMode = 1) Then
+            ElseIf (g_ProgramMode = LIVEMODE) Then
                 Orion_Live_LoadCapture(item, 1)
                 MainDisplay_ShowingLiveData()
                 If (Orion_Live_CaptureIsLoaded() <> 0) Then
@@ -503,8 +503,8 @@ Public Class WorkflowControl
                 End If
             Next
             'Add voice track files to list
-            If g_ProgramMode = 1 Then
-                ' In g_ProgramMode 1 the .vc1 files are queued after all the .cap files.
+            If g_ProgramMode = LIVEMODE Then
+                ' In LIVEMODE the .vc1 files are queued after all the .cap files.
                 Dim aryFiles As System.IO.FileInfo() = DI.GetFiles()
                 Dim file As System.IO.FileInfo
                 For Each file In aryFiles
