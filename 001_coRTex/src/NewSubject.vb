@@ -269,8 +269,8 @@ Friend Class NewSubject
 
         Dim lHybridCanUpdateZero As Boolean
 
-        ' Both hybrid refit modes need a hybrid skeleton whose type is 5.
-        lHybridCanUpdateZero = ((0 <> Skeleton_IsHybrid()) AndAlso (Model_GetSkeletonType() = 5))
+        ' Both hybrid refit modes need a hybrid skeleton whose type is SKELETON_CORTEXMEASUREMENTS.
+        lHybridCanUpdateZero = ((0 <> Skeleton_IsHybrid()) AndAlso (Model_GetSkeletonType() = EVaRT_dll_Declarations.ModelSkeleton.SKELETON_CORTEXMEASUREMENTS))
 
         UpdateZeroPose_Option.Enabled = lHybridCanUpdateZero
         UpdateSegmentLengths_Option.Enabled = lHybridCanUpdateZero

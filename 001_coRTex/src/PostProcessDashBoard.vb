@@ -497,7 +497,7 @@ Friend Class PostProcessDashBoard
 
 
     Public Sub Pause()
-        Action_SetPlayMode(0)
+        Action_SetPlayMode(EPlayMode.NOT_PLAYING)
     End Sub
 
     Private Sub TimeZoom_MouseDown(ByVal eventSender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TimeZoomPanel.MouseDown

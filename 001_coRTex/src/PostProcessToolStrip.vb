@@ -18,7 +18,7 @@ Friend Class PostProcessToolStrip
     ''' </summary>
     Private Sub ShowSettings()
         SettingsPopup.LoadOrPop(SettingsPopup.TabID.POST, SettingsPopup.TabID.LAST_SHOWN)
-        PostSettings.SetTab(3)
+        PostSettings.SetTab(PostSettings.TAB_TOOLSTRIP)
     End Sub
     ''' <summary>
     ''' This mirrors the Undo button's Enabled state. RefreshMe resets it from the available undo

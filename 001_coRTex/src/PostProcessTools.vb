@@ -60,11 +60,11 @@ Module PostProcessTools
 		Try
 			Dim iSkelType As Integer
 			iSkelType = Model_GetSkeletonType()
-			' -1 means no marker set is selected. Type 4 opens a different popup from all other
+			' -1 means no marker set is selected. SKELETON_PROP opens a different popup from all other
 			' types.
 			If iSkelType = -1 Then
 				MsgBox("No MarkerSet Selected", MsgBoxStyle.OkOnly, Nothing)
-			ElseIf iSkelType = 4 Then
+			ElseIf iSkelType = EVaRT_dll_Declarations.ModelSkeleton.SKELETON_PROP Then
 				MeasurePropPopup.LoadOrPop(Nothing)
 			Else
 				CreateTemplatePopup.LoadOrPop(Nothing)
@@ -490,7 +490,7 @@ Module PostProcessTools
 			' purpose.
 			PPT_CalculateVirtualMarkers(0)
 			' Skeleton and kinetics are only calculated when the skeleton type is nonzero.
-			If Model_GetSkeletonType() <> 0 Then
+			If Model_GetSkeletonType() <> EVaRT_dll_Declarations.ModelSkeleton.SKELETON_NONE Then
 				PPT_CalculateSkeleton(False)
 				PPT_CalculateKinetics(False)
 			End If

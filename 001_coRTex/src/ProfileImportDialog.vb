@@ -8,11 +8,11 @@ Class ProfileImportDialog
         Get
             Dim flags As Integer = 0
 
-            If LayoutsCB.Checked Then flags = flags Or 1
-            If HotKeysCB.Checked Then flags = flags Or 2
-            If LiveToolStripCB.Checked Then flags = flags Or 16
-            If PPToolStripCB.Checked Then flags = flags Or 4
-            If ColorsCB.Checked Then flags = flags Or 8
+            If LayoutsCB.Checked Then flags = flags Or ProfileManager.PROFILE_LAYOUTS
+            If HotKeysCB.Checked Then flags = flags Or ProfileManager.PROFILE_HOTKEYS
+            If LiveToolStripCB.Checked Then flags = flags Or ProfileManager.PROFILE_LIVETOOLSTRIP
+            If PPToolStripCB.Checked Then flags = flags Or ProfileManager.PROFILE_PPTOOLSTRIP
+            If ColorsCB.Checked Then flags = flags Or ProfileManager.PROFILE_COLORS
 
             Return flags
         End Get
