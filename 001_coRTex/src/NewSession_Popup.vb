@@ -23,7 +23,7 @@ Friend Class NewSession_Popup
     ''' <summary>
     ''' Rebuilt on every show so the date, the parent folder and the selection are current.
     ''' </summary>
-    Private Sub OrionObjects_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
+    Private Sub NewSession_Popup_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then
             ' Mono's modal show disables every open form, this one too when it was shown before.
             Enabled = True

@@ -363,36 +363,36 @@ Friend Class OrionObjects
 
     ''' <summary>
     ''' Copies the selected files from one folder to the other, along with any matching .jnt file.
-    ''' sTarget is always the file read and sSource the file written. With bMakingLocal, system
+    ''' sSourceFile is always the file read and sDestFile the file written. With bMakingLocal, system
     ''' files are copied into the working folder. Otherwise local files are copied into the system
     ''' folder.
     ''' </summary>
     Private Sub MoveSelectedObjects(ByVal bMakingLocal As Boolean)
         Const PROC As String = "MoveSelectedObjects"
 
-        Dim sFromObject As String
-        Dim sToObject As String
-        Dim sSource As String
-        Dim sTarget As String
+        Dim sLocalObject As String
+        Dim sSystemObject As String
+        Dim sDestFile As String
+        Dim sSourceFile As String
         Dim iFile As Integer
         Dim mbResult As MsgBoxResult
 
         ' The opposite list is read, so that copying to local takes the system list's selection.
         For Each item As Object In GetSelectedObjects(Not bMakingLocal)
 
-            sFromObject = GetLocalObjectFile(item)
-            sToObject = GetSystemObjectFile(item)
+            sLocalObject = GetLocalObjectFile(item)
+            sSystemObject = GetSystemObjectFile(item)
 
             If bMakingLocal Then
-                sSource = sFromObject
-                sTarget = sToObject
+                sDestFile = sLocalObject
+                sSourceFile = sSystemObject
             Else
-                sSource = sToObject
-                sTarget = sFromObject
+                sDestFile = sSystemObject
+                sSourceFile = sLocalObject
             End If
 
             'Check if the file being copied is open for editing
-            iFile = MarkerSetTools.GetMarkerSetIndex(sTarget)
+            iFile = MarkerSetTools.GetMarkerSetIndex(sSourceFile)
 
             ' Only the file being read is checked for an open, edited marker set. Cancel skips
             ' this file, and the rest still get copied.
@@ -406,26 +406,26 @@ Friend Class OrionObjects
             End If
 
             'Check if the destination already exists and, if so, confirm overwrite
-            If IO.File.Exists(sSource) Then
+            If IO.File.Exists(sDestFile) Then
                 ' Answering No skips only this file.
-                mbResult = MsgBox("The file " & sSource & " already exists. Do you wish to overwrite it?", MsgBoxStyle.YesNo)
+                mbResult = MsgBox("The file " & sDestFile & " already exists. Do you wish to overwrite it?", MsgBoxStyle.YesNo)
                 If mbResult = MsgBoxResult.No Then Continue For
             End If
 
             Try
-                IO.File.Copy(sTarget, sSource, True)
+                IO.File.Copy(sSourceFile, sDestFile, True)
 
                 'Copy the .jnt file if it exists
-                Dim sCalJntFile As String = MyCopyAndReplaceSuffix(sTarget, "jnt")
+                Dim sCalJntFile As String = MyCopyAndReplaceSuffix(sSourceFile, "jnt")
                 ' The .jnt companion is copied only when the file being read has one. An older
                 ' .jnt already at the destination is otherwise left as it was.
                 If IO.File.Exists(sCalJntFile) Then
-                    Dim sCalJnt As String = MyCopyAndReplaceSuffix(sSource, "jnt")
+                    Dim sCalJnt As String = MyCopyAndReplaceSuffix(sDestFile, "jnt")
                     IO.File.Copy(sCalJntFile, sCalJnt, True)
                 End If
 
             Catch ex As Exception
-                MsgBox("Error copying " & sSource & ": " & ex.Message)
+                MsgBox("Error copying " & sDestFile & ": " & ex.Message)
                 Continue For
             End Try
 

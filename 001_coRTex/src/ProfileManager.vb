@@ -291,7 +291,7 @@ Partial Class ProfileManager
     End Function
 
     ''' <summary>
-    ''' Each selected part loads on its own and failed parts collect in bFailure. For example, a
+    ''' Each selected part loads on its own and failed parts collect in iFailedFlags. For example, a
     ''' missing hotkeys file plus a failed colour read gives 2 Or 8 = 10. LoadProfile never changes
     ''' m_CurrentProfile; callers set it afterwards.
     ''' </summary>
@@ -308,20 +308,20 @@ Partial Class ProfileManager
         Dim bLoadLayouts As Boolean = (flags And PROFILE_LAYOUTS) <> 0
         Dim bLoadColors As Boolean = (flags And PROFILE_COLORS) <> 0
 
-        Dim bFailure As Integer = 0
+        Dim iFailedFlags As Integer = 0
 
         ' For the restore policy, remember the profile that was loaded before this one
         Dim prevProfile As String = m_CurrentProfile
 
         Try
             ' Load settings.
-            If bLoadHotKeys AndAlso Not LoadHotKeys(name) Then bFailure = bFailure Or PROFILE_HOTKEYS
-            If bLoadLiveToolStrip AndAlso Not LoadLiveToolStrip(name) Then bFailure = bFailure Or PROFILE_LIVETOOLSTRIP
-            If bLoadPPToolStrip AndAlso Not LoadPPToolStrip(name) Then bFailure = bFailure Or PROFILE_PPTOOLSTRIP
-            If bLoadLayouts AndAlso Not LoadLayouts(name) Then bFailure = bFailure Or PROFILE_LAYOUTS
-            If bLoadColors AndAlso Not LoadColors(name) Then bFailure = bFailure Or PROFILE_COLORS
+            If bLoadHotKeys AndAlso Not LoadHotKeys(name) Then iFailedFlags = iFailedFlags Or PROFILE_HOTKEYS
+            If bLoadLiveToolStrip AndAlso Not LoadLiveToolStrip(name) Then iFailedFlags = iFailedFlags Or PROFILE_LIVETOOLSTRIP
+            If bLoadPPToolStrip AndAlso Not LoadPPToolStrip(name) Then iFailedFlags = iFailedFlags Or PROFILE_PPTOOLSTRIP
+            If bLoadLayouts AndAlso Not LoadLayouts(name) Then iFailedFlags = iFailedFlags Or PROFILE_LAYOUTS
+            If bLoadColors AndAlso Not LoadColors(name) Then iFailedFlags = iFailedFlags Or PROFILE_COLORS
 
-            If bFailure = 0 Then Exit Sub
+            If iFailedFlags = 0 Then Exit Sub
             Output("")
 
             ' The restore pass retries only the failed bits and uses ONFAIL_DEFAULT, so recursion
@@ -330,11 +330,11 @@ Partial Class ProfileManager
             ' failed parts keep their in-memory values.
             If iOnFailAction = ONFAIL_RESTORE AndAlso prevProfile <> Nothing Then
                 Output("Using the values from the previously loaded profile: " & prevProfile)
-                LoadProfile(prevProfile, bFailure, ONFAIL_DEFAULT)
+                LoadProfile(prevProfile, iFailedFlags, ONFAIL_DEFAULT)
             ElseIf iOnFailAction = ONFAIL_DEFAULT Then
                 ' resets the failed parts to default settings.
                 Output("Using the default values")
-                LoadDefaults(bFailure)
+                LoadDefaults(iFailedFlags)
             End If
 
         Catch ex As Exception

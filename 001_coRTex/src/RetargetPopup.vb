@@ -50,10 +50,10 @@ Friend Class RetargetPopup
             MainForm.DialogOpen.InitialDirectory = FileSystem.CurDir
             MainForm.DialogOpen.FileName = "Retarget.mod"
 
-            Dim iDependent As DialogResult
-            iDependent = MainForm.DialogOpen.ShowDialog
+            Dim dlgResult As DialogResult
+            dlgResult = MainForm.DialogOpen.ShowDialog
             ' Only Cancel stops here; any other result goes on to create from the chosen file.
-            If iDependent = Windows.Forms.DialogResult.Cancel Then
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
 

@@ -507,9 +507,9 @@ Partial Friend Class ThreeDPopup
         ' Pane 0's data type is read back here. Its sign sets cbModelPose and its absolute value
         ' picks the radio: 3 or 30, 31 to 36, 37 and 38. Any other value disables the whole view
         ' group.
-        Dim posePreferability As Boolean
+        Dim bModelPose As Boolean
         Dim viewTypeResult As Integer = MainForm.GraphicsControl.GetPaneDataType(0)
-        posePreferability = viewTypeResult < 0
+        bModelPose = viewTypeResult < 0
 
         ' While this flag is set, the radio, combo and model-pose handlers return early, so
         ' setting the controls here does not rebind the pane.
@@ -545,7 +545,7 @@ Partial Friend Class ThreeDPopup
         End Select
         ' This is set while bUpdatingView is still true, so cbModelPose_CheckedChanged does not
         ' flip the pane's sign back.
-        cbModelPose.Checked = posePreferability
+        cbModelPose.Checked = bModelPose
         bUpdatingView = False
         ' This runs after the flag is cleared because it only reads the backdrop and binds
         ' nothing.
