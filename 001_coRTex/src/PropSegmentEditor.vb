@@ -157,10 +157,10 @@ Friend Class PropSegmentEditor
 
         If iTranslateOrRotate = 1 Then
             'start the translation gizmo
-            m_iTranslationGizmoIndex = GizmoManager_EnableGizmo(15, iMarkerSet, "TRANSLATION")
+            m_iTranslationGizmoIndex = GizmoManager_EnableGizmo(EditorTypes.MainMarkerSetDef, iMarkerSet, "TRANSLATION")
         ElseIf iTranslateOrRotate = 2 Then
             'start the rotation gizmo
-            m_iRotationGizmoIndex = GizmoManager_EnableGizmo(15, iMarkerSet, "ROTATION")
+            m_iRotationGizmoIndex = GizmoManager_EnableGizmo(EditorTypes.MainMarkerSetDef, iMarkerSet, "ROTATION")
         End If
 
     End Sub

@@ -127,7 +127,7 @@ Friend Class VerifyEventsControl
             Return -1
         End If
 
-        If (CurrentApp <> 0) Then
+        If (CurrentApp <> ApplicationControl.Applications.Cortex) Then
             Dim Data As Object = Nothing
             Dim SubjectName As New Text.StringBuilder(1024)
             Dim CurrentName As New Text.StringBuilder(1024)
