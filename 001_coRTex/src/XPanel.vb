@@ -105,8 +105,8 @@ Friend Class XPanel
         Try
             Dim RetVal As Microsoft.VisualBasic.MsgBoxResult
             Dim OpenDialog As New OpenFileDialog
-            ' Style 1 is OK and Cancel, and Cancel leaves before any retracking starts.
-            RetVal = MsgBox("This will retrack the identified trb data using the capture's raw data files", 1, Nothing)
+            ' With OK and Cancel offered, Cancel leaves before any retracking starts.
+            RetVal = MsgBox("This will retrack the identified trb data using the capture's raw data files", MsgBoxStyle.OkCancel, Nothing)
             If RetVal = Microsoft.VisualBasic.MsgBoxResult.Cancel Then Exit Sub
             Me.Cursor = Cursors.Default
             ' Cursor.Current holds only until messages are processed again, so it is reset after
