@@ -66,9 +66,9 @@ Friend Class VirtualMarkerSelector
 
         MyBase.ConfigureUIFromVariable(handle)
 
-        Dim oMarkerSet As Object = Nothing
-        If DataVariable_GetProperty(handle, "VirtualMarkerName", oMarkerSet) Then
-            Call RepopulateMarkerList(oMarkerSet)
+        Dim oVMarkerName As Object = Nothing
+        If DataVariable_GetProperty(handle, "VirtualMarkerName", oVMarkerName) Then
+            Call RepopulateMarkerList(oVMarkerName)
         End If
 
     End Sub

@@ -345,17 +345,17 @@ Partial Friend Class WorkflowItem
         ' Only an exact WorkflowTask gets rows; subclasses are excluded by the type comparison.
         If (m_wfTask IsNot Nothing AndAlso m_wfTask.GetType() Is GetType(WorkflowTask)) Then
 
-            Dim pC As Integer = m_wfTask.Paramater.Count        'set to 2 for most functions. Restricts to only tasks in WorkflowTask.vb
-            Dim pC2 As Boolean = (m_wfTask.ItemCollection IsNot Nothing) 'if it has a ItemCollection, do not track IntParam2Value.
+            Dim iParamCount As Integer = m_wfTask.Paramater.Count        'set to 2 for most functions. Restricts to only tasks in WorkflowTask.vb
+            Dim bHasItemCollection As Boolean = (m_wfTask.ItemCollection IsNot Nothing) 'if it has a ItemCollection, do not track IntParam2Value.
             TableLayoutPanel1.RowCount += 1
             m_rowLayout.ColumnCount = 2
-            m_rowLayout.RowCount = pC
+            m_rowLayout.RowCount = iParamCount
             m_rowLayout.Width = TableLayoutPanel1.Width
             m_rowLayout.Height = CInt(TableLayoutPanel1.Height / 2)
 
             If m_wfTask.Paramater.Count > 0 Then
 
-                For RowNumber As Integer = 0 To pC - 1                              'start at 0 to assign value 0 to paramter 1. (in selected task in workspace list)
+                For RowNumber As Integer = 0 To iParamCount - 1                              'start at 0 to assign value 0 to paramter 1. (in selected task in workspace list)
                     ' Each extra row doubles the height; with TableLayoutPanel1 40 high, the rows
                     ' area goes 20, 40, 80 for three parameters.
                     If RowNumber > 0 Then m_rowLayout.Height += m_rowLayout.Height 'Add 1 row for paramter 2+
@@ -405,7 +405,7 @@ Partial Friend Class WorkflowItem
                                 If (String.IsNullOrEmpty(Me.StringParamValue)) Then
                                     ' With an item collection, IntParamValue is the combo index,
                                     ' so the textbox falls back to IntParam2Value instead.
-                                    If (pC2) Then
+                                    If (bHasItemCollection) Then
                                         Me.StringParamValue = Me.IntParam2Value.ToString()
                                     Else
                                         Me.StringParamValue = Me.IntParamValue.ToString()
