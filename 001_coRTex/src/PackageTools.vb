@@ -228,8 +228,8 @@ Module PackageTools
             Filename_ReplaceSuffix(sPath, "data")
             Dim strExportFilename As String = sPath.ToString()
 
-            UserGraphs_SaveData(strExportFilename.ToString(), 0)
-            UniqueAdd(strExportFilename.ToString(), Result, False)
+            UserGraphs_SaveData(strExportFilename, 0)
+            UniqueAdd(strExportFilename, Result, False)
 
             ' Add any files for the NormalRange_File 
             ' relative paths are saved in the graphs file in forms ready for Orion to use. i.e. relative to the current working directory.

@@ -137,8 +137,7 @@ Friend Class RayTrakControl
     Private Sub MarkerSetDiagnostic_ResetID(ByVal Sender As LiveStreamDiagnostic, ByVal Args As LiveStreamDiagnostic.EventArgs)
         Dim sMarkerSetName As New StringBuilder(256)
         MarkerSet_GetName(CInt(Args.CallbackData), sMarkerSetName)
-        Dim sMarkerSetNameString As String = sMarkerSetName.ToString
-        MarkerSet_ResetIDs(sMarkerSetNameString)
+        MarkerSet_ResetIDs(sMarkerSetName.ToString)
         SetStatusBarText("Reset ID for " + sMarkerSetName.ToString, True)
     End Sub
 

@@ -92,8 +92,7 @@ Friend Class VideoCaptureDeviceEditor
             ComboBoxFileOther.Enabled = RadioButtonFileOther.Checked
 
             'Compression
-            Dim tempString As String = myCaptureDevice.VideoCompression
-            PopulateCompressionDropDown(tempString)
+            PopulateCompressionDropDown(myCaptureDevice.VideoCompression)
 
             cbInterlaced.Checked = myCaptureDevice.ForceInterlaced
         Else

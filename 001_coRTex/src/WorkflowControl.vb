@@ -498,8 +498,8 @@ Public Class WorkflowControl
                 If fi.Extension = ".cap" Then
                     ' Only the file name is stored, so loading depends on the current folder
                     ' staying the same. Under Option Compare Text this = also matches .CAP.
-                    myList.Add(fi.Name.ToString())
-                    MainForm.SetStatusBarText("Added " & fi.Name.ToString(), True)
+                    myList.Add(fi.Name)
+                    MainForm.SetStatusBarText("Added " & fi.Name, True)
                 End If
             Next
             'Add voice track files to list
