@@ -20,7 +20,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
 
     'Overload constructors allow you to specify the type of parameters for the tool...
     Public Sub New(parameterizedAction As ParameterizedActionNone, ByVal briefDesc As String, ByVal cat As ToolStripMenuItem, ByVal progMode As Integer)
-        MyBase.New(Nothing, briefDesc, cat, -1, True)
+        MyBase.New(Nothing, briefDesc, cat, MODE_ANY, True)
         m_parameterizedActionNone = parameterizedAction
         m_strBriefDesc = briefDesc
         m_category = cat
@@ -56,7 +56,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     ''' Boolean action. No choice list is taken, so ItemCollection stays Nothing for these tasks.
     ''' </summary>
     Public Sub New(parameterizedAction As ParameterizedActionBoolean, ByVal briefDesc As String, ByVal cat As ToolStripMenuItem, ByVal progMode As Integer)
-        MyBase.New(Nothing, briefDesc, cat, -1, True)
+        MyBase.New(Nothing, briefDesc, cat, MODE_ANY, True)
         m_parameterizedActionBoolean = parameterizedAction
         m_strBriefDesc = briefDesc
         m_category = cat
@@ -71,7 +71,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     ''' Nothing.
     ''' </summary>
     Public Sub New(parameterizedAction As ParameterizedActionInteger, ByVal briefDesc As String, ByVal cat As ToolStripMenuItem, ByVal progMode As Integer, Optional ByVal myList As String() = Nothing)
-        MyBase.New(Nothing, briefDesc, cat, -1, True)
+        MyBase.New(Nothing, briefDesc, cat, MODE_ANY, True)
         m_parameterizedActionInteger = parameterizedAction
         m_strBriefDesc = briefDesc
         m_category = cat
@@ -85,7 +85,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     ''' String action with an optional choice list.
     ''' </summary>
     Public Sub New(parameterizedAction As ParameterizedActionString, ByVal briefDesc As String, ByVal cat As ToolStripMenuItem, ByVal progMode As Integer, Optional ByVal myList As String() = Nothing)
-        MyBase.New(Nothing, briefDesc, cat, -1, True)
+        MyBase.New(Nothing, briefDesc, cat, MODE_ANY, True)
         m_parameterizedActionString = parameterizedAction
         m_strBriefDesc = briefDesc
         m_category = cat
@@ -99,7 +99,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     ''' in that order.
     ''' </summary>
     Public Sub New(parameterizedAction As ParameterizedActionIntegerInteger, ByVal briefDesc As String, ByVal cat As ToolStripMenuItem, ByVal progMode As Integer, Optional ByVal myList As String() = Nothing)
-        MyBase.New(Nothing, briefDesc, cat, -1, True)
+        MyBase.New(Nothing, briefDesc, cat, MODE_ANY, True)
         m_parameterizedActionIntegerInteger = parameterizedAction
         m_strBriefDesc = briefDesc
         m_category = cat
@@ -113,7 +113,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     ''' String-plus-integer action. It has no choice list parameter.
     ''' </summary>
     Public Sub New(parameterizedAction As ParameterizedActionStringInteger, ByVal briefDesc As String, ByVal cat As ToolStripMenuItem, ByVal progMode As Integer)
-        MyBase.New(Nothing, briefDesc, cat, -1, True)
+        MyBase.New(Nothing, briefDesc, cat, MODE_ANY, True)
         m_parameterizedActionStringInteger = parameterizedAction
         m_strBriefDesc = briefDesc
         m_category = cat
@@ -125,7 +125,7 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     ''' String-plus-boolean action. It has no choice list parameter.
     ''' </summary>
     Public Sub New(parameterizedAction As ParameterizedActionStringBoolean, ByVal briefDesc As String, ByVal cat As ToolStripMenuItem, ByVal progMode As Integer)
-        MyBase.New(Nothing, briefDesc, cat, -1, True)
+        MyBase.New(Nothing, briefDesc, cat, MODE_ANY, True)
         m_parameterizedActionStringBoolean = parameterizedAction
         m_strBriefDesc = briefDesc
         m_category = cat
@@ -261,218 +261,218 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     ''' fail to initialise. The descriptions come from My.Resources at that moment, so they use the
     ''' UI culture that is current then.
     ''' </summary>
-    Public Shared PauseWorkflow As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PauseWorkflow), My.Resources.Resources.strPauseWorkflow, CAT_POP_TOOLS, -1)
-    Public Shared NewSession As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_NewSession), My.Resources.Resources.strNewSession, CAT_POP_TOOLS, -1)
+    Public Shared PauseWorkflow As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PauseWorkflow), My.Resources.Resources.strPauseWorkflow, CAT_POP_TOOLS, MODE_ANY)
+    Public Shared NewSession As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_NewSession), My.Resources.Resources.strNewSession, CAT_POP_TOOLS, MODE_ANY)
     ''' <summary>
     ''' Uses the same action as PopupPackageCapture further down, but with its own description and
     ''' category. Both entries invoke the same dialog.
     ''' </summary>
-    Public Shared PackageCapturePopup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupPackageCapture), My.Resources.Resources.strPackageCaptureDialog, CAT_POST, -1)
+    Public Shared PackageCapturePopup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupPackageCapture), My.Resources.Resources.strPackageCaptureDialog, CAT_POST, MODE_ANY)
 
     ''' <summary>
     ''' The two integers go to the action in the order Perform receives them, and
     ''' Actions.BioFeedEvents supplies the choice list.
     ''' </summary>
-    Public Shared SetEventOnFrame As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetEventOnFrame), My.Resources.Resources.strSetEventOnFrame, CAT_BIOFEEDTRAK, -1, Actions.BioFeedEvents)
+    Public Shared SetEventOnFrame As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetEventOnFrame), My.Resources.Resources.strSetEventOnFrame, CAT_BIOFEEDTRAK, MODE_ANY, Actions.BioFeedEvents)
     ''' <summary>
     ''' Single-integer variant of the entry above, sharing the same choice list.
     ''' </summary>
-    Public Shared SetEventOnCurrentFrame As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetEventOnCurrentFrame), My.Resources.Resources.strSetEventOnCurrentFrame, CAT_BIOFEEDTRAK, -1, Actions.BioFeedEvents)
-    Public Shared AutoDiscoverAllEvents As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_AutoDiscoverAllEvents), My.Resources.Resources.strAutoDiscoverAllEvents, CAT_BIOFEEDTRAK, -1)
-    Public Shared AutoZeroForcePlates As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ZeroForcePlates), My.Resources.Resources.strAutoZeroForcePlates, CAT_FORCEPLATE_TOOLS, -1)
+    Public Shared SetEventOnCurrentFrame As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetEventOnCurrentFrame), My.Resources.Resources.strSetEventOnCurrentFrame, CAT_BIOFEEDTRAK, MODE_ANY, Actions.BioFeedEvents)
+    Public Shared AutoDiscoverAllEvents As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_AutoDiscoverAllEvents), My.Resources.Resources.strAutoDiscoverAllEvents, CAT_BIOFEEDTRAK, MODE_ANY)
+    Public Shared AutoZeroForcePlates As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ZeroForcePlates), My.Resources.Resources.strAutoZeroForcePlates, CAT_FORCEPLATE_TOOLS, MODE_ANY)
 
     ''' <summary>
     ''' The integer argument goes straight to the action and is not checked against
     ''' ForcePlateZeroingOptions here.
     ''' </summary>
-    Public Shared ZeroForcePlateWithOption As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_ZeroForcePlateWithOption), My.Resources.Resources.strZeroForcePlatewithOption, CAT_FORCEPLATE_TOOLS, -1, Actions.ForcePlateZeroingOptions)
-    Public Shared SetPanelLayout As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetPaneLayout), My.Resources.Resources.strSetPaneLayout, CAT_GRAPHICS_CONT, -1, Actions.DataViewLayoutOptions)
+    Public Shared ZeroForcePlateWithOption As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_ZeroForcePlateWithOption), My.Resources.Resources.strZeroForcePlatewithOption, CAT_FORCEPLATE_TOOLS, MODE_ANY, Actions.ForcePlateZeroingOptions)
+    Public Shared SetPanelLayout As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetPaneLayout), My.Resources.Resources.strSetPaneLayout, CAT_GRAPHICS_CONT, MODE_ANY, Actions.DataViewLayoutOptions)
     ''' <summary>
     ''' No choice list is supplied, so ItemCollection is Nothing and the index is passed through
     ''' unchecked.
     ''' </summary>
-    Public Shared SelectPane As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectPane), My.Resources.Resources.strSelectPaneByIndex, CAT_GRAPHICS_CONT, -1)
+    Public Shared SelectPane As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectPane), My.Resources.Resources.strSelectPaneByIndex, CAT_GRAPHICS_CONT, MODE_ANY)
 
     ''' <summary>
     ''' The recording-control entries use mode 1, while most other entries use -1. The mode is
     ''' checked by ModeIsValid on every Perform call.
     ''' </summary>
-    Public Shared SetCaptureName As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SetCaptureName), My.Resources.Resources.strSetNameofCapture, CAT_REC_CONT, 1)
+    Public Shared SetCaptureName As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SetCaptureName), My.Resources.Resources.strSetNameofCapture, CAT_REC_CONT, MODE_REAL)
     ''' <summary>
     ''' Integer task, so Perform passes 0 when no integer is supplied.
     ''' </summary>
-    Public Shared SetRecordDuration As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetDuration), My.Resources.Resources.strSetDurationofCapture, CAT_REC_CONT, 1)
-    Public Shared SetTrackingEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetTrackingEnabled), My.Resources.Resources.strSetTrackingEnabled, CAT_REC_CONT, 1)
-    Public Shared SetIdentifyingEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetIdentifyingEnabled), My.Resources.Resources.strSetIdentifyingEnabled, CAT_REC_CONT, 1)
-    Public Shared SetCalcSkeletonEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSkeletonEnabled), My.Resources.Resources.strSetSkeletonCalcEnabled, CAT_REC_CONT, 1)
-    Public Shared SetDetectEventsEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDetectEventsEnabled), My.Resources.Resources.strSetDetectEventsEnabled, CAT_REC_CONT, 1)
-    Public Shared SetUseVMFill As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetUseVMFill), My.Resources.Resources.strSetJoinVirtualEnabled, CAT_REC_CONT, 1)
+    Public Shared SetRecordDuration As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetDuration), My.Resources.Resources.strSetDurationofCapture, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetTrackingEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetTrackingEnabled), My.Resources.Resources.strSetTrackingEnabled, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetIdentifyingEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetIdentifyingEnabled), My.Resources.Resources.strSetIdentifyingEnabled, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetCalcSkeletonEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSkeletonEnabled), My.Resources.Resources.strSetSkeletonCalcEnabled, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetDetectEventsEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDetectEventsEnabled), My.Resources.Resources.strSetDetectEventsEnabled, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetUseVMFill As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetUseVMFill), My.Resources.Resources.strSetJoinVirtualEnabled, CAT_REC_CONT, MODE_REAL)
     ''' <summary>
     ''' All the SetSave entries are boolean tasks, so a call without boolparam passes False.
     ''' </summary>
-    Public Shared SetSaveANB As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_ANB), My.Resources.Resources.strSaveAnalogDataANBfiletype, CAT_REC_CONT, 1)
-    Public Shared SetSaveAVI As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_AVI), My.Resources.Resources.strSaveVideoDataAVIfiletype, CAT_REC_CONT, 1)
-    Public Shared SetSaveCGV As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_CGV), My.Resources.Resources.strSaveCyberGloveDataCGVfiletype, CAT_REC_CONT, 1)
-    Public Shared SetSaveEVT As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_EVT), My.Resources.Resources.strSaveEventDataEVTfiletype, CAT_REC_CONT, 1)
-    Public Shared SetSaveGTR As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_GTR), My.Resources.Resources.strSaveSkeletonDataGTRfiletype, CAT_REC_CONT, 1)
-    Public Shared SetSaveTRB As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_TRB), My.Resources.Resources.strSaveBinaryDataTRBfiletype, CAT_REC_CONT, 1)
-    Public Shared SetSaveTRC As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_TRC), My.Resources.Resources.strSaveASCIIDataTRCfiletype, CAT_REC_CONT, 1)
-    Public Shared SetSaveWAV As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_WAV), My.Resources.Resources.strSaveAudioDataWAVfiletype, CAT_REC_CONT, 1)
+    Public Shared SetSaveANB As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_ANB), My.Resources.Resources.strSaveAnalogDataANBfiletype, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetSaveAVI As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_AVI), My.Resources.Resources.strSaveVideoDataAVIfiletype, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetSaveCGV As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_CGV), My.Resources.Resources.strSaveCyberGloveDataCGVfiletype, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetSaveEVT As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_EVT), My.Resources.Resources.strSaveEventDataEVTfiletype, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetSaveGTR As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_GTR), My.Resources.Resources.strSaveSkeletonDataGTRfiletype, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetSaveTRB As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_TRB), My.Resources.Resources.strSaveBinaryDataTRBfiletype, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetSaveTRC As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_TRC), My.Resources.Resources.strSaveASCIIDataTRCfiletype, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetSaveWAV As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetSave_WAV), My.Resources.Resources.strSaveAudioDataWAVfiletype, CAT_REC_CONT, MODE_REAL)
 
     ''' <summary>
     ''' String task, so an empty name is never passed to the action.
     ''' </summary>
-    Public Shared SaveMarkerset As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SaveMarkerset), My.Resources.Resources.strSaveMarkerSet, CAT_MARKER_SET, -1)
+    Public Shared SaveMarkerset As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SaveMarkerset), My.Resources.Resources.strSaveMarkerSet, CAT_MARKER_SET, MODE_ANY)
     ''' <summary>
     ''' Actions.SystemMarkerSetList is read once, when the class initialises. Later changes to the
     ''' source are only seen if that property returns the same array object and the array is changed
     ''' in place.
     ''' </summary>
-    Public Shared CopyMSFromSysObjects As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_CopyMarkersetFromSysObjectsByName), My.Resources.Resources.strMoveMarkersettoLocal, CAT_MARKER_SET, -1, Actions.SystemMarkerSetList)
-    Public Shared SelectCaptureControlTab As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectCaptureControlTab), My.Resources.Resources.strSelectMarkersetPropertiesTab, CAT_MARKER_SET, -1, Actions.CaptureControlTabs)
-    Public Shared SelectMarkerByName As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkerByName), My.Resources.Resources.strSelectMarkerbyName, CAT_MARKER_SET, -1, Actions.MarkerList)
-    Public Shared SelectMarkerByIndex As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkerByIndex), My.Resources.Resources.strSelectMarkerbyIndex, CAT_MARKER_SET, -1)
-    Public Shared SelectMarkersetByIndex As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkersetByIndex), My.Resources.Resources.strSelectMarkersetbyIndex, CAT_MARKER_SET, -1)
-    Public Shared SelectMarkersetByName As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkersetByName), My.Resources.Resources.strSelectMarkerSetbyName, CAT_MARKER_SET, -1, Actions.CurrentMarkerSetList)
+    Public Shared CopyMSFromSysObjects As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_CopyMarkersetFromSysObjectsByName), My.Resources.Resources.strMoveMarkersettoLocal, CAT_MARKER_SET, MODE_ANY, Actions.SystemMarkerSetList)
+    Public Shared SelectCaptureControlTab As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectCaptureControlTab), My.Resources.Resources.strSelectMarkersetPropertiesTab, CAT_MARKER_SET, MODE_ANY, Actions.CaptureControlTabs)
+    Public Shared SelectMarkerByName As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkerByName), My.Resources.Resources.strSelectMarkerbyName, CAT_MARKER_SET, MODE_ANY, Actions.MarkerList)
+    Public Shared SelectMarkerByIndex As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkerByIndex), My.Resources.Resources.strSelectMarkerbyIndex, CAT_MARKER_SET, MODE_ANY)
+    Public Shared SelectMarkersetByIndex As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkersetByIndex), My.Resources.Resources.strSelectMarkersetbyIndex, CAT_MARKER_SET, MODE_ANY)
+    Public Shared SelectMarkersetByName As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkersetByName), My.Resources.Resources.strSelectMarkerSetbyName, CAT_MARKER_SET, MODE_ANY, Actions.CurrentMarkerSetList)
     ''' <summary>
     ''' LoadLocalMarkerSet, ReplaceMainMarkerSet and RemoveMarkerSet all take their choice list from
     ''' Actions.LocalMarkerSetList.
     ''' </summary>
-    Public Shared LoadLocalMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_LoadLocalMarkerset), My.Resources.Resources.strLoadMarkersetbyName, CAT_MARKER_SET, -1, Actions.LocalMarkerSetList)
-    Public Shared ReplaceMainMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_ReplaceMainMarkerset), My.Resources.Resources.strReplaceSelectedMarkerSet, CAT_MARKER_SET, -1, Actions.LocalMarkerSetList)
-    Public Shared RemoveSelectedMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_RemoveSelectedMarkerSet), My.Resources.Resources.strRemoveSelectedMarkerSet, CAT_MARKER_SET, -1)
-    Public Shared RemoveMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_RemoveMarkerSet), My.Resources.Resources.strRemoveMarkerSet, CAT_MARKER_SET, -1, Actions.LocalMarkerSetList)
+    Public Shared LoadLocalMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_LoadLocalMarkerset), My.Resources.Resources.strLoadMarkersetbyName, CAT_MARKER_SET, MODE_ANY, Actions.LocalMarkerSetList)
+    Public Shared ReplaceMainMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_ReplaceMainMarkerset), My.Resources.Resources.strReplaceSelectedMarkerSet, CAT_MARKER_SET, MODE_ANY, Actions.LocalMarkerSetList)
+    Public Shared RemoveSelectedMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_RemoveSelectedMarkerSet), My.Resources.Resources.strRemoveSelectedMarkerSet, CAT_MARKER_SET, MODE_ANY)
+    Public Shared RemoveMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_RemoveMarkerSet), My.Resources.Resources.strRemoveMarkerSet, CAT_MARKER_SET, MODE_ANY, Actions.LocalMarkerSetList)
 
     ''' <summary>
     ''' The segment offset entries are two-integer tasks with the segment choice list. Both integers
     ''' default to 0 when omitted.
     ''' </summary>
-    Public Shared SetSegmentXOffset As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetSegmentXOffset), My.Resources.Resources.strSetSegmentXOffset, CAT_SKB, -1, Actions.SegmentList)
-    Public Shared SetSegmentYOffset As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetSegmentYOffset), My.Resources.Resources.strSetSegmentYOffset, CAT_SKB, -1, Actions.SegmentList)
-    Public Shared SetSegmentZOffset As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetSegmentZOffset), My.Resources.Resources.strSetSegmentZOffset, CAT_SKB, -1, Actions.SegmentList)
+    Public Shared SetSegmentXOffset As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetSegmentXOffset), My.Resources.Resources.strSetSegmentXOffset, CAT_SKB, MODE_ANY, Actions.SegmentList)
+    Public Shared SetSegmentYOffset As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetSegmentYOffset), My.Resources.Resources.strSetSegmentYOffset, CAT_SKB, MODE_ANY, Actions.SegmentList)
+    Public Shared SetSegmentZOffset As WorkflowTask = New WorkflowTask(New ParameterizedActionIntegerInteger(AddressOf Action_SetSegmentZOffset), My.Resources.Resources.strSetSegmentZOffset, CAT_SKB, MODE_ANY, Actions.SegmentList)
 
-    Public Shared SetForcePlateNumbersEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetForcePlateNumbersEnabled), My.Resources.Resources.strSetForcePlateNumbersEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetForcePlateMomentsEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetForcePlateMomentsEnabled), My.Resources.Resources.strSetForcePlateMomentsEnabled, CAT_3D_SHOW, -1)
+    Public Shared SetForcePlateNumbersEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetForcePlateNumbersEnabled), My.Resources.Resources.strSetForcePlateNumbersEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetForcePlateMomentsEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetForcePlateMomentsEnabled), My.Resources.Resources.strSetForcePlateMomentsEnabled, CAT_3D_SHOW, MODE_ANY)
     ''' <summary>
     ''' The scale is passed as a string, so an empty value skips the call instead of reaching the
     ''' action.
     ''' </summary>
-    Public Shared SetForceVectorScale As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SetForceVectorScale), My.Resources.Resources.strSetForceVectorScalemmN, CAT_3D_SHOW, -1)
-    Public Shared SetForcesEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetForcesEnabled), My.Resources.Resources.strSetForcesEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetGlobalCOMEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetGlobalCOMEnabled), My.Resources.Resources.strSetGlobalCOMEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetJointMomentsEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetJointMomentsEnabled), My.Resources.Resources.strSetJointMomentsEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetJointForcesEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetJointForcesEnabled), My.Resources.Resources.strSetJointForcesEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetGravityVectorEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetGravityVectorEnabled), My.Resources.Resources.strSetGravityVectorEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetAngularAccelerationEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetAngularAccelerationEnabled), My.Resources.Resources.strSetAngularAccelerationEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetAngularVelocityEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetAngularVelocityEnabled), My.Resources.Resources.strSetAngularVelocityEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetLinearAccelerationEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetLinearAccelerationEnabled), My.Resources.Resources.strSetLinearAccelerationEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetLinearVelocityEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetLinearVelocityEnabled), My.Resources.Resources.strSetLinearVelocityEnabled, CAT_3D_SHOW, -1)
+    Public Shared SetForceVectorScale As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SetForceVectorScale), My.Resources.Resources.strSetForceVectorScalemmN, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetForcesEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetForcesEnabled), My.Resources.Resources.strSetForcesEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetGlobalCOMEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetGlobalCOMEnabled), My.Resources.Resources.strSetGlobalCOMEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetJointMomentsEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetJointMomentsEnabled), My.Resources.Resources.strSetJointMomentsEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetJointForcesEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetJointForcesEnabled), My.Resources.Resources.strSetJointForcesEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetGravityVectorEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetGravityVectorEnabled), My.Resources.Resources.strSetGravityVectorEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetAngularAccelerationEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetAngularAccelerationEnabled), My.Resources.Resources.strSetAngularAccelerationEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetAngularVelocityEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetAngularVelocityEnabled), My.Resources.Resources.strSetAngularVelocityEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetLinearAccelerationEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetLinearAccelerationEnabled), My.Resources.Resources.strSetLinearAccelerationEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetLinearVelocityEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetLinearVelocityEnabled), My.Resources.Resources.strSetLinearVelocityEnabled, CAT_3D_SHOW, MODE_ANY)
 
     ''' <summary>
     ''' String tasks: an empty orientation, origin or file name is never passed on.
     ''' </summary>
-    Public Shared ChangeSceneOrientation As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_ChangeSceneOrientation), My.Resources.Resources.strChangeSceneOrientation, CAT_3D_SHOW, -1)
-    Public Shared ChangeSceneOrigin As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_ChangeSceneOrigin), My.Resources.Resources.strChangeSceneOrigin, CAT_3D_SHOW, -1)
-    Public Shared SetSceneFile As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SetSceneFile), My.Resources.Resources.strSetSceneFile, CAT_3D_SHOW, -1)
+    Public Shared ChangeSceneOrientation As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_ChangeSceneOrientation), My.Resources.Resources.strChangeSceneOrientation, CAT_3D_SHOW, MODE_ANY)
+    Public Shared ChangeSceneOrigin As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_ChangeSceneOrigin), My.Resources.Resources.strChangeSceneOrigin, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetSceneFile As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_SetSceneFile), My.Resources.Resources.strSetSceneFile, CAT_3D_SHOW, MODE_ANY)
 
-    Public Shared SetDrawingSceneEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingSceneEnabled), My.Resources.Resources.strSetDrawingSceneEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetDrawingVolumeEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingVolumeEnabled), My.Resources.Resources.strSetDrawingVolumeEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetDrawingFloorEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingFloorEnabled), My.Resources.Resources.strSetDrawingFloorEnabled, CAT_3D_SHOW, -1)
+    Public Shared SetDrawingSceneEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingSceneEnabled), My.Resources.Resources.strSetDrawingSceneEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetDrawingVolumeEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingVolumeEnabled), My.Resources.Resources.strSetDrawingVolumeEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetDrawingFloorEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingFloorEnabled), My.Resources.Resources.strSetDrawingFloorEnabled, CAT_3D_SHOW, MODE_ANY)
     ''' <summary>
     ''' Integer task with no choice list, so the count is passed through unchecked, including 0.
     ''' </summary>
-    Public Shared ShowCameraCoverageMinCameras As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_ShowCameraCoverageMinCameras), My.Resources.Resources.strShowCameraCoverageMinCameras, CAT_3D_SHOW, -1)
-    Public Shared SetDrawingCameraCoverageEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingCameraCoverageEnabled), My.Resources.Resources.strSetDrawingCameraCoverageEnabled, CAT_3D_SHOW, -1)
+    Public Shared ShowCameraCoverageMinCameras As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_ShowCameraCoverageMinCameras), My.Resources.Resources.strShowCameraCoverageMinCameras, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetDrawingCameraCoverageEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetDrawingCameraCoverageEnabled), My.Resources.Resources.strSetDrawingCameraCoverageEnabled, CAT_3D_SHOW, MODE_ANY)
 
-    Public Shared SetStudioCameraDepthOfField As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetStudioCameraDepthOfField), My.Resources.Resources.strSetStudioCameraDepthofField, CAT_3D_SHOW, -1)
-    Public Shared SetShowStudioCameraEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowStudioCameraEnabled), My.Resources.Resources.strSetShowStudioCameraEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetCameraDepthOfField As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetCameraDepthOfField), My.Resources.Resources.strSetCameraDepthofField, CAT_3D_SHOW, -1)
-    Public Shared SetShowCameraFieldOfViewEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowCameraFieldOfViewEnabled), My.Resources.Resources.strSetShowCameraFieldOfViewEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetShowCameraRaysEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowCameraRaysEnabled), My.Resources.Resources.strSetShowCameraRaysEnabled, CAT_3D_SHOW, -1)
-    Public Shared SetShowCamerasEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowCamerasEnabled), My.Resources.Resources.strSetShowCamerasEnabled, CAT_3D_SHOW, -1)
+    Public Shared SetStudioCameraDepthOfField As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetStudioCameraDepthOfField), My.Resources.Resources.strSetStudioCameraDepthofField, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShowStudioCameraEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowStudioCameraEnabled), My.Resources.Resources.strSetShowStudioCameraEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetCameraDepthOfField As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetCameraDepthOfField), My.Resources.Resources.strSetCameraDepthofField, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShowCameraFieldOfViewEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowCameraFieldOfViewEnabled), My.Resources.Resources.strSetShowCameraFieldOfViewEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShowCameraRaysEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowCameraRaysEnabled), My.Resources.Resources.strSetShowCameraRaysEnabled, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShowCamerasEnabled As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowCamerasEnabled), My.Resources.Resources.strSetShowCamerasEnabled, CAT_3D_SHOW, MODE_ANY)
 
-    Public Shared SetShow3dMarkers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkers), My.Resources.Resources.strShow3DMarkers, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dLinks As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dLinks), My.Resources.Resources.strShow3DLinks, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dMarkerSetNames As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkerSetNames), My.Resources.Resources.strShow3DMarkerSetNames, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dMarkerNumbers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkerNumbers), My.Resources.Resources.strShow3DMarkerNumbers, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dMarkerNames As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkerNames), My.Resources.Resources.strShowMarkerNames, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dTrajectory As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dTrajectory), My.Resources.Resources.strShowTrajectory, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dVirtualMarkers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dVirtualMarkers), My.Resources.Resources.strShowVirtualMarkers, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dUnnamedMarkers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dUnnamedMarkers), My.Resources.Resources.strShowUnnamedMarkers, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dSkeleton As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dSkeleton), My.Resources.Resources.strShowSkeleton, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dSkin As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dSkin), My.Resources.Resources.strShowSkin, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dSkeletonAxes As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dSkeletonAxes), My.Resources.Resources.strShowSkeletonAxes, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dForces As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dForces), My.Resources.Resources.strShowForces, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dBackCalc As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dBackCalc), My.Resources.Resources.strShowBackCalculatedMarkers, CAT_3D_SHOW, -1)
-    Public Shared SetShow3dModelPose As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dModelPose), My.Resources.Resources.strShowModelPose, CAT_3D_SHOW, -1)
+    Public Shared SetShow3dMarkers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkers), My.Resources.Resources.strShow3DMarkers, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dLinks As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dLinks), My.Resources.Resources.strShow3DLinks, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dMarkerSetNames As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkerSetNames), My.Resources.Resources.strShow3DMarkerSetNames, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dMarkerNumbers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkerNumbers), My.Resources.Resources.strShow3DMarkerNumbers, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dMarkerNames As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dMarkerNames), My.Resources.Resources.strShowMarkerNames, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dTrajectory As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dTrajectory), My.Resources.Resources.strShowTrajectory, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dVirtualMarkers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dVirtualMarkers), My.Resources.Resources.strShowVirtualMarkers, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dUnnamedMarkers As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dUnnamedMarkers), My.Resources.Resources.strShowUnnamedMarkers, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dSkeleton As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dSkeleton), My.Resources.Resources.strShowSkeleton, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dSkin As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dSkin), My.Resources.Resources.strShowSkin, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dSkeletonAxes As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dSkeletonAxes), My.Resources.Resources.strShowSkeletonAxes, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dForces As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dForces), My.Resources.Resources.strShowForces, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dBackCalc As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dBackCalc), My.Resources.Resources.strShowBackCalculatedMarkers, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShow3dModelPose As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShow3dModelPose), My.Resources.Resources.strShowModelPose, CAT_3D_SHOW, MODE_ANY)
 
-    Public Shared SetShowViewKeepCentered As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewKeepCentered), My.Resources.Resources.strKeepCentered, CAT_3D_SHOW, -1)
-    Public Shared SetShowViewMirrored As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewMirrored), My.Resources.Resources.strMirrored, CAT_3D_SHOW, -1)
-    Public Shared SetShowViewAutoRotate As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewAutoRotate), My.Resources.Resources.strAutoRotate, CAT_3D_SHOW, -1)
-    Public Shared SetShowViewRelativeViewing As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewRelativeViewing), My.Resources.Resources.strRelativeViewing, CAT_3D_SHOW, -1)
+    Public Shared SetShowViewKeepCentered As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewKeepCentered), My.Resources.Resources.strKeepCentered, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShowViewMirrored As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewMirrored), My.Resources.Resources.strMirrored, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShowViewAutoRotate As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewAutoRotate), My.Resources.Resources.strAutoRotate, CAT_3D_SHOW, MODE_ANY)
+    Public Shared SetShowViewRelativeViewing As WorkflowTask = New WorkflowTask(New ParameterizedActionBoolean(AddressOf Action_SetShowViewRelativeViewing), My.Resources.Resources.strRelativeViewing, CAT_3D_SHOW, MODE_ANY)
 
     ''' <summary>
     ''' File name tasks: Perform skips the call when the name is empty, so the action never receives
     ''' "".
     ''' </summary>
-    Public Shared LoadCaptureFile As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_LoadCapture), My.Resources.Resources.strLoadCaptureFileByFileName, CAT_FILEMENU, -1)
-    Public Shared LoadCaptureFileLive As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_LoadCaptureLive), My.Resources.Resources.strLoadCaptureFileinLiveMode, CAT_FILEMENU, -1)
+    Public Shared LoadCaptureFile As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_LoadCapture), My.Resources.Resources.strLoadCaptureFileByFileName, CAT_FILEMENU, MODE_ANY)
+    Public Shared LoadCaptureFileLive As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_LoadCaptureLive), My.Resources.Resources.strLoadCaptureFileinLiveMode, CAT_FILEMENU, MODE_ANY)
     ''' <summary>
     ''' String-plus-boolean task. It needs a non-empty string, and the boolean defaults to False.
     ''' </summary>
-    Public Shared PackageCapture As WorkflowTask = New WorkflowTask(New ParameterizedActionStringBoolean(AddressOf Action_Package), My.Resources.Resources.strPackageCapture, CAT_POST, -1)
+    Public Shared PackageCapture As WorkflowTask = New WorkflowTask(New ParameterizedActionStringBoolean(AddressOf Action_Package), My.Resources.Resources.strPackageCapture, CAT_POST, MODE_ANY)
     ''' <summary>
     ''' The field name is used as it stands by any code that refers to it.
     ''' </summary>
-    Public Shared TrimCapure As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_Trim), My.Resources.Resources.strTrimCapture, CAT_POST, -1)
-    Public Shared ExportCapture As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_ExportProject), My.Resources.Resources.strExportProject, CAT_FILEMENU, -1)
-    Public Shared LoadEventDefs As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_LoadEventDefs), My.Resources.Resources.strLoadEventsFromSetup, CAT_FILEMENU, -1)
-    Public Shared SaveSetup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_SaveSetup), My.Resources.Resources.strSaveSetup, CAT_FILEMENU, -1)
-    Public Shared SaveCaptureFileMenuOption As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_SaveCapture), My.Resources.Resources.strSaveCapture, CAT_FILEMENU, -1)
-    Public Shared LoadSystemSetup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadSystemSetup), My.Resources.Resources.strLoadSystemSetup, CAT_FILEMENU, -1)
+    Public Shared TrimCapure As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_Trim), My.Resources.Resources.strTrimCapture, CAT_POST, MODE_ANY)
+    Public Shared ExportCapture As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_ExportProject), My.Resources.Resources.strExportProject, CAT_FILEMENU, MODE_ANY)
+    Public Shared LoadEventDefs As WorkflowTask = New WorkflowTask(New ParameterizedActionString(AddressOf Action_LoadEventDefs), My.Resources.Resources.strLoadEventsFromSetup, CAT_FILEMENU, MODE_ANY)
+    Public Shared SaveSetup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_SaveSetup), My.Resources.Resources.strSaveSetup, CAT_FILEMENU, MODE_ANY)
+    Public Shared SaveCaptureFileMenuOption As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_SaveCapture), My.Resources.Resources.strSaveCapture, CAT_FILEMENU, MODE_ANY)
+    Public Shared LoadSystemSetup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadSystemSetup), My.Resources.Resources.strLoadSystemSetup, CAT_FILEMENU, MODE_ANY)
     ''' <summary>
     ''' Same action as PackageCapturePopup above, listed under the file menu category with a
     ''' different description.
     ''' </summary>
-    Public Shared PopupPackageCapture As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupPackageCapture), My.Resources.Resources.strShowPackageCaptureDialog, CAT_FILEMENU, -1)
-    Public Shared PopupExportOptions As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupExportOptionsForm), My.Resources.Resources.strShowExportOptionsDialog, CAT_FILEMENU, -1)
-    Public Shared PopupHTRDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportHTRPopup), My.Resources.Resources.strShowExportHTRDialog, CAT_FILEMENU, -1)
+    Public Shared PopupPackageCapture As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupPackageCapture), My.Resources.Resources.strShowPackageCaptureDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupExportOptions As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupExportOptionsForm), My.Resources.Resources.strShowExportOptionsDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupHTRDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportHTRPopup), My.Resources.Resources.strShowExportHTRDialog, CAT_FILEMENU, MODE_ANY)
 
-    Public Shared PopupC3DDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportC3DPopup), My.Resources.Resources.strShowC3DExportDialog, CAT_FILEMENU, -1)
-    Public Shared PopupCRCDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportCRCFile), My.Resources.Resources.strShowExportCRCDialog, CAT_FILEMENU, -1)
-    Public Shared PopupKINDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportKINFile), My.Resources.Resources.strShowExportKINDialog, CAT_FILEMENU, -1)
-    Public Shared PopupForcesDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportForcesFile), My.Resources.Resources.strShowExportForcesDialog, CAT_FILEMENU, -1)
-    Public Shared PopupANCDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportANCFile), My.Resources.Resources.strShowExportANCDialog, CAT_FILEMENU, -1)
-    Public Shared PopupADDDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportAsyncDeviceData), My.Resources.Resources.strShowExportAsyncDeviceDialog, CAT_FILEMENU, -1)
-    Public Shared PopupSIMMDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportSIMMFile), My.Resources.Resources.strShowExportSIMMDialog, CAT_FILEMENU, -1)
-    Public Shared PopupMODDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportMODFile), My.Resources.Resources.strExportSkeletonFile, CAT_FILEMENU, -1)
-    Public Shared PopupAppendSkeletonToFBX As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_AppendSkeletonDataToFBX), My.Resources.Resources.strShowAppendSkeletonDataToFBXDialog, CAT_FILEMENU, -1)
-    Public Shared PopupImportC3DDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportC3DFile), My.Resources.Resources.strShowImportC3DDialog, CAT_FILEMENU, -1)
-    Public Shared PopupImportANCDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportANCFile), My.Resources.Resources.strShowImportANCDialog, CAT_FILEMENU, -1)
-    Public Shared PopupImportMODDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportMODFile), My.Resources.Resources.strShowImportMODFileDialog, CAT_FILEMENU, -1)
-    Public Shared CreateSkeletonFromSkin As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_CreateSkeletonFromSkin), My.Resources.Resources.strCreateSkeletonFromSkin, CAT_FILEMENU, -1)
-    Public Shared CreateOrthoTrakSkeleton As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_CreateOrthotrakSkeleton), My.Resources.Resources.strCreateSIMMCalciumSkeleton, CAT_FILEMENU, -1)
-    Public Shared PopupImportSkeletonFromHTRDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportSkeletonFromHTRFile), My.Resources.Resources.strShowImportSkeletonFromHTRDialog, CAT_FILEMENU, -1)
-    Public Shared UpdateSkeletonFromHTRFile As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_UpdateSkeletonFromHTRFile), My.Resources.Resources.strShowUpdateSkeletonFromHTRFileDialog, CAT_FILEMENU, -1)
-    Public Shared PopupSaveSetupAs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupSaveSetupAs), My.Resources.Resources.strShowSaveSetupDialog, CAT_FILEMENU, -1)
-    Public Shared PopupLoadSetup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupLoadSetup), My.Resources.Resources.strShowLoadSetupDialog, CAT_FILEMENU, -1)
-    Public Shared PopupLoadGraphsFile As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupLoadGraphsFile), My.Resources.Resources.strLoadGraphsFile, CAT_FILEMENU, -1)
-    Public Shared ExportGraphData As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportGraphDataFile), My.Resources.Resources.strSaveGraphData, CAT_FILEMENU, -1)
-    Public Shared ExportGraphDataRange As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportGraphDataFileRange), My.Resources.Resources.strSaveGraphDataSelectedRange, CAT_FILEMENU, -1)
+    Public Shared PopupC3DDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportC3DPopup), My.Resources.Resources.strShowC3DExportDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupCRCDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportCRCFile), My.Resources.Resources.strShowExportCRCDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupKINDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportKINFile), My.Resources.Resources.strShowExportKINDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupForcesDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportForcesFile), My.Resources.Resources.strShowExportForcesDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupANCDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportANCFile), My.Resources.Resources.strShowExportANCDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupADDDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportAsyncDeviceData), My.Resources.Resources.strShowExportAsyncDeviceDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupSIMMDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportSIMMFile), My.Resources.Resources.strShowExportSIMMDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupMODDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportMODFile), My.Resources.Resources.strExportSkeletonFile, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupAppendSkeletonToFBX As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_AppendSkeletonDataToFBX), My.Resources.Resources.strShowAppendSkeletonDataToFBXDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupImportC3DDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportC3DFile), My.Resources.Resources.strShowImportC3DDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupImportANCDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportANCFile), My.Resources.Resources.strShowImportANCDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupImportMODDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportMODFile), My.Resources.Resources.strShowImportMODFileDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared CreateSkeletonFromSkin As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_CreateSkeletonFromSkin), My.Resources.Resources.strCreateSkeletonFromSkin, CAT_FILEMENU, MODE_ANY)
+    Public Shared CreateOrthoTrakSkeleton As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_CreateOrthotrakSkeleton), My.Resources.Resources.strCreateSIMMCalciumSkeleton, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupImportSkeletonFromHTRDialog As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ImportSkeletonFromHTRFile), My.Resources.Resources.strShowImportSkeletonFromHTRDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared UpdateSkeletonFromHTRFile As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_UpdateSkeletonFromHTRFile), My.Resources.Resources.strShowUpdateSkeletonFromHTRFileDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupSaveSetupAs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupSaveSetupAs), My.Resources.Resources.strShowSaveSetupDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupLoadSetup As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupLoadSetup), My.Resources.Resources.strShowLoadSetupDialog, CAT_FILEMENU, MODE_ANY)
+    Public Shared PopupLoadGraphsFile As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_PopupLoadGraphsFile), My.Resources.Resources.strLoadGraphsFile, CAT_FILEMENU, MODE_ANY)
+    Public Shared ExportGraphData As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportGraphDataFile), My.Resources.Resources.strSaveGraphData, CAT_FILEMENU, MODE_ANY)
+    Public Shared ExportGraphDataRange As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ExportGraphDataFileRange), My.Resources.Resources.strSaveGraphDataSelectedRange, CAT_FILEMENU, MODE_ANY)
 
     ''' <summary>
     ''' Integer tasks in recording mode 1. A missing value reaches the action as 0.
     ''' </summary>
-    Public Shared SetAnalogFrameRateMultiplier As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetAnalogRateMultiplier), My.Resources.Resources.strSetAnalogFrameRateMultiplier, CAT_REC_CONT, 1)
-    Public Shared SetFrameRate As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetFrameRate), My.Resources.Resources.strSetFrameRate, CAT_REC_CONT, 1)
+    Public Shared SetAnalogFrameRateMultiplier As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetAnalogRateMultiplier), My.Resources.Resources.strSetAnalogFrameRateMultiplier, CAT_REC_CONT, MODE_REAL)
+    Public Shared SetFrameRate As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SetFrameRate), My.Resources.Resources.strSetFrameRate, CAT_REC_CONT, MODE_REAL)
 
-    Public Shared LoadGaitGraphs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadGaitGraphsFile), My.Resources.Resources.strLoadGaitGraphs, CAT_BIOFEEDTRAK, -1)
-    Public Shared LoadBatGraphs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadBatGraphsFile), My.Resources.Resources.strLoadBattingGraphs, CAT_BIOFEEDTRAK, -1)
-    Public Shared LoadPitchGraphs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadPitchGraphsFile), My.Resources.Resources.strLoadPitchingGraphs, CAT_BIOFEEDTRAK, -1)
+    Public Shared LoadGaitGraphs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadGaitGraphsFile), My.Resources.Resources.strLoadGaitGraphs, CAT_BIOFEEDTRAK, MODE_ANY)
+    Public Shared LoadBatGraphs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadBatGraphsFile), My.Resources.Resources.strLoadBattingGraphs, CAT_BIOFEEDTRAK, MODE_ANY)
+    Public Shared LoadPitchGraphs As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_LoadPitchGraphsFile), My.Resources.Resources.strLoadPitchingGraphs, CAT_BIOFEEDTRAK, MODE_ANY)
     ''' <summary>
     ''' Mode 1, like the other recording-control entries, so it only runs when ModeIsValid accepts
     ''' that mode.
     ''' </summary>
-    Public Shared ConnectToCameras As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ConnectToCameras), My.Resources.Resources.strConnectToCameras, CAT_REC_CONT, 1)
+    Public Shared ConnectToCameras As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_ConnectToCameras), My.Resources.Resources.strConnectToCameras, CAT_REC_CONT, MODE_REAL)
 
 End Class
