@@ -245,11 +245,11 @@ Friend Class NewSubject
 
         lGender = Kinetics_GetSex()
 
-        ' A value other than 1 or 2 leaves both gender buttons as they were.
+        ' A value other than GENDER_MALE or GENDER_FEMALE leaves both gender buttons as they were.
         Select Case lGender
-            Case 1
+            Case GENDER_MALE
                 Option2.Checked = True
-            Case 2
+            Case GENDER_FEMALE
                 Option3.Checked = True
         End Select
 
