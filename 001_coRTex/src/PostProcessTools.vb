@@ -535,9 +535,9 @@ Module PostProcessTools
 			Dim iWhatToSearchFor As Integer = 0
 			' Search targets are bit flags that are added together. For example, gaps plus big
 			' accelerations gives 1 + 8 = 9.
-			If PostSettings.SearchForGaps Then iWhatToSearchFor += 1
-			If PostSettings.SearchForSpikes Then iWhatToSearchFor += 2
-			If PostSettings.SearchForBigAccel Then iWhatToSearchFor += 8
+			If PostSettings.SearchForGaps Then iWhatToSearchFor += PostSettings.SearchTypes.GAP
+			If PostSettings.SearchForSpikes Then iWhatToSearchFor += PostSettings.SearchTypes.SPIKE
+			If PostSettings.SearchForBigAccel Then iWhatToSearchFor += PostSettings.SearchTypes.BIG_ACCEL
 
 			'============================================================================================================================
 			' Let's do the search...
