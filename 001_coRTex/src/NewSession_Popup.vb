@@ -183,7 +183,7 @@ Friend Class NewSession_Popup
 
     Public Sub CreateNewSession()
         Dim item As Object
-        Dim SMSetDirName As String
+        Dim SMSetFileName As String
         Dim OutFileName As String
 
         Try
@@ -199,9 +199,9 @@ Friend Class NewSession_Popup
 
             'Copy the files to the new directory.
             For Each item In List_SystemObjects.SelectedItems
-                SMSetDirName = m_SystemObjectsDir.FullName & "\" & item.ToString
+                SMSetFileName = m_SystemObjectsDir.FullName & "\" & item.ToString
                 OutFileName = m_NewDirInfo.FullName & "\" & item.ToString
-                IO.File.Copy(SMSetDirName, OutFileName, True)
+                IO.File.Copy(SMSetFileName, OutFileName, True)
             Next item
         Catch ex As Exception
             ' Remove the partly built session folder so the same name can be used again.

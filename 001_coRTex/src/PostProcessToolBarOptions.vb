@@ -27,8 +27,8 @@ Class PostProcessToolBarOptions
         For Each ctl In IconOptionsBox.Controls
             If TypeOf ctl Is CheckBox Then
                 Dim cb As CheckBox = ctl
-                Dim iTmp As ToolStripItem = cb.Tag
-                cb.Checked = MainForm.PPToolStrip.GetItemUserEnabled(iTmp)
+                Dim tsItem As ToolStripItem = cb.Tag
+                cb.Checked = MainForm.PPToolStrip.GetItemUserEnabled(tsItem)
             End If
         Next
     End Sub
@@ -39,7 +39,7 @@ Class PostProcessToolBarOptions
             If TypeOf IconOptionsBox.Controls(i) Is CheckBox Then IconOptionsBox.Controls(i).Dispose()
         Next
 
-        Dim iTmp As ToolStripItem
+        Dim tsItem As ToolStripItem
 
         ' Initialize 'cols'
         Dim xOrigin As Integer = InfoLabel.Left
@@ -54,15 +54,15 @@ Class PostProcessToolBarOptions
         Dim X As Integer = xOrigin
         Dim Y As Integer = yOrigin
         Dim ColCount As Integer = 0
-        For Each iTmp In MainForm.PPToolStrip.GetItems()
+        For Each tsItem In MainForm.PPToolStrip.GetItems()
             Dim icb As CheckBox = New CheckBox()
             icb.AutoSize = True
-            icb.Tag = iTmp
-            icb.Text = MainForm.PPToolStrip.GetPopupText(iTmp)
+            icb.Tag = tsItem
+            icb.Text = MainForm.PPToolStrip.GetPopupText(tsItem)
             icb.Location = New Point(X, Y)
 
             ' Set before the handler is attached, so this does not write back to the toolbar.
-            icb.Checked = MainForm.PPToolStrip.GetItemUserEnabled(iTmp)
+            icb.Checked = MainForm.PPToolStrip.GetItemUserEnabled(tsItem)
 
             ' Fills each row left to right, then wraps to a new row after cols items.
             If (ColCount < cols - 1) Then
@@ -81,8 +81,8 @@ Class PostProcessToolBarOptions
 
     Private Sub ToggleIconVisibility(sender As Object, e As EventArgs)
         Dim cb As CheckBox = sender
-        Dim iTmp As ToolStripItem = cb.Tag
-        MainForm.PPToolStrip.SetItemUserEnabled(iTmp, cb.Checked)
+        Dim tsItem As ToolStripItem = cb.Tag
+        MainForm.PPToolStrip.SetItemUserEnabled(tsItem, cb.Checked)
     End Sub
 
     Private Sub IconsAndTextRB_Click(sender As Object, e As EventArgs) Handles IconsAndTextRB.Click

@@ -48,16 +48,16 @@ Friend Class PresentationControl
 
     Public Sub LayoutButtons()
         ' Number of slots kept for the fixed buttons, one fewer when the return button is hidden.
-        Dim iReturnButtonWidth As Integer = IIf(buttonReturn.Visible, 5, 4)
+        Dim iFixedButtonSlots As Integer = IIf(buttonReturn.Visible, 5, 4)
 
         Dim nTabs As Integer = arrButtons.Count
         Dim nBorder As Short = 2
         ' One slot is taken as 46 pixels of width.
-        Dim nTabsPerRow As Integer = System.Math.Max(Width \ 46, iReturnButtonWidth)
+        Dim nTabsPerRow As Integer = System.Math.Max(Width \ 46, iFixedButtonSlots)
         ' Rows are the fixed buttons plus slide buttons over slots per row, rounded. Example:
         ' Width 230, return visible, 6 slides gives 5 per row, 11/5+0.5 = 2.7, so 3 rows and
         ' Height 90.
-        Dim nRows As Double = CInt(((nTabs + iReturnButtonWidth) / nTabsPerRow) + 0.5)
+        Dim nRows As Double = CInt(((nTabs + iFixedButtonSlots) / nTabsPerRow) + 0.5)
         Dim XPos As Integer = btnTemplate.Left
         Dim YPos As Integer = btnTemplate.Top
 

@@ -23,18 +23,18 @@ Friend Class PropSegmentEditor
     ''' </summary>
     Public Sub Freeze()
         On Error Resume Next
-        Dim iCurr As System.Windows.Forms.Control
-        For Each iCurr In Me.Controls
-            iCurr.Enabled = False
+        Dim ctl As System.Windows.Forms.Control
+        For Each ctl In Me.Controls
+            ctl.Enabled = False
         Next
     End Sub
 
     Public Sub Thaw()
         On Error Resume Next
 
-        Dim iCurr As System.Windows.Forms.Control
-        For Each iCurr In Me.Controls
-            iCurr.Enabled = True
+        Dim ctl As System.Windows.Forms.Control
+        For Each ctl In Me.Controls
+            ctl.Enabled = True
         Next
     End Sub
 

@@ -277,7 +277,7 @@ Friend Class VideoCaptureDeviceEditor
 
         Dim iNumFilters As Integer
         Dim i As Integer
-        Dim iFilterName As System.Text.StringBuilder
+        Dim sbFilterName As System.Text.StringBuilder
 
         iNumFilters = ViewVideo_GetNumberOfCompressionFilters()
         Dim iSelectedIndex As Integer = 0
@@ -286,11 +286,11 @@ Friend Class VideoCaptureDeviceEditor
 
         For i = 0 To iNumFilters - 1
             ' Capacity of the buffer the native call writes the name into.
-            iFilterName = New System.Text.StringBuilder(2056)
-            ViewVideo_GetCompressionFilterName(i, iFilterName)
+            sbFilterName = New System.Text.StringBuilder(2056)
+            ViewVideo_GetCompressionFilterName(i, sbFilterName)
 
-            ComboBoxCompression.Items.Add(iFilterName.ToString())
-            If iFilterName.ToString() = SelectedFilter Then
+            ComboBoxCompression.Items.Add(sbFilterName.ToString())
+            If sbFilterName.ToString() = SelectedFilter Then
                 iSelectedIndex = i + 1
             End If
         Next
