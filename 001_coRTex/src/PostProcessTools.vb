@@ -216,7 +216,7 @@ Module PostProcessTools
 			SetStatusBarText("Exchange", True)
 			Dim iMaxNumMkrs As Integer = GetMaxNumberOfMarkers()
 			Dim iUnnamed As Integer
-			Dim bIsUnnamed As Boolean
+			Dim bIsSelected As Boolean
 			Dim iNumSelected As Integer
 
 			'============================================================================================================================
@@ -231,8 +231,8 @@ Module PostProcessTools
 					' IIf evaluates both of its arguments, so Marker_IsSelected and
 					' UMarker_IsSelected are both called for every index, whichever pass is
 					' running.
-					bIsUnnamed = IIf(iUnnamed = 0, Marker_IsSelected(I), UMarker_IsSelected(I))
-					If bIsUnnamed Then
+					bIsSelected = IIf(iUnnamed = 0, Marker_IsSelected(I), UMarker_IsSelected(I))
+					If bIsSelected Then
 						' Every selected marker is counted, not just the first two, so three or
 						' more selections are rejected below along with zero or one.
 						iNumSelected += 1
