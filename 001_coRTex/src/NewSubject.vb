@@ -245,11 +245,11 @@ Friend Class NewSubject
 
         lGender = Kinetics_GetSex()
 
-        ' A value other than 1 or 2 leaves both gender buttons as they were.
+        ' A value other than GENDER_MALE or GENDER_FEMALE leaves both gender buttons as they were.
         Select Case lGender
-            Case 1
+            Case GENDER_MALE
                 Option2.Checked = True
-            Case 2
+            Case GENDER_FEMALE
                 Option3.Checked = True
         End Select
 
@@ -269,8 +269,8 @@ Friend Class NewSubject
 
         Dim lHybridCanUpdateZero As Boolean
 
-        ' Both hybrid refit modes need a hybrid skeleton whose type is 5.
-        lHybridCanUpdateZero = ((0 <> Skeleton_IsHybrid()) AndAlso (Model_GetSkeletonType() = 5))
+        ' Both hybrid refit modes need a hybrid skeleton whose type is SKELETON_CORTEXMEASUREMENTS.
+        lHybridCanUpdateZero = ((0 <> Skeleton_IsHybrid()) AndAlso (Model_GetSkeletonType() = EVaRT_dll_Declarations.ModelSkeleton.SKELETON_CORTEXMEASUREMENTS))
 
         UpdateZeroPose_Option.Enabled = lHybridCanUpdateZero
         UpdateSegmentLengths_Option.Enabled = lHybridCanUpdateZero

@@ -11,14 +11,14 @@ Friend Class PostProcessToolStrip
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        InitToolStrip(ToolStripPostProcessTools, "PostProcessToolStripSettings", 2, AddressOf ShowSettings, True)
+        InitToolStrip(ToolStripPostProcessTools, "PostProcessToolStripSettings", POSTPROCESSMODE, AddressOf ShowSettings, True)
     End Sub
     ''' <summary>
     ''' The post settings popup is loaded or raised first, then PostSettings is switched to tab 3.
     ''' </summary>
     Private Sub ShowSettings()
         SettingsPopup.LoadOrPop(SettingsPopup.TabID.POST, SettingsPopup.TabID.LAST_SHOWN)
-        PostSettings.SetTab(3)
+        PostSettings.SetTab(PostSettings.TAB_TOOLSTRIP)
     End Sub
     ''' <summary>
     ''' This mirrors the Undo button's Enabled state. RefreshMe resets it from the available undo

@@ -60,11 +60,11 @@ Module PostProcessTools
 		Try
 			Dim iSkelType As Integer
 			iSkelType = Model_GetSkeletonType()
-			' -1 means no marker set is selected. Type 4 opens a different popup from all other
+			' -1 means no marker set is selected. SKELETON_PROP opens a different popup from all other
 			' types.
 			If iSkelType = -1 Then
 				MsgBox("No MarkerSet Selected", MsgBoxStyle.OkOnly, Nothing)
-			ElseIf iSkelType = 4 Then
+			ElseIf iSkelType = EVaRT_dll_Declarations.ModelSkeleton.SKELETON_PROP Then
 				MeasurePropPopup.LoadOrPop(Nothing)
 			Else
 				CreateTemplatePopup.LoadOrPop(Nothing)
@@ -216,7 +216,7 @@ Module PostProcessTools
 			SetStatusBarText("Exchange", True)
 			Dim iMaxNumMkrs As Integer = GetMaxNumberOfMarkers()
 			Dim iUnnamed As Integer
-			Dim bIsUnnamed As Boolean
+			Dim bIsSelected As Boolean
 			Dim iNumSelected As Integer
 
 			'============================================================================================================================
@@ -231,8 +231,8 @@ Module PostProcessTools
 					' IIf evaluates both of its arguments, so Marker_IsSelected and
 					' UMarker_IsSelected are both called for every index, whichever pass is
 					' running.
-					bIsUnnamed = IIf(iUnnamed = 0, Marker_IsSelected(I), UMarker_IsSelected(I))
-					If bIsUnnamed Then
+					bIsSelected = IIf(iUnnamed = 0, Marker_IsSelected(I), UMarker_IsSelected(I))
+					If bIsSelected Then
 						' Every selected marker is counted, not just the first two, so three or
 						' more selections are rejected below along with zero or one.
 						iNumSelected += 1
@@ -490,7 +490,7 @@ Module PostProcessTools
 			' purpose.
 			PPT_CalculateVirtualMarkers(0)
 			' Skeleton and kinetics are only calculated when the skeleton type is nonzero.
-			If Model_GetSkeletonType() <> 0 Then
+			If Model_GetSkeletonType() <> EVaRT_dll_Declarations.ModelSkeleton.SKELETON_NONE Then
 				PPT_CalculateSkeleton(False)
 				PPT_CalculateKinetics(False)
 			End If
@@ -507,7 +507,7 @@ Module PostProcessTools
 
 		' This restore sits outside the Try, so the saved quiet mode comes back even when a
 		' calculation throws, because the Catch swallows it.
-		If g_ProgramMode = 3 Then Popups_SetQuietMode(iOldMarkerSetPopupState)
+		If g_ProgramMode = PRESENTATIONMODE Then Popups_SetQuietMode(iOldMarkerSetPopupState)
 	End Sub
 
 	'================================================================================================================================
@@ -535,9 +535,9 @@ Module PostProcessTools
 			Dim iWhatToSearchFor As Integer = 0
 			' Search targets are bit flags that are added together. For example, gaps plus big
 			' accelerations gives 1 + 8 = 9.
-			If PostSettings.SearchForGaps Then iWhatToSearchFor += 1
-			If PostSettings.SearchForSpikes Then iWhatToSearchFor += 2
-			If PostSettings.SearchForBigAccel Then iWhatToSearchFor += 8
+			If PostSettings.SearchForGaps Then iWhatToSearchFor += PostSettings.SearchTypes.GAP
+			If PostSettings.SearchForSpikes Then iWhatToSearchFor += PostSettings.SearchTypes.SPIKE
+			If PostSettings.SearchForBigAccel Then iWhatToSearchFor += PostSettings.SearchTypes.BIG_ACCEL
 
 			'============================================================================================================================
 			' Let's do the search...
@@ -562,9 +562,9 @@ Module PostProcessTools
 						If frm3DPopup.CheckKeepCentered.Checked = True Or PostSettings.AutoCenter3D Then
 							MainDisplay_KeepCentered(1)
 							LoadedTracks_SetFrameNumber(iFrameNum - 1)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							LoadedTracks_SetFrameNumber(iFrameNum)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							' Auto-centre from settings only turns centring on for this jump. It
 							' is switched off again unless the 3D popup checkbox asks for it.
 							If frm3DPopup.CheckKeepCentered.Checked = False Then
@@ -585,9 +585,9 @@ Module PostProcessTools
 						If frm3DPopup.CheckKeepCentered.Checked = True Or PostSettings.AutoCenter3D Then
 							MainDisplay_KeepCentered(1)
 							LoadedTracks_SetFrameNumber(iFrameNum + 1)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							LoadedTracks_SetFrameNumber(iFrameNum)
-							MainForm.RedrawGraphics(3, 0)
+							MainForm.RedrawGraphics(TYPE_3D, 0)
 							If frm3DPopup.CheckKeepCentered.Checked = False Then
 								MainDisplay_KeepCentered(0)
 							End If
@@ -683,11 +683,11 @@ Module PostProcessTools
 
 	Public Sub PPT_UpdateDisplays()
 		Try
-			MainForm.RedrawGraphics(4, 0)
-			MainForm.RedrawGraphics(3, 0)
-			MainForm.RedrawGraphics(8, 0)
-			MainForm.RedrawGraphics(10, 0)
-			MainForm.RedrawGraphics(15, 0)
+			MainForm.RedrawGraphics(TYPE_XYZ_GRAPHS, 0)
+			MainForm.RedrawGraphics(TYPE_3D, 0)
+			MainForm.RedrawGraphics(TYPE_PRESENTATION_GRAPHS, 0)
+			MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
+			MainForm.RedrawGraphics(TYPE_ADD_GRAPHS, 0)
 			' The Undo button is enabled exactly when at least one undo step is available.
 			MainForm.PPToolStrip.UndoEnabled = CBool(PostUndo_GetNumberAvailable())
 			' These forms are refreshed only while they are visible.

@@ -23,18 +23,18 @@ Friend Class PropSegmentEditor
     ''' </summary>
     Public Sub Freeze()
         On Error Resume Next
-        Dim iCurr As System.Windows.Forms.Control
-        For Each iCurr In Me.Controls
-            iCurr.Enabled = False
+        Dim ctl As System.Windows.Forms.Control
+        For Each ctl In Me.Controls
+            ctl.Enabled = False
         Next
     End Sub
 
     Public Sub Thaw()
         On Error Resume Next
 
-        Dim iCurr As System.Windows.Forms.Control
-        For Each iCurr In Me.Controls
-            iCurr.Enabled = True
+        Dim ctl As System.Windows.Forms.Control
+        For Each ctl In Me.Controls
+            ctl.Enabled = True
         Next
     End Sub
 
@@ -157,10 +157,10 @@ Friend Class PropSegmentEditor
 
         If iTranslateOrRotate = 1 Then
             'start the translation gizmo
-            m_iTranslationGizmoIndex = GizmoManager_EnableGizmo(15, iMarkerSet, "TRANSLATION")
+            m_iTranslationGizmoIndex = GizmoManager_EnableGizmo(EditorTypes.MainMarkerSetDef, iMarkerSet, "TRANSLATION")
         ElseIf iTranslateOrRotate = 2 Then
             'start the rotation gizmo
-            m_iRotationGizmoIndex = GizmoManager_EnableGizmo(15, iMarkerSet, "ROTATION")
+            m_iRotationGizmoIndex = GizmoManager_EnableGizmo(EditorTypes.MainMarkerSetDef, iMarkerSet, "ROTATION")
         End If
 
     End Sub
