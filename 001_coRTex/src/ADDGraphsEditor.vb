@@ -93,7 +93,7 @@ Friend Class ADDGraphsEditor
         ' A hidden window skips the rebuild. VisibleChanged calls RefreshMe again as soon as the
         ' window is shown.
         If Not Visible Then Exit Sub
-        Dim iii As Integer
+        Dim iChannel As Integer
         ' One 1024-character buffer is reused for every name. Each call overwrites it, so it is
         ' copied to a string straight away.
         Dim strName As New StringBuilder(1024)
@@ -109,14 +109,14 @@ Friend Class ADDGraphsEditor
         Dim iCount As Integer
         Dim iDevice As Integer
         iCount = EVaRT_dll_Declarations.ADD_GetChannelCount(-1)
-        For iii = 0 To iCount - 1
-            iDevice = EVaRT_dll_Declarations.ADD_GetChannelDevice(-1, iii)
+        For iChannel = 0 To iCount - 1
+            iDevice = EVaRT_dll_Declarations.ADD_GetChannelDevice(-1, iChannel)
             mType = EVaRT_dll_Declarations.ADD_GetDeviceType(-1, iDevice)
             EVaRT_dll_Declarations.DEV_GetTypeString(mType, strName)
             strTypeString = strName.ToString
             EVaRT_dll_Declarations.ADD_GetDeviceName(-1, iDevice, strName)
             strDeviceName = strName.ToString
-            EVaRT_dll_Declarations.ADD_GetChannelName(-1, iii, strName)
+            EVaRT_dll_Declarations.ADD_GetChannelName(-1, iChannel, strName)
             strChanName = strName.ToString
 
             iRow = ADDDeviceGrid.Rows.Add()
@@ -129,7 +129,7 @@ Friend Class ADDGraphsEditor
             ' rather than earlier clicks.
             newChecked = EVaRT_dll_Declarations.ADDGraphs_IsChannelBeingGraphedOnCurrentPage(mType, strDeviceName, strChanName)
             ADDDeviceGrid.Item(COL_SHOWN, iRow).Value = newChecked
-        Next iii
+        Next iChannel
     End Sub
 
     Private Sub ADDDevicePopup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

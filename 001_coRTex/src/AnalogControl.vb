@@ -240,42 +240,42 @@ Friend Class AnalogControl
     Public Sub InsertAMTI(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FX
-        szChannelName = "F" & String_iPlate & "X"
+        szChannelName = "F" & szPlate & "X"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY
-        szChannelName = "F" & String_iPlate & "Y"
+        szChannelName = "F" & szPlate & "Y"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ
-        szChannelName = "F" & String_iPlate & "Z"
+        szChannelName = "F" & szPlate & "Z"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MX
-        szChannelName = "M" & String_iPlate & "X"
+        szChannelName = "M" & szPlate & "X"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MY
-        szChannelName = "M" & String_iPlate & "Y"
+        szChannelName = "M" & szPlate & "Y"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MZ
-        szChannelName = "M" & String_iPlate & "Z"
+        szChannelName = "M" & szPlate & "Z"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -290,56 +290,56 @@ Friend Class AnalogControl
     Public Sub InsertKistler(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
         'Insert the 8 Kistler names in this fashion:
         'FX1, FX3, FY1, FY2, FZ1, FZ2, FZ3, FZ4
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FX1
-        szChannelName = "F" & String_iPlate & "X1"
+        szChannelName = "F" & szPlate & "X1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FX3
-        szChannelName = "F" & String_iPlate & "X3"
+        szChannelName = "F" & szPlate & "X3"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY1
-        szChannelName = "F" & String_iPlate & "Y1"
+        szChannelName = "F" & szPlate & "Y1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY2
-        szChannelName = "F" & String_iPlate & "Y2"
+        szChannelName = "F" & szPlate & "Y2"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ1
-        szChannelName = "F" & String_iPlate & "Z1"
+        szChannelName = "F" & szPlate & "Z1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ2
-        szChannelName = "F" & String_iPlate & "Z2"
+        szChannelName = "F" & szPlate & "Z2"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ3
-        szChannelName = "F" & String_iPlate & "Z3"
+        szChannelName = "F" & szPlate & "Z3"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ4
-        szChannelName = "F" & String_iPlate & "Z4"
+        szChannelName = "F" & szPlate & "Z4"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
@@ -355,45 +355,45 @@ Friend Class AnalogControl
     Public Sub InsertKyowaDengyo(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
-        szChannelName = "FZ" & String_iPlate & "1"
+        szPlate = CStr(iPlate)
+        szChannelName = "FZ" & szPlate & "1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FZ" & String_iPlate & "2"
+        szChannelName = "FZ" & szPlate & "2"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FZ" & String_iPlate & "3"
+        szChannelName = "FZ" & szPlate & "3"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FZ" & String_iPlate & "4"
+        szChannelName = "FZ" & szPlate & "4"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FX" & String_iPlate & "14"
+        szChannelName = "FX" & szPlate & "14"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FX" & String_iPlate & "23"
+        szChannelName = "FX" & szPlate & "23"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FY" & String_iPlate & "12"
+        szChannelName = "FY" & szPlate & "12"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FY" & String_iPlate & "34"
+        szChannelName = "FY" & szPlate & "34"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -407,45 +407,45 @@ Friend Class AnalogControl
     Public Sub InsertAccuGait(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
-        szChannelName = "F" & String_iPlate & "XAB"
+        szPlate = CStr(iPlate)
+        szChannelName = "F" & szPlate & "XAB"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "YBD"
+        szChannelName = "F" & szPlate & "YBD"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "YAC"
+        szChannelName = "F" & szPlate & "YAC"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "XDC"
+        szChannelName = "F" & szPlate & "XDC"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZA"
+        szChannelName = "F" & szPlate & "ZA"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZB"
+        szChannelName = "F" & szPlate & "ZB"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZC"
+        szChannelName = "F" & szPlate & "ZC"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZD"
+        szChannelName = "F" & szPlate & "ZD"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -460,42 +460,42 @@ Friend Class AnalogControl
     Private Sub Insert6DOFTrans(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FX
-        szChannelName = "F" & String_iPlate & "X-T"
+        szChannelName = "F" & szPlate & "X-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY
-        szChannelName = "F" & String_iPlate & "Y-T"
+        szChannelName = "F" & szPlate & "Y-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ
-        szChannelName = "F" & String_iPlate & "Z-T"
+        szChannelName = "F" & szPlate & "Z-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MX
-        szChannelName = "M" & String_iPlate & "X-T"
+        szChannelName = "M" & szPlate & "X-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MY
-        szChannelName = "M" & String_iPlate & "Y-T"
+        szChannelName = "M" & szPlate & "Y-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MZ
-        szChannelName = "M" & String_iPlate & "Z-T"
+        szChannelName = "M" & szPlate & "Z-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -509,42 +509,42 @@ Friend Class AnalogControl
     Private Sub InsertMotekVGait(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FY1
-        szChannelName = "F" & String_iPlate & "Y1-M"
+        szChannelName = "F" & szPlate & "Y1-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY2
-        szChannelName = "F" & String_iPlate & "Y2-M"
+        szChannelName = "F" & szPlate & "Y2-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY3
-        szChannelName = "F" & String_iPlate & "Y3-M"
+        szChannelName = "F" & szPlate & "Y3-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FX1
-        szChannelName = "F" & String_iPlate & "X1-M"
+        szChannelName = "F" & szPlate & "X1-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FX2
-        szChannelName = "F" & String_iPlate & "X2-M"
+        szChannelName = "F" & szPlate & "X2-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ1
-        szChannelName = "F" & String_iPlate & "Z1-M"
+        szChannelName = "F" & szPlate & "Z1-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -555,25 +555,25 @@ Friend Class AnalogControl
     Private Sub InsertTreadmetrix(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
         Dim i As Integer
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         ' Sensors go in the order 1, 4, 2, 3, and each writes Y, then X, then Z. For plate 2 this
         ' gives F2Y1-TM, F2X1-TM, F2Z1-TM, F2Y4-TM and so on, across 12 consecutive channels.
         For Each i In {1, 4, 2, 3}
-            szChannelName = "F" & String_iPlate & "Y" & CStr(i) & "-TM"
+            szChannelName = "F" & szPlate & "Y" & CStr(i) & "-TM"
             Analog_SetChannelName(iChannel, szChannelName)
             SetGainIfNotSet(iChannel, -1)
             iChannel = iChannel + 1
 
-            szChannelName = "F" & String_iPlate & "X" & CStr(i) & "-TM"
+            szChannelName = "F" & szPlate & "X" & CStr(i) & "-TM"
             Analog_SetChannelName(iChannel, szChannelName)
             SetGainIfNotSet(iChannel, -1)
             iChannel = iChannel + 1
 
-            szChannelName = "F" & String_iPlate & "Z" & CStr(i) & "-TM"
+            szChannelName = "F" & szPlate & "Z" & CStr(i) & "-TM"
             Analog_SetChannelName(iChannel, szChannelName)
             SetGainIfNotSet(iChannel, -1)
             iChannel = iChannel + 1

@@ -377,7 +377,7 @@ Friend Class CalibSettings
         Dim CommonOrientationValue As Integer
         Dim RowCounter As Integer = 0
         Dim CellValue As Double
-        Dim Option_Renamed As Integer
+        Dim iOrientation As Integer
 
         'Loop through rows, if all rows selected have same value, fill edit dialog with that value.
         For Each ThisRow As DataGridViewRow In DataGridViewCamera.Rows
@@ -385,16 +385,16 @@ Friend Class CalibSettings
             If ThisRow.Cells(0).Selected Or ThisRow.Cells(1).Selected Or ThisRow.Cells(2).Selected Then
                 'Get value of cell item
                 CellValue = CDbl(ThisRow.Cells(1).Value)
-                ' If no name matches, the loop ends with Option_Renamed at 4.
-                For Option_Renamed = 0 To 3
-                    If CStr(ThisRow.Cells(2).Value) = m_OrientationNames(Option_Renamed) Then
+                ' If no name matches, the loop ends with iOrientation at 4.
+                For iOrientation = 0 To 3
+                    If CStr(ThisRow.Cells(2).Value) = m_OrientationNames(iOrientation) Then
                         Exit For
                     End If
                 Next
                 'This is the first selected row so use it as the common value.
                 If RowCounter = 0 Then
                     CommonFocalLengthValue = CellValue
-                    CommonOrientationValue = Option_Renamed
+                    CommonOrientationValue = iOrientation
                     'If this value is not the same as the common value then set value to Use Current Setting
                 Else
                     ' Focal lengths are compared exactly as doubles, so 35 and 35.0001 count as
@@ -402,7 +402,7 @@ Friend Class CalibSettings
                     If CellValue <> CommonFocalLengthValue Then
                         bSameFocalLength = False
                     End If
-                    If Option_Renamed <> CommonOrientationValue Then
+                    If iOrientation <> CommonOrientationValue Then
                         bSameOrientation = False
                     End If
                 End If
@@ -427,7 +427,7 @@ Friend Class CalibSettings
 
         If LensAndOrientEditDialog.ShowDialog = DialogResult.OK Then
             CellValue = LensAndOrientEditDialog.FocalLength
-            Option_Renamed = LensAndOrientEditDialog.Orientation
+            iOrientation = LensAndOrientEditDialog.Orientation
             For Each ThisRow As DataGridViewRow In DataGridViewCamera.Rows
                 'If any cell in the row is selected, change the value
                 If ThisRow.Cells(0).Selected Or ThisRow.Cells(1).Selected Or ThisRow.Cells(2).Selected Then
@@ -439,8 +439,8 @@ Friend Class CalibSettings
                         ThisRow.Cells(1).Value = CellValue
                         EVaRT_dll_Declarations.Calibration_SetFocalLength(ThisRow.Index, CellValue)
                     End If
-                    ThisRow.Cells(2).Value = m_OrientationNames(Option_Renamed)
-                    EVaRT_dll_Declarations.Calibration_SetAlternatePositionFlag(ThisRow.Index, Option_Renamed)
+                    ThisRow.Cells(2).Value = m_OrientationNames(iOrientation)
+                    EVaRT_dll_Declarations.Calibration_SetAlternatePositionFlag(ThisRow.Index, iOrientation)
                 End If
             Next
             DataGridViewCamera.Invalidate()
@@ -604,7 +604,7 @@ Friend Class CalibSettings
         Dim uHasOptical As UInteger
         Dim uHasND As UInteger
         ' This value is a UInteger, so "F2" always shows whole numbers; 35 becomes "35.00".
-        Dim fSelectedFocalLength As UInteger
+        Dim uSelectedFocalLength As UInteger
         Dim sMsg As String
 
         ' Any collection source other than 3 stops here with the message.
@@ -622,11 +622,11 @@ Friend Class CalibSettings
                 ' Only cameras reporting focus control are queried. Only a lens-info return of 0
                 ' with a zoom flag of exactly 1 updates a row.
                 If sCapabilities.bFocusControl <> 0 Then
-                    If EVaRT_dll_Declarations.Condor_GetLensInfo(iCheck, fSelectedFocalLength, uHasZoom, uHasFocus, uHasAperture, uHasOptical, uHasND) = 0 Then
+                    If EVaRT_dll_Declarations.Condor_GetLensInfo(iCheck, uSelectedFocalLength, uHasZoom, uHasFocus, uHasAperture, uHasOptical, uHasND) = 0 Then
                         If uHasZoom = 1 Then
                             ' Only the grid cell changes here; nothing is sent to the library in
                             ' this handler.
-                            DataGridViewCamera.Rows(iCheck).Cells(1).Value = fSelectedFocalLength.ToString("F2")
+                            DataGridViewCamera.Rows(iCheck).Cells(1).Value = uSelectedFocalLength.ToString("F2")
                             camsUpdated.Add(iCheck)
                         End If
                     End If

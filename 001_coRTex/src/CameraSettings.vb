@@ -338,7 +338,7 @@ Friend Class CameraSettings
   End Sub
 
   Public Sub RefreshDedicatedNicAddressCombo(ByVal bIncludeMissingItem As Boolean)
-    Dim iStr As StringBuilder = New StringBuilder(256)
+    Dim sbAddress As StringBuilder = New StringBuilder(256)
     Dim iResult As Integer
     Dim i, j As Integer
     Dim iAddr(9) As Integer
@@ -352,10 +352,10 @@ Friend Class CameraSettings
     m_Addresses = iAddr
     DedicatedNicAddressCombo.Items.Clear()
     For i = 0 To j - 1
-      iResult = IPAddress_ConvertLongToString(iAddr(i), iStr)
-      DedicatedNicAddressCombo.Items.Add(iStr.ToString())
+      iResult = IPAddress_ConvertLongToString(iAddr(i), sbAddress)
+      DedicatedNicAddressCombo.Items.Add(sbAddress.ToString())
       ' Under Option Compare Text this comparison ignores case.
-      If iStr.ToString() = EagleHostIPAddress Then
+      If sbAddress.ToString() = EagleHostIPAddress Then
         DedicatedNicAddressCombo.SelectedIndex = i
       End If
     Next i

@@ -976,8 +976,8 @@ Friend Class CaptureControl
                 End If
             ElseIf iDefType = 21 Then
                 If label = My.Resources.strMarkers Then
-                    Dim iRigidBodyDef As RigidBodySectionDef = DirectCast(ThisDef, RigidBodySectionDef)
-                    Dim iRigidBodyIndex As Integer = iRigidBodyDef.Index
+                    Dim rigidBodyDef As RigidBodySectionDef = DirectCast(ThisDef, RigidBodySectionDef)
+                    Dim iRigidBodyIndex As Integer = rigidBodyDef.Index
                     SubRegionDefinitionPopup.LoadOrPop(iRigidBodyIndex)
                     bSubRegionPopupShowing = True
                 End If

@@ -78,12 +78,12 @@ Module ModelEditTools
             Dim iPos As Integer = InStrRev(strOriginalName, "-", , CompareMethod.Text)
             ' Takes the text after the last "-"; with no "-", iPos is 0 and the whole name is
             ' parsed.
-            Dim dNumber As String = Right(strOriginalName, Len(strOriginalName) - iPos)
+            Dim strNumber As String = Right(strOriginalName, Len(strOriginalName) - iPos)
             ' "MyNewSegment-1" becomes "MyNewSegment-2". Non-numeric text throws, and the function
             ' returns Nothing after the message.
-            dNumber = CDbl(dNumber) + 1
+            strNumber = CDbl(strNumber) + 1
             strNewName = Left(strOriginalName, iPos)
-            strNewName = strNewName & dNumber
+            strNewName = strNewName & strNumber
         Catch ex As Exception
             MessageBox.Show("GetUniqueName exception = " & ex.ToString)
         End Try
