@@ -2866,12 +2866,12 @@ Module Actions
     End Sub
     Public Sub Action_LoadBatGraphsFile()
         Try
-            Dim gaitgraphfn As String = IO.Path.GetDirectoryName(Application.ExecutablePath) + "\Applications\BattingTrak\baseballswing.graphs"
+            Dim batgraphfn As String = IO.Path.GetDirectoryName(Application.ExecutablePath) + "\Applications\BattingTrak\baseballswing.graphs"
 
-            g_GraphProperties.m_DescFilename = gaitgraphfn
+            g_GraphProperties.m_DescFilename = batgraphfn
 
             ' import filename into string that we can pass to DLL
-            EVaRT_dll_Declarations.UserGraphs_Load(gaitgraphfn)
+            EVaRT_dll_Declarations.UserGraphs_Load(batgraphfn)
 
             ' refresh list of scripts (especially if they were loaded from vdf file)
             GraphProperties.RefreshMe()
