@@ -1209,7 +1209,6 @@ Module Actions
         Else
             Try
                 ' bring up "Export FBX File" dialog
-                'fix for NY-698
                 'Bit of an appoach for now, this is a lot more involved
                 'If the main marker set has a retarget applied, disable that that retarget, and re-enable it when done.
                 Dim sFilename As New System.Text.StringBuilder(MAX_PATH)
