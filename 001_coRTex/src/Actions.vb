@@ -569,8 +569,8 @@ Module Actions
 
         Dim iMainSet, iNumMS, iNextMS As Integer
 
-        iNumMS = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-1)
-        iMainSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+        iNumMS = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT)
+        iMainSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
 
         'If there is a main markerset, start there, otherwise start from the first markerset or last, depending on the direction    
         If iMainSet < 0 Then
@@ -587,7 +587,7 @@ Module Actions
             iNextMS = iNumMS - 1
         End If
 
-        EVaRT_dll_Declarations.Orion_SetMainMarkerSet(-1, iNextMS)
+        EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CAP_CURRENT, iNextMS)
 
         Events.RaiseOnMainMarkerSetChanged()
 
@@ -851,7 +851,7 @@ Module Actions
                 ' Morph only works if the C3D file header contains a list of marker names in the various segments.
                 ' If the user chose to name the markers according to their MarkerSet we must ensure that all 
                 ' markers are assigned to the right segment.
-                If (EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-4) > 1) AndAlso (C3DExportDialog.LabelPrefixOption = 0) Then
+                If (EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_POST) > 1) AndAlso (C3DExportDialog.LabelPrefixOption = 0) Then
                     ' Warn the user in case they want to use the Morph software.
                     iRetVal2 = MsgBox("In order for the MarkerSets in this capture to remain separated you must select a Marker Name prefix option. Do you want to do this now?", MsgBoxStyle.YesNo, "Do you want to select a prefix option?")
                     ' 6 is the Yes result (vbYes), so Continue Do shows the export dialog again.
@@ -1067,7 +1067,7 @@ Module Actions
             Exit Sub
         End If
 
-        EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, strFilename)
+        EVaRT_dll_Declarations.Orion_GetCaptureFilename(CAP_POST, strFilename)
         EVaRT_dll_Declarations.Filename_RemoveSuffix(strFilename)
         strFilename.Append(".add.csv")
 
@@ -1125,7 +1125,7 @@ Module Actions
         ' bring up "Export MOD File" dialog
         Dim iMSIndex As Integer
 
-        iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+        iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
         ' -1 means there is no main marker set on the live side; no dialog is shown then.
         If iMSIndex = -1 Then
             ' in case there is no main MarkerSet on Live side
@@ -1202,7 +1202,7 @@ Module Actions
         Dim iMSIndex As Integer
 
         ' check if a main markerset is set
-        iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-4, 0)
+        iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_POST, 0)
         If iMSIndex = -1 Then
             'no markerset is set as main so display error message box            
             MsgBox(My.Resources.strNoMarkerSetSelected, MsgBoxStyle.OkOnly, Nothing)
@@ -1255,7 +1255,7 @@ Module Actions
                 Dim sSuggestedFileName As New System.Text.StringBuilder(MAX_PATH)
 
                 EVaRT_dll_Declarations.Model_GetName(sModelName)
-                EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, sCaptureFile)
+                EVaRT_dll_Declarations.Orion_GetCaptureFilename(CAP_POST, sCaptureFile)
 
                 ' Suggested name is the model name, an underscore, then the capture filename made
                 ' relative, with its suffix replaced by fbx.
@@ -1444,7 +1444,7 @@ Module Actions
 
             Dim iMSIndex As Integer
 
-            iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+            iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
 
             If iMSIndex < 0 Or Not EVaRT_dll_Declarations.MMS_IsSet() Then
                 MsgBox(My.Resources.strNoMarkerSetSelected, MsgBoxStyle.OkOnly, Nothing)
@@ -1691,7 +1691,7 @@ Module Actions
         End If
 
         ' clear markers, markersets
-        EVaRT_dll_Declarations.Orion_RemoveAllMarkerSets(-3)
+        EVaRT_dll_Declarations.Orion_RemoveAllMarkerSets(CAP_LIVE)
 
         'reset the manifest so that pathing gets reset
         Dim captureManifest As New CaptureManifest()
@@ -2186,10 +2186,10 @@ Module Actions
     ''' </summary>
     <ParameterName("Markerset Name", SystemInt32)> _
     Public Sub Action_SelectMarkersetByName(iMarkerset As Integer)
-        If iMarkerset < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-1) Then
+        If iMarkerset < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT) Then
             ' get 0 based index for DLL
             Dim iMSIndex As Integer
-            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(-1, CurrentMarkerSetList(iMarkerset))
+            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CAP_CURRENT, CurrentMarkerSetList(iMarkerset))
             SkyFunctions.swCapture_SetMainMarkerset(iMSIndex, True)
         End If
     End Sub
@@ -2243,10 +2243,10 @@ Module Actions
     End Sub
     <ParameterName("MarkerSet", SystemInt32)> _
     Public Sub Action_RemoveMarkerSet(iMarkerSet As Integer)
-        If iMarkerSet < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-1) Then
+        If iMarkerSet < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT) Then
             ' get 0 based index for DLL
             Dim iMSIndex As Integer
-            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(-1, LocalMarkerSetList(iMarkerSet))
+            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CAP_CURRENT, LocalMarkerSetList(iMarkerSet))
 
             ' -1 from the name lookup cancels without a message.
             If iMSIndex = -1 Then
@@ -2358,7 +2358,7 @@ Module Actions
     Public Sub UpdateMarkerList()
         Dim iMarker As Integer
         'Gotta figure if a is set
-        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0) = -1 Then Exit Sub
+        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1 Then Exit Sub
 
         iMarker = EVaRT_dll_Declarations.Model_GetNumberOfMarkers
         ReDim MarkerList(iMarker - 1)
@@ -2375,7 +2375,7 @@ Module Actions
     Public Sub UpdateSegmentList()
         Dim iSegment As Integer
         'Gotta figure if a is set
-        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0) = -1 Then Exit Sub
+        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1 Then Exit Sub
 
         iSegment = EVaRT_dll_Declarations.ModelControl_GetNumberOfSegments
         ' The count is used as upper bound, so the array has one trailing slot beyond the names,
@@ -2395,12 +2395,12 @@ Module Actions
     ''' <remarks></remarks>
     Public Sub UpdateCurrentMarkerSetList()
         Dim iTotalMarkerSets, i As Integer
-        iTotalMarkerSets = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-1)
+        iTotalMarkerSets = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT)
         ReDim CurrentMarkerSetList(iTotalMarkerSets - 1)
 
         Dim MarkerSetName As New System.Text.StringBuilder
         For i = 0 To iTotalMarkerSets - 1
-            EVaRT_dll_Declarations.Orion_GetMarkerSetName(-1, i, MarkerSetName)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, i, MarkerSetName)
             CurrentMarkerSetList(i) = MarkerSetName.ToString
         Next
 

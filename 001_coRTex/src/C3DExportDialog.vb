@@ -185,10 +185,10 @@ Friend Class C3DExportDialog
     Private Shared Sub RefreshMarkerSetList()
         Dim newList As New List(Of sMarkerSetExport)
 
-        Dim nMS As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-4)
+        Dim nMS As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_POST)
         For i = 0 To nMS - 1
             Dim sb As New StringBuilder(256)
-            Call EVaRT_dll_Declarations.Orion_GetMarkerSetName(-4, i, sb)
+            Call EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_POST, i, sb)
             newList.Add(New sMarkerSetExport(sb.ToString, True))
         Next
 

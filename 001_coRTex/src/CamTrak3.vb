@@ -145,12 +145,12 @@ Friend Class CamTrak3
                 End If
             Else
                 'The MMD is stored as the Orion Main MS
-                iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+                iMainMarkerSet = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
                 If iMainMarkerSet = -1 Then
                     m_lblMMS.Text = "<NONE SELECTED>"
                 Else
                     Dim strName As New System.Text.StringBuilder(256)
-                    Orion_GetMarkerSetName(-1, iMainMarkerSet, strName)
+                    Orion_GetMarkerSetName(CAP_CURRENT, iMainMarkerSet, strName)
                     m_lblMMS.Text = strName.ToString()
                 End If
             End If

@@ -131,13 +131,13 @@ Partial Friend Class CamTrakControl
     End Function
 
     Private Sub TestObjects()
-        Dim MarkerSetCount As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-3)
+        Dim MarkerSetCount As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_LIVE)
         For MarkerSetIndex As Integer = 0 To MarkerSetCount - 1
             ' The marker-set data calls in MarkerTest and SegmentTest take no set index, so the
             ' set is selected here before they run.
             EVaRT_dll_Declarations.GetData_SetMarkerSet(MarkerSetIndex)
             Dim Name As New System.Text.StringBuilder(256)
-            EVaRT_dll_Declarations.Orion_GetMarkerSetName(-3, MarkerSetIndex, Name)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_LIVE, MarkerSetIndex, Name)
             ' Marker sets with no diagnostic under this name are skipped.
             Dim MSDiag As LiveStreamDiagnostic = FindObjectDiagnostic(Name.ToString)
             If MSDiag IsNot Nothing Then
@@ -241,7 +241,7 @@ Partial Friend Class CamTrakControl
 
     Protected Overrides Function CreateMarkerSetDiagnostic(ByVal iMarkerSet As Integer) As LiveStreamDiagnostic
         Dim sb As New System.Text.StringBuilder(256)
-        EVaRT_dll_Declarations.Orion_GetMarkerSetName(-3, iMarkerSet, sb)
+        EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_LIVE, iMarkerSet, sb)
         Dim Diag As New LiveStreamDiagnostic
         Diag.DiagnosticName = sb.ToString
         Diag.ShowButton1 = False

@@ -51,7 +51,7 @@ Friend Class CreateTemplatePopup
 
     Private Sub Refresh_MainMarkerSet()
         ' A negative result means no main marker set is selected, so the dialog closes itself.
-        If (EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-4, 0) < 0) Then
+        If (EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_POST, 0) < 0) Then
             MsgBox("No MarkerSet Selected", MsgBoxStyle.OkOnly, Nothing)
             Visible = False
             Return
