@@ -29,7 +29,7 @@ Module Actions
     End Function
     Public Sub Action_VideoDataView()
         Try
-            SetCurrentPaneType(1, Nothing)
+            SetCurrentPaneType(TYPE_AVI, Nothing)
             EVaRT_dll_Declarations.MainDisplay_RequestRedraw(-1)
         Catch ex As Exception
             MessageBox.Show("ToolStripMenuColorVideo exception thrown = " + ex.ToString)
@@ -132,7 +132,7 @@ Module Actions
     End Sub
     Public Sub Action_HTRDataView()
         Try
-            SetCurrentPaneType(9, Nothing)
+            SetCurrentPaneType(TYPE_KINETICS_GRAPHS, Nothing)
             MainForm.RedrawGraphics(0, 0)
         Catch ex As Exception
             MessageBox.Show("ToolStripMenuItem_DataView_skeletonGraphs_Click" + ex.ToString)
@@ -148,7 +148,7 @@ Module Actions
     End Sub
     Public Sub Action_SolverStatsDataView()
         Try
-            SetCurrentPaneType(13, Nothing)
+            SetCurrentPaneType(TYPE_SOLVERSTATS_GRAPHS, Nothing)
             MainForm.RedrawGraphics(0, 0)
         Catch ex As Exception
             MessageBox.Show("ToolStripMenuItem_DataView_SolverStats_Graphs_Click")
@@ -159,7 +159,7 @@ Module Actions
         Try
             ' The analysis form is loaded or shown before the pane switches to type 10.
             AnalysisForm.LoadOrPop(Nothing)
-            SetCurrentPaneType(10, Nothing)
+            SetCurrentPaneType(TYPE_ANALYSIS_GRAPHS, Nothing)
             MainForm.RedrawGraphics(0, 0)
         Catch ex As Exception
             MessageBox.Show("MenuAnalysis Graphs exception")
@@ -182,7 +182,7 @@ Module Actions
         MainForm.RedrawGraphics(0, 0) 'bug 13372 &16574
     End Sub
     Public Sub Action_SkyDataView()
-        SetCurrentPaneType(14, Nothing)
+        SetCurrentPaneType(TYPE_SKY, Nothing)
         MainForm.RedrawGraphics(0, 0)
     End Sub
     ''' <summary>

@@ -610,7 +610,7 @@ Friend Class AnalogControl
         PopulateChannelsGrid()
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
     End Sub 'Handler_ClearAllChannels
 
     ''' <summary>
@@ -622,7 +622,7 @@ Friend Class AnalogControl
         PopulateChannelsGrid()
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
     End Sub 'Handler_ClearChannel
 
     Private Sub Handler_ActivateAll(eventSender As Object, eventArgs As EventArgs)
@@ -630,7 +630,7 @@ Friend Class AnalogControl
         RefreshListValues()
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
     End Sub 'Handler_ActivateAll
 
 
@@ -751,7 +751,7 @@ Friend Class AnalogControl
 
             AnalogPopup.RefreshMe()
 
-            MainForm.RedrawGraphics(5, 0)
+            MainForm.RedrawGraphics(TYPE_ANALOG, 0)
 
         End If
 
@@ -853,7 +853,7 @@ Friend Class AnalogControl
 
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
 
     End Sub
 
@@ -1118,7 +1118,7 @@ Friend Class AnalogControl
             End Select 'SELECT
             AnalogPopup.RefreshMe()
 
-            MainForm.RedrawGraphics(5, 0)
+            MainForm.RedrawGraphics(TYPE_ANALOG, 0)
         Catch ex As Exception
 
         End Try 'Handler_InsertForcePlate
@@ -1134,7 +1134,7 @@ Friend Class AnalogControl
 
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
 
 
     End Sub
