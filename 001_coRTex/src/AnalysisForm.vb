@@ -92,7 +92,7 @@ Friend Class AnalysisForm
 
       ' Comes after the enable step above, so in program mode 3 export stays off whatever the
       ' dashboard shows.
-      If g_ProgramMode = 3 Then
+      If g_ProgramMode = PRESENTATIONMODE Then
          Me.Tabs.Enabled = False
          Me.Button_ExportTsFile.Enabled = False
       End If

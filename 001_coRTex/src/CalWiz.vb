@@ -82,7 +82,7 @@ Friend Class CalWiz
     End Sub
 
     Public Sub PossiblyLoadCalFile(ByVal iState As Integer)
-        If g_iCollectionSource = 1 Then
+        If g_iCollectionSource = SOURCE_RAWFILES Then
             ' With collection source 1, the wizard is disabled while the run state is non-zero on
             ' the wand start and wand collecting pages. With any other source it is always
             ' re-enabled.
@@ -178,7 +178,7 @@ Friend Class CalWiz
         If m_CurrentPage Is Nothing Then Exit Sub
         Dim sText As String = m_CurrentPage.Title()
         ' The from-files suffix is added unless the collection source is 3.
-        If Not (g_iCollectionSource = 3) Then
+        If Not (g_iCollectionSource = SOURCE_E1) Then
             '
             sText = sText & " (" & My.Resources.strFromFiles & ")"
             '
@@ -426,7 +426,7 @@ Friend Class CalWiz
 
         ' The cancel file can be loaded only while the run state is 0. Otherwise playback is
         ' stopped and PossiblyLoadCalFile loads it when the run state reaches 0.
-        If g_iRunningState = 0 Then
+        If g_iRunningState = STATE_STOPPED Then
             If m_bUsingCustomSettings Then
                 Calibration_Load(sFilename, 1)
             Else
@@ -461,7 +461,7 @@ Friend Class CalWiz
                 Dim sFilename As String = g_UserFilesDir & "\System\CustomCalSettings.cal"
                 Calibration_Save(sFilename)
 
-                If g_iRunningState = 0 Then
+                If g_iRunningState = STATE_STOPPED Then
                     sFilename = g_UserFilesDir & "\System\CancelCal.cal"
                     Calibration_LoadCustomSettings(sFilename)
                     MainForm.RefreshStatusBar()

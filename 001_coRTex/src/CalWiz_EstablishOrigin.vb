@@ -23,7 +23,7 @@ Class CalWiz_EstablishOrigin
         Skip_Checkbox.Visible = (Context_GetNumberOfForcePlates() = 0)
 
         ' With collection source 3, the saved file name is not reloaded.
-        If g_iCollectionSource <> 3 Then Filename.Reload(CalWiz.m_Filename_CalFrame)
+        If g_iCollectionSource <> SOURCE_E1 Then Filename.Reload(CalWiz.m_Filename_CalFrame)
         Filename.RefreshMe()
         ' Sets the Next button and the comment text for the current state.
         Filename_Change(Nothing, Nothing)

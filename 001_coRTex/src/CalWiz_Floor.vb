@@ -15,7 +15,7 @@ Class CalWiz_Floor
     Public Overrides Sub DoOpen(Optional ByVal iDirection As Integer = 1)
         ' When the collection source is 3, the stored filename is not reloaded and the control
         ' keeps its current name.
-        If g_iCollectionSource <> 3 Then
+        If g_iCollectionSource <> SOURCE_E1 Then
             Filename.Reload(CalWiz.m_Filename_CalFloor)
         End If
         Filename.RefreshMe()

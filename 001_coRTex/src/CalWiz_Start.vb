@@ -133,7 +133,7 @@ Friend Class CalWiz_Start
 
         ' With g_iRunningState 2, live playback is only stopped here. The custom load runs later
         ' in PossiblyLoadCustomAndRestoreLiveMode, once the run state reaches 0.
-        If (g_iRunningState = 2) Then
+        If (g_iRunningState = STATE_RUNNING) Then
             m_bCustomLiveMode = True
         Else
             m_bCustomLiveMode = False

@@ -608,7 +608,7 @@ Friend Class CalibSettings
         Dim sMsg As String
 
         ' Any collection source other than 3 stops here with the message.
-        If g_iCollectionSource <> 3 Then
+        If g_iCollectionSource <> SOURCE_E1 Then
             MsgBox("Cortex must be connected to cameras to use this feature", MsgBoxStyle.OkOnly, Nothing)
         Else
 

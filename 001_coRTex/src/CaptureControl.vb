@@ -105,11 +105,11 @@ Friend Class CaptureControl
 
     Private Sub FreezeThaw(ByVal iUnused As Integer)
         ' Any non-zero running state freezes editing.
-        SetFrozen(g_iRunningState <> 0)
+        SetFrozen(g_iRunningState <> STATE_STOPPED)
     End Sub
 
     Private Function isGridFrozen() As Boolean
-        Return g_iRunningState <> 0
+        Return g_iRunningState <> STATE_STOPPED
     End Function
 
     'Enable or disable various controls for editing. The use of the full Frozen word is for uncontrollable factors.
@@ -371,7 +371,7 @@ Friend Class CaptureControl
             iHandle = MarkerSet_IsLoaded(iMarkerSet2)
             If iHandle Then iCount += 1
             If iCount = iMarkerSet Then
-                If g_ProgramMode = 1 Then
+                If g_ProgramMode = LIVEMODE Then
                     Return New LiveMarkerSetDef(iMarkerSet2)
                 Else
                     Return New PostMarkerSetDef(iMarkerSet2)
@@ -430,7 +430,7 @@ Friend Class CaptureControl
     End Function
 
     Private Sub ShowMarkerID(ByVal iIndex As Integer)
-        If g_ProgramMode = 2 Then
+        If g_ProgramMode = POSTPROCESSMODE Then
             PPT_MarkerID()
         End If
     End Sub
