@@ -75,7 +75,7 @@ Friend Class CalWiz
     End Sub
 
     Public Sub PossiblyWandCollectingFinished(ByVal iState As Integer)
-        If iState <> 0 Then Exit Sub
+        If iState <> STATE_STOPPED Then Exit Sub
         If CalWand_IsCollecting <> 0 Then
             CalWand_StoppedCollecting()
         End If
@@ -87,7 +87,7 @@ Friend Class CalWiz
             ' the wand start and wand collecting pages. With any other source it is always
             ' re-enabled.
             If m_CurrentStage = eStage.WAND_START Or m_CurrentStage = eStage.WAND_COLLECTING Then
-                If iState <> 0 Then
+                If iState <> STATE_STOPPED Then
                     Me.Enabled = False
                 Else
                     Me.Enabled = True
@@ -98,7 +98,7 @@ Friend Class CalWiz
         End If
 
         ' Deferred loads happen only when the run state returns to 0.
-        If iState <> 0 Then Exit Sub
+        If iState <> STATE_STOPPED Then Exit Sub
 
         '
         ' We might be losing live camera settings and reverting to file camera settings.

@@ -11,9 +11,9 @@ Class CalWiz_Clean
     Sub RefreshText(ByVal iState As Integer)
         ' Only states 2 and 0 change the text; any other run state leaves the current comment as
         ' it is.
-        If iState = 2 Then
+        If iState = STATE_RUNNING Then
             CommentLabel.Text = ""
-        ElseIf iState = 0 Then
+        ElseIf iState = STATE_STOPPED Then
             CommentLabel.Text = My.Resources.strPressThePlayArrowToApplyMask
         End If
     End Sub

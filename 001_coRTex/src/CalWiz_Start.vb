@@ -53,7 +53,7 @@ Friend Class CalWiz_Start
 
     Private Sub PossiblyLoadCustomAndRestoreLiveMode(ByVal iState As Integer)
         ' The flag is cleared after use, so each stop leads to one reload and one Play_Start.
-        If (m_bCustomLiveMode And iState = 0) Then
+        If (m_bCustomLiveMode And iState = STATE_STOPPED) Then
             LoadCustomCal()
             coRTex.CalWiz.RefreshInterface(False)    ' show new custom settings, if any
             MainForm.ctlLiveModeDashBoard.Play_Start()
