@@ -108,7 +108,7 @@ Module Actions
     Public Sub Action_ADDDataView()
         Try
             SetCurrentPaneType(TYPE_ADD_GRAPHS, Nothing)
-            MainForm.RedrawGraphics(0, 0) 'bug 13372 &16574
+            MainForm.RedrawGraphics(0, 0)
         Catch ex As Exception
             MessageBox.Show("ADDGraphsToolStripMenuItem_Click exception thrown = " + ex.ToString)
         End Try
@@ -179,7 +179,7 @@ Module Actions
     End Sub
     Public Sub Action_AsyncDeviceDataView()
         SetCurrentPaneType(TYPE_ADD_GRAPHS, Nothing)
-        MainForm.RedrawGraphics(0, 0) 'bug 13372 &16574
+        MainForm.RedrawGraphics(0, 0)
     End Sub
     Public Sub Action_SkyDataView()
         SetCurrentPaneType(TYPE_SKY, Nothing)
