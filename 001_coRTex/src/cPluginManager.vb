@@ -256,7 +256,7 @@ Friend Class cPluginManager
 
             If TypeOf (plugin.Instance) Is System.Windows.Forms.Control Then 'Only controls have pane references
                 ' Returns the first plug-in whose control sits in that pane.
-                If MainForm.GraphicsControl.GetPaneByIndex(iIndex).Controls.Contains(CType(plugin.Instance, System.Windows.Forms.Control)) Then
+                If MainForm.GraphicsControl.GetPaneByIndex(iIndex).Controls.Contains(plugin.Instance) Then
                     Return plugin
                 End If
             End If
