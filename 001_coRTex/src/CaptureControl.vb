@@ -1295,7 +1295,6 @@ Friend Class CaptureControl
         ' RETURNS: full pathname of the selected file, or Nothing if cancelled
         '***********************************************
 
-        Dim sFilePathname As String = ""
         Dim dlgOpenFile As New OpenFileDialog()
         dlgOpenFile.Title = My.Resources.strOpenProp
         dlgOpenFile.Filter = "Prop Files (*.prop)|*.prop"
@@ -1316,8 +1315,7 @@ Friend Class CaptureControl
         If iResult = DialogResult.Cancel Then
             Return Nothing
         Else
-            sFilePathname = dlgOpenFile.FileName
-            Return sFilePathname
+            Return dlgOpenFile.FileName
         End If
 
     End Function
