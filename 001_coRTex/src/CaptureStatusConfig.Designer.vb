@@ -1,4 +1,4 @@
-Imports FileDlgExtenders
+Imports FileDialogExtenders
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class CaptureStatusConfig
