@@ -517,22 +517,22 @@ Public Class CaptureManifest
         cmInterop.nAVIs = Me.NumAviFileNames
         Dim i As Integer
         For i = 0 To m_AviFiles.Count - 1
-            StringToCharArray(m_AviFiles.Item(i), cmInterop.AviFileNames, i * 260, ControlChars.NullChar)
+            StringToCharArray(m_AviFiles.Item(i), cmInterop.AviFileNames, i * MAX_PATH, ControlChars.NullChar)
         Next
 
         cmInterop.nWAVs = Me.NumWavFileNames
         For i = 0 To m_WavFiles.Count - 1
-            StringToCharArray(m_WavFiles.Item(i), cmInterop.WavFileNames, (i * 260), ControlChars.NullChar)
+            StringToCharArray(m_WavFiles.Item(i), cmInterop.WavFileNames, (i * MAX_PATH), ControlChars.NullChar)
         Next
 
         cmInterop.nCtrs = Me.NumCtrFileNames
         For i = 0 To m_CtrFiles.Count - 1
-            StringToCharArray(m_CtrFiles.Item(i), cmInterop.CtrFileNames, (i * 260), ControlChars.NullChar)
+            StringToCharArray(m_CtrFiles.Item(i), cmInterop.CtrFileNames, (i * MAX_PATH), ControlChars.NullChar)
         Next
 
         cmInterop.nADDs = Me.NumADDFileNames
         For i = 0 To m_ADDFiles.Count - 1
-            StringToCharArray(m_ADDFiles.Item(i), cmInterop.ADDFileNames, (i * 260), ControlChars.NullChar)
+            StringToCharArray(m_ADDFiles.Item(i), cmInterop.ADDFileNames, (i * MAX_PATH), ControlChars.NullChar)
         Next
 
 
@@ -544,21 +544,21 @@ Public Class CaptureManifest
         ' Slot i in each of the nine buffers belongs to marker set i. The engine pairs a Prj name
         ' with its Trb, Trc and other files only by that shared index.
         For i = 0 To m_MarkerSetFiles.Count - 1
-            StringToCharArray(Me.MarkerSetFiles(i).PrjFileName, cmInterop.MarkerSets, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).TrbFileName, cmInterop.MarkerSetTrbs, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).TrcFileName, cmInterop.MarkerSetTrcs, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).HtrFileName, cmInterop.MarkerSetHtrs, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).GtrFileName, cmInterop.MarkerSetGtrs, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).RetargetHtrFileName, cmInterop.MarkerSetRetargetHtrs, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).RetargetGtrFileName, cmInterop.MarkerSetRetargetGtrs, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).EvtFileName, cmInterop.MarkerSetEvts, (i * 260), ControlChars.NullChar)
-            StringToCharArray(Me.MarkerSetFiles(i).EmrFileName, cmInterop.MarkerSetEmrs, (i * 260), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).PrjFileName, cmInterop.MarkerSets, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).TrbFileName, cmInterop.MarkerSetTrbs, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).TrcFileName, cmInterop.MarkerSetTrcs, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).HtrFileName, cmInterop.MarkerSetHtrs, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).GtrFileName, cmInterop.MarkerSetGtrs, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).RetargetHtrFileName, cmInterop.MarkerSetRetargetHtrs, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).RetargetGtrFileName, cmInterop.MarkerSetRetargetGtrs, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).EvtFileName, cmInterop.MarkerSetEvts, (i * MAX_PATH), ControlChars.NullChar)
+            StringToCharArray(Me.MarkerSetFiles(i).EmrFileName, cmInterop.MarkerSetEmrs, (i * MAX_PATH), ControlChars.NullChar)
 
         Next
 
         cmInterop.nADDs = NumADDFileNames
         For i = 0 To m_ADDFiles.Count - 1
-            StringToCharArray(m_ADDFiles.Item(i), cmInterop.ADDFileNames, (i * 260), ControlChars.NullChar)
+            StringToCharArray(m_ADDFiles.Item(i), cmInterop.ADDFileNames, (i * MAX_PATH), ControlChars.NullChar)
 
         Next
 
@@ -620,22 +620,22 @@ Public Class CaptureManifest
         ' Counts come from the engine, and each name is read from offset 260 * i. For example, the
         ' third AVI (i = 2) starts at char 520.
         For i = 0 To cmInterop.nAVIs - 1
-            AddAviFile(CharArrayToString(cmInterop.AviFileNames, 260 * i, ControlChars.NullChar))
+            AddAviFile(CharArrayToString(cmInterop.AviFileNames, MAX_PATH * i, ControlChars.NullChar))
         Next
 
         m_WavFiles.Clear()
         For i = 0 To cmInterop.nWAVs - 1
-            AddWavFile(CharArrayToString(cmInterop.WavFileNames, 260 * i, ControlChars.NullChar))
+            AddWavFile(CharArrayToString(cmInterop.WavFileNames, MAX_PATH * i, ControlChars.NullChar))
         Next
 
         m_CtrFiles.Clear()
         For i = 0 To cmInterop.nCtrs - 1
-            AddCtrFile(CharArrayToString(cmInterop.CtrFileNames, 260 * i, ControlChars.NullChar))
+            AddCtrFile(CharArrayToString(cmInterop.CtrFileNames, MAX_PATH * i, ControlChars.NullChar))
         Next
 
         m_ADDFiles.Clear()
         For i = 0 To cmInterop.nADDs - 1
-            AddADDFile(CharArrayToString(cmInterop.ADDFileNames, 260 * i, ControlChars.NullChar))
+            AddADDFile(CharArrayToString(cmInterop.ADDFileNames, MAX_PATH * i, ControlChars.NullChar))
         Next
 
 
@@ -648,15 +648,15 @@ Public Class CaptureManifest
         ' per-set files together in the order the engine returned them.
         For i = 0 To cmInterop.nMarkerSets - 1
             Dim msFiles As New MarkerSetManifestFiles
-            msFiles.PrjFileName = CharArrayToString(cmInterop.MarkerSets, 260 * i, ControlChars.NullChar)
-            msFiles.TrbFileName = CharArrayToString(cmInterop.MarkerSetTrbs, 260 * i, ControlChars.NullChar)
-            msFiles.TrcFileName = CharArrayToString(cmInterop.MarkerSetTrcs, 260 * i, ControlChars.NullChar)
-            msFiles.HtrFileName = CharArrayToString(cmInterop.MarkerSetHtrs, 260 * i, ControlChars.NullChar)
-            msFiles.GtrFileName = CharArrayToString(cmInterop.MarkerSetGtrs, 260 * i, ControlChars.NullChar)
-            msFiles.RetargetHtrFileName = CharArrayToString(cmInterop.MarkerSetRetargetHtrs, 260 * i, ControlChars.NullChar)
-            msFiles.RetargetGtrFileName = CharArrayToString(cmInterop.MarkerSetRetargetGtrs, 260 * i, ControlChars.NullChar)
-            msFiles.EvtFileName = CharArrayToString(cmInterop.MarkerSetEvts, 260 * i, ControlChars.NullChar)
-            msFiles.EmrFileName = CharArrayToString(cmInterop.MarkerSetEmrs, 260 * i, ControlChars.NullChar)
+            msFiles.PrjFileName = CharArrayToString(cmInterop.MarkerSets, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.TrbFileName = CharArrayToString(cmInterop.MarkerSetTrbs, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.TrcFileName = CharArrayToString(cmInterop.MarkerSetTrcs, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.HtrFileName = CharArrayToString(cmInterop.MarkerSetHtrs, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.GtrFileName = CharArrayToString(cmInterop.MarkerSetGtrs, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.RetargetHtrFileName = CharArrayToString(cmInterop.MarkerSetRetargetHtrs, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.RetargetGtrFileName = CharArrayToString(cmInterop.MarkerSetRetargetGtrs, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.EvtFileName = CharArrayToString(cmInterop.MarkerSetEvts, MAX_PATH * i, ControlChars.NullChar)
+            msFiles.EmrFileName = CharArrayToString(cmInterop.MarkerSetEmrs, MAX_PATH * i, ControlChars.NullChar)
 
             AddMarkerSet(msFiles)
         Next
