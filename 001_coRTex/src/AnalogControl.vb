@@ -681,15 +681,15 @@ Friend Class AnalogControl
     End Sub 'SetSampleRateLabel
 
     Private Function ComputeAnalogSampleRate() As Single
-        Dim nTemp1 As Integer, nTemp2 As Integer, fCameraRate As Single
+        Dim nMIDASMultiplier As Integer, nSampleMultiplier As Integer, fCameraRate As Single
 
 
         fCameraRate = Midas_GetCameraCaptureRateAsFloat()
-        Analog_GetSampleRate2(nTemp1, nTemp2)
+        Analog_GetSampleRate2(nMIDASMultiplier, nSampleMultiplier)
 
         ' Sample rate is the multiplier times the camera rate. For example, 4 x 120.0 gives 480.0,
         ' shown as "480.00". The first value from Analog_GetSampleRate2 is not used here.
-        Return (nTemp2 * fCameraRate)
+        Return (nSampleMultiplier * fCameraRate)
 
     End Function
 

@@ -61,12 +61,12 @@ Friend Class CamerasControl
 
             MyTextEditEagleFrameRate.SetText(CStr(hz))
 
-            Dim oldRate As Integer, newRate As Integer, temp As Integer
+            Dim iBitRate As Integer, iSampleRate As Integer, iSetSampleRate As Integer
             ' Re-applies the current analog sample rate with the new camera rate. A different
             ' return value means it was not accepted, and the rate is then replaced.
-            Analog_GetSampleRate2(oldRate, newRate)
-            temp = Analog_SetSampleRate2(1, newRate)
-            If temp <> newRate Then
+            Analog_GetSampleRate2(iBitRate, iSampleRate)
+            iSetSampleRate = Analog_SetSampleRate2(1, iSampleRate)
+            If iSetSampleRate <> iSampleRate Then
                 MsgBox("The Analog Sample Rate is too high." & vbCr & "It is being modified to match the camera rate.")
                 Analog_SetSampleRate2(1, 1)
             End If
