@@ -61,21 +61,21 @@ Class CalWiz_Aiming
             DataGridView_Cameras.RowCount = NumberOfCameras  'Row Count Must be set here for correct zoom
 
             ' Update the grid for the cameras
-            Dim Tmp, iOrientation As Integer
-            Dim dTmp1 As Double
-            For Tmp = 0 To (NumberOfCameras - 1)
+            Dim iCamera, iOrientation As Integer
+            Dim dFocalLength As Double
+            For iCamera = 0 To (NumberOfCameras - 1)
                 ' Get the information for the current camera
-                DataGridView_Cameras.Item(0, Tmp).Value = CStr(Tmp + 1)
-                dTmp1 = Calibration_GetFocalLength(Tmp)
-                DataGridView_Cameras.Item(1, Tmp).Value = dTmp1.ToString("F2")
+                DataGridView_Cameras.Item(0, iCamera).Value = CStr(iCamera + 1)
+                dFocalLength = Calibration_GetFocalLength(iCamera)
+                DataGridView_Cameras.Item(1, iCamera).Value = dFocalLength.ToString("F2")
 
                 ' 0=normal, 1=upside down, 2=on its left side, 3=on its right side
-                iOrientation = Calibration_GetAlternatePositionFlag(Tmp)
+                iOrientation = Calibration_GetAlternatePositionFlag(iCamera)
                 ' A flag outside 0 to 3 throws here. The error is shown by the Catch, and the rows
                 ' after it stay unfilled.
-                DataGridView_Cameras.Item(2, Tmp).Value = m_OrientationNames(iOrientation)
+                DataGridView_Cameras.Item(2, iCamera).Value = m_OrientationNames(iOrientation)
 
-            Next Tmp
+            Next iCamera
 
             ' Unselect the previously selected camera (if any)
             DataGridView_Cameras.ClearSelection()
@@ -137,19 +137,19 @@ Class CalWiz_Aiming
 
     Private Sub DataGridView_Cameras_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView_Cameras.CellEndEdit
         ReleaseKeyboardFocus()
-        Dim TmpRow As Integer = e.RowIndex
-        Dim dTmp As Double
+        Dim iCamera As Integer = e.RowIndex
+        Dim dFocalLength As Double
         If (e.ColumnIndex = 1) Then
             Try
                 ' Converting the cell value to Double throws on non-numeric text. The stored focal
                 ' length is then restored and nothing is written.
-                dTmp = DataGridView_Cameras.Item(1, TmpRow).Value
+                dFocalLength = DataGridView_Cameras.Item(1, iCamera).Value
             Catch ex As Exception
-                dTmp = Calibration_GetFocalLength(TmpRow)
-                DataGridView_Cameras.Item(1, TmpRow).Value = dTmp.ToString("F2")
+                dFocalLength = Calibration_GetFocalLength(iCamera)
+                DataGridView_Cameras.Item(1, iCamera).Value = dFocalLength.ToString("F2")
                 Return
             End Try
-            Calibration_SetFocalLength(TmpRow, DataGridView_Cameras.Item(1, TmpRow).Value)
+            Calibration_SetFocalLength(iCamera, DataGridView_Cameras.Item(1, iCamera).Value)
         End If
     End Sub
 
