@@ -164,8 +164,6 @@ Friend Class AnalogControl
         Dim nSampleMultiplier As Integer
         Dim nMIDASMultiplier As Integer
         Try
-            Dim szTemp As New StringBuilder(256)
-
             Dim bIsEMG As Boolean
 
             'Saves the property values of the current row

@@ -21,10 +21,8 @@ Friend Class CalWiz_WandStart
         Calibration_GetUnits(sb)
         UnitsLabel.Text = sb.ToString
 
-        Dim fTemp As Single = CalWand_GetWandLength()
-        TB_WandLength.SetText(CStr(fTemp))
-        Dim iTemp As Integer = CalWand_GetCaptureDuration()
-        TB_Duration.SetText(CStr(iTemp))
+        TB_WandLength.SetText(CStr(CalWand_GetWandLength()))
+        TB_Duration.SetText(CStr(CalWand_GetCaptureDuration()))
 
         If g_iCollectionSource <> SOURCE_E1 Then
             Filename.Reload(CalWiz.m_Filename_CalWand)
