@@ -128,7 +128,6 @@ Friend Class CamTrak3
             Project_GetUnits(GroupName)
             SystemUnits_Label.Text = GroupName.ToString
 
-            Dim iMainMarkerGroup As Integer
             Dim iMainMarkerSet As Integer
 
             ' With Kite enabled, the main marker set is the current Kite camera cal, and -1 means

@@ -621,7 +621,6 @@ Friend Class CameraSettings
     SDKIPAddress = m_Me.DedicatedNicAddressCombo.Items.Item(e.Index).ToString
 
     Dim br As New SolidBrush(Drawing.Color.Black)
-    Dim ItemColor As Drawing.Color
     Dim SelectedItem As String = ""
 
     ' With no selection, only the entry matching SelectedText is drawn red. Otherwise every entry

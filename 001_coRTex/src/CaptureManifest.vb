@@ -582,7 +582,6 @@ Public Class CaptureManifest
         Dim ret As Integer
 
         Dim cmInterop As New CaptureManifestInterop
-        Dim numMS As Integer
         ' A name longer than the 261-element CapFileName array makes Array.Copy throw. Shorter
         ' names are followed by null chars, because a new Char array starts zeroed.
         If Not fileName Is Nothing Then
