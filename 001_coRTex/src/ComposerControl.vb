@@ -1458,7 +1458,7 @@ Partial Friend Class ComposerControl
     End Sub
 
     Public Structure Cycle
-        Public Name_Renamed As String
+        Public Name As String
         Public StartFrame As Integer
         Public EndFrame As Integer
     End Structure
