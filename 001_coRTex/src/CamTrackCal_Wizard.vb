@@ -102,16 +102,16 @@ Class CamTrackCal_Wizard
             Return MsgBoxResult.Yes
         End If
 
-        Dim bmessage As String = "Cancel calibration?"
+        Dim szMessage As String = "Cancel calibration?"
 
         Dim pSkeleton As IntPtr = IntPtr.Zero
         Dim iFocus As Integer
         Dim iZoom As Integer
         If CamTrackCal_GetEncoderValuesBeingCalibrated(iFocus, iZoom) = 0 Then
-            bmessage = "Cancel calibration of encoder position [" & iFocus & ", " & iZoom & "]?"
+            szMessage = "Cancel calibration of encoder position [" & iFocus & ", " & iZoom & "]?"
         End If
 
-        Return MsgBox(bmessage, MsgBoxStyle.YesNo, "Camera Tracking")
+        Return MsgBox(szMessage, MsgBoxStyle.YesNo, "Camera Tracking")
     End Function
 
     ''' <summary>
@@ -270,19 +270,19 @@ Class CamTrackCal_Wizard
                 If iFocus = 9999999 OrElse iZoom = 9999999 Then
                     ' do nothing
                 Else
-                    Dim bmsg As String = ""
-                    Dim pSkeleton As Integer = CamTrackCal_FindTableEntry(iFocus, iZoom)
-                    If pSkeleton <> -1 Then
-                        bmsg = "A table entry with these encoder values already exists. It will be replaced."
+                    Dim szMessage As String = ""
+                    Dim iTableEntry As Integer = CamTrackCal_FindTableEntry(iFocus, iZoom)
+                    If iTableEntry <> -1 Then
+                        szMessage = "A table entry with these encoder values already exists. It will be replaced."
                     End If
-                    If StrLen(bmsg) > 0 Then
+                    If StrLen(szMessage) > 0 Then
                         ' In quiet mode an existing entry is replaced without asking. bContinue is
                         ' True only when the user picks Cancel, and then the wizard stays on this
                         ' page.
                         If iQuietMode Then
                             bContinue = False
                         Else
-                            bContinue = (MsgBox(bmsg, MsgBoxStyle.OkCancel, Nothing) = MsgBoxResult.Cancel)
+                            bContinue = (MsgBox(szMessage, MsgBoxStyle.OkCancel, Nothing) = MsgBoxResult.Cancel)
                         End If
                     End If
                     If bContinue Then

@@ -511,7 +511,7 @@ L0:
 
         ' One buffer of capacity 256 serves every text query. Each result is copied out before the
         ' next call reuses it.
-        Dim sbNameSpace As New System.Text.StringBuilder(256), iResult As Integer
+        Dim sbText As New System.Text.StringBuilder(256), iResult As Integer
         ' These defaults stay when the index is negative or when a query returns 0 or less.
         m_Model = "Unknown"
         m_SerialNumber = "Unknown"
@@ -519,32 +519,32 @@ L0:
         m_BuildDate_Software = "Unknown"
         m_BuildDate_Hardware = "Unknown"
         If m_Index >= 0 Then
-            iResult = Eagle_GetCameraModel(m_Index, sbNameSpace)
+            iResult = Eagle_GetCameraModel(m_Index, sbText)
             If iResult > 0 Then
-                m_Model = sbNameSpace.ToString()
+                m_Model = sbText.ToString()
             End If
-            iResult = Eagle_GetCameraSerialNumber(m_Index, sbNameSpace)
+            iResult = Eagle_GetCameraSerialNumber(m_Index, sbText)
             If iResult > 0 Then
-                m_SerialNumber = sbNameSpace.ToString()
+                m_SerialNumber = sbText.ToString()
             End If
-            iResult = Eagle_GetVersionString(m_Index, sbNameSpace)
+            iResult = Eagle_GetVersionString(m_Index, sbText)
             If iResult > 0 Then
-                m_Version = sbNameSpace.ToString()
+                m_Version = sbText.ToString()
             End If
-            iResult = Eagle_GetBuildDate(m_Index, sbNameSpace)
+            iResult = Eagle_GetBuildDate(m_Index, sbText)
             If iResult > 0 Then
-                m_BuildDate_Software = sbNameSpace.ToString()
+                m_BuildDate_Software = sbText.ToString()
             End If
-            iResult = Eagle_GetFPGADate(m_Index, sbNameSpace)
+            iResult = Eagle_GetFPGADate(m_Index, sbText)
             If iResult > 0 Then
-                m_BuildDate_Hardware = sbNameSpace.ToString()
+                m_BuildDate_Hardware = sbText.ToString()
             End If
         End If
 
         ' This read has no index check and no result check, so the address is read and copied for
         ' any m_Index.
-        Eagle_GetCameraAddress(sbNameSpace)
-        m_IP_Address = sbNameSpace.ToString()
+        Eagle_GetCameraAddress(sbText)
+        m_IP_Address = sbText.ToString()
     End Sub
 
     Public Overrides ReadOnly Property Name() As String

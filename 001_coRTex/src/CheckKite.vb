@@ -382,10 +382,10 @@ Friend Class CheckKite
 
             Dim s As New System.Text.StringBuilder(260)
 
-            Dim rTemp As Integer
+            Dim iStatus As Integer
 
-            rTemp = Kite_GetStatus(m_KiteBeingTested)
-            If (rTemp = -1) Then ' not a kite camera
+            iStatus = Kite_GetStatus(m_KiteBeingTested)
+            If (iStatus = -1) Then ' not a kite camera
                 MsgBox("This is NOT a Kite camera!")
                 Me.Close()
                 Exit Sub
