@@ -104,7 +104,6 @@ Class CamTrackCal_Wizard
 
         Dim szMessage As String = "Cancel calibration?"
 
-        Dim pSkeleton As IntPtr = IntPtr.Zero
         Dim iFocus As Integer
         Dim iZoom As Integer
         If CamTrackCal_GetEncoderValuesBeingCalibrated(iFocus, iZoom) = 0 Then
