@@ -214,7 +214,7 @@ Friend Class CheckCamTraker
             Orion_SetMainMarkerSet(CAP_CURRENT, m_CamTrakerBeingTested)
 
             'Set the graphics control so that it is showing the camera video stream
-            MainForm.GraphicsControl.BindPane(1, 37, sbDevice.ToString, "")
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D_REFCAMERA, sbDevice.ToString, "")
 
             'Set the graphics control so that it is showing the undistorted video
             ' and the api so that it shows things in undistorted screen space. 
@@ -226,7 +226,7 @@ Friend Class CheckCamTraker
             DoNext()
         Else
             'Make the graphics control go back to the default view
-            MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
 
             'Go back to the default distortion option
             MainDisplay_SetDistortionOption(0)

@@ -396,7 +396,7 @@ Friend Class CheckKite
             ' set video to show kite video
             ' set main marker set to just the kite
             Orion_SetMainMarkerSet(CAP_CURRENT, m_KiteBeingTested) 'this will override whatever was being displayed before
-            MainForm.GraphicsControl.BindPane(1, 37, s.ToString, "")  'binds the pane to 2d Camera view
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D_REFCAMERA, s.ToString, "")  'binds the pane to 2d Camera view
             MainDisplay_SetDistortionOption(1) 'set to undistort video
 
             ' tell cortex to show projected markers on top of the video
@@ -409,7 +409,7 @@ Friend Class CheckKite
 
         Else
 
-            MainForm.GraphicsControl.BindPane(1, 3, Nothing, "") 'hide the video Pane
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "") 'hide the video Pane
             MainDisplay_SetDistortionOption(0) 'set disstortion to distorted video
 
             ' turn off projected markers on top of the video

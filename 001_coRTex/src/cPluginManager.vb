@@ -328,7 +328,7 @@ Friend Class cPluginManager
                 End If
             Next
         End If
-        MainForm.GraphicsControl.BindPane(index, 7, pluginType, "")
+        MainForm.GraphicsControl.BindPane(index, TYPE_PLUGIN, pluginType, "")
     End Sub
 
     'Generates unique names for each plugin
