@@ -198,7 +198,7 @@ Module Actions
         ' Only types that are not major type 3 and are not the document, web or empty views are
         ' limited to one pane. Those other types may be shown in several panes at once and are
         ' never pulled from another pane.
-        bClearExistingTypeIfDisplayed = (GetMajorType(type) <> 3) AndAlso (type <> TYPE_DOC) AndAlso (type <> TYPE_WEB) AndAlso (type <> TYPE_EMPTY)
+        bClearExistingTypeIfDisplayed = (GetMajorType(type) <> TYPE_3D) AndAlso (type <> TYPE_DOC) AndAlso (type <> TYPE_WEB) AndAlso (type <> TYPE_EMPTY)
 
         'First, unbind the specified pane
         If (MainForm.GraphicsControl.DataTypeIsDisplayed(type) = True) Then

@@ -320,7 +320,7 @@ Friend Class cPluginManager
             ' Checks panes 1 to 4 and unbinds only the first one already showing this plug-in
             ' type.
             For i As Integer = 1 To 4
-                If MainForm.GraphicsControl.GetPaneDataType(i) = 7 Then
+                If MainForm.GraphicsControl.GetPaneDataType(i) = TYPE_PLUGIN Then
                     If MainForm.GraphicsControl.GetPaneDataTypeExtension(i) = pluginType Then
                         MainForm.GraphicsControl.UnbindPaneByIndex(i)
                         Exit For
