@@ -569,8 +569,8 @@ Module Actions
 
         Dim iMainSet, iNumMS, iNextMS As Integer
 
-        iNumMS = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT)
-        iMainSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        iNumMS = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
+        iMainSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         'If there is a main markerset, start there, otherwise start from the first markerset or last, depending on the direction    
         If iMainSet < 0 Then
@@ -587,7 +587,7 @@ Module Actions
             iNextMS = iNumMS - 1
         End If
 
-        EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CAP_CURRENT, iNextMS)
+        EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CONTEXT_THIS, iNextMS)
 
         Events.RaiseOnMainMarkerSetChanged()
 
@@ -1125,7 +1125,7 @@ Module Actions
         ' bring up "Export MOD File" dialog
         Dim iMSIndex As Integer
 
-        iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         ' -1 means there is no main marker set on the live side; no dialog is shown then.
         If iMSIndex = -1 Then
             ' in case there is no main MarkerSet on Live side
@@ -1444,7 +1444,7 @@ Module Actions
 
             Dim iMSIndex As Integer
 
-            iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+            iMSIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
             If iMSIndex < 0 Or Not EVaRT_dll_Declarations.MMS_IsSet() Then
                 MsgBox(My.Resources.strNoMarkerSetSelected, MsgBoxStyle.OkOnly, Nothing)
@@ -2186,10 +2186,10 @@ Module Actions
     ''' </summary>
     <ParameterName("Markerset Name", SystemInt32)> _
     Public Sub Action_SelectMarkersetByName(iMarkerset As Integer)
-        If iMarkerset < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT) Then
+        If iMarkerset < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CONTEXT_THIS) Then
             ' get 0 based index for DLL
             Dim iMSIndex As Integer
-            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CAP_CURRENT, CurrentMarkerSetList(iMarkerset))
+            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CONTEXT_THIS, CurrentMarkerSetList(iMarkerset))
             SkyFunctions.swCapture_SetMainMarkerset(iMSIndex, True)
         End If
     End Sub
@@ -2243,10 +2243,10 @@ Module Actions
     End Sub
     <ParameterName("MarkerSet", SystemInt32)> _
     Public Sub Action_RemoveMarkerSet(iMarkerSet As Integer)
-        If iMarkerSet < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT) Then
+        If iMarkerSet < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CONTEXT_THIS) Then
             ' get 0 based index for DLL
             Dim iMSIndex As Integer
-            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CAP_CURRENT, LocalMarkerSetList(iMarkerSet))
+            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CONTEXT_THIS, LocalMarkerSetList(iMarkerSet))
 
             ' -1 from the name lookup cancels without a message.
             If iMSIndex = -1 Then
@@ -2358,7 +2358,7 @@ Module Actions
     Public Sub UpdateMarkerList()
         Dim iMarker As Integer
         'Gotta figure if a is set
-        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1 Then Exit Sub
+        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then Exit Sub
 
         iMarker = EVaRT_dll_Declarations.Model_GetNumberOfMarkers
         ReDim MarkerList(iMarker - 1)
@@ -2375,7 +2375,7 @@ Module Actions
     Public Sub UpdateSegmentList()
         Dim iSegment As Integer
         'Gotta figure if a is set
-        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1 Then Exit Sub
+        If EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then Exit Sub
 
         iSegment = EVaRT_dll_Declarations.ModelControl_GetNumberOfSegments
         ' The count is used as upper bound, so the array has one trailing slot beyond the names,
@@ -2395,12 +2395,12 @@ Module Actions
     ''' <remarks></remarks>
     Public Sub UpdateCurrentMarkerSetList()
         Dim iTotalMarkerSets, i As Integer
-        iTotalMarkerSets = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT)
+        iTotalMarkerSets = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
         ReDim CurrentMarkerSetList(iTotalMarkerSets - 1)
 
         Dim MarkerSetName As New System.Text.StringBuilder
         For i = 0 To iTotalMarkerSets - 1
-            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, i, MarkerSetName)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CONTEXT_THIS, i, MarkerSetName)
             CurrentMarkerSetList(i) = MarkerSetName.ToString
         Next
 

@@ -64,7 +64,7 @@ Class CamTrackCal_Wizard
     End Sub
 
     Public Overloads Sub LoadOrPop_CamTrak(Optional ByVal Parent As Form = Nothing)
-        m_iCamTrackMS = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        m_iCamTrackMS = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         m_iWandMS = CamTrackCal_FindWandMS()
         If m_iCamTrackMS = -1 Then
             MsgBox("A CamTrak MarkerSet is not selected", MsgBoxStyle.OkOnly, Nothing)
@@ -721,7 +721,7 @@ Class CamTrackCal_Wizard
             index = 0
         End If
 
-        Dim markerSet As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim markerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         ' Without a main marker set nothing is attached or detached, but the panels are still
         ' refreshed.

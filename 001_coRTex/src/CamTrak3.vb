@@ -144,12 +144,12 @@ Friend Class CamTrak3
                 End If
             Else
                 'The MMD is stored as the Orion Main MS
-                iMainMarkerSet = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+                iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
                 If iMainMarkerSet = -1 Then
                     m_lblMMS.Text = "<NONE SELECTED>"
                 Else
                     Dim strName As New System.Text.StringBuilder(256)
-                    Orion_GetMarkerSetName(CAP_CURRENT, iMainMarkerSet, strName)
+                    Orion_GetMarkerSetName(CONTEXT_THIS, iMainMarkerSet, strName)
                     m_lblMMS.Text = strName.ToString()
                 End If
             End If

@@ -165,7 +165,7 @@ Friend Class CaptureControl
         Dim bShowRedoCamTrak As Boolean = False
 
         ' -1 means no main marker set is loaded.
-        m_iMMS = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        m_iMMS = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If m_iMMS <> -1 Then
             Controls.Add(PanelMain)
 
@@ -175,8 +175,8 @@ Friend Class CaptureControl
 
             Dim sName As New StringBuilder(256)
             Dim sFile As New StringBuilder(MAX_PATH)
-            Orion_GetMarkerSetName(CAP_CURRENT, m_iMMS, sName)
-            Orion_GetMarkerSetFileName(CAP_CURRENT, m_iMMS, sFile)
+            Orion_GetMarkerSetName(CONTEXT_THIS, m_iMMS, sName)
+            Orion_GetMarkerSetFileName(CONTEXT_THIS, m_iMMS, sFile)
             Dim sFilename As String = sFile.ToString()
             ' sFile is refilled with path symbols inserted and then made relative, in that order.
             Filename_InsertPathSymbols(sFilename, sFile)
@@ -386,7 +386,7 @@ Friend Class CaptureControl
 
     Private Function GetNumberOfMarkers() As Integer
         ' With no main marker set, the grid shows no rows and the model is not queried.
-        If Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1 Then
+        If Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then
             Return 0
         Else
             Return Model_GetNumberOfMarkers()
@@ -394,7 +394,7 @@ Friend Class CaptureControl
     End Function
 
     Private Function GetMarker(ByVal iMarker As Integer) As Def
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If MarkerSet_IsProp(iMarkerSet) Then
             Return New PropMarkerDef(iMarker, iMarkerSet)
         Else
@@ -448,7 +448,7 @@ Friend Class CaptureControl
 
     '==== Virtual Markers ====
     Private Function GetNumberOfVMarkers() As Integer
-        If Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1 Then
+        If Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then
             Return 0
         Else
             Return Model_GetNumberOfVMarkers()
@@ -551,7 +551,7 @@ Friend Class CaptureControl
 
     '{====  Links  ====}
     Private Function GetNumberOfLinks() As Integer
-        If Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1 Then
+        If Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then
             Return 0
         Else
             Return Model_GetNumberOfLinks()
@@ -567,7 +567,7 @@ Friend Class CaptureControl
 
     ' {====  Segments  ====}
     Private Function GetNumberOfSegments() As Integer
-        If (Orion_GetMainMarkerSet(CAP_CURRENT, 0) = -1) Then
+        If (Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1) Then
             Return 0
         Else
             Return Skeleton_GetNumberOfSegments()
@@ -575,7 +575,7 @@ Friend Class CaptureControl
     End Function
 
     Private Function GetSegment(ByVal ind As Integer) As Def
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If MarkerSet_IsProp(iMarkerSet) Then
             Return New PropSegmentDef(ind)
         Else
@@ -609,7 +609,7 @@ Friend Class CaptureControl
 
     '{====  Gloves  ====}
     Private Function GetNumberOfGloveDofs() As Integer
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If iMarkerSet = -1 Then Return 0
 
         Dim iIndex As Integer
@@ -629,7 +629,7 @@ Friend Class CaptureControl
     End Function
 
     Private Function GetGloveDof(ByVal Index As Integer) As Def
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If iMarkerSet = -1 Then Return Nothing
 
         Dim iIndex As Integer
@@ -1242,12 +1242,12 @@ Friend Class CaptureControl
 
     Private Sub btnEditProp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditProp.Click
         ' The editor is pointed at the current main marker set before it is shown.
-        PropSegmentEditor.MarkerSet = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        PropSegmentEditor.MarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         PropSegmentEditor.LoadOrPop(Nothing)
     End Sub
 
     Private Sub btnRedoCamTrakProp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRedoCamTrakProp.Click
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If iMarkerSet = -1 Then
             MsgBox("No MarkerSet selected", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
@@ -1267,7 +1267,7 @@ Friend Class CaptureControl
         Dim iResponse As MsgBoxResult = MsgBox(sMsg, MsgBoxStyle.YesNo, "Redo CamTrak Prop?")
         If iResponse = MsgBoxResult.No Then Exit Sub
         Dim sbMarkerSetName As New StringBuilder(256)
-        Orion_GetMarkerSetName(CAP_CURRENT, iMarkerSet, sbMarkerSetName)
+        Orion_GetMarkerSetName(CONTEXT_THIS, iMarkerSet, sbMarkerSetName)
         ' A non-zero result is treated as failure.
         If Orion_QuickProp(-1, 5, sbMarkerSetName.ToString()) Then
             MsgBox("Error redoing CamTrak prop. See status log for more information.", MsgBoxStyle.Critical, "Redo CamTrak Prop Error")

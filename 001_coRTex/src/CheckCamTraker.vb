@@ -211,7 +211,7 @@ Friend Class CheckCamTraker
             MarkerSet_GetCamTrakDevice(m_CamTrakerBeingTested, sbDevice)
 
             'Set the marker set that we're fixing the CamTrak for to be the main marker set
-            Orion_SetMainMarkerSet(CAP_CURRENT, m_CamTrakerBeingTested)
+            Orion_SetMainMarkerSet(CONTEXT_THIS, m_CamTrakerBeingTested)
 
             'Set the graphics control so that it is showing the camera video stream
             MainForm.GraphicsControl.BindPane(1, TYPE_3D_REFCAMERA, sbDevice.ToString, "")

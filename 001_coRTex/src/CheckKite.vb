@@ -395,7 +395,7 @@ Friend Class CheckKite
 
             ' set video to show kite video
             ' set main marker set to just the kite
-            Orion_SetMainMarkerSet(CAP_CURRENT, m_KiteBeingTested) 'this will override whatever was being displayed before
+            Orion_SetMainMarkerSet(CONTEXT_THIS, m_KiteBeingTested) 'this will override whatever was being displayed before
             MainForm.GraphicsControl.BindPane(1, TYPE_3D_REFCAMERA, s.ToString, "")  'binds the pane to 2d Camera view
             MainDisplay_SetDistortionOption(1) 'set to undistort video
 

@@ -61,7 +61,7 @@ CancelError:
 	Private Sub CreateOrthotrakModelForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim CurrentMarkerSet As Integer
         ' A result of -1 means no marker set is selected; both boxes then stay empty.
-        CurrentMarkerSet = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        CurrentMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (CurrentMarkerSet = -1) Then
             MsgBox("No MarkerSet selected.")
             Exit Sub

@@ -183,7 +183,7 @@ Friend Class CycleListTypeConverter
 
         Dim i As Integer = 0
 
-        Dim iMarkerSet = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim iMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         'Get the number of Cycles
         Dim iCycles As Integer = Events_GetNumberOfCycles()
