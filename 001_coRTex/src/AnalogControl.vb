@@ -164,8 +164,6 @@ Friend Class AnalogControl
         Dim nSampleMultiplier As Integer
         Dim nMIDASMultiplier As Integer
         Try
-            Dim szTemp As New StringBuilder(256)
-
             Dim bIsEMG As Boolean
 
             'Saves the property values of the current row
@@ -240,42 +238,42 @@ Friend Class AnalogControl
     Public Sub InsertAMTI(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FX
-        szChannelName = "F" & String_iPlate & "X"
+        szChannelName = "F" & szPlate & "X"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY
-        szChannelName = "F" & String_iPlate & "Y"
+        szChannelName = "F" & szPlate & "Y"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ
-        szChannelName = "F" & String_iPlate & "Z"
+        szChannelName = "F" & szPlate & "Z"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MX
-        szChannelName = "M" & String_iPlate & "X"
+        szChannelName = "M" & szPlate & "X"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MY
-        szChannelName = "M" & String_iPlate & "Y"
+        szChannelName = "M" & szPlate & "Y"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MZ
-        szChannelName = "M" & String_iPlate & "Z"
+        szChannelName = "M" & szPlate & "Z"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -290,56 +288,56 @@ Friend Class AnalogControl
     Public Sub InsertKistler(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
         'Insert the 8 Kistler names in this fashion:
         'FX1, FX3, FY1, FY2, FZ1, FZ2, FZ3, FZ4
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FX1
-        szChannelName = "F" & String_iPlate & "X1"
+        szChannelName = "F" & szPlate & "X1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FX3
-        szChannelName = "F" & String_iPlate & "X3"
+        szChannelName = "F" & szPlate & "X3"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY1
-        szChannelName = "F" & String_iPlate & "Y1"
+        szChannelName = "F" & szPlate & "Y1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY2
-        szChannelName = "F" & String_iPlate & "Y2"
+        szChannelName = "F" & szPlate & "Y2"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ1
-        szChannelName = "F" & String_iPlate & "Z1"
+        szChannelName = "F" & szPlate & "Z1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ2
-        szChannelName = "F" & String_iPlate & "Z2"
+        szChannelName = "F" & szPlate & "Z2"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ3
-        szChannelName = "F" & String_iPlate & "Z3"
+        szChannelName = "F" & szPlate & "Z3"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ4
-        szChannelName = "F" & String_iPlate & "Z4"
+        szChannelName = "F" & szPlate & "Z4"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
@@ -355,45 +353,45 @@ Friend Class AnalogControl
     Public Sub InsertKyowaDengyo(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
-        szChannelName = "FZ" & String_iPlate & "1"
+        szPlate = CStr(iPlate)
+        szChannelName = "FZ" & szPlate & "1"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FZ" & String_iPlate & "2"
+        szChannelName = "FZ" & szPlate & "2"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FZ" & String_iPlate & "3"
+        szChannelName = "FZ" & szPlate & "3"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FZ" & String_iPlate & "4"
+        szChannelName = "FZ" & szPlate & "4"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FX" & String_iPlate & "14"
+        szChannelName = "FX" & szPlate & "14"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FX" & String_iPlate & "23"
+        szChannelName = "FX" & szPlate & "23"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FY" & String_iPlate & "12"
+        szChannelName = "FY" & szPlate & "12"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "FY" & String_iPlate & "34"
+        szChannelName = "FY" & szPlate & "34"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -407,45 +405,45 @@ Friend Class AnalogControl
     Public Sub InsertAccuGait(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
-        szChannelName = "F" & String_iPlate & "XAB"
+        szPlate = CStr(iPlate)
+        szChannelName = "F" & szPlate & "XAB"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "YBD"
+        szChannelName = "F" & szPlate & "YBD"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "YAC"
+        szChannelName = "F" & szPlate & "YAC"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "XDC"
+        szChannelName = "F" & szPlate & "XDC"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZA"
+        szChannelName = "F" & szPlate & "ZA"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZB"
+        szChannelName = "F" & szPlate & "ZB"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZC"
+        szChannelName = "F" & szPlate & "ZC"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
-        szChannelName = "F" & String_iPlate & "ZD"
+        szChannelName = "F" & szPlate & "ZD"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -460,42 +458,42 @@ Friend Class AnalogControl
     Private Sub Insert6DOFTrans(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FX
-        szChannelName = "F" & String_iPlate & "X-T"
+        szChannelName = "F" & szPlate & "X-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY
-        szChannelName = "F" & String_iPlate & "Y-T"
+        szChannelName = "F" & szPlate & "Y-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ
-        szChannelName = "F" & String_iPlate & "Z-T"
+        szChannelName = "F" & szPlate & "Z-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MX
-        szChannelName = "M" & String_iPlate & "X-T"
+        szChannelName = "M" & szPlate & "X-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MY
-        szChannelName = "M" & String_iPlate & "Y-T"
+        szChannelName = "M" & szPlate & "Y-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'MZ
-        szChannelName = "M" & String_iPlate & "Z-T"
+        szChannelName = "M" & szPlate & "Z-T"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -509,42 +507,42 @@ Friend Class AnalogControl
     Private Sub InsertMotekVGait(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         'FY1
-        szChannelName = "F" & String_iPlate & "Y1-M"
+        szChannelName = "F" & szPlate & "Y1-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY2
-        szChannelName = "F" & String_iPlate & "Y2-M"
+        szChannelName = "F" & szPlate & "Y2-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FY3
-        szChannelName = "F" & String_iPlate & "Y3-M"
+        szChannelName = "F" & szPlate & "Y3-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FX1
-        szChannelName = "F" & String_iPlate & "X1-M"
+        szChannelName = "F" & szPlate & "X1-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FX2
-        szChannelName = "F" & String_iPlate & "X2-M"
+        szChannelName = "F" & szPlate & "X2-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
         iChannel = iChannel + 1
 
         'FZ1
-        szChannelName = "F" & String_iPlate & "Z1-M"
+        szChannelName = "F" & szPlate & "Z1-M"
         Analog_SetChannelName(iChannel, szChannelName)
         SetGainIfNotSet(iChannel, -1)
 
@@ -555,25 +553,25 @@ Friend Class AnalogControl
     Private Sub InsertTreadmetrix(iPlate As Integer, iChannel As Integer)
         On Error Resume Next
         Dim szChannelName As String
-        Dim String_iPlate As String
+        Dim szPlate As String
         Dim i As Integer
 
-        String_iPlate = CStr(iPlate)
+        szPlate = CStr(iPlate)
 
         ' Sensors go in the order 1, 4, 2, 3, and each writes Y, then X, then Z. For plate 2 this
         ' gives F2Y1-TM, F2X1-TM, F2Z1-TM, F2Y4-TM and so on, across 12 consecutive channels.
         For Each i In {1, 4, 2, 3}
-            szChannelName = "F" & String_iPlate & "Y" & CStr(i) & "-TM"
+            szChannelName = "F" & szPlate & "Y" & CStr(i) & "-TM"
             Analog_SetChannelName(iChannel, szChannelName)
             SetGainIfNotSet(iChannel, -1)
             iChannel = iChannel + 1
 
-            szChannelName = "F" & String_iPlate & "X" & CStr(i) & "-TM"
+            szChannelName = "F" & szPlate & "X" & CStr(i) & "-TM"
             Analog_SetChannelName(iChannel, szChannelName)
             SetGainIfNotSet(iChannel, -1)
             iChannel = iChannel + 1
 
-            szChannelName = "F" & String_iPlate & "Z" & CStr(i) & "-TM"
+            szChannelName = "F" & szPlate & "Z" & CStr(i) & "-TM"
             Analog_SetChannelName(iChannel, szChannelName)
             SetGainIfNotSet(iChannel, -1)
             iChannel = iChannel + 1
@@ -610,7 +608,7 @@ Friend Class AnalogControl
         PopulateChannelsGrid()
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
     End Sub 'Handler_ClearAllChannels
 
     ''' <summary>
@@ -622,7 +620,7 @@ Friend Class AnalogControl
         PopulateChannelsGrid()
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
     End Sub 'Handler_ClearChannel
 
     Private Sub Handler_ActivateAll(eventSender As Object, eventArgs As EventArgs)
@@ -630,7 +628,7 @@ Friend Class AnalogControl
         RefreshListValues()
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
     End Sub 'Handler_ActivateAll
 
 
@@ -681,15 +679,15 @@ Friend Class AnalogControl
     End Sub 'SetSampleRateLabel
 
     Private Function ComputeAnalogSampleRate() As Single
-        Dim nTemp1 As Integer, nTemp2 As Integer, fCameraRate As Single
+        Dim nMIDASMultiplier As Integer, nSampleMultiplier As Integer, fCameraRate As Single
 
 
         fCameraRate = Midas_GetCameraCaptureRateAsFloat()
-        Analog_GetSampleRate2(nTemp1, nTemp2)
+        Analog_GetSampleRate2(nMIDASMultiplier, nSampleMultiplier)
 
         ' Sample rate is the multiplier times the camera rate. For example, 4 x 120.0 gives 480.0,
         ' shown as "480.00". The first value from Analog_GetSampleRate2 is not used here.
-        Return (nTemp2 * fCameraRate)
+        Return (nSampleMultiplier * fCameraRate)
 
     End Function
 
@@ -751,7 +749,7 @@ Friend Class AnalogControl
 
             AnalogPopup.RefreshMe()
 
-            MainForm.RedrawGraphics(5, 0)
+            MainForm.RedrawGraphics(TYPE_ANALOG, 0)
 
         End If
 
@@ -853,7 +851,7 @@ Friend Class AnalogControl
 
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
 
     End Sub
 
@@ -1118,7 +1116,7 @@ Friend Class AnalogControl
             End Select 'SELECT
             AnalogPopup.RefreshMe()
 
-            MainForm.RedrawGraphics(5, 0)
+            MainForm.RedrawGraphics(TYPE_ANALOG, 0)
         Catch ex As Exception
 
         End Try 'Handler_InsertForcePlate
@@ -1134,7 +1132,7 @@ Friend Class AnalogControl
 
         AnalogPopup.RefreshMe()
 
-        MainForm.RedrawGraphics(5, 0)
+        MainForm.RedrawGraphics(TYPE_ANALOG, 0)
 
 
     End Sub

@@ -53,7 +53,7 @@ Friend Class CalWiz_Start
 
     Private Sub PossiblyLoadCustomAndRestoreLiveMode(ByVal iState As Integer)
         ' The flag is cleared after use, so each stop leads to one reload and one Play_Start.
-        If (m_bCustomLiveMode And iState = 0) Then
+        If (m_bCustomLiveMode And iState = STATE_STOPPED) Then
             LoadCustomCal()
             coRTex.CalWiz.RefreshInterface(False)    ' show new custom settings, if any
             MainForm.ctlLiveModeDashBoard.Play_Start()
@@ -133,7 +133,7 @@ Friend Class CalWiz_Start
 
         ' With g_iRunningState 2, live playback is only stopped here. The custom load runs later
         ' in PossiblyLoadCustomAndRestoreLiveMode, once the run state reaches 0.
-        If (g_iRunningState = 2) Then
+        If (g_iRunningState = STATE_RUNNING) Then
             m_bCustomLiveMode = True
         Else
             m_bCustomLiveMode = False

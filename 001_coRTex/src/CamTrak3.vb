@@ -128,7 +128,6 @@ Friend Class CamTrak3
             Project_GetUnits(GroupName)
             SystemUnits_Label.Text = GroupName.ToString
 
-            Dim iMainMarkerGroup As Integer
             Dim iMainMarkerSet As Integer
 
             ' With Kite enabled, the main marker set is the current Kite camera cal, and -1 means
@@ -145,12 +144,12 @@ Friend Class CamTrak3
                 End If
             Else
                 'The MMD is stored as the Orion Main MS
-                iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+                iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
                 If iMainMarkerSet = -1 Then
                     m_lblMMS.Text = "<NONE SELECTED>"
                 Else
                     Dim strName As New System.Text.StringBuilder(256)
-                    Orion_GetMarkerSetName(-1, iMainMarkerSet, strName)
+                    Orion_GetMarkerSetName(CONTEXT_THIS, iMainMarkerSet, strName)
                     m_lblMMS.Text = strName.ToString()
                 End If
             End If

@@ -105,11 +105,11 @@ Friend Class CaptureControl
 
     Private Sub FreezeThaw(ByVal iUnused As Integer)
         ' Any non-zero running state freezes editing.
-        SetFrozen(g_iRunningState <> 0)
+        SetFrozen(g_iRunningState <> STATE_STOPPED)
     End Sub
 
     Private Function isGridFrozen() As Boolean
-        Return g_iRunningState <> 0
+        Return g_iRunningState <> STATE_STOPPED
     End Function
 
     'Enable or disable various controls for editing. The use of the full Frozen word is for uncontrollable factors.
@@ -165,7 +165,7 @@ Friend Class CaptureControl
         Dim bShowRedoCamTrak As Boolean = False
 
         ' -1 means no main marker set is loaded.
-        m_iMMS = Orion_GetMainMarkerSet(-1, 0)
+        m_iMMS = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If m_iMMS <> -1 Then
             Controls.Add(PanelMain)
 
@@ -175,8 +175,8 @@ Friend Class CaptureControl
 
             Dim sName As New StringBuilder(256)
             Dim sFile As New StringBuilder(MAX_PATH)
-            Orion_GetMarkerSetName(-1, m_iMMS, sName)
-            Orion_GetMarkerSetFileName(-1, m_iMMS, sFile)
+            Orion_GetMarkerSetName(CONTEXT_THIS, m_iMMS, sName)
+            Orion_GetMarkerSetFileName(CONTEXT_THIS, m_iMMS, sFile)
             Dim sFilename As String = sFile.ToString()
             ' sFile is refilled with path symbols inserted and then made relative, in that order.
             Filename_InsertPathSymbols(sFilename, sFile)
@@ -371,7 +371,7 @@ Friend Class CaptureControl
             iHandle = MarkerSet_IsLoaded(iMarkerSet2)
             If iHandle Then iCount += 1
             If iCount = iMarkerSet Then
-                If g_ProgramMode = 1 Then
+                If g_ProgramMode = LIVEMODE Then
                     Return New LiveMarkerSetDef(iMarkerSet2)
                 Else
                     Return New PostMarkerSetDef(iMarkerSet2)
@@ -386,7 +386,7 @@ Friend Class CaptureControl
 
     Private Function GetNumberOfMarkers() As Integer
         ' With no main marker set, the grid shows no rows and the model is not queried.
-        If Orion_GetMainMarkerSet(-1, 0) = -1 Then
+        If Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then
             Return 0
         Else
             Return Model_GetNumberOfMarkers()
@@ -394,7 +394,7 @@ Friend Class CaptureControl
     End Function
 
     Private Function GetMarker(ByVal iMarker As Integer) As Def
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If MarkerSet_IsProp(iMarkerSet) Then
             Return New PropMarkerDef(iMarker, iMarkerSet)
         Else
@@ -430,7 +430,7 @@ Friend Class CaptureControl
     End Function
 
     Private Sub ShowMarkerID(ByVal iIndex As Integer)
-        If g_ProgramMode = 2 Then
+        If g_ProgramMode = POSTPROCESSMODE Then
             PPT_MarkerID()
         End If
     End Sub
@@ -448,7 +448,7 @@ Friend Class CaptureControl
 
     '==== Virtual Markers ====
     Private Function GetNumberOfVMarkers() As Integer
-        If Orion_GetMainMarkerSet(-1, 0) = -1 Then
+        If Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then
             Return 0
         Else
             Return Model_GetNumberOfVMarkers()
@@ -551,7 +551,7 @@ Friend Class CaptureControl
 
     '{====  Links  ====}
     Private Function GetNumberOfLinks() As Integer
-        If Orion_GetMainMarkerSet(-1, 0) = -1 Then
+        If Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1 Then
             Return 0
         Else
             Return Model_GetNumberOfLinks()
@@ -567,7 +567,7 @@ Friend Class CaptureControl
 
     ' {====  Segments  ====}
     Private Function GetNumberOfSegments() As Integer
-        If (Orion_GetMainMarkerSet(-1, 0) = -1) Then
+        If (Orion_GetMainMarkerSet(CONTEXT_THIS, 0) = -1) Then
             Return 0
         Else
             Return Skeleton_GetNumberOfSegments()
@@ -575,7 +575,7 @@ Friend Class CaptureControl
     End Function
 
     Private Function GetSegment(ByVal ind As Integer) As Def
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If MarkerSet_IsProp(iMarkerSet) Then
             Return New PropSegmentDef(ind)
         Else
@@ -609,7 +609,7 @@ Friend Class CaptureControl
 
     '{====  Gloves  ====}
     Private Function GetNumberOfGloveDofs() As Integer
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If iMarkerSet = -1 Then Return 0
 
         Dim iIndex As Integer
@@ -629,7 +629,7 @@ Friend Class CaptureControl
     End Function
 
     Private Function GetGloveDof(ByVal Index As Integer) As Def
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If iMarkerSet = -1 Then Return Nothing
 
         Dim iIndex As Integer
@@ -976,8 +976,8 @@ Friend Class CaptureControl
                 End If
             ElseIf iDefType = 21 Then
                 If label = My.Resources.strMarkers Then
-                    Dim iRigidBodyDef As RigidBodySectionDef = DirectCast(ThisDef, RigidBodySectionDef)
-                    Dim iRigidBodyIndex As Integer = iRigidBodyDef.Index
+                    Dim rigidBodyDef As RigidBodySectionDef = DirectCast(ThisDef, RigidBodySectionDef)
+                    Dim iRigidBodyIndex As Integer = rigidBodyDef.Index
                     SubRegionDefinitionPopup.LoadOrPop(iRigidBodyIndex)
                     bSubRegionPopupShowing = True
                 End If
@@ -1242,12 +1242,12 @@ Friend Class CaptureControl
 
     Private Sub btnEditProp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEditProp.Click
         ' The editor is pointed at the current main marker set before it is shown.
-        PropSegmentEditor.MarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        PropSegmentEditor.MarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         PropSegmentEditor.LoadOrPop(Nothing)
     End Sub
 
     Private Sub btnRedoCamTrakProp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRedoCamTrakProp.Click
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If iMarkerSet = -1 Then
             MsgBox("No MarkerSet selected", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
@@ -1267,7 +1267,7 @@ Friend Class CaptureControl
         Dim iResponse As MsgBoxResult = MsgBox(sMsg, MsgBoxStyle.YesNo, "Redo CamTrak Prop?")
         If iResponse = MsgBoxResult.No Then Exit Sub
         Dim sbMarkerSetName As New StringBuilder(256)
-        Orion_GetMarkerSetName(-1, iMarkerSet, sbMarkerSetName)
+        Orion_GetMarkerSetName(CONTEXT_THIS, iMarkerSet, sbMarkerSetName)
         ' A non-zero result is treated as failure.
         If Orion_QuickProp(-1, 5, sbMarkerSetName.ToString()) Then
             MsgBox("Error redoing CamTrak prop. See status log for more information.", MsgBoxStyle.Critical, "Redo CamTrak Prop Error")
@@ -1295,7 +1295,6 @@ Friend Class CaptureControl
         ' RETURNS: full pathname of the selected file, or Nothing if cancelled
         '***********************************************
 
-        Dim sFilePathname As String = ""
         Dim dlgOpenFile As New OpenFileDialog()
         dlgOpenFile.Title = My.Resources.strOpenProp
         dlgOpenFile.Filter = "Prop Files (*.prop)|*.prop"
@@ -1316,8 +1315,7 @@ Friend Class CaptureControl
         If iResult = DialogResult.Cancel Then
             Return Nothing
         Else
-            sFilePathname = dlgOpenFile.FileName
-            Return sFilePathname
+            Return dlgOpenFile.FileName
         End If
 
     End Function

@@ -382,10 +382,10 @@ Friend Class CheckKite
 
             Dim s As New System.Text.StringBuilder(260)
 
-            Dim rTemp As Integer
+            Dim iStatus As Integer
 
-            rTemp = Kite_GetStatus(m_KiteBeingTested)
-            If (rTemp = -1) Then ' not a kite camera
+            iStatus = Kite_GetStatus(m_KiteBeingTested)
+            If (iStatus = -1) Then ' not a kite camera
                 MsgBox("This is NOT a Kite camera!")
                 Me.Close()
                 Exit Sub
@@ -395,8 +395,8 @@ Friend Class CheckKite
 
             ' set video to show kite video
             ' set main marker set to just the kite
-            Orion_SetMainMarkerSet(-1, m_KiteBeingTested) 'this will override whatever was being displayed before
-            MainForm.GraphicsControl.BindPane(1, 37, s.ToString, "")  'binds the pane to 2d Camera view
+            Orion_SetMainMarkerSet(CONTEXT_THIS, m_KiteBeingTested) 'this will override whatever was being displayed before
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D_REFCAMERA, s.ToString, "")  'binds the pane to 2d Camera view
             MainDisplay_SetDistortionOption(1) 'set to undistort video
 
             ' tell cortex to show projected markers on top of the video
@@ -409,7 +409,7 @@ Friend Class CheckKite
 
         Else
 
-            MainForm.GraphicsControl.BindPane(1, 3, Nothing, "") 'hide the video Pane
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "") 'hide the video Pane
             MainDisplay_SetDistortionOption(0) 'set disstortion to distorted video
 
             ' turn off projected markers on top of the video

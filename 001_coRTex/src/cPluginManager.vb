@@ -256,7 +256,7 @@ Friend Class cPluginManager
 
             If TypeOf (plugin.Instance) Is System.Windows.Forms.Control Then 'Only controls have pane references
                 ' Returns the first plug-in whose control sits in that pane.
-                If MainForm.GraphicsControl.GetPaneByIndex(iIndex).Controls.Contains(CType(plugin.Instance, System.Windows.Forms.Control)) Then
+                If MainForm.GraphicsControl.GetPaneByIndex(iIndex).Controls.Contains(plugin.Instance) Then
                     Return plugin
                 End If
             End If
@@ -320,7 +320,7 @@ Friend Class cPluginManager
             ' Checks panes 1 to 4 and unbinds only the first one already showing this plug-in
             ' type.
             For i As Integer = 1 To 4
-                If MainForm.GraphicsControl.GetPaneDataType(i) = 7 Then
+                If MainForm.GraphicsControl.GetPaneDataType(i) = TYPE_PLUGIN Then
                     If MainForm.GraphicsControl.GetPaneDataTypeExtension(i) = pluginType Then
                         MainForm.GraphicsControl.UnbindPaneByIndex(i)
                         Exit For
@@ -328,7 +328,7 @@ Friend Class cPluginManager
                 End If
             Next
         End If
-        MainForm.GraphicsControl.BindPane(index, 7, pluginType, "")
+        MainForm.GraphicsControl.BindPane(index, TYPE_PLUGIN, pluginType, "")
     End Sub
 
     'Generates unique names for each plugin
