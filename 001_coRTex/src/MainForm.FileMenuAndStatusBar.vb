@@ -242,8 +242,8 @@ Partial Friend Class MainForm
         Dim sMarkerSetName As String = ""
 
         If bMainMarkerSetExists Then
-            ' WM_KEYDOWN is &H100, so this reserves 256 characters for the marker set name.
-            Dim sb As New StringBuilder(WM_KEYDOWN)
+            ' This reserves 256 characters for the marker set name.
+            Dim sb As New StringBuilder(256)
             Call Orion_GetMarkerSetName(-1, mainIDToSave, sb)
             ' Wraps the name in quotes so the menu reads, for example, Save Marker Set "Body".
             sMarkerSetName = """" & sb.ToString + """"
@@ -363,8 +363,8 @@ Partial Friend Class MainForm
     Private Sub SaveAnalogDataAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAnalogDataAsToolStripMenuItem.Click
         Dim anbFileName As String
 
-        ' WM_KEYDOWN is &H100, so the directory buffer starts with room for 256 characters.
-        Dim sbAnbFileName As New Text.StringBuilder(WM_KEYDOWN)
+        ' The directory buffer starts with room for 256 characters.
+        Dim sbAnbFileName As New Text.StringBuilder(256)
 
         Try
             ' settings for the file save dialog.

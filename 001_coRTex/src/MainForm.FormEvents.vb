@@ -91,9 +91,9 @@ Partial Friend Class MainForm
     Public Sub RefreshCaption()
         ' Set caption
         Dim Buffer As StringBuilder
-        ' The buffer starts with a capacity of 256 characters taken from this constant. It is
+        ' The buffer starts with a capacity of 256 characters. It is
         ' reused for both file names, and the second call overwrites the first.
-        Buffer = New StringBuilder(WM_KEYDOWN)
+        Buffer = New StringBuilder(256)
         Dim sCaption As String
         Dim nCameras As Integer
         If PLAYER_MODE_STANDALONE Then
@@ -559,7 +559,7 @@ Partial Friend Class MainForm
                     Dim strFilename As String = e.strParam1
 
                     Dim buffer As StringBuilder
-                    buffer = New StringBuilder(WM_KEYDOWN)
+                    buffer = New StringBuilder(256)
                     Call Filename_GetDirectory(strFilename, buffer)
 
                     DirectoryChanged(buffer.ToString)

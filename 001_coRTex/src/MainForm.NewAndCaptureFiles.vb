@@ -63,7 +63,7 @@ Partial Friend Class MainForm
 #End Region
 
     Public Sub mnuSaveCapture_Action()
-        Dim StrCaptureFileName As New StringBuilder(WM_KEYDOWN)
+        Dim StrCaptureFileName As New StringBuilder(256)
         Orion_GetCaptureFilename(-4, StrCaptureFileName)
 
         Dim prevCursor As Cursor = Cursor.Current
@@ -233,7 +233,7 @@ Partial Friend Class MainForm
             Exit Sub
         End If
 
-        Dim strFilename As New StringBuilder(WM_KEYDOWN)
+        Dim strFilename As New StringBuilder(256)
 
         Dim lc As New LoadCaptureEx(True, False)
         Dim d As String = CurDir()
@@ -472,7 +472,7 @@ Partial Friend Class MainForm
             Dim numSets As Integer = Orion_GetNumberOfMarkerSets(iCapContext)
             ' With zero marker sets the loop does nothing and the function returns True.
             For i As Integer = 0 To numSets - 1
-                Dim msName As New StringBuilder(WM_KEYDOWN)
+                Dim msName As New StringBuilder(256)
                 Dim msFilename As New StringBuilder(260)
                 Orion_GetMarkerSetName(iCapContext, i, msName)
                 Orion_GetMarkerSetFileName(iCapContext, i, msFilename)

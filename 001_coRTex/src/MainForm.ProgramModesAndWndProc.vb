@@ -465,11 +465,10 @@ Partial Friend Class MainForm
     Protected Overrides Sub WndProc(ByRef m As Message)
 
         Try
-            ' Handled before the g_bInit check so splash progress shows during startup. The buffer
-            ' capacity comes from the WM_KEYDOWN constant; this is not a key message. Handling
+            ' Handled before the g_bInit check so splash progress shows during startup. Handling
             ' does not return here, so the message continues below.
             If (m.Msg = 1052) Then
-                Dim sMsgText As New StringBuilder(WM_KEYDOWN)
+                Dim sMsgText As New StringBuilder(256)
                 If (m.LParam <> IntPtr.Zero) Then
                     'Convert the C++ string to a VB.NET string
                     ConvertToString(m.LParam, sMsgText)
@@ -572,7 +571,7 @@ Partial Friend Class MainForm
                         ' hold no text (no engine message reaches Mono's queue): the base class has it.
                         MyBase.WndProc(m)
                     ElseIf (m_bDisableStatusBarMessages = False) Then
-                        Dim sMsgText As New StringBuilder(WM_KEYDOWN)
+                        Dim sMsgText As New StringBuilder(256)
                         ConvertToString(m.LParam, sMsgText)
 
                         Dim bTempAddToStack As Boolean = True
@@ -585,7 +584,7 @@ Partial Friend Class MainForm
                     End If
                 Case 1043     ' Error message
                     If (m_bDisableStatusBarMessages = False) Then
-                        Dim sMsgText As New StringBuilder(WM_KEYDOWN)
+                        Dim sMsgText As New StringBuilder(256)
                         If (SystemSettings.QuietMode = False) Then Beep()    'Don't annoy when running camtest - makes it harder to diagnose faults
                         If (m.LParam <> IntPtr.Zero) Then
                             ConvertToString(m.LParam, sMsgText)

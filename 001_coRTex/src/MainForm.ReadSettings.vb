@@ -67,8 +67,8 @@ Partial Friend Class MainForm
     Private Sub ReadCriticalCortexSettings()
         Dim nMarkerslots As Integer = 192
         Dim nMaxCameras As Integer = 32
-        ' The post-trigger frame limit is 256, taken from WM_KEYDOWN.
-        Dim nMaxFrames As Integer = WM_KEYDOWN
+        ' The post-trigger frame limit is 256.
+        Dim nMaxFrames As Integer = 256
         Dim nMaxFileSizeOnDisk As Integer = 4000000
         PLAYER_MODE_STANDALONE = False
 

@@ -282,8 +282,8 @@ Partial Friend Class MainForm
             MsgBox("No capture loaded", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If
-        ' &H100 gives a 256-character buffer for the capture name filled in below.
-        Dim sb As StringBuilder = New StringBuilder(WM_KEYDOWN)
+        ' A 256-character buffer for the capture name filled in below.
+        Dim sb As StringBuilder = New StringBuilder(256)
 
         Orion_GetCaptureFilename(-4, sb)
         Filename_RemoveSuffix(sb)

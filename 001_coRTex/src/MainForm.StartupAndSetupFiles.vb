@@ -769,8 +769,8 @@ Partial Friend Class MainForm
 #Region "Capture Load/Save and Marker Set Load/Save"
 
     Private Sub mnuLoadCapture_Action()
-        Dim sFullOldFileName As New System.Text.StringBuilder(WM_KEYDOWN)
-        Dim sSuffix As New System.Text.StringBuilder(WM_KEYDOWN)
+        Dim sFullOldFileName As New System.Text.StringBuilder(256)
+        Dim sSuffix As New System.Text.StringBuilder(256)
 
         Dim MyFileDlg As New LoadCaptureEx(True, True)
         Dim sCurFolder As String = CurDir()
@@ -819,8 +819,8 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub mnuLoadCaptureLive_Action()
-        Dim sFullOldFileName As New System.Text.StringBuilder(WM_KEYDOWN)
-        Dim sSuffix As New System.Text.StringBuilder(WM_KEYDOWN)
+        Dim sFullOldFileName As New System.Text.StringBuilder(256)
+        Dim sSuffix As New System.Text.StringBuilder(256)
 
         Dim MyFileDlg As New LoadCaptureEx(False, True)
         Dim sCurFolder As String = CurDir()
