@@ -302,7 +302,7 @@ Friend Class HotKeyTask
         End If
         ' progMode 3 is tested against the MODE_PRES bit (4), not against MODE_REAL Or MODE_POST.
         ' A task flagged MODE_REAL Or MODE_POST alone does not pass at 3.
-        Return progMode = 3 AndAlso (m_validMode And MODE_PRES) <> 0
+        Return progMode = PRESENTATIONMODE AndAlso (m_validMode And MODE_PRES) <> 0
     End Function
     ''' <summary>
     ''' The return value says whether the mode allowed the action, not whether the action did its

@@ -72,7 +72,7 @@ Partial Friend Class MainForm
         ' state above 0, and g_ProgramMode is 1.
         If LoadedTracks_GetPlayMode() = 0 Then
             Dim nPropState As Integer = ViewVideo_GetPropertiesSettingsType()
-            If nPropState > 0 And g_ProgramMode = 1 Then
+            If nPropState > 0 And g_ProgramMode = LIVEMODE Then
                 ToolStripMenuItem_Video_ShowDeviceSettings.Enabled = True
             Else
                 ToolStripMenuItem_Video_ShowDeviceSettings.Enabled = False

@@ -127,7 +127,7 @@ Partial Friend Class MainForm
 
         ' The edited marker is shown only in mode 2, and it checks the capture, marker set and
         ' data together.
-        If g_ProgramMode = 2 Then
+        If g_ProgramMode = POSTPROCESSMODE Then
             If Orion_Post_CaptureIsEdited(1, 1, 1) Then   ' capture, markerset, data
                 sEdited = "*"
             End If
@@ -178,7 +178,7 @@ Partial Friend Class MainForm
             End If
 
             ' Forward all keystrokes to ActionTimeline control when it has focus
-            If (g_ProgramMode = 3) Then
+            If (g_ProgramMode = PRESENTATIONMODE) Then
                 ' Presentation mode sends every key to the presentation control before any focus
                 ' check. Dividing the modifier bits by &H10000 moves them into the low bits: Shift
                 ' (&H10000) becomes 1, Control (&H20000) becomes 2, Alt (&H40000) becomes 4.
@@ -205,7 +205,7 @@ Partial Friend Class MainForm
             Else
                 If KeyCode = Keys.Delete Then
                     ' check to see if focus is on the 2D data
-                    If g_ProgramMode = 1 Then
+                    If g_ProgramMode = LIVEMODE Then
                         Dim eThreeDDataType As Integer
                         eThreeDDataType = GraphicsControl.GetPaneDataType(0)
                         ' In live mode with 2D data in pane 0, a mask deletion that returns 1
@@ -224,7 +224,7 @@ Partial Friend Class MainForm
                         Call RedrawGraphics(0, 0)
                     End If
 
-                    If g_ProgramMode = 2 Then
+                    If g_ProgramMode = POSTPROCESSMODE Then
                         ' Remove selected event if the log view has focus
                         Dim iEvent As Integer
                         Dim iInstance As Integer
@@ -313,7 +313,7 @@ Partial Friend Class MainForm
 
             Dim jSelectedControl As Control
             jSelectedControl = Nothing
-            If (g_ProgramMode = 1) Then
+            If (g_ProgramMode = LIVEMODE) Then
                 ' The selected tab's page is assumed to hold at least one control. Its first child
                 ' is the panel that is checked for plugin focus.
                 jSelectedControl = LiveModeTabs.SelectedTab.AttachedControl.Controls(0)
@@ -764,7 +764,7 @@ Partial Friend Class MainForm
             PostInitializeComponent()
             If PLAYER_MODE_STANDALONE Then
                 SplashScreen.SetLoadStatus("Loading Presentation Data (this can take a while)")
-                SetProgramMode(3)
+                SetProgramMode(PRESENTATIONMODE)
                 If My.Application.CommandLineArgs.Count > 0 Then
                     Dim strFile As String = My.Application.CommandLineArgs.Item(0)
                     If Not strFile = "" Then

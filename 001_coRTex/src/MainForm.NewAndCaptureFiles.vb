@@ -580,8 +580,8 @@ Partial Friend Class MainForm
         Cursor.Current = prevCursor
 
         ' A live load always leaves the program in mode 1.
-        If g_ProgramMode <> 1 Then
-            SetProgramMode(1)
+        If g_ProgramMode <> LIVEMODE Then
+            SetProgramMode(LIVEMODE)
         End If
 
         If manifest.VCFileName = "" Then coRTex.Events.RaiseOnCollectionSourceChanged(0)

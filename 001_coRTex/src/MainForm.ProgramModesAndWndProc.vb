@@ -33,7 +33,7 @@ Partial Friend Class MainForm
 
         ' Captured before g_ProgramMode is overwritten, so it tells whether the previous mode was
         ' presentation (3).
-        Dim PlayerMode As Boolean = (g_ProgramMode = 3)
+        Dim PlayerMode As Boolean = (g_ProgramMode = PRESENTATIONMODE)
 
         Try
             'Remember to re-set all new graphics information after changing modes here!
@@ -46,14 +46,14 @@ Partial Friend Class MainForm
             g_ProgramMode = ProgramMode
 
             'Hide or show the Live floater Form depending on the program mode
-            If (ProgramMode <> 1) Then
+            If (ProgramMode <> LIVEMODE) Then
                 g_LiveFloater.Hide()
             Else
                 g_LiveFloater.Show()
             End If
 
             'Hide or show the Post floater Form depending on the program mode
-            If (ProgramMode <> 2) Then
+            If (ProgramMode <> POSTPROCESSMODE) Then
                 g_PostFloater.Hide()
             Else
                 g_PostFloater.Show()
@@ -108,7 +108,7 @@ Partial Friend Class MainForm
         ' disabled.
         Select Case g_ProgramMode
 
-            Case 1
+            Case LIVEMODE
                 'Live mode setup
 
                 'Make sure everything is on the screen that should be!
@@ -146,7 +146,7 @@ Partial Friend Class MainForm
                 ' hide the return to cortex button
                 Me.btnReturnToCortex.Hide()
 
-            Case 2
+            Case GlobalScope.POSTPROCESSMODE
                 'Post Processing mode setup
                 Me.MenuStripMainForm.Show()
                 Me.PanelTop.Show()
@@ -177,7 +177,7 @@ Partial Friend Class MainForm
                 ' hide the return to cortex button
                 Me.btnReturnToCortex.Hide()
 
-            Case 3
+            Case PRESENTATIONMODE
                 'Presentation mode setup
 
                 'Make sure everything is on the screen that should be!
@@ -226,7 +226,7 @@ Partial Friend Class MainForm
 
         ' Saving, packaging, trimming and closing a capture are enabled only in post mode, not in
         ' presentation.
-        Dim PostProcessMode As Boolean = (g_ProgramMode = 2)
+        Dim PostProcessMode As Boolean = (g_ProgramMode = GlobalScope.POSTPROCESSMODE)
 
         Me.mnuSaveCapture.Enabled = PostProcessMode
         Me.mnuSaveCaptureAs.Enabled = PostProcessMode

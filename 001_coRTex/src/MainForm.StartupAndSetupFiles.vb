@@ -334,7 +334,7 @@ Partial Friend Class MainForm
             ' If the startup mode left g_ProgramMode at 0, mode 1 is forced, so startup does not
             ' finish in mode 0.
             If g_ProgramMode = 0 Then
-                Call SetProgramMode(1)
+                Call SetProgramMode(LIVEMODE)
             End If
 
             ToolStripProgressBar.Visible = False
@@ -401,7 +401,7 @@ Partial Friend Class MainForm
         If SplashScreen.m_StartupOption = "BasicStartup" Then
             'Do nothing
         ElseIf SplashScreen.m_StartupOption = "ResumeLiveSession" Then
-            SetProgramMode(1)
+            SetProgramMode(LIVEMODE)
             ' The working directory is changed first, and DirectoryChanged gets CurDir so the two
             ' agree.
             ChDir(SplashScreen.m_LiveModeDirectory)
