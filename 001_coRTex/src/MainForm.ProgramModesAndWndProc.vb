@@ -467,7 +467,7 @@ Partial Friend Class MainForm
         Try
             ' Handled before the g_bInit check so splash progress shows during startup. Handling
             ' does not return here, so the message continues below.
-            If (m.Msg = 1052) Then
+            If (m.Msg = WM_SPLASH_SUBSTATUS) Then
                 Dim sMsgText As New StringBuilder(256)
                 If (m.LParam <> IntPtr.Zero) Then
                     'Convert the C++ string to a VB.NET string
@@ -479,9 +479,9 @@ Partial Friend Class MainForm
 
             'It's possible we're sending messages to ourselves before we've initialized so protect vars.
             If (g_bInit = False) Then
-                ' Before init only 1025 reaches the handlers below; every other message, 1052
+                ' Before init only WM_STRING reaches the handlers below; every other message, WM_SPLASH_SUBSTATUS
                 ' included, goes straight to the base class.
-                If (m.Msg = 1025) Then      'Not sure this really needs to be here, so make sure, before removing!
+                If (m.Msg = WM_STRING) Then      'Not sure this really needs to be here, so make sure, before removing!
                     ' do nothing
                 Else
                     MyBase.WndProc(m)
@@ -512,19 +512,19 @@ Partial Friend Class MainForm
                     ' When the updating of datadispatcher is finished
                     PostProcessTools.PPT_UpdateDisplays()
 
-                Case 1033  ' Function: this is trying to trigger redrawgraphics from the c++
-                    ' Coalesces redraw requests: one 1034 is posted per (WParam, LParam) pair
-                    ' until that 1034 clears the flag. Both values index m_bWaitingForRedraw, so
+                Case WM_REQUEST_REDRAW  ' Function: this is trying to trigger redrawgraphics from the c++
+                    ' Coalesces redraw requests: one WM_DO_REDRAW is posted per (WParam, LParam) pair
+                    ' until that WM_DO_REDRAW clears the flag. Both values index m_bWaitingForRedraw, so
                     ' they must lie within its bounds or the outer catch reports the exception.
                     If (m_bWaitingForRedraw(CInt(m.WParam), CInt(m.LParam)) = False) Then
                         'Rebuild geometry then redraw
                         m_bWaitingForRedraw(CInt(m.WParam), CInt(m.LParam)) = True
-                        PostMessage(Me.Handle, 1034, CInt(m.WParam), CInt(m.LParam))
+                        PostMessage(Me.Handle, WM_DO_REDRAW, CInt(m.WParam), CInt(m.LParam))
                     End If
 
-                Case 1034  ' Function: redraws the graphics
+                Case WM_DO_REDRAW  ' Function: redraws the graphics
                     ' Reached when a redraw arrives while DoEvents is pumping. The flag is cleared
-                    ' and the redraw dropped, so a later 1033 can queue a new one.
+                    ' and the redraw dropped, so a later WM_REQUEST_REDRAW can queue a new one.
                     If (bInDoEvents = True) Then
                         ' make sure only ONE call to DOEVENTS IS made at any one time...
                         m_bWaitingForRedraw(CInt(m.WParam), CInt(m.LParam)) = False
@@ -561,11 +561,11 @@ Partial Friend Class MainForm
 
                     coRTex.Events.RaiseOnDoRedrawGraphics(CInt(m.WParam), CInt(m.LParam))
 
-                    ' Cleared last, so a 1033 for this pair arriving during the DoEvents above
+                    ' Cleared last, so a WM_REQUEST_REDRAW for this pair arriving during the DoEvents above
                     ' does not post a duplicate.
                     m_bWaitingForRedraw(CInt(m.WParam), CInt(m.LParam)) = False
 
-                Case 1025  ' Takes the status text and writes it into the status bar
+                Case WM_STRING  ' Takes the status text and writes it into the status bar
                     If (Type.GetType("Mono.Runtime") IsNot Nothing) Then
                         ' Under Mono, 1025 is WinForms's own mouse-enter message, whose parameters
                         ' hold no text (no engine message reaches Mono's queue): the base class has it.
@@ -582,7 +582,7 @@ Partial Friend Class MainForm
                         SetStatusBarText(sMsgText.ToString, bTempAddToStack)        ' Default to adding to stack
                         coRTex.Events.RaiseOnStatusBarUpdate(sMsgText.ToString)
                     End If
-                Case 1043     ' Error message
+                Case WM_BEEP     ' Error message
                     If (m_bDisableStatusBarMessages = False) Then
                         Dim sMsgText As New StringBuilder(256)
                         If (SystemSettings.QuietMode = False) Then Beep()    'Don't annoy when running camtest - makes it harder to diagnose faults
@@ -592,11 +592,11 @@ Partial Friend Class MainForm
                         End If
                     End If
                     'Live Mode Toggles
-                Case 1026      'Event Function: When Live button on LiveModeDashboard is clicked
+                Case WM_START      'Event Function: When Live button on LiveModeDashboard is clicked
                     Me.ctlLiveModeDashBoard.Play_Start()      'Change ButtonPlay to ButtonPause image
                     m_PluginManager.SendMessageToPlugins("Start", "LiveMode", Nothing)
 
-                Case 1027
+                Case WM_STOP
                     Me.ctlLiveModeDashBoard.Play_Stop()       'Change ButtonPlay to ButtonPause image
                     ' Stopping live also ends calibration collection: wand first, refinement only
                     ' when the wand is not collecting.
@@ -606,18 +606,18 @@ Partial Friend Class MainForm
                         CalRefine_StopCollecting()
                     End If
 
-                Case 1054
+                Case WM_POST_FORWARD
                     If (Me.ctlPostProcessDashBoard.IsPlayingForward = False) Then
                         Me.ctlPostProcessDashBoard.PlayForward_HotKey()
                     End If
-                Case 1055
+                Case WM_POST_BACKWARD
                     If (Me.ctlPostProcessDashBoard.IsPlayingBackward = False) Then
                         Me.ctlPostProcessDashBoard.PlayBackward_HotKey()
                     End If
-                Case 1056
+                Case WM_POST_PAUSE
                     Me.ctlPostProcessDashBoard.Pause()
 
-                Case 1042      ' Stopped live
+                Case WM_STOPPED      ' Stopped live
                     Thaw()                                                          'Make sure this goes first, since it makes sure SetStatusBarText() works.
                     Me.ctlLiveModeDashBoard.Play_Stopped()                          'Change ButtonPause to ButtonPlay image
                     coRTex.Events.RaiseOnStoppedLive()
@@ -629,13 +629,13 @@ Partial Friend Class MainForm
 
 
                     'Live Recording Toggle
-                Case 1028        'Sent as a result of RECL command. This only toggles the recording pause/play image
+                Case WM_START_RECORD        'Sent as a result of RECL command. This only toggles the recording pause/play image
                     Me.ctlLiveModeDashBoard.Record_Start()
 
-                Case 1029         'Sent as a result of RECL command
+                Case WM_STOP_RECORD         'Sent as a result of RECL command
                     Me.ctlLiveModeDashBoard.Record_Stop()
 
-                Case 1045       ' Stopped record
+                Case WM_RECORDING_COMPLETED       ' Stopped record
                     If (SystemSettings.QuietMode = False) Then Beep()
                     WaveFile_Play("RecordDone.wav")                                 'Play the Instant Reply wave.
                     Me.ctlLiveModeDashBoard.Record_Stopped()
@@ -643,7 +643,7 @@ Partial Friend Class MainForm
                     Cursor.Current = Cursors.Default                                'no more wait cursor
 
                     'Calibration messages
-                Case 1030       ' Function: from C++ Declarations, directed to the CalWiz
+                Case WM_NEW_CALIBRATION       ' Function: from C++ Declarations, directed to the CalWiz
                     'wParam contains which type of calibration we have completed
                     '   ========================================================================
                     '   Apparently wParam = 1 is only hit when we
@@ -681,11 +681,11 @@ Partial Friend Class MainForm
                         End If
 
                     Else
-                        ' Only the first such message posts a 1030 with WParam 3; later ones are
+                        ' Only the first such message posts a WM_NEW_CALIBRATION with WParam 3; later ones are
                         ' dropped until that message clears the flag.
                         If (m_bWaitingForCalDoRefresh = False) Then       'Don't queue up lots if doing slooooow camera calibration.
                             m_bWaitingForCalDoRefresh = True
-                            PostMessage(Me.Handle, 1030, 3, 0)
+                            PostMessage(Me.Handle, WM_NEW_CALIBRATION, 3, 0)
                         End If
                     End If
 
@@ -693,7 +693,7 @@ Partial Friend Class MainForm
                     'This effectively immediately displays a frame of cal.  This is irrelevant with DirectX9.  no-use.
                     'maybe useful for debugging during dev.
 
-                Case 1036  ' Function: from Cpp Declarations, to LiveModeDashBoard
+                Case WM_NEW_OUTPUT_NAME  ' Function: from Cpp Declarations, to LiveModeDashBoard
                     ' With a zero LParam the capture name is set to an empty string.
                     Dim sMsgText As New StringBuilder(260)
                     If (m.LParam <> IntPtr.Zero) Then
@@ -702,14 +702,14 @@ Partial Friend Class MainForm
                     ctlLiveModeDashBoard.SetCaptureName(sMsgText.ToString)          'Update the display if necessary
                     ctlLiveModeDashBoard.RefreshMe()
 
-                Case 1038    ' Function: from Cpp Declarations to CalWiz.vb
+                Case WM_WAND_COLLECTED    ' Function: from Cpp Declarations to CalWiz.vb
                     If (CalWiz.Visible) Then
                         CalWiz.WandCollected()
                     Else
                         ApplicationControl.Custom("WandCollected")
                     End If
 
-                Case 1040       ' Function: from Cpp Declarations to CalWiz
+                Case WM_WAND_DONE       ' Function: from Cpp Declarations to CalWiz
                     If (CalWiz.Visible) Then
                         ' Any nonzero WParam counts as True.
                         CalWiz.WandDone(CInt(m.WParam) <> 0)
@@ -717,7 +717,7 @@ Partial Friend Class MainForm
                         ApplicationControl.Custom("WandDone", m.WParam)
                     End If
 
-                Case 1039         ' Function: rebuilds the cameras from the wand cal data
+                Case WM_CAMERA_CHANGED         ' Function: rebuilds the cameras from the wand cal data
                     If (m.WParam = New IntPtr(1)) Then
                         coRTex.Events.RaiseOnSelectedCamerasChanged()
                     ElseIf (m.WParam = New IntPtr(2)) Then
@@ -726,21 +726,21 @@ Partial Friend Class MainForm
                         ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
                     End If
 
-                Case 1061 ' Rebuild geometry
-                    ' Cleared first, so a 1041 with WParam 1 arriving during the update can queue
+                Case WM_DO_REFRESH_MODEL ' Rebuild geometry
+                    ' Cleared first, so a WM_MODEL_EDITED with WParam 1 arriving during the update can queue
                     ' another rebuild.
                     m_bModelRefreshRequested = False
                     ctlCaptureOutline.UpdateGrids()
                     ctlCaptureOutline.RefreshProperties(True)
 
-                Case 1041        ' Capture changed
+                Case WM_MODEL_EDITED        ' Capture changed
                     ctlMainMarkerSetSelector.UpdateMe()
                     If (m.WParam = New IntPtr(3)) Then            'New add, rewrite, etc. model operation refreshed the calibration - reload everything[!]
                         ctlCaptureOutline.RefreshProperties(False)
                     ElseIf (m.WParam = New IntPtr(1)) Then              'New marker set label, for example. Recalc only what's necessary.
-                        ' Coalesces repeated WParam 1 changes into a single 1061 rebuild.
+                        ' Coalesces repeated WParam 1 changes into a single WM_DO_REFRESH_MODEL rebuild.
                         If (m_bModelRefreshRequested = False) Then
-                            PostMessage(Me.Handle, 1061, CInt(m.WParam), CInt(m.LParam))
+                            PostMessage(Me.Handle, WM_DO_REFRESH_MODEL, CInt(m.WParam), CInt(m.LParam))
                             m_bModelRefreshRequested = True
                         End If
                     ElseIf (m.WParam = New IntPtr(2)) Then 'Built model file successfully, reinflect, etc. keep current 3D model displayed.
@@ -757,7 +757,7 @@ Partial Friend Class MainForm
 
                     RedrawGraphics(0, 0)
 
-                Case 1066              'Make progress bar disappear if done
+                Case WM_PROGRESSBAR_WITHOUT_DOEVENTS              'Make progress bar disappear if done
                     ' Equal WParam and LParam, such as 0,0 or 100,100, means finished and hides
                     ' the bar.
                     If (m.WParam = m.LParam) Then       'if wParam = lParam, which is a zero!
@@ -773,7 +773,7 @@ Partial Friend Class MainForm
                         End If
                     End If
 
-                Case 1044               'Custom implementation of SetProgressRange
+                Case WM_PROGRESSBAR               'Custom implementation of SetProgressRange
                     If (m.WParam = m.LParam) Then       'if wParam = lParam, which is a zero!
                         ToolStripProgressBar.Visible = False
                     Else
@@ -784,32 +784,32 @@ Partial Friend Class MainForm
                         End If
                     End If
 
-                    ' Unlike 1066, this pumps messages so the bar repaints during a long native
+                    ' Unlike WM_PROGRESSBAR_WITHOUT_DOEVENTS, this pumps messages so the bar repaints during a long native
                     ' operation.
                     System.Windows.Forms.Application.DoEvents()
 
-                Case 1046       ' Function: wave file finished playing
+                Case WM_WAVEFILE_DONE       ' Function: wave file finished playing
                     WaveFile_Done()
 
-                Case 1049      ' Function: graph properties changed
+                Case WM_USERGRAPHS_CHANGED      ' Function: graph properties changed
                     If (g_GraphProperties.Visible) Then g_GraphProperties.GraphPageChanged()
                     If (AnalogPopup.Visible) Then AnalogPopup.RefreshMe()
                     MainDisplay_RequestRedrawType(8)
 
-                Case 1050 ' Function: run the script requested by the sky interaction
+                Case WM_RUN_SCRIPT_NOW ' Function: run the script requested by the sky interaction
                     Dim sbScript As New StringBuilder(260)
                     ' The script runs only when the call returns a positive value.
                     If (SkyInterop_GetScriptToExecute(sbScript) > 0) Then
                         ScriptInterop.RunScript(sbScript.ToString())
                     End If
 
-                Case 1067 ' Run all the live scripts
+                Case WM_RUN_ALL_LIVE_GRAPHING_SCRIPTS_NOW ' Run all the live scripts
                     UserGraphs_RunAllTheLiveScripts()
 
-                Case 1068 ' Insert empty graph frame
+                Case WM_INSERT_EMPTY_LIVE_GRAPH_FRAMES_NOW ' Insert empty graph frame
                     UserGraphs_InsertEmptyGraphFrame()
 
-                Case 1059 ' Sky command
+                Case WM_SKY_COMMAND_NOW ' Sky command
                     'This functionality implements the redirection of Sky Commands
                     Dim sbCommand As New StringBuilder(65536)
                     ' The command result is always handed back through
@@ -821,13 +821,13 @@ Partial Friend Class MainForm
                     End If
 
                     'Grayscale override deleted for RAPTOR 1.2 because there's no longer a ConnectTogether call to interact w/camera
-                Case 1051         ' Function: Grayscale intensity needed
+                Case WM_GREYSCALE_REQUEST         ' Function: Grayscale intensity needed
                     ' Or does not short-circuit, so both conditions are always evaluated.
                     If ((GraphicsControl.DataTypeIsDisplayed(2)) Or (CleanVolumeForm.Visible)) Then
                         Raptor_RequestGrayscaleImage(CInt(m.WParam))
                     End If
 
-                Case 1053       ' Status
+                Case WM_DEVICES_UPDATE       ' Status
                     ' A nonzero WParam takes priority; LParam is examined only when WParam is 0.
                     If (CInt(m.WParam) <> 0) Then
                         If (CInt(m.WParam) = 1) Then
@@ -849,7 +849,7 @@ Partial Friend Class MainForm
                     If (ADDGraphsEditor.Visible) Then ADDGraphsEditor.RefreshMe()
                     ctlCameraTrackerPanel.RefreshMe()
                     m_PluginManager.SendMessageToPlugins("RefreshMe", "", Nothing)
-                Case 273         'WM_COMMAND
+                Case WM_COMMAND
                     'Ignore command ids 1224 to 1324; pass all other messages on
                     If ((CLng(m.WParam) >= 1224) And (CLng(m.WParam) <= 1324)) Then
 
@@ -857,10 +857,10 @@ Partial Friend Class MainForm
                         MyBase.WndProc(m)
                     End If
 
-                Case 1057  ' Clean auto threshold
+                Case WM_SNAPSHOTS_DONE  ' Clean auto threshold
                     SetStatusBarText("All snapshots taken", True)
                     ' Auto-threshold wins over grayscale auto-masking. Each flag is cleared after
-                    ' its action, so a later 1057 only sets the status text and runs QC.
+                    ' its action, so a later WM_SNAPSHOTS_DONE only sets the status text and runs QC.
                     If (m_bAutoThresholding) Then
                         AutoThreshold()
                         m_bAutoThresholding = False
@@ -870,20 +870,20 @@ Partial Friend Class MainForm
                     End If
                     Raptor12_QC(2)
 
-                Case 1058      'This is a result of possible reconnects to the capture computer
+                Case WM_CAPTURE_CHANGED      'This is a result of possible reconnects to the capture computer
                     coRTex.Events.RaiseOnCaptureChanged()
                 Case 1060 ' All scripts run
                     CameraSettings.RefreshLensInfo()    'Note the call name- we should NOT be refreshing the Lens Info at ALL script runs- big disconnect slowdown
                 Case 1062 ' 3D popup cancel
                     frm3DPopup.RefreshMe()
-                Case 1063
+                Case WM_INSIGHT_FOCUS_STATE
                     InsightFocusPopup.SetState(CType(CInt(m.WParam), eFocusState), CInt(m.LParam))
-                Case 1064
+                Case WM_CAMERA_STRING_COMMAND
                     'Eagle command.
                     Dim sCommand As New StringBuilder(260)
                     ConvertToString(m.LParam, sCommand)
                     Eagle_SendStringCommand(CInt(m.WParam), sCommand.ToString())
-                Case 1069
+                Case WM_FADEBOX
                     'Display a temporary popup box for messages like vantage point edit restricted
                     Dim sMessage As New StringBuilder(260)
                     ConvertToString(m.LParam, sMessage)
