@@ -533,7 +533,7 @@ Partial Friend Class MainForm
 
                     ' lParam 1 does no RedrawGraphics here. It only manages selected frames and
                     ' pumps messages, but the event below is still raised.
-                    If (m.LParam = New IntPtr(1)) Then      ' lParam = 1
+                    If (m.LParam = New IntPtr(REASON_FRAMECHANGED)) Then      ' lParam = 1
                         'Done here to keep Windows responsive - presence of messages will keep main message
                         'handler processing messages, not just redraw, and rebuilding geometry can get very slow.
                         Me.ctlPostProcessDashBoard.ManageSelectedFrames()
@@ -545,13 +545,13 @@ Partial Friend Class MainForm
                         End If
 
                     Else
-                        If ((m.LParam = New IntPtr(8)) OrElse (m.LParam = New IntPtr(9))) Then     'lParam is 8 OR 9
+                        If ((m.LParam = New IntPtr(REASON_LIVEFRAMECHANGED)) OrElse (m.LParam = New IntPtr(REASON_GREYSCALE))) Then     'lParam is 8 OR 9
                             If (bInDoEvents = False) Then           'If this already while in the event loop, don't recurse
                                 bInDoEvents = True
                                 Application.DoEvents()
                                 bInDoEvents = False
                             End If
-                        ElseIf m.LParam = New IntPtr(2) Then
+                        ElseIf m.LParam = New IntPtr(REASON_DISPLAYEDDATAINVALID) Then
                             bDisplayedDataInvalid = True
                         End If
 
@@ -657,13 +657,13 @@ Partial Friend Class MainForm
                             PossiblySaveAsSystemCal()
                         End If
 
-                    ElseIf (m.WParam = New IntPtr(2)) Then
+                    ElseIf (m.WParam = New IntPtr(WP_CAL_REFINE_CANCEL)) Then
                         'User pressed Start to begin a refinement.
                         If (CalWiz.Visible) Then
                             CalWiz.CalRefineCancel()
                         End If
 
-                    ElseIf (m.WParam = New IntPtr(3)) Then
+                    ElseIf (m.WParam = New IntPtr(WP_CAL_DO_REFRESH)) Then
                         'This will break if two message queued up: some not refreshed.
                         m_bWaitingForCalDoRefresh = False
 
@@ -685,7 +685,7 @@ Partial Friend Class MainForm
                         ' dropped until that message clears the flag.
                         If (m_bWaitingForCalDoRefresh = False) Then       'Don't queue up lots if doing slooooow camera calibration.
                             m_bWaitingForCalDoRefresh = True
-                            PostMessage(Me.Handle, WM_NEW_CALIBRATION, 3, 0)
+                            PostMessage(Me.Handle, WM_NEW_CALIBRATION, WP_CAL_DO_REFRESH, 0)
                         End If
                     End If
 
@@ -718,11 +718,11 @@ Partial Friend Class MainForm
                     End If
 
                 Case WM_CAMERA_CHANGED         ' Function: rebuilds the cameras from the wand cal data
-                    If (m.WParam = New IntPtr(1)) Then
+                    If (m.WParam = New IntPtr(WP_CAMERA_SELECTION_CHANGED)) Then
                         coRTex.Events.RaiseOnSelectedCamerasChanged()
-                    ElseIf (m.WParam = New IntPtr(2)) Then
+                    ElseIf (m.WParam = New IntPtr(WP_MASTER_CAMERA_CHANGED)) Then
                         ctlLiveModeDashBoard.ctlCameraButtons.RefreshButtons()
-                    ElseIf (m.WParam = New IntPtr(3)) Then
+                    ElseIf (m.WParam = New IntPtr(WP_CAMERA_STATUS_CHANGED)) Then
                         ctlLiveModeDashBoard.ctlCameraButtons.RefreshMe()
                     End If
 
