@@ -597,8 +597,8 @@ Friend Class LiveModeDashBoard
 
             ' do not allow Corvid recording if there are unsaved marker sets
             Dim bCheckForMarkerSet As Boolean = False
-            For MSet As Integer = 0 To Orion_GetNumberOfMarkerSets(-3) - 1
-                If Orion_MarkerSetIsEdited(-3, MSet) <> 0 Then
+            For MSet As Integer = 0 To Orion_GetNumberOfMarkerSets(CAP_LIVE) - 1
+                If Orion_MarkerSetIsEdited(CAP_LIVE, MSet) <> 0 Then
                     bCheckForMarkerSet = True
                 End If
             Next
@@ -629,8 +629,8 @@ Friend Class LiveModeDashBoard
         If Recording_IsOkayToStart() = 0 Then Return False
         ' Record_Start is public, so a caller that skips RecordButton_Click gets edited marker
         ' sets saved here instead of refused.
-        For mSet = 0 To Orion_GetNumberOfMarkerSets(-3) - 1
-            If Orion_MarkerSetIsEdited(-3, mSet) <> 0 Then
+        For mSet = 0 To Orion_GetNumberOfMarkerSets(CAP_LIVE) - 1
+            If Orion_MarkerSetIsEdited(CAP_LIVE, mSet) <> 0 Then
                 SaveMarkerSet(-1, mSet)
             End If
         Next

@@ -150,7 +150,7 @@ Partial Class LiveStreamControl
         ' Files come from the current working directory. String.EndsWith is case-sensitive here,
         ' so ".MARS" or ".PROP" files are not picked up.
         Dim Files() As String = System.IO.Directory.GetFiles(CurDir())
-        Dim iNumberOfMarkerSets As Integer = Orion_GetNumberOfMarkerSets(-3)
+        Dim iNumberOfMarkerSets As Integer = Orion_GetNumberOfMarkerSets(CAP_LIVE)
 
         ' get a list of all the .mars (or .prop) files in the program directory
         Dim MarsFiles As New List(Of String)
@@ -205,10 +205,10 @@ Partial Class LiveStreamControl
                 m_ObjectsPanel.Controls.Remove(ctl)
             Next
 
-            Orion_RemoveAllMarkerSets(-1)
+            Orion_RemoveAllMarkerSets(CAP_CURRENT)
             ' now add all the marker sets
             For Each file As String In MarsFiles
-                If Orion_AddMarkerSet(-3, file) <> 0 Then
+                If Orion_AddMarkerSet(CAP_LIVE, file) <> 0 Then
                 End If
             Next
 
@@ -217,7 +217,7 @@ Partial Class LiveStreamControl
         Dim YLoc As Integer = 33
         Dim BtnHeight As Integer = 29
         ' The count is read again because the reload above may have changed it.
-        Dim iNumberOfMarkersToLoad As Integer = Orion_GetNumberOfMarkerSets(-3)
+        Dim iNumberOfMarkersToLoad As Integer = Orion_GetNumberOfMarkerSets(CAP_LIVE)
 
         For i As Integer = 0 To iNumberOfMarkersToLoad - 1
 

@@ -209,7 +209,7 @@ Friend Class LoadCaptureHelper
         ' ".CAP" match too.
         If fi.Extension = ".vc1" Then
             '// VC files need no extra processing
-            Orion_ClearCaptureFilename(-3)
+            Orion_ClearCaptureFilename(CAP_LIVE)
             ' Only the bare name is passed, unlike the .cap branch, which passes the full path.
             MainForm.UseTheseRawVideoFiles(fi.Name)
             '// if a psx file, will need some conversion in live mode, i think

@@ -35,9 +35,9 @@ Friend Class LoadedMarkerSetDef
     Public Overrides Property Selected() As Boolean
         Get
             If Me.IsLoadedForLive Then
-                Return Me.LiveModeIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-3, 0)
+                Return Me.LiveModeIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_LIVE, 0)
             ElseIf Me.IsLoadedForPost Then
-                Return Me.PostModeIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-4, 0)
+                Return Me.PostModeIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_POST, 0)
             End If
             Return False
         End Get
@@ -46,10 +46,10 @@ Friend Class LoadedMarkerSetDef
             ' modes are updated.
             If Not value Then Return
             If Me.IsLoadedForLive Then
-                EVaRT_dll_Declarations.Orion_SetMainMarkerSet(-3, Me.LiveModeIndex)
+                EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CAP_LIVE, Me.LiveModeIndex)
             End If
             If Me.IsLoadedForPost Then
-                EVaRT_dll_Declarations.Orion_SetMainMarkerSet(-4, Me.PostModeIndex)
+                EVaRT_dll_Declarations.Orion_SetMainMarkerSet(CAP_POST, Me.PostModeIndex)
             End If
         End Set
     End Property
@@ -84,7 +84,7 @@ Friend Class LoadedMarkerSetDef
     ''' reordering.
     ''' </summary>
     Private Function GetModeIndex(ByVal bLiveMode As Boolean) As Integer
-        Dim nMode As Integer = CInt(IIf(bLiveMode, -3, -4))
+        Dim nMode As Integer = CInt(IIf(bLiveMode, CAP_LIVE, CAP_POST))
         Return EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByFileName(nMode, Me.FileName)
     End Function
 

@@ -92,18 +92,18 @@ Friend Class LoadedMarkerSetsOverview
         ' filenames and names stay parallel, so always add to both together.
         Dim names As New List(Of String)
 
-        '-3 == capture mode, -4 == post-capture mode:
-        Dim c As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-3)
+        'CAP_LIVE == capture mode, CAP_POST == post-capture mode:
+        Dim c As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_LIVE)
         For i As Integer = 0 To c - 1
-            EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(-3, i, Name)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(CAP_LIVE, i, Name)
             filenames.Add(Name.ToString)
-            EVaRT_dll_Declarations.Orion_GetMarkerSetName(-3, i, Name)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_LIVE, i, Name)
             names.Add(Name.ToString)
         Next
 
-        Dim p As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-4)
+        Dim p As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_POST)
         For i As Integer = 0 To p - 1
-            EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(-4, i, Name)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(CAP_POST, i, Name)
             Dim FileName As String = Name.ToString
 
             ' Set when this post file name is already listed from capture mode. Option Compare
@@ -120,7 +120,7 @@ Friend Class LoadedMarkerSetsOverview
             ' C.
             If Not bNotLoadedInCapture Then
                 filenames.Add(FileName)
-                EVaRT_dll_Declarations.Orion_GetMarkerSetName(-4, i, Name)
+                EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_POST, i, Name)
                 names.Add(Name.ToString)
             End If
         Next

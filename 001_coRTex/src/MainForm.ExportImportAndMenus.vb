@@ -367,7 +367,7 @@ Partial Friend Class MainForm
                     Environment.CurrentDirectory = OldDirectory
                     Exit Sub
                 Else
-                    If (Orion_GetNumberOfMarkerSets(-4) > 1) AndAlso (C3DExportDialog.LabelPrefixOption = LabelPrefixEnum.CORTEX_C3D_PREFIX_NONE) Then
+                    If (Orion_GetNumberOfMarkerSets(CAP_POST) > 1) AndAlso (C3DExportDialog.LabelPrefixOption = LabelPrefixEnum.CORTEX_C3D_PREFIX_NONE) Then
                         Dim Response As DialogResult
                         Response = MsgBox("In order for the MarkerSets in this capture to remain separated you must select a Marker Name prefix option. Do you want to do this now?", MsgBoxStyle.YesNo, "Do you want to select a prefix option?")
                         If Response = Windows.Forms.DialogResult.Yes Then
@@ -468,7 +468,7 @@ Partial Friend Class MainForm
         Dim buf2 As New StringBuilder(256)
 
         Try
-            Orion_GetCaptureFilename(-4, buf)
+            Orion_GetCaptureFilename(CAP_POST, buf)
             strFileToTrim = buf.ToString()
             ' If a legacy TRX file was imported, or no capture name is available, the default name
             ' is built from the legacy file name instead.
@@ -569,9 +569,9 @@ Get_Trim_FileName:
     Public Function CheckTrimName(fileName As String) As Boolean
         Dim absNewFileName As String = MakeAbsolute(fileName)
         Dim strFilename As New StringBuilder(260)
-        Orion_GetCaptureFilename(-3, strFilename)
+        Orion_GetCaptureFilename(CAP_LIVE, strFilename)
         Dim absLiveFilename As String = MakeAbsolute(strFilename.ToString())
-        Orion_GetCaptureFilename(-4, strFilename)
+        Orion_GetCaptureFilename(CAP_POST, strFilename)
         Dim absPostFilename As String = MakeAbsolute(strFilename.ToString())
 
         ' Under Option Compare Text this = ignores case, so names differing only in letter case

@@ -121,7 +121,7 @@ Partial Friend Class MainForm
         End If
 
         Dim sEdited As String = ""
-        nResult = Orion_GetCaptureFilename(-1, Buffer)
+        nResult = Orion_GetCaptureFilename(CAP_CURRENT, Buffer)
 
         Filename_MakeRelative(Buffer)
 

@@ -64,7 +64,7 @@ Partial Friend Class MainForm
 
     Public Sub mnuSaveCapture_Action()
         Dim StrCaptureFileName As New StringBuilder(256)
-        Orion_GetCaptureFilename(-4, StrCaptureFileName)
+        Orion_GetCaptureFilename(CAP_POST, StrCaptureFileName)
 
         Dim prevCursor As Cursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
@@ -83,7 +83,7 @@ Partial Friend Class MainForm
             ' the capture is not saved.
             If SaveSetup() <> 0 Then Return
 
-            If Not SaveMarkerSetsWithoutFiles(-4) Then Return
+            If Not SaveMarkerSetsWithoutFiles(CAP_POST) Then Return
 
             Dim rc As Integer = Orion_Post_SaveCapture()
             If rc <> 0 Then
@@ -123,7 +123,7 @@ Partial Friend Class MainForm
                     strFileName = BuildImportedBaseFileName(g_ImportedLegacyTrxFileName) & "cap"
                 Else
                     Dim tmpFileName As New StringBuilder(260)
-                    Orion_GetCaptureFilename(-4, tmpFileName)
+                    Orion_GetCaptureFilename(CAP_POST, tmpFileName)
                     Filename_GetName(tmpFileName.ToString(), tmpFileName)
                     strFileName = tmpFileName.ToString()
                 End If
@@ -145,7 +145,7 @@ Partial Friend Class MainForm
 
     Private Sub mnuPackageCapture_Action(Optional ByVal bForceOptionsDialogToShow As Boolean = False)
         Dim tmpFileName As New StringBuilder(260)
-        Orion_GetCaptureFilename(-4, tmpFileName)
+        Orion_GetCaptureFilename(CAP_POST, tmpFileName)
         Dim sCaptureFile As String = tmpFileName.ToString()
         Filename_GetName(tmpFileName.ToString(), tmpFileName)
 
@@ -331,7 +331,7 @@ Partial Friend Class MainForm
 
             If SaveSetup() <> 0 Then Return
 
-            If Not SaveMarkerSetsWithoutFiles(-4, info.DirectoryName) Then Return
+            If Not SaveMarkerSetsWithoutFiles(CAP_POST, info.DirectoryName) Then Return
 
             Cursor.Current = Cursors.WaitCursor
             Dim rc As Integer = Orion_Post_SaveCaptureAs(info.FullName)

@@ -376,7 +376,7 @@ Partial Friend Class MainForm
 		'Ok
         Try
             Dim s As New StringBuilder(260)
-            Orion_GetCaptureFilename(-4, s)
+            Orion_GetCaptureFilename(CAP_POST, s)
             Call m_PluginManager.SendMessageToPlugins("CAPTURE_LOADED", s.ToString, Nothing)
 
             ' Makes the next Post or Edit redraw rerun the user graph data script.

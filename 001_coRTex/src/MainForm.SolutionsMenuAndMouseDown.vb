@@ -285,7 +285,7 @@ Partial Friend Class MainForm
         ' A 256-character buffer for the capture name filled in below.
         Dim sb As StringBuilder = New StringBuilder(256)
 
-        Orion_GetCaptureFilename(-4, sb)
+        Orion_GetCaptureFilename(CAP_POST, sb)
         Filename_RemoveSuffix(sb)
         ' The default file name is the capture name, minus what Filename_RemoveSuffix strips, with
         ' .add.csv appended.
@@ -379,7 +379,7 @@ Partial Friend Class MainForm
         End If
 
         ' Marker sets are removed for every program mode, not only when a live capture was open.
-        Call Orion_RemoveAllMarkerSets(-3)
+        Call Orion_RemoveAllMarkerSets(CAP_LIVE)
 
         Dim cm As New CaptureManifest
         cm.Clear()

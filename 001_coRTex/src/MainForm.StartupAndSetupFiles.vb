@@ -421,8 +421,8 @@ Partial Friend Class MainForm
 
                 ' The first marker set is made main, and capture listeners notified, only when at
                 ' least one exists.
-                If Orion_GetNumberOfMarkerSets(-3) > 0 Then
-                    Orion_SetMainMarkerSet(-3, 0)
+                If Orion_GetNumberOfMarkerSets(CAP_LIVE) > 0 Then
+                    Orion_SetMainMarkerSet(CAP_LIVE, 0)
                     Call coRTex.Events.RaiseOnCaptureChanged()
                 End If
 

@@ -462,7 +462,7 @@ Partial Class MainForm
             End If
 
             Dim iMS As Integer
-            iMS = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+            iMS = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
 
             ' Both a non-negative main marker set index and a set main marker set are required.
             If (iMS < 0) Or Not EVaRT_dll_Declarations.MMS_IsSet() Then
@@ -499,7 +499,7 @@ Partial Class MainForm
     End Sub
     Private Sub ToolStripMenuItem_File_ExportSkeletonmodFile_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_File_ExportSkeletonmodFile.Click
         Dim iIndex As Integer
-        iIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+        iIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
 
         ' -1 from Orion_GetMainMarkerSet means no main marker set.
         If iIndex = -1 Then
@@ -560,7 +560,7 @@ Partial Class MainForm
     Private Sub ToolStripMenuItem_File_AppendToFBX_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_File_AppendToFBX.Click
         Dim result As DialogResult
         Dim ms_index As Integer
-        ms_index = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-4, 0)
+        ms_index = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_POST, 0)
 
         If ms_index = -1 Then
             MsgBox(My.Resources.strNoMarkerSetSelected, MsgBoxStyle.OkOnly, Nothing)
@@ -613,7 +613,7 @@ Partial Class MainForm
             Dim filename As New StringBuilder(260)
 
             EVaRT_dll_Declarations.Model_GetName(modelname)
-            EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, capturename)
+            EVaRT_dll_Declarations.Orion_GetCaptureFilename(CAP_POST, capturename)
 
             ' The default output name is the model name, an underscore, and the relative capture
             ' name, with the fbx suffix applied. For example, ModelA with walk01.cap gives

@@ -325,7 +325,7 @@ Module MarkerSetTools
         If bSkipPostMSs Then
           Dim sFilePath As New Text.StringBuilder(260)
           Orion_GetMarkerSetFileName(CONTEXT_NEXT, i, sFilePath)
-          Dim iThisIndex As Int32 = Orion_FindMarkerSetIndexByFileName(-4, sFilePath.ToString())
+          Dim iThisIndex As Int32 = Orion_FindMarkerSetIndexByFileName(CAP_POST, sFilePath.ToString())
           If iThisIndex <> -1 Then Continue For
         End If
 

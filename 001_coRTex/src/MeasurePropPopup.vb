@@ -29,7 +29,7 @@ Friend Class MeasurePropPopup
         Refresh_FrameRange()
     End Sub
     Private Sub Refresh_MainMarkerSet()
-        Dim iMarkerSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-4, 0)
+        Dim iMarkerSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_POST, 0)
 
         ' A negative marker set means there is no main marker set, so the dialog hides itself.
         If iMarkerSet < 0 Then
