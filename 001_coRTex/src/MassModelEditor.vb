@@ -98,8 +98,8 @@ Friend Class MassModelEditor
         Me.MetricToolStripMenuItem.Checked = MetricViewPrefs.GetViewingUnitsMetric()
         Me.NonToolStripMenuItem.Checked = Not MetricViewPrefs.GetViewingUnitsMetric()
 
-        MyTextEditWeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonWeight, 1, 2)
-        MyTextEditHeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonHeight, 2, 2)
+        MyTextEditWeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonWeight, MetricViewPrefs.CONVERT_WEIGHT, 2)
+        MyTextEditHeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonHeight, MetricViewPrefs.CONVERT_HEIGHT, 2)
 
         MarkerSet_GetPersonName(buffer)
         MyTextEdit1.Text = buffer.ToString()
@@ -258,7 +258,7 @@ Friend Class MassModelEditor
             If Not IsNumeric(MyTextEditWeight.Text) Then
                 MsgBox("Please enter a numeric value.")
             Else
-                Call MarkerSet_SetPersonWeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditWeight.Text, 1, 2))
+                Call MarkerSet_SetPersonWeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditWeight.Text, MetricViewPrefs.CONVERT_WEIGHT, 2))
             End If
         Catch ex As Exception
             MessageBox.Show("MyTextEditWeight_Change exception = " & ex.ToString)
@@ -278,7 +278,7 @@ Friend Class MassModelEditor
             If Not IsNumeric(MyTextEditHeight.Text) Then
                 MsgBox("Please enter a numeric value.")
             Else
-                Call MarkerSet_SetPersonHeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditHeight.Text, 2, 2))
+                Call MarkerSet_SetPersonHeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditHeight.Text, MetricViewPrefs.CONVERT_HEIGHT, 2))
             End If
         Catch ex As Exception
             MessageBox.Show("MyTextEditHeight_Change exception = " + ex.ToString)
