@@ -230,7 +230,7 @@ Partial Friend Class KiteControl
     End Function
 
     Protected Overrides Sub DoWndProc(ByVal Message As Message)
-        If (Message.Msg = 1034) Then
+        If (Message.Msg = WM_DO_REDRAW) Then
             Dim iNumKites As Integer = 0
             Dim iNumCameras As Integer = Project_GetNumberOfCameras()
             For iCamera As Integer = 0 To (iNumCameras - 1) Step 1

@@ -823,7 +823,7 @@ Partial Friend Class MainForm
                     'Grayscale override deleted for RAPTOR 1.2 because there's no longer a ConnectTogether call to interact w/camera
                 Case WM_GREYSCALE_REQUEST         ' Function: Grayscale intensity needed
                     ' Or does not short-circuit, so both conditions are always evaluated.
-                    If ((GraphicsControl.DataTypeIsDisplayed(2)) Or (CleanVolumeForm.Visible)) Then
+                    If ((GraphicsControl.DataTypeIsDisplayed(TYPE_2D)) Or (CleanVolumeForm.Visible)) Then
                         Raptor_RequestGrayscaleImage(CInt(m.WParam))
                     End If
 
