@@ -20,7 +20,7 @@ Partial Class KiteCal_Wizard
     Sub RefreshMe()
         Dim nFrames As Integer
 
-        If m_iPage = 5 Then
+        If m_iPage = PAGE_COLLECT Then
             nFrames = CamTrackCal_GetCalibrationFrameCount()
             NumberOfFrames_txt.Text = nFrames
 
@@ -33,12 +33,12 @@ Partial Class KiteCal_Wizard
 
         End If
 
-        If m_iPage = 1 Then
+        If m_iPage = PAGE_INITIAL_SETUP Then
             RefreshCalNumbers()
         End If
 
 
-        If (m_iPage = 2) Then
+        If (m_iPage = PAGE_SETUP_TFRAME) Then
             ' Six slots: min/max hue, min/max saturation, min value, then min white RGB in slot 5.
             Dim Thresholds(5) As Single
             Dim IncludeWhitePixels As Integer
@@ -84,7 +84,7 @@ Partial Class KiteCal_Wizard
 
         End If
 
-        If (m_iPage = 3) Then
+        If (m_iPage = PAGE_SETUP_OFFSETS) Then
             Dim dc1(5) As Double
             Dim dc2(5) As Double
             ' Offsets are read for m_KiteCamera only while it is the current calibration camera.
@@ -113,7 +113,7 @@ Partial Class KiteCal_Wizard
         End If
 
 
-        If (m_iPage = 6) Then
+        If (m_iPage = PAGE_FINISH) Then
             Me.CamTrakPOV_CheckBox.Checked = (CamTrackCal_GetShowCameraView() <> 0)
         End If
 
@@ -141,7 +141,7 @@ Partial Class KiteCal_Wizard
     End Sub
 
     Public Sub RefreshEncoderValues()
-        If m_iPage = 4 Then
+        If m_iPage = PAGE_SEL_FOCUS_ZOOM Then
             Dim Value As Integer = CamTrackCal_GetFocus()
             ' A reading of 9999999 is shown as "n/a" rather than as a number.
             If Value <> 9999999 Then
@@ -476,7 +476,7 @@ Partial Class KiteCal_Wizard
             Case Keys.PageUp 'prev frame
                 ' On page 5 PageUp deletes a frame and then, if Prev is usable, also moves back a
                 ' page.
-                If m_iPage = 5 AndAlso CamTrackCal_GetCalibrationFrameCount() > 0 Then
+                If m_iPage = PAGE_COLLECT AndAlso CamTrackCal_GetCalibrationFrameCount() > 0 Then
                     DeleteFrame_Btn_Click(Nothing, Nothing)
                 End If
                 If Prev_Btn.Visible AndAlso Prev_Btn.Enabled Then
@@ -488,7 +488,7 @@ Partial Class KiteCal_Wizard
                 ' falls through and returns False.
                 Return True
             Case Keys.PageDown ' next frame, add it if you are on the "gather" page.
-                If (m_iPage = 5) Then
+                If (m_iPage = PAGE_COLLECT) Then
                     AddFrame(True, True)
                 ElseIf Next_Btn.Visible AndAlso Next_Btn.Enabled Then
                     PushQuietMode(1)

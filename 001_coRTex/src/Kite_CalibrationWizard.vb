@@ -229,9 +229,9 @@ Private Sub Initialize()
     ' and later pages take their fallback branches.
     If (m_Diagnostic Is Nothing) Then
         m_rbChoiceMade = Nothing
-        m_iPage = 1
+        m_iPage = PAGE_INITIAL_SETUP
     Else
-        m_iPage = 0
+        m_iPage = PAGE_KITE_CHOICE
 
     End If
 
@@ -274,29 +274,29 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
     ' Pages are 0 choices, 1 initial setup, 2 L-frame thresholds, 3 offsets, 4 focus/zoom
     ' selection, 5 data collection and 6 finish.
     Select Case m_iPage
-        Case 0 ' Contains Choices
+        Case PAGE_KITE_CHOICE ' Contains Choices
             If (m_rbInitial.Checked) Then
                 m_rbChoiceMade = m_rbInitial
-                m_iPage = 1
+                m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Initial]"
                 KiteCal_SetOption(1)
 
             ElseIf (m_rbCalibratePositions.Checked) Then
                 m_rbChoiceMade = m_rbCalibratePositions
-                m_iPage = 1
+                m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Add Points]"
                 KiteCal_SetOption(2)
 
 
             ElseIf (m_rbMovedOnCamera.Checked) Then
                 m_rbChoiceMade = m_rbMovedOnCamera
-                m_iPage = 1
+                m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Kite Moved]"
                 KiteCal_SetOption(3)
 
             ElseIf (m_rbUpdateStudioOffset.Checked) Then
                 m_rbChoiceMade = m_rbUpdateStudioOffset
-                m_iPage = 1
+                m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Remeasure Studio]"
                 KiteCal_SetOption(4)
 
@@ -314,7 +314,7 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
                 m_rbChoiceMade = m_rbAdjustOffsetsManually
                 ' Manual offset adjustment jumps straight to page 3 and ends there. Next is hidden
                 ' and Cancel reads Finish.
-                m_iPage = 3
+                m_iPage = PAGE_SETUP_OFFSETS
                 Me.Text = "Kite Calibration [Adjust Offsets]"
 
                 Me.Cancel_Btn.Text = "Finish"
@@ -323,7 +323,7 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
 
             End If
 
-        Case 1 ' Initialize
+        Case PAGE_INITIAL_SETUP ' Initialize
 
             If m_rbChoiceMade Is m_rbCalibratePositions Then
                 ' Encoder combo index 0 counts as no encoder (see also the > 0 test below), so
@@ -333,7 +333,7 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
                     Exit Select
                 End If
             End If
-            m_iPage = 2
+            m_iPage = PAGE_SETUP_TFRAME
 
             ' Clear both selections so values from Initialize or an earlier pass are not reused. A
             ' Nothing encoder port means the focus/zoom page is skipped.
@@ -357,10 +357,10 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
             ' A nonzero result means the start failed, so the wizard stays on page 1.
             If CamTrackCal_StartKite(m_KiteCamera, m_CeilingMS) <> 0 Then
                 MsgBox("Could not start Kite calibration")
-                m_iPage = 1
+                m_iPage = PAGE_INITIAL_SETUP
             End If
 
-        Case 2 'SetupLFrame 
+        Case PAGE_SETUP_TFRAME 'SetupLFrame 
             Dim ftThresholds(5) As Single
 
             ' With Option Strict Off the text is converted to Single implicitly. Text that is not
@@ -384,9 +384,9 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
             KiteCal_SetTFrameMeasurements(CalibrationTFrame.CALIBRATION_TFRAME_TYPE_SMALL, m_TFrame_Measurements_Small)
 
             If (m_rbChoiceMade Is m_rbInitial) Then
-                m_iPage = 3
+                m_iPage = PAGE_SETUP_OFFSETS
             ElseIf (m_rbChoiceMade Is m_rbCalibratePositions AndAlso Not m_EncoderToUsePort Is Nothing) Then
-                m_iPage = 4
+                m_iPage = PAGE_SEL_FOCUS_ZOOM
             Else
 
 
@@ -397,7 +397,7 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
             End If
 
 
-        Case 3 ' Add Marked Lens Offset
+        Case PAGE_SETUP_OFFSETS ' Add Marked Lens Offset
 
             MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.SinglePane, Nothing, 0)
             MainForm.GraphicsControl.BindPane(1, 37, m_StudioCameraToUse, "")
@@ -405,13 +405,13 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
             MainDisplay_SetPane(MainForm.GraphicsControl.GetPaneContextByIndex(0))
 
             If Not m_EncoderToUsePort Is Nothing Then
-                m_iPage = 4
+                m_iPage = PAGE_SEL_FOCUS_ZOOM
             Else
                 TryStartCollection(0, 0)
 
             End If
 
-        Case 4
+        Case PAGE_SEL_FOCUS_ZOOM
             Dim bDoSmartTransitionInfo As Boolean = False
 
             Dim iLens As Integer = CamTrackCal_GetFocus()
@@ -441,19 +441,19 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
 
             End If
 
-        Case 5
+        Case PAGE_COLLECT
 
             ' Calculate Lens Position
             CamTrackCal_CalculateTableEntry()
 
             Me.Cancel_Btn.Text = "Finish"
 
-            m_iPage = 6
+            m_iPage = PAGE_FINISH
 
             ' If we stop recording, then we grab the current values.
             StopAutoRecord()
 
-        Case 6
+        Case PAGE_FINISH
             ' Commit before saving so the saved files include the new entry. Afterwards the wizard
             ' returns to page 4 so the next focus/zoom pair can be recorded.
             CamTrackCal_CommitTableEntry()
@@ -465,7 +465,7 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
             UpdateControlsForPage()
             Me.RefreshMe()
 
-            m_iPage = 4
+            m_iPage = PAGE_SEL_FOCUS_ZOOM
 
     End Select
 
@@ -485,7 +485,7 @@ Private Function TryStartCollection(ZoomToUse As Integer, FocusToUse As Integer)
         End If
         Return False
     Else
-        m_iPage = 5
+        m_iPage = PAGE_COLLECT
 
         ' Shown as zoom / focus, e.g. zoom 120 and focus 45 give "120 / 45".
         lblCurFocusZoom.Text = ZoomToUse & " / " & FocusToUse
@@ -582,12 +582,12 @@ End Sub
 
 Private Sub Prev_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Prev_Btn.Click
     Select Case m_iPage
-        Case 6
-            m_iPage = 5
+        Case PAGE_FINISH
+            m_iPage = PAGE_COLLECT
             Cancel_Btn.Text = "Cancel"
             ' Going back from the finish page resumes collection for the same entry.
             StartAutoRecord(False)
-        Case 5 ' data collection
+        Case PAGE_COLLECT ' data collection
             If (Me.ShowCancelMessage() <> MsgBoxResult.Yes) Then Exit Sub
 
             StopAutoRecord()
@@ -598,45 +598,45 @@ Private Sub Prev_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
 
             If m_rbChoiceMade Is m_rbInitial Then
                 If Not m_EncoderToUsePort Is Nothing Then
-                    m_iPage = 4
+                    m_iPage = PAGE_SEL_FOCUS_ZOOM
                 Else
                     ' This mirrors the forward path: Initial without an encoder reached collection
                     ' from the offsets page.
-                    m_iPage = 3
+                    m_iPage = PAGE_SETUP_OFFSETS
                 End If
             ElseIf m_rbChoiceMade Is m_rbCalibratePositions Then
                 If Not m_EncoderToUsePort Is Nothing Then
-                    m_iPage = 4
+                    m_iPage = PAGE_SEL_FOCUS_ZOOM
                 Else
-                    m_iPage = 2
+                    m_iPage = PAGE_SETUP_TFRAME
                 End If
             Else
 
-                m_iPage = 2
+                m_iPage = PAGE_SETUP_TFRAME
             End If
 
-        Case 4 ' choose lens and encoder value
+        Case PAGE_SEL_FOCUS_ZOOM ' choose lens and encoder value
             If m_rbChoiceMade Is m_rbInitial Then
-                m_iPage = 3
+                m_iPage = PAGE_SETUP_OFFSETS
             Else
-                m_iPage = 2
+                m_iPage = PAGE_SETUP_TFRAME
             End If
 
-        Case 3
+        Case PAGE_SETUP_OFFSETS
             If m_rbChoiceMade Is m_rbAdjustOffsetsManually Then
-                m_iPage = 0
+                m_iPage = PAGE_KITE_CHOICE
             Else
-                m_iPage = 2
+                m_iPage = PAGE_SETUP_TFRAME
             End If
 
-        Case 2
+        Case PAGE_SETUP_TFRAME
             ' This undoes the CamTrackCal_StartKite call made when leaving page 1.
             CamTrackCal_Cancel()
 
-            m_iPage = 1
+            m_iPage = PAGE_INITIAL_SETUP
 
-        Case 1
-            m_iPage = 0
+        Case PAGE_INITIAL_SETUP
+            m_iPage = PAGE_KITE_CHOICE
     End Select
 
     UpdateControlsForPage()
@@ -654,7 +654,7 @@ Private Sub UpdateControlsForPage()
 
     pvisible = Nothing
     Select Case m_iPage
-        Case 0 ' Contains Choices
+        Case PAGE_KITE_CHOICE ' Contains Choices
             Me.Text = "Select the Reason for Calibration"
             Me.Cancel_Btn.Text = "Cancel"
             Cancel_Btn.Visible = True
@@ -667,7 +667,7 @@ Private Sub UpdateControlsForPage()
 
             pvisible = ChoicesPanel
 
-        Case 1 ' Initialize
+        Case PAGE_INITIAL_SETUP ' Initialize
             ' Page 0 exists only when a diagnostic was supplied, so Back is disabled otherwise.
             Prev_Btn.Enabled = (Not m_Diagnostic Is Nothing)
             Me.Next_Btn.Enabled = True
@@ -678,14 +678,14 @@ Private Sub UpdateControlsForPage()
 
             pvisible = InitialSetup
 
-        Case 2 'SetupLFrame
+        Case PAGE_SETUP_TFRAME 'SetupLFrame
             Prev_Btn.Enabled = True
             Me.Next_Btn.Enabled = True
             pnlOptions.Visible = False
 
             pvisible = SetupLFrame
 
-        Case 3 ' Add Marked Lens Offset
+        Case PAGE_SETUP_OFFSETS ' Add Marked Lens Offset
             Prev_Btn.Enabled = True
             If (m_rbChoiceMade Is m_rbAdjustOffsetsManually) Then
                 Me.Next_Btn.Enabled = False
@@ -695,7 +695,7 @@ Private Sub UpdateControlsForPage()
             pnlOptions.Visible = False
             pvisible = SetupOffsets
 
-        Case 4
+        Case PAGE_SEL_FOCUS_ZOOM
             Prev_Btn.Enabled = True
             Me.Next_Btn.Enabled = True
             pnlOptions.Visible = True
@@ -703,7 +703,7 @@ Private Sub UpdateControlsForPage()
             pvisible = SelectFocusZoom
             Me.CalGrid.RefreshMe()
 
-        Case 5
+        Case PAGE_COLLECT
             Prev_Btn.Enabled = True
             Me.Next_Btn.Enabled = False
             pnlOptions.Visible = True
@@ -723,7 +723,7 @@ Private Sub UpdateControlsForPage()
 
             ' Update #s in Table
             RefreshCalNumbers()
-        Case 6
+        Case PAGE_FINISH
             Prev_Btn.Enabled = True
             ' Next on the finish page loops back to focus/zoom selection, and only for Initial or
             ' Add Points with an encoder.
