@@ -85,30 +85,30 @@ Partial Class KiteCal_Wizard
         End If
 
         If (m_iPage = PAGE_SETUP_OFFSETS) Then
-            Dim dc1(5) As Double
-            Dim dc2(5) As Double
+            Dim dDefaultOffset(5) As Double
+            Dim dStudioOffset(5) As Double
             ' Offsets are read for m_KiteCamera only while it is the current calibration camera.
             ' The call at the end puts it back to -1, which ComboBoxEncoder_DropDownClosed treats
             ' as no camera.
             Kite_SetCurrentKiteCameraCal(m_KiteCamera)
 
-            KiteCal_GetDefaultOffset(dc1)
+            KiteCal_GetDefaultOffset(dDefaultOffset)
             ' "#0.00" always gives two decimals and at least one integer digit, e.g. 3.14159 shows
             ' as "3.14" and .5 as "0.50".
-            DefaultOffset_X.SetText(Format$(dc1(0), "#0.00"))
-            DefaultOffset_Y.SetText(Format$(dc1(1), "#0.00"))
-            DefaultOffset_Z.SetText(Format$(dc1(2), "#0.00"))
-            DefaultOffset_RX.SetText(Format$(dc1(3), "#0.00"))
-            DefaultOffset_RY.SetText(Format$(dc1(4), "#0.00"))
-            DefaultOffset_RZ.SetText(Format$(dc1(5), "#0.00"))
+            DefaultOffset_X.SetText(Format$(dDefaultOffset(0), "#0.00"))
+            DefaultOffset_Y.SetText(Format$(dDefaultOffset(1), "#0.00"))
+            DefaultOffset_Z.SetText(Format$(dDefaultOffset(2), "#0.00"))
+            DefaultOffset_RX.SetText(Format$(dDefaultOffset(3), "#0.00"))
+            DefaultOffset_RY.SetText(Format$(dDefaultOffset(4), "#0.00"))
+            DefaultOffset_RZ.SetText(Format$(dDefaultOffset(5), "#0.00"))
 
-            KiteCal_GetStudioOffset(dc2)
-            StudioOffset_X.SetText(Format$(dc2(0), "#0.00"))
-            StudioOffset_Y.SetText(Format$(dc2(1), "#0.00"))
-            StudioOffset_Z.SetText(Format$(dc2(2), "#0.00"))
-            StudioOffset_RX.SetText(Format$(dc2(3), "#0.00"))
-            StudioOffset_RY.SetText(Format$(dc2(4), "#0.00"))
-            StudioOffset_RZ.SetText(Format$(dc2(5), "#0.00"))
+            KiteCal_GetStudioOffset(dStudioOffset)
+            StudioOffset_X.SetText(Format$(dStudioOffset(0), "#0.00"))
+            StudioOffset_Y.SetText(Format$(dStudioOffset(1), "#0.00"))
+            StudioOffset_Z.SetText(Format$(dStudioOffset(2), "#0.00"))
+            StudioOffset_RX.SetText(Format$(dStudioOffset(3), "#0.00"))
+            StudioOffset_RY.SetText(Format$(dStudioOffset(4), "#0.00"))
+            StudioOffset_RZ.SetText(Format$(dStudioOffset(5), "#0.00"))
             Kite_SetCurrentKiteCameraCal(-1)
         End If
 
@@ -377,17 +377,17 @@ Partial Class KiteCal_Wizard
     End Sub
 
     Private Sub RefreshCalNumbers()
-        Dim numc = CamTrackCal_GetTableEntryCount()
+        Dim iNumCalibrated = CamTrackCal_GetTableEntryCount()
         ' A negative count is shown as 0.
-        If numc < 0 Then numc = 0
-        lblNumCalibrated1.Text = numc.ToString
-        lblNumCalibrated2.Text = numc.ToString
+        If iNumCalibrated < 0 Then iNumCalibrated = 0
+        lblNumCalibrated1.Text = iNumCalibrated.ToString
+        lblNumCalibrated2.Text = iNumCalibrated.ToString
     End Sub
 
     Private Sub btnDeleteTable_Click(sender As Object, e As EventArgs) Handles btnDeleteTable.Click
         ' Deletion is immediate, and closing with Cancel does not restore the table.
-        Dim barf = MsgBox("This will delete the entire calibration table. Cancel will not undo this." & vbCrLf & "Do you wish to continue?", MsgBoxStyle.YesNo)
-        If (barf = MsgBoxResult.Yes) Then
+        Dim msgResult = MsgBox("This will delete the entire calibration table. Cancel will not undo this." & vbCrLf & "Do you wish to continue?", MsgBoxStyle.YesNo)
+        If (msgResult = MsgBoxResult.Yes) Then
             ' Bracketed like page 3 of RefreshMe: select the camera, act on it, then return to -1.
             Kite_SetCurrentKiteCameraCal(m_KiteCamera)
             CamTrackCal_DeleteCalibration()

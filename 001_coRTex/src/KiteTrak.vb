@@ -261,9 +261,9 @@ Partial Friend Class KiteTrak
             If (idmarkerset = -1) Then
                 m_lblCameraNumber.Text = "<NONE SELECTED>"
             Else
-                Dim mktsetname = New StringBuilder(256)
-                EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, idmarkerset, mktsetname)
-                m_lblCameraNumber.Text = mktsetname.ToString
+                Dim sbMarkerSetName = New StringBuilder(256)
+                EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, idmarkerset, sbMarkerSetName)
+                m_lblCameraNumber.Text = sbMarkerSetName.ToString
 
             End If
 
