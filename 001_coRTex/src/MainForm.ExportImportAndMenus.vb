@@ -576,15 +576,15 @@ Get_Trim_FileName:
 
         ' Under Option Compare Text this = ignores case, so names differing only in letter case
         ' still count as the same file. An empty loaded name never matches.
-        Dim result As String = CStr(CBool(StrLen(absLiveFilename) > 0) AndAlso (absNewFileName = absLiveFilename))
+        Dim result As Boolean = (StrLen(absLiveFilename) > 0) AndAlso (absNewFileName = absLiveFilename)
 
-        If CBool(result) Then
+        If result Then
             MsgBox("Error: The file name selected for export is the same as the capture loaded in Live Mode. Select a different capture name.")
             Return False
         End If
 
-        result = CStr(CBool(StrLen(absPostFilename) > 0) AndAlso (absNewFileName = absPostFilename))
-        If CBool(result) Then
+        result = (StrLen(absPostFilename) > 0) AndAlso (absNewFileName = absPostFilename)
+        If result Then
             MsgBox("Error: The file name selected for export is the same as the capture loaded in Post Processing. Select a different capture name.")
             Return False
         End If
