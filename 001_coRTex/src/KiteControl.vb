@@ -441,7 +441,7 @@ Partial Friend Class KiteControl
             End If
 
         ElseIf (Sender.Status = LiveStreamDiagnostic.DiagnosticStatus.FAIL) Then
-            ' BUG 3102: open selection dialog
+            ' Open selection dialog
             OpenDialog(Sender, New FixEncoder(Sender, CInt(Sender.CallbackData)))
         End If
     End Sub
