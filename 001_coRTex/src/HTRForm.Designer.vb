@@ -6,7 +6,7 @@
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         IsInitializing = False
-        Form_Initialize_Renamed()
+        Form_Initialize()
     End Sub
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)

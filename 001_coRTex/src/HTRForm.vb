@@ -35,7 +35,7 @@ Friend Class HTRForm
 	''' <summary>
 	''' Runs after InitializeComponent; the flags start True to match the designer's checked boxes.
 	''' </summary>
-	Private Sub Form_Initialize_Renamed()
+	Private Sub Form_Initialize()
 
 		bGraphAngles = True
 		bGraphPositions = True
