@@ -28,7 +28,7 @@ Friend Class HTRForm
 		Call KineticsGraph_SetVisibility(5, Angles_CheckBox.CheckState)
 
 		With MainForm
-			Call .RedrawGraphics(9, False)
+			Call .RedrawGraphics(TYPE_KINETICS_GRAPHS, False)
 		End With
 
 	End Sub
@@ -56,7 +56,7 @@ Friend Class HTRForm
 		Call KineticsGraph_SetVisibility(2, Positions_CheckBox.CheckState)
 
 		With MainForm
-			Call .RedrawGraphics(9, False)
+			Call .RedrawGraphics(TYPE_KINETICS_GRAPHS, False)
 		End With
 
 	End Sub
@@ -71,7 +71,7 @@ Friend Class HTRForm
 
 		Call KineticsGraph_SetVisibility(6, Lengths_CheckBox.CheckState)
 		With MainForm
-			Call .RedrawGraphics(9, False)
+			Call .RedrawGraphics(TYPE_KINETICS_GRAPHS, False)
 		End With
 
 	End Sub

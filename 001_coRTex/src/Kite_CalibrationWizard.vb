@@ -205,7 +205,7 @@ Private Sub Initialize()
         ' If not name, use video device from 3D pane.
         Dim iPaneIndex As Integer = MainForm.GraphicsControl.GetSelectedPaneIndex()
         Dim iFT As Integer = MainForm.GraphicsControl.GetPaneDataType(iPaneIndex)
-        If iFT = 37 Then
+        If iFT = TYPE_3D_REFCAMERA Then
             tempString.Insert(0, MainForm.GraphicsControl.GetPaneDataTypeExtension(iPaneIndex))
         End If
     End If

@@ -374,7 +374,7 @@ Friend Class LiveModeDashBoard
             MainForm.RefreshCaption()
             AnalogPopup.RefreshMe()
             ForcesForm.RefreshMe()
-            MainForm.RedrawGraphics(5, 0)
+            MainForm.RedrawGraphics(TYPE_ANALOG, 0)
             WaveFile_Play("ConnectedToCameras.wav")
         Catch ex As Exception
             MsgBox("Error in ConnectToCameras", MsgBoxStyle.OkOnly, Nothing)

@@ -348,7 +348,7 @@ Partial Friend Class MainForm
             my_ctlAnalogPanel.RefreshMe()
 
             ' Redraw Graphics after loading the header
-            RedrawGraphics(5, 0)
+            RedrawGraphics(TYPE_ANALOG, 0)
 
         Catch ex As Exception
             MessageBox.Show("LoadCapture menu item exception = " + ex.ToString)

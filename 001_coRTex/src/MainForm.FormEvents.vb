@@ -211,7 +211,7 @@ Partial Friend Class MainForm
                         ' In live mode with 2D data in pane 0, a mask deletion that returns 1
                         ' consumes the key. Any other result lets Delete go on to the outline and
                         ' event handling.
-                        If eThreeDDataType = 2 Then
+                        If eThreeDDataType = TYPE_2D Then
                             Dim cameraId As Integer = TwoDDisplay_DeleteMask()
                             If cameraId = 1 Then
                                 eventArgs.Handled = True
@@ -338,7 +338,7 @@ Partial Friend Class MainForm
             For iPane = 1 To 4
                 Dim iPaneType As Integer
                 iPaneType = GraphicsControl.GetPaneDataType(iPane)
-                If iPaneType = 7 Then
+                If iPaneType = TYPE_PLUGIN Then
                     Dim jPlugin As cPlugin
                     jPlugin = m_PluginManager.GetPluginByPaneIndex(iPane)
                     If jPlugin IsNot Nothing Then
@@ -813,7 +813,7 @@ Partial Friend Class MainForm
             ' A frame is drawn for each visible pane of type 1, so two such panes draw it twice.
             For i = 1 To 4
                 If (GraphicsControl.GetPaneByIndex(i).Visible) Then
-                    If GraphicsControl.GetPaneDataType(i) = 1 Then
+                    If GraphicsControl.GetPaneDataType(i) = TYPE_AVI Then
                         EVaRT_dll_Declarations.ViewVideo_DrawFrame(EVaRT_dll_Declarations.MainDisplay_GetFrameNumber)
                     End If
                 End If

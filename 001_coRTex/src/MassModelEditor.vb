@@ -49,7 +49,7 @@ Friend Class MassModelEditor
         Kinetics_Calculate(1)
         ' The flag is set before the redraw, so the graphics pick up the new kinetics results.
         bDisplayedDataInvalid = True
-        MainForm.RedrawGraphics(9, 0)
+        MainForm.RedrawGraphics(TYPE_KINETICS_GRAPHS, 0)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
     End Sub
