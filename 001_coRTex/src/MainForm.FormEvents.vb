@@ -150,10 +150,10 @@ Partial Friend Class MainForm
         End If
 
         ' they want us to redraw this one pane, we need to make sure that the graphics display obeys our command, and the underlying timer/3D display
-        Dim eThreeDDataType As Integer = GraphicsControl.GetPaneDataType(iPane)
+        Dim iPaneDataType As Integer = GraphicsControl.GetPaneDataType(iPane)
         ' The whole display is redrawn for the pane's data type with 0 as the second argument, not
         ' just the single pane.
-        Call RedrawGraphics(eThreeDDataType, 0)
+        Call RedrawGraphics(iPaneDataType, 0)
     End Sub
 
     Public Sub MainForm_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Me.KeyDown
@@ -206,12 +206,12 @@ Partial Friend Class MainForm
                 If KeyCode = Keys.Delete Then
                     ' check to see if focus is on the 2D data
                     If g_ProgramMode = LIVEMODE Then
-                        Dim eThreeDDataType As Integer
-                        eThreeDDataType = GraphicsControl.GetPaneDataType(0)
+                        Dim iPaneDataType As Integer
+                        iPaneDataType = GraphicsControl.GetPaneDataType(0)
                         ' In live mode with 2D data in pane 0, a mask deletion that returns 1
                         ' consumes the key. Any other result lets Delete go on to the outline and
                         ' event handling.
-                        If eThreeDDataType = TYPE_2D Then
+                        If iPaneDataType = TYPE_2D Then
                             Dim cameraId As Integer = TwoDDisplay_DeleteMask()
                             If cameraId = 1 Then
                                 eventArgs.Handled = True
