@@ -279,26 +279,26 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
                 m_rbChoiceMade = m_rbInitial
                 m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Initial]"
-                KiteCal_SetOption(1)
+                KiteCal_SetOption(KITECAL_OPTION_INITIAL)
 
             ElseIf (m_rbCalibratePositions.Checked) Then
                 m_rbChoiceMade = m_rbCalibratePositions
                 m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Add Points]"
-                KiteCal_SetOption(2)
+                KiteCal_SetOption(KITECAL_OPTION_ADDITIONAL_ENTRY)
 
 
             ElseIf (m_rbMovedOnCamera.Checked) Then
                 m_rbChoiceMade = m_rbMovedOnCamera
                 m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Kite Moved]"
-                KiteCal_SetOption(3)
+                KiteCal_SetOption(KITECAL_OPTION_KITE_OFFSET)
 
             ElseIf (m_rbUpdateStudioOffset.Checked) Then
                 m_rbChoiceMade = m_rbUpdateStudioOffset
                 m_iPage = PAGE_INITIAL_SETUP
                 Me.Text = "Kite Calibration [Remeasure Studio]"
-                KiteCal_SetOption(4)
+                KiteCal_SetOption(KITECAL_OPTION_STUDIO_OFFSET)
 
             ElseIf (m_rbResSlipped.Checked) Then
                 m_rbChoiceMade = m_rbResSlipped
