@@ -207,14 +207,14 @@ Partial Friend Class MainForm
         If e.Alt Then
             If e.Middle And (Not e.Left) Then
                 EVart_dll_Declarations.ViewVideo_PanStart(e.X, e.Y)
-                m_iAVIAction = 1
+                m_iAVIAction = ACTION_AVI_PAN
             ElseIf e.Left And (Not e.Middle) Then
                 ' An Alt+Left double-click resets the zoom instead of starting a zoom rectangle.
                 If GraphicsDisplay.m_bDoubleClick Then
                     EVart_dll_Declarations.ViewVideo_ResetZoom()
                 Else
                     EVart_dll_Declarations.ViewVideo_ZoomRectStart(e.X, e.Y)
-                    m_iAVIAction = 2
+                    m_iAVIAction = ACTION_AVI_ZOOMRECT
                 End If
             End If
         End If
@@ -225,9 +225,9 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_iAVIAction
-            Case 1
+            Case ACTION_AVI_PAN
                 EVart_dll_Declarations.ViewVideo_Pan(e.X, e.Y)
-            Case 2
+            Case ACTION_AVI_ZOOMRECT
                 EVart_dll_Declarations.ViewVideo_ZoomRectStretch(e.X, e.Y)
         End Select
     End Sub
@@ -237,13 +237,13 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_iAVIAction
-            Case 1
+            Case ACTION_AVI_PAN
                 EVart_dll_Declarations.ViewVideo_PanEnd(e.X, e.Y)
-            Case 2
+            Case ACTION_AVI_ZOOMRECT
                 EVart_dll_Declarations.ViewVideo_ZoomRectEnd(e.X, e.Y)
         End Select
 
-        m_iAVIAction = 0
+        m_iAVIAction = ACTION_AVI_NONE
     End Sub
     Friend Sub ViewVideo_MouseDoubleClick(e As MouseEventInfo)
 
@@ -257,7 +257,7 @@ Partial Friend Class MainForm
         End If
 
         ' Cleared on every press, so a drag left over from a missed mouse-up cannot continue.
-        m_i2dAction = 0
+        m_i2dAction = ACTION_2D_NONE
 
         GraphicsControl.GetPaneByIndex(0).Focus()
 
@@ -281,17 +281,17 @@ Partial Friend Class MainForm
 
         If e.Alt And e.Left And (Not e.Shift) Then 'Zoom Rect
             If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = OK Then
-                m_i2dAction = 2
+                m_i2dAction = ACTION_2D_ZOOMRECT
             End If
 
         ElseIf (e.Alt And e.Middle) Or (e.Alt And e.Shift And e.Left) Then 'Pan 2D Video
             If EVart_dll_Declarations.TwoDDisplay_PanStart(e.X, e.Y) = OK Then
-                m_i2dAction = 3
+                m_i2dAction = ACTION_2D_PAN
             End If
 
         ElseIf ((Not e.Alt) And e.Middle) Then 'Select grayscale region
             If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = OK Then
-                m_i2dAction = 1
+                m_i2dAction = ACTION_2D_MASK
             End If
         End If
     End Sub
@@ -301,10 +301,10 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_i2dAction
-            Case 1, 2
+            Case ACTION_2D_MASK, ACTION_2D_ZOOMRECT
                 EVart_dll_Declarations.TwoDDisplay_StretchNewRectangle(e.X, e.Y)
                 RedrawGraphics(TYPE_2D, 0)
-            Case 3
+            Case ACTION_2D_PAN
                 EVart_dll_Declarations.TwoDDisplay_Pan(e.X, e.Y)
                 RedrawGraphics(TYPE_2D, 0)
         End Select
@@ -318,19 +318,19 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_i2dAction
-            Case 1, 2
+            Case ACTION_2D_MASK, ACTION_2D_ZOOMRECT
                 GraphicsControl.GetPaneByDataType(TYPE_2D).Cursor = Cursors.Arrow
                 ' The action code tells the DLL whether the finished rectangle is a greyscale
                 ' region (1) or a zoom (2).
                 EVart_dll_Declarations.TwoDDisplay_FinishNewRectangle(e.X, e.Y, m_i2dAction)
                 RedrawGraphics(TYPE_2D, 0)
 
-            Case 3
+            Case ACTION_2D_PAN
                 EVart_dll_Declarations.TwoDDisplay_PanEnd(e.X, e.Y)
                 RedrawGraphics(TYPE_2D, 0)
         End Select
 
-        m_i2dAction = 0
+        m_i2dAction = ACTION_2D_NONE
 
     End Sub
     Friend Sub TwoDDisplay_MouseDoubleClick(e As KeyModifierInfo)

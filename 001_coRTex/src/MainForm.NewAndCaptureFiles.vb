@@ -641,8 +641,8 @@ Partial Friend Class MainForm
 #End Region
 
 #Region " 2D & 3D Mouse Drag actions "
-    Private m_i2dAction As Integer = 0
-    Private m_iAVIAction As Integer = 0
+    Private m_i2dAction As Integer = ACTION_2D_NONE
+    Private m_iAVIAction As Integer = ACTION_AVI_NONE
     Private m_bDoing3dMouseMoveAction As Boolean = False
 #End Region
 
