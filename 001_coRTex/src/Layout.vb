@@ -53,7 +53,7 @@ Class Layout
 
     m_iConfig = PaneConfiguration.SinglePane
     ' RestoreDefaults leaves panes 1 to 3, the splitters and ShowPostProcessTools as they were.
-    m_paneViewTypes(0) = 3
+    m_paneViewTypes(0) = TYPE_3D
 
     ' Must set view type extension to null because 3D view requires
     ' that this variable be set with a unique ID in order to safecast the dataView.
@@ -136,7 +136,7 @@ Class Layout
       sPane = reader.ReadValue("ViewType", "")
       StringToViewType(sPane, m_paneViewTypes(iView), m_paneViewTypeExs(iView))
 
-      If GetMajorType(m_paneViewTypes(iView)) = 3 Then
+      If GetMajorType(m_paneViewTypes(iView)) = TYPE_3D Then
         ' For major type 3 the extension holds the backdrop device name, replacing what
         ' StringToViewType parsed.
         m_paneViewTypeExs(iView) = reader.ReadValue("BackdropDeviceName", "")
@@ -190,7 +190,7 @@ Class Layout
       sPane = ViewTypeToString(m_paneViewTypes(iView), m_paneViewTypeExs(iView))
       writer.WriteValue("ViewType", sPane)
 
-      If GetMajorType(m_paneViewTypes(iView)) = 3 Then
+      If GetMajorType(m_paneViewTypes(iView)) = TYPE_3D Then
         writer.WriteValue("BackdropDeviceName", m_paneViewTypeExs(iView))
       End If
 
