@@ -25,7 +25,7 @@ Module InsightControl
         Dim sCameraCaps As DataTypes.sCameraCapabilities
 
         'start up insight
-        If RawData_GetSource() <> 3 Then
+        If RawData_GetSource() <> SOURCE_E1 Then
             MsgBox("You must be connected to cameras to use Insight Focusing.", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If

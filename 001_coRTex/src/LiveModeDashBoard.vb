@@ -329,7 +329,7 @@ Friend Class LiveModeDashBoard
                 m_RecordSettings.MinDigits_TrialNumber = CameraTrialNumMinDigits
             End If
 
-            iRetval = RawData_SetSource(3)        'cameras
+            iRetval = RawData_SetSource(SOURCE_E1)        'cameras
             RaiseOnCollectionSourceChanged(RawData_GetSource())
 
             If DEV_GetDeviceCount(AsyncDeviceType.Unknown) > 0 Then
@@ -353,7 +353,7 @@ Friend Class LiveModeDashBoard
 
             ' A source that reads back 0 means the camera connection failed. Raw-file mode is
             ' restored and the rest is skipped.
-            If RawData_GetSource() = 0 Then
+            If RawData_GetSource() = SOURCE_NONE Then
                 VidSourceRawFilesOption.Checked = True
                 Exit Sub
             End If
@@ -398,8 +398,8 @@ Friend Class LiveModeDashBoard
         Try
             Dim iRetval As Integer
 
-            iRetval = RawData_SetSource(0)
-            RaiseOnCollectionSourceChanged(0)
+            iRetval = RawData_SetSource(SOURCE_NONE)
+            RaiseOnCollectionSourceChanged(SOURCE_NONE)
 
             VidSourceCamerasOption.BackColor = VidSourceRawFilesOption.BackColor
             SetStatusBarText("Disconnected from Cameras", True)
@@ -454,7 +454,7 @@ Friend Class LiveModeDashBoard
             End If
             ' If raw files are already the source, only the change event is raised, so subscribers
             ' such as CheckOKtoRun refresh.
-            If RawData_GetSource() <> 1 Then RawPlaybackMode() Else RaiseOnCollectionSourceChanged(1)
+            If RawData_GetSource() <> SOURCE_RAWFILES Then RawPlaybackMode() Else RaiseOnCollectionSourceChanged(SOURCE_RAWFILES)
             VidSourceRawFilesOption.Checked = True
         End If
 
@@ -485,7 +485,7 @@ Friend Class LiveModeDashBoard
         'extract file name root and trailing number
         Dim tmp As String = Path.GetFileNameWithoutExtension(FileName)
         Dim name As String
-        If RawData_GetSource() = 3 Then
+        If RawData_GetSource() = SOURCE_E1 Then
             Dim trNum As String = ""
             While tmp.Length > 0 AndAlso Char.IsNumber(tmp.Chars(tmp.Length - 1))
                 trNum = CStr(tmp.Chars(tmp.Length - 1)) + trNum
@@ -576,7 +576,7 @@ Friend Class LiveModeDashBoard
             m_bFileExists = (istat <> 0)
             ' The overwrite box is always unchecked on a name change, so consent applies to one
             ' file name only. It can be ticked only when the file exists and the source is not 0.
-            If RawData_GetSource() <> 0 And m_bFileExists Then
+            If RawData_GetSource() <> SOURCE_NONE And m_bFileExists Then
                 OKtoOverwrite_CheckBox.AutoCheck = True
                 OKtoOverwrite_CheckBox.CheckState = CheckState.Unchecked
                 OKtoOverwrite_CheckBox.ForeColor = Color.Red

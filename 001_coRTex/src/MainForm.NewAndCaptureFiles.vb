@@ -369,7 +369,7 @@ Partial Friend Class MainForm
         If bLoadCal = True Then
             ' A source value of 3 causes the setup file to be skipped; choosing Cancel returns -1
             ' before any cursor, graphics or directory change.
-            If RawData_GetSource() = 3 Then
+            If RawData_GetSource() = SOURCE_E1 Then
                 Dim res As MsgBoxResult = MsgBox("You are connected to live cameras. Load Capture will skip loading the setup file.", MsgBoxStyle.OkCancel, "Load Capture")
                 If res = MsgBoxResult.Cancel Then Return -1
                 bLoadCal = False
@@ -515,9 +515,9 @@ Partial Friend Class MainForm
         If bLoadCal = True Then
             ' When loading a setup, the current collection source is released first: value 3
             ' disconnects and value 1 clears the raw-file setting.
-            If g_iCollectionSource = 3 Then
+            If g_iCollectionSource = SOURCE_E1 Then
                 ctlLiveModeDashBoard.Disconnect()
-            ElseIf g_iCollectionSource = 1 Then
+            ElseIf g_iCollectionSource = SOURCE_RAWFILES Then
                 ctlLiveModeDashBoard.SetUsingRawFiles("")
             End If
             RefreshStatusBar()
@@ -557,7 +557,7 @@ Partial Friend Class MainForm
         ' which may be empty.
         If manifest.ManifestFileName <> ("") Then
             If (manifest.VCFileName = "") Then
-                coRTex.Events.RaiseOnCollectionSourceChanged(0)
+                coRTex.Events.RaiseOnCollectionSourceChanged(SOURCE_NONE)
             End If
             ctlLiveModeDashBoard.SetUsingRawFiles(manifest.ManifestFileName)
         Else
@@ -584,7 +584,7 @@ Partial Friend Class MainForm
             SetProgramMode(LIVEMODE)
         End If
 
-        If manifest.VCFileName = "" Then coRTex.Events.RaiseOnCollectionSourceChanged(0)
+        If manifest.VCFileName = "" Then coRTex.Events.RaiseOnCollectionSourceChanged(SOURCE_NONE)
 
         RefreshStatusBar()
         RefreshCaption()

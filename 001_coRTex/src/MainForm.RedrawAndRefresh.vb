@@ -702,7 +702,7 @@ Partial Friend Class MainForm
             
             ' Disconnects unless the raw data source is 1, both before loading and again after the
             ' panels are rebuilt.
-            If (RawData_GetSource() <> 1) Then
+            If (RawData_GetSource() <> SOURCE_RAWFILES) Then
                 ctlLiveModeDashBoard.Disconnect()
             End If
             
@@ -744,7 +744,7 @@ Partial Friend Class MainForm
             ctlDevicesPanel.RebuildMe()
             RefreshStatusBar()
             RefreshCaption()
-            If (RawData_GetSource() <> 1) Then
+            If (RawData_GetSource() <> SOURCE_RAWFILES) Then
                 ctlLiveModeDashBoard.Disconnect()
             End If
             

@@ -253,7 +253,7 @@ Partial Friend Class MainForm
         Try
             ' Every raw data source except 1 disconnects the live dashboard before new definitions
             ' load. That includes 0, which mnuNewSession labels "connections".
-            If RawData_GetSource() <> 1 Then
+            If RawData_GetSource() <> SOURCE_RAWFILES Then
                 ctlLiveModeDashBoard.Disconnect()
             End If
 
@@ -385,7 +385,7 @@ Partial Friend Class MainForm
         cm.Clear()
 
         ' The source is reset before mnuCloseCapture_Action runs.
-        Call RawData_SetSource(0)  '   set rawdata source to "connections"
+        Call RawData_SetSource(SOURCE_NONE)  '   set rawdata source to "connections"
         mnuCloseCapture_Action()
 
     End Sub

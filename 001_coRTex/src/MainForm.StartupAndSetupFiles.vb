@@ -517,7 +517,7 @@ Partial Friend Class MainForm
 
         ' Loading is refused while g_iRunningState is nonzero, before anything is disconnected or
         ' changed.
-        If g_iRunningState <> 0 Then
+        If g_iRunningState <> STATE_STOPPED Then
             SetStatusBarText("Unable to load setup file while in the run state", True)
             Exit Function
         End If
@@ -527,7 +527,7 @@ Partial Friend Class MainForm
         ' before loading.
         nSetupFileStructVersion = ProjectFile_IsCompatible(fileName)
 
-        If RawData_GetSource() = 3 Then
+        If RawData_GetSource() = SOURCE_E1 Then
             Call ctlLiveModeDashBoard.Disconnect()
         End If
 
@@ -697,12 +697,12 @@ Partial Friend Class MainForm
         End If
 
         ' The running-state check comes after the name lookup but before any disconnect or load.
-        If g_iRunningState <> 0 Then
+        If g_iRunningState <> STATE_STOPPED Then
             SetStatusBarText("Unable to load setup file while in the run state", True)
             Exit Sub
         End If
 
-        If RawData_GetSource() = 3 Then
+        If RawData_GetSource() = SOURCE_E1 Then
 
             Call ctlLiveModeDashBoard.Disconnect()
 
