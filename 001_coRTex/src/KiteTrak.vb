@@ -222,10 +222,10 @@ Partial Friend Class KiteTrak
 
 
     End Sub
-    Private Sub CamTrack3_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleCreated
+    Private Sub KiteTrak_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleCreated
         Console.WriteLine("Handle Created")
     End Sub
-    Private Sub CamTrack3_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleDestroyed
+    Private Sub KiteTrak_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleDestroyed
         ' Closes the shared stream even if another instance is logging. That instance reopens and
         ' overwrites the file on its next UpdateInterface while its box is checked.
         If Not (m_FileStream Is Nothing) Then
@@ -234,7 +234,7 @@ Partial Friend Class KiteTrak
         End If
     End Sub
 
-    Private Sub CamTrack3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub KiteTrak_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         RefreshMe()
     End Sub
 

@@ -167,7 +167,7 @@ End Function
 ''' LoadOrPop. Answering No to the cancel prompt keeps the form on screen and leaves the calibration
 ''' running.
 ''' </summary>
-Private Sub OneCamCal_Wizard_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+Private Sub KiteCal_Wizard_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
     Dim bHide As Boolean = True
     If CamTrackCal_IsStarted() Then
         If ShowCancelMessage() = MsgBoxResult.Yes Then
