@@ -20,7 +20,7 @@ Partial Class KiteCal_Wizard
     Sub RefreshMe()
         Dim nFrames As Integer
 
-        If m_iPage = 5 Then
+        If m_iPage = PAGE_COLLECT Then
             nFrames = CamTrackCal_GetCalibrationFrameCount()
             NumberOfFrames_txt.Text = nFrames
 
@@ -33,12 +33,12 @@ Partial Class KiteCal_Wizard
 
         End If
 
-        If m_iPage = 1 Then
+        If m_iPage = PAGE_INITIAL_SETUP Then
             RefreshCalNumbers()
         End If
 
 
-        If (m_iPage = 2) Then
+        If (m_iPage = PAGE_SETUP_TFRAME) Then
             ' Six slots: min/max hue, min/max saturation, min value, then min white RGB in slot 5.
             Dim Thresholds(5) As Single
             Dim IncludeWhitePixels As Integer
@@ -84,36 +84,36 @@ Partial Class KiteCal_Wizard
 
         End If
 
-        If (m_iPage = 3) Then
-            Dim dc1(5) As Double
-            Dim dc2(5) As Double
+        If (m_iPage = PAGE_SETUP_OFFSETS) Then
+            Dim dDefaultOffset(5) As Double
+            Dim dStudioOffset(5) As Double
             ' Offsets are read for m_KiteCamera only while it is the current calibration camera.
             ' The call at the end puts it back to -1, which ComboBoxEncoder_DropDownClosed treats
             ' as no camera.
             Kite_SetCurrentKiteCameraCal(m_KiteCamera)
 
-            KiteCal_GetDefaultOffset(dc1)
+            KiteCal_GetDefaultOffset(dDefaultOffset)
             ' "#0.00" always gives two decimals and at least one integer digit, e.g. 3.14159 shows
             ' as "3.14" and .5 as "0.50".
-            DefaultOffset_X.SetText(Format$(dc1(0), "#0.00"))
-            DefaultOffset_Y.SetText(Format$(dc1(1), "#0.00"))
-            DefaultOffset_Z.SetText(Format$(dc1(2), "#0.00"))
-            DefaultOffset_RX.SetText(Format$(dc1(3), "#0.00"))
-            DefaultOffset_RY.SetText(Format$(dc1(4), "#0.00"))
-            DefaultOffset_RZ.SetText(Format$(dc1(5), "#0.00"))
+            DefaultOffset_X.SetText(Format$(dDefaultOffset(0), "#0.00"))
+            DefaultOffset_Y.SetText(Format$(dDefaultOffset(1), "#0.00"))
+            DefaultOffset_Z.SetText(Format$(dDefaultOffset(2), "#0.00"))
+            DefaultOffset_RX.SetText(Format$(dDefaultOffset(3), "#0.00"))
+            DefaultOffset_RY.SetText(Format$(dDefaultOffset(4), "#0.00"))
+            DefaultOffset_RZ.SetText(Format$(dDefaultOffset(5), "#0.00"))
 
-            KiteCal_GetStudioOffset(dc2)
-            StudioOffset_X.SetText(Format$(dc2(0), "#0.00"))
-            StudioOffset_Y.SetText(Format$(dc2(1), "#0.00"))
-            StudioOffset_Z.SetText(Format$(dc2(2), "#0.00"))
-            StudioOffset_RX.SetText(Format$(dc2(3), "#0.00"))
-            StudioOffset_RY.SetText(Format$(dc2(4), "#0.00"))
-            StudioOffset_RZ.SetText(Format$(dc2(5), "#0.00"))
+            KiteCal_GetStudioOffset(dStudioOffset)
+            StudioOffset_X.SetText(Format$(dStudioOffset(0), "#0.00"))
+            StudioOffset_Y.SetText(Format$(dStudioOffset(1), "#0.00"))
+            StudioOffset_Z.SetText(Format$(dStudioOffset(2), "#0.00"))
+            StudioOffset_RX.SetText(Format$(dStudioOffset(3), "#0.00"))
+            StudioOffset_RY.SetText(Format$(dStudioOffset(4), "#0.00"))
+            StudioOffset_RZ.SetText(Format$(dStudioOffset(5), "#0.00"))
             Kite_SetCurrentKiteCameraCal(-1)
         End If
 
 
-        If (m_iPage = 6) Then
+        If (m_iPage = PAGE_FINISH) Then
             Me.CamTrakPOV_CheckBox.Checked = (CamTrackCal_GetShowCameraView() <> 0)
         End If
 
@@ -141,7 +141,7 @@ Partial Class KiteCal_Wizard
     End Sub
 
     Public Sub RefreshEncoderValues()
-        If m_iPage = 4 Then
+        If m_iPage = PAGE_SEL_FOCUS_ZOOM Then
             Dim Value As Integer = CamTrackCal_GetFocus()
             ' A reading of 9999999 is shown as "n/a" rather than as a number.
             If Value <> 9999999 Then
@@ -377,17 +377,17 @@ Partial Class KiteCal_Wizard
     End Sub
 
     Private Sub RefreshCalNumbers()
-        Dim numc = CamTrackCal_GetTableEntryCount()
+        Dim iNumCalibrated = CamTrackCal_GetTableEntryCount()
         ' A negative count is shown as 0.
-        If numc < 0 Then numc = 0
-        lblNumCalibrated1.Text = numc.ToString
-        lblNumCalibrated2.Text = numc.ToString
+        If iNumCalibrated < 0 Then iNumCalibrated = 0
+        lblNumCalibrated1.Text = iNumCalibrated.ToString
+        lblNumCalibrated2.Text = iNumCalibrated.ToString
     End Sub
 
     Private Sub btnDeleteTable_Click(sender As Object, e As EventArgs) Handles btnDeleteTable.Click
         ' Deletion is immediate, and closing with Cancel does not restore the table.
-        Dim barf = MsgBox("This will delete the entire calibration table. Cancel will not undo this." & vbCrLf & "Do you wish to continue?", MsgBoxStyle.YesNo)
-        If (barf = MsgBoxResult.Yes) Then
+        Dim msgResult = MsgBox("This will delete the entire calibration table. Cancel will not undo this." & vbCrLf & "Do you wish to continue?", MsgBoxStyle.YesNo)
+        If (msgResult = MsgBoxResult.Yes) Then
             ' Bracketed like page 3 of RefreshMe: select the camera, act on it, then return to -1.
             Kite_SetCurrentKiteCameraCal(m_KiteCamera)
             CamTrackCal_DeleteCalibration()
@@ -476,7 +476,7 @@ Partial Class KiteCal_Wizard
             Case Keys.PageUp 'prev frame
                 ' On page 5 PageUp deletes a frame and then, if Prev is usable, also moves back a
                 ' page.
-                If m_iPage = 5 AndAlso CamTrackCal_GetCalibrationFrameCount() > 0 Then
+                If m_iPage = PAGE_COLLECT AndAlso CamTrackCal_GetCalibrationFrameCount() > 0 Then
                     DeleteFrame_Btn_Click(Nothing, Nothing)
                 End If
                 If Prev_Btn.Visible AndAlso Prev_Btn.Enabled Then
@@ -488,7 +488,7 @@ Partial Class KiteCal_Wizard
                 ' falls through and returns False.
                 Return True
             Case Keys.PageDown ' next frame, add it if you are on the "gather" page.
-                If (m_iPage = 5) Then
+                If (m_iPage = PAGE_COLLECT) Then
                     AddFrame(True, True)
                 ElseIf Next_Btn.Visible AndAlso Next_Btn.Enabled Then
                     PushQuietMode(1)

@@ -222,10 +222,10 @@ Partial Friend Class KiteTrak
 
 
     End Sub
-    Private Sub CamTrack3_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleCreated
+    Private Sub KiteTrak_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleCreated
         Console.WriteLine("Handle Created")
     End Sub
-    Private Sub CamTrack3_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleDestroyed
+    Private Sub KiteTrak_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleDestroyed
         ' Closes the shared stream even if another instance is logging. That instance reopens and
         ' overwrites the file on its next UpdateInterface while its box is checked.
         If Not (m_FileStream Is Nothing) Then
@@ -234,7 +234,7 @@ Partial Friend Class KiteTrak
         End If
     End Sub
 
-    Private Sub CamTrack3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub KiteTrak_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         RefreshMe()
     End Sub
 
@@ -256,14 +256,14 @@ Partial Friend Class KiteTrak
             EVaRT_dll_Declarations.Project_GetUnits(s)
             SystemUnits_Label.Text = s.ToString
             ' -----------------------------------------------       Get which markerset is for Camera
-            Dim idmarkerset As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1)
+            Dim idmarkerset As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT)
             ' -1 means no main marker set is chosen.
             If (idmarkerset = -1) Then
                 m_lblCameraNumber.Text = "<NONE SELECTED>"
             Else
-                Dim mktsetname = New StringBuilder(256)
-                EVaRT_dll_Declarations.Orion_GetMarkerSetName(-1, idmarkerset, mktsetname)
-                m_lblCameraNumber.Text = mktsetname.ToString
+                Dim sbMarkerSetName = New StringBuilder(256)
+                EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, idmarkerset, sbMarkerSetName)
+                m_lblCameraNumber.Text = sbMarkerSetName.ToString
 
             End If
 

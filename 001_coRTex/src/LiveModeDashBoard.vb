@@ -329,7 +329,7 @@ Friend Class LiveModeDashBoard
                 m_RecordSettings.MinDigits_TrialNumber = CameraTrialNumMinDigits
             End If
 
-            iRetval = RawData_SetSource(3)        'cameras
+            iRetval = RawData_SetSource(SOURCE_E1)        'cameras
             RaiseOnCollectionSourceChanged(RawData_GetSource())
 
             If DEV_GetDeviceCount(AsyncDeviceType.Unknown) > 0 Then
@@ -353,7 +353,7 @@ Friend Class LiveModeDashBoard
 
             ' A source that reads back 0 means the camera connection failed. Raw-file mode is
             ' restored and the rest is skipped.
-            If RawData_GetSource() = 0 Then
+            If RawData_GetSource() = SOURCE_NONE Then
                 VidSourceRawFilesOption.Checked = True
                 Exit Sub
             End If
@@ -374,7 +374,7 @@ Friend Class LiveModeDashBoard
             MainForm.RefreshCaption()
             AnalogPopup.RefreshMe()
             ForcesForm.RefreshMe()
-            MainForm.RedrawGraphics(5, 0)
+            MainForm.RedrawGraphics(TYPE_ANALOG, 0)
             WaveFile_Play("ConnectedToCameras.wav")
         Catch ex As Exception
             MsgBox("Error in ConnectToCameras", MsgBoxStyle.OkOnly, Nothing)
@@ -398,8 +398,8 @@ Friend Class LiveModeDashBoard
         Try
             Dim iRetval As Integer
 
-            iRetval = RawData_SetSource(0)
-            RaiseOnCollectionSourceChanged(0)
+            iRetval = RawData_SetSource(SOURCE_NONE)
+            RaiseOnCollectionSourceChanged(SOURCE_NONE)
 
             VidSourceCamerasOption.BackColor = VidSourceRawFilesOption.BackColor
             SetStatusBarText("Disconnected from Cameras", True)
@@ -454,7 +454,7 @@ Friend Class LiveModeDashBoard
             End If
             ' If raw files are already the source, only the change event is raised, so subscribers
             ' such as CheckOKtoRun refresh.
-            If RawData_GetSource() <> 1 Then RawPlaybackMode() Else RaiseOnCollectionSourceChanged(1)
+            If RawData_GetSource() <> SOURCE_RAWFILES Then RawPlaybackMode() Else RaiseOnCollectionSourceChanged(SOURCE_RAWFILES)
             VidSourceRawFilesOption.Checked = True
         End If
 
@@ -485,7 +485,7 @@ Friend Class LiveModeDashBoard
         'extract file name root and trailing number
         Dim tmp As String = Path.GetFileNameWithoutExtension(FileName)
         Dim name As String
-        If RawData_GetSource() = 3 Then
+        If RawData_GetSource() = SOURCE_E1 Then
             Dim trNum As String = ""
             While tmp.Length > 0 AndAlso Char.IsNumber(tmp.Chars(tmp.Length - 1))
                 trNum = CStr(tmp.Chars(tmp.Length - 1)) + trNum
@@ -576,7 +576,7 @@ Friend Class LiveModeDashBoard
             m_bFileExists = (istat <> 0)
             ' The overwrite box is always unchecked on a name change, so consent applies to one
             ' file name only. It can be ticked only when the file exists and the source is not 0.
-            If RawData_GetSource() <> 0 And m_bFileExists Then
+            If RawData_GetSource() <> SOURCE_NONE And m_bFileExists Then
                 OKtoOverwrite_CheckBox.AutoCheck = True
                 OKtoOverwrite_CheckBox.CheckState = CheckState.Unchecked
                 OKtoOverwrite_CheckBox.ForeColor = Color.Red
@@ -597,8 +597,8 @@ Friend Class LiveModeDashBoard
 
             ' do not allow Corvid recording if there are unsaved marker sets
             Dim bCheckForMarkerSet As Boolean = False
-            For MSet As Integer = 0 To Orion_GetNumberOfMarkerSets(-3) - 1
-                If Orion_MarkerSetIsEdited(-3, MSet) <> 0 Then
+            For MSet As Integer = 0 To Orion_GetNumberOfMarkerSets(CAP_LIVE) - 1
+                If Orion_MarkerSetIsEdited(CAP_LIVE, MSet) <> 0 Then
                     bCheckForMarkerSet = True
                 End If
             Next
@@ -629,8 +629,8 @@ Friend Class LiveModeDashBoard
         If Recording_IsOkayToStart() = 0 Then Return False
         ' Record_Start is public, so a caller that skips RecordButton_Click gets edited marker
         ' sets saved here instead of refused.
-        For mSet = 0 To Orion_GetNumberOfMarkerSets(-3) - 1
-            If Orion_MarkerSetIsEdited(-3, mSet) <> 0 Then
+        For mSet = 0 To Orion_GetNumberOfMarkerSets(CAP_LIVE) - 1
+            If Orion_MarkerSetIsEdited(CAP_LIVE, mSet) <> 0 Then
                 SaveMarkerSet(-1, mSet)
             End If
         Next

@@ -367,7 +367,7 @@ Partial Friend Class MainForm
                     Environment.CurrentDirectory = OldDirectory
                     Exit Sub
                 Else
-                    If (Orion_GetNumberOfMarkerSets(-4) > 1) AndAlso (C3DExportDialog.LabelPrefixOption = LabelPrefixEnum.CORTEX_C3D_PREFIX_NONE) Then
+                    If (Orion_GetNumberOfMarkerSets(CAP_POST) > 1) AndAlso (C3DExportDialog.LabelPrefixOption = LabelPrefixEnum.CORTEX_C3D_PREFIX_NONE) Then
                         Dim Response As DialogResult
                         Response = MsgBox("In order for the MarkerSets in this capture to remain separated you must select a Marker Name prefix option. Do you want to do this now?", MsgBoxStyle.YesNo, "Do you want to select a prefix option?")
                         If Response = Windows.Forms.DialogResult.Yes Then
@@ -468,7 +468,7 @@ Partial Friend Class MainForm
         Dim buf2 As New StringBuilder(256)
 
         Try
-            Orion_GetCaptureFilename(-4, buf)
+            Orion_GetCaptureFilename(CAP_POST, buf)
             strFileToTrim = buf.ToString()
             ' If a legacy TRX file was imported, or no capture name is available, the default name
             ' is built from the legacy file name instead.
@@ -569,22 +569,22 @@ Get_Trim_FileName:
     Public Function CheckTrimName(fileName As String) As Boolean
         Dim absNewFileName As String = MakeAbsolute(fileName)
         Dim strFilename As New StringBuilder(260)
-        Orion_GetCaptureFilename(-3, strFilename)
+        Orion_GetCaptureFilename(CAP_LIVE, strFilename)
         Dim absLiveFilename As String = MakeAbsolute(strFilename.ToString())
-        Orion_GetCaptureFilename(-4, strFilename)
+        Orion_GetCaptureFilename(CAP_POST, strFilename)
         Dim absPostFilename As String = MakeAbsolute(strFilename.ToString())
 
         ' Under Option Compare Text this = ignores case, so names differing only in letter case
         ' still count as the same file. An empty loaded name never matches.
-        Dim result As String = CStr(CBool(StrLen(absLiveFilename) > 0) AndAlso (absNewFileName = absLiveFilename))
+        Dim result As Boolean = (StrLen(absLiveFilename) > 0) AndAlso (absNewFileName = absLiveFilename)
 
-        If CBool(result) Then
+        If result Then
             MsgBox("Error: The file name selected for export is the same as the capture loaded in Live Mode. Select a different capture name.")
             Return False
         End If
 
-        result = CStr(CBool(StrLen(absPostFilename) > 0) AndAlso (absNewFileName = absPostFilename))
-        If CBool(result) Then
+        result = (StrLen(absPostFilename) > 0) AndAlso (absNewFileName = absPostFilename)
+        If result Then
             MsgBox("Error: The file name selected for export is the same as the capture loaded in Post Processing. Select a different capture name.")
             Return False
         End If

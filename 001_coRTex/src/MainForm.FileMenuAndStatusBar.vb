@@ -72,7 +72,7 @@ Partial Friend Class MainForm
         ' state above 0, and g_ProgramMode is 1.
         If LoadedTracks_GetPlayMode() = 0 Then
             Dim nPropState As Integer = ViewVideo_GetPropertiesSettingsType()
-            If nPropState > 0 And g_ProgramMode = 1 Then
+            If nPropState > 0 And g_ProgramMode = LIVEMODE Then
                 ToolStripMenuItem_Video_ShowDeviceSettings.Enabled = True
             Else
                 ToolStripMenuItem_Video_ShowDeviceSettings.Enabled = False
@@ -230,7 +230,7 @@ Partial Friend Class MainForm
     Private Sub ToolStripMenuItem_File_DropDownOpening(sender As Object, e As EventArgs) Handles FileToolStripMenuItem.DropDownOpening
         ' A negative ID means there is no main marker set. All four marker set items are then
         ' disabled and their labels get no name.
-        Dim mainIDToSave As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim mainIDToSave As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
         Dim bMainMarkerSetExists As Boolean = (mainIDToSave >= 0)
         Dim bIsLiveOrPlaying As Boolean = IsRealTime() Or ctlPostProcessDashBoard.IsPlaying()
         mnuSaveMarkerSet.Enabled = bMainMarkerSetExists
@@ -242,9 +242,9 @@ Partial Friend Class MainForm
         Dim sMarkerSetName As String = ""
 
         If bMainMarkerSetExists Then
-            ' WM_KEYDOWN is &H100, so this reserves 256 characters for the marker set name.
-            Dim sb As New StringBuilder(WM_KEYDOWN)
-            Call Orion_GetMarkerSetName(-1, mainIDToSave, sb)
+            ' This reserves 256 characters for the marker set name.
+            Dim sb As New StringBuilder(256)
+            Call Orion_GetMarkerSetName(CAP_CURRENT, mainIDToSave, sb)
             ' Wraps the name in quotes so the menu reads, for example, Save Marker Set "Body".
             sMarkerSetName = """" & sb.ToString + """"
         End If
@@ -348,7 +348,7 @@ Partial Friend Class MainForm
             my_ctlAnalogPanel.RefreshMe()
 
             ' Redraw Graphics after loading the header
-            RedrawGraphics(5, 0)
+            RedrawGraphics(TYPE_ANALOG, 0)
 
         Catch ex As Exception
             MessageBox.Show("LoadCapture menu item exception = " + ex.ToString)
@@ -363,8 +363,8 @@ Partial Friend Class MainForm
     Private Sub SaveAnalogDataAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAnalogDataAsToolStripMenuItem.Click
         Dim anbFileName As String
 
-        ' WM_KEYDOWN is &H100, so the directory buffer starts with room for 256 characters.
-        Dim sbAnbFileName As New Text.StringBuilder(WM_KEYDOWN)
+        ' The directory buffer starts with room for 256 characters.
+        Dim sbAnbFileName As New Text.StringBuilder(256)
 
         Try
             ' settings for the file save dialog.

@@ -91,9 +91,9 @@ Partial Friend Class MainForm
     Public Sub RefreshCaption()
         ' Set caption
         Dim Buffer As StringBuilder
-        ' The buffer starts with a capacity of 256 characters taken from this constant. It is
+        ' The buffer starts with a capacity of 256 characters. It is
         ' reused for both file names, and the second call overwrites the first.
-        Buffer = New StringBuilder(WM_KEYDOWN)
+        Buffer = New StringBuilder(256)
         Dim sCaption As String
         Dim nCameras As Integer
         If PLAYER_MODE_STANDALONE Then
@@ -121,13 +121,13 @@ Partial Friend Class MainForm
         End If
 
         Dim sEdited As String = ""
-        nResult = Orion_GetCaptureFilename(-1, Buffer)
+        nResult = Orion_GetCaptureFilename(CAP_CURRENT, Buffer)
 
         Filename_MakeRelative(Buffer)
 
         ' The edited marker is shown only in mode 2, and it checks the capture, marker set and
         ' data together.
-        If g_ProgramMode = 2 Then
+        If g_ProgramMode = POSTPROCESSMODE Then
             If Orion_Post_CaptureIsEdited(1, 1, 1) Then   ' capture, markerset, data
                 sEdited = "*"
             End If
@@ -150,10 +150,10 @@ Partial Friend Class MainForm
         End If
 
         ' they want us to redraw this one pane, we need to make sure that the graphics display obeys our command, and the underlying timer/3D display
-        Dim eThreeDDataType As Integer = GraphicsControl.GetPaneDataType(iPane)
+        Dim iPaneDataType As Integer = GraphicsControl.GetPaneDataType(iPane)
         ' The whole display is redrawn for the pane's data type with 0 as the second argument, not
         ' just the single pane.
-        Call RedrawGraphics(eThreeDDataType, 0)
+        Call RedrawGraphics(iPaneDataType, 0)
     End Sub
 
     Public Sub MainForm_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Me.KeyDown
@@ -178,7 +178,7 @@ Partial Friend Class MainForm
             End If
 
             ' Forward all keystrokes to ActionTimeline control when it has focus
-            If (g_ProgramMode = 3) Then
+            If (g_ProgramMode = PRESENTATIONMODE) Then
                 ' Presentation mode sends every key to the presentation control before any focus
                 ' check. Dividing the modifier bits by &H10000 moves them into the low bits: Shift
                 ' (&H10000) becomes 1, Control (&H20000) becomes 2, Alt (&H40000) becomes 4.
@@ -205,13 +205,13 @@ Partial Friend Class MainForm
             Else
                 If KeyCode = Keys.Delete Then
                     ' check to see if focus is on the 2D data
-                    If g_ProgramMode = 1 Then
-                        Dim eThreeDDataType As Integer
-                        eThreeDDataType = GraphicsControl.GetPaneDataType(0)
+                    If g_ProgramMode = LIVEMODE Then
+                        Dim iPaneDataType As Integer
+                        iPaneDataType = GraphicsControl.GetPaneDataType(0)
                         ' In live mode with 2D data in pane 0, a mask deletion that returns 1
                         ' consumes the key. Any other result lets Delete go on to the outline and
                         ' event handling.
-                        If eThreeDDataType = 2 Then
+                        If iPaneDataType = TYPE_2D Then
                             Dim cameraId As Integer = TwoDDisplay_DeleteMask()
                             If cameraId = 1 Then
                                 eventArgs.Handled = True
@@ -224,7 +224,7 @@ Partial Friend Class MainForm
                         Call RedrawGraphics(0, 0)
                     End If
 
-                    If g_ProgramMode = 2 Then
+                    If g_ProgramMode = POSTPROCESSMODE Then
                         ' Remove selected event if the log view has focus
                         Dim iEvent As Integer
                         Dim iInstance As Integer
@@ -313,7 +313,7 @@ Partial Friend Class MainForm
 
             Dim jSelectedControl As Control
             jSelectedControl = Nothing
-            If (g_ProgramMode = 1) Then
+            If (g_ProgramMode = LIVEMODE) Then
                 ' The selected tab's page is assumed to hold at least one control. Its first child
                 ' is the panel that is checked for plugin focus.
                 jSelectedControl = LiveModeTabs.SelectedTab.AttachedControl.Controls(0)
@@ -338,7 +338,7 @@ Partial Friend Class MainForm
             For iPane = 1 To 4
                 Dim iPaneType As Integer
                 iPaneType = GraphicsControl.GetPaneDataType(iPane)
-                If iPaneType = 7 Then
+                If iPaneType = TYPE_PLUGIN Then
                     Dim jPlugin As cPlugin
                     jPlugin = m_PluginManager.GetPluginByPaneIndex(iPane)
                     If jPlugin IsNot Nothing Then
@@ -559,7 +559,7 @@ Partial Friend Class MainForm
                     Dim strFilename As String = e.strParam1
 
                     Dim buffer As StringBuilder
-                    buffer = New StringBuilder(WM_KEYDOWN)
+                    buffer = New StringBuilder(256)
                     Call Filename_GetDirectory(strFilename, buffer)
 
                     DirectoryChanged(buffer.ToString)
@@ -764,7 +764,7 @@ Partial Friend Class MainForm
             PostInitializeComponent()
             If PLAYER_MODE_STANDALONE Then
                 SplashScreen.SetLoadStatus("Loading Presentation Data (this can take a while)")
-                SetProgramMode(3)
+                SetProgramMode(PRESENTATIONMODE)
                 If My.Application.CommandLineArgs.Count > 0 Then
                     Dim strFile As String = My.Application.CommandLineArgs.Item(0)
                     If Not strFile = "" Then
@@ -813,7 +813,7 @@ Partial Friend Class MainForm
             ' A frame is drawn for each visible pane of type 1, so two such panes draw it twice.
             For i = 1 To 4
                 If (GraphicsControl.GetPaneByIndex(i).Visible) Then
-                    If GraphicsControl.GetPaneDataType(i) = 1 Then
+                    If GraphicsControl.GetPaneDataType(i) = TYPE_AVI Then
                         EVaRT_dll_Declarations.ViewVideo_DrawFrame(EVaRT_dll_Declarations.MainDisplay_GetFrameNumber)
                     End If
                 End If

@@ -177,10 +177,10 @@ Partial Friend Class MainForm
             Dim pt As Point = GraphicsControl.GetPaneByIndex(0).PointToClient(Cursor.Position)
             Dim iOverheadMarkerSet As Integer = EVart_dll_Declarations.Orion_PickNearestMarkerSet(-1, pt.X, pt.Y)
             If iOverheadMarkerSet >= 0 Then
-                Dim iOldMainMS As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+                Dim iOldMainMS As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
                 ' The event is raised only when the main marker set actually changes.
                 If iOldMainMS <> iOverheadMarkerSet Then
-                    EVart_dll_Declarations.Orion_SetMainMarkerSet(-1, iOverheadMarkerSet)
+                    EVart_dll_Declarations.Orion_SetMainMarkerSet(CAP_CURRENT, iOverheadMarkerSet)
                     coRTex.Events.RaiseOnMainMarkerSetChanged()
                 End If
             End If
@@ -207,14 +207,14 @@ Partial Friend Class MainForm
         If e.Alt Then
             If e.Middle And (Not e.Left) Then
                 EVart_dll_Declarations.ViewVideo_PanStart(e.X, e.Y)
-                m_iAVIAction = 1
+                m_iAVIAction = ACTION_AVI_PAN
             ElseIf e.Left And (Not e.Middle) Then
                 ' An Alt+Left double-click resets the zoom instead of starting a zoom rectangle.
                 If GraphicsDisplay.m_bDoubleClick Then
                     EVart_dll_Declarations.ViewVideo_ResetZoom()
                 Else
                     EVart_dll_Declarations.ViewVideo_ZoomRectStart(e.X, e.Y)
-                    m_iAVIAction = 2
+                    m_iAVIAction = ACTION_AVI_ZOOMRECT
                 End If
             End If
         End If
@@ -225,9 +225,9 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_iAVIAction
-            Case 1
+            Case ACTION_AVI_PAN
                 EVart_dll_Declarations.ViewVideo_Pan(e.X, e.Y)
-            Case 2
+            Case ACTION_AVI_ZOOMRECT
                 EVart_dll_Declarations.ViewVideo_ZoomRectStretch(e.X, e.Y)
         End Select
     End Sub
@@ -237,13 +237,13 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_iAVIAction
-            Case 1
+            Case ACTION_AVI_PAN
                 EVart_dll_Declarations.ViewVideo_PanEnd(e.X, e.Y)
-            Case 2
+            Case ACTION_AVI_ZOOMRECT
                 EVart_dll_Declarations.ViewVideo_ZoomRectEnd(e.X, e.Y)
         End Select
 
-        m_iAVIAction = 0
+        m_iAVIAction = ACTION_AVI_NONE
     End Sub
     Friend Sub ViewVideo_MouseDoubleClick(e As MouseEventInfo)
 
@@ -257,7 +257,7 @@ Partial Friend Class MainForm
         End If
 
         ' Cleared on every press, so a drag left over from a missed mouse-up cannot continue.
-        m_i2dAction = 0
+        m_i2dAction = ACTION_2D_NONE
 
         GraphicsControl.GetPaneByIndex(0).Focus()
 
@@ -281,17 +281,17 @@ Partial Friend Class MainForm
 
         If e.Alt And e.Left And (Not e.Shift) Then 'Zoom Rect
             If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = OK Then
-                m_i2dAction = 2
+                m_i2dAction = ACTION_2D_ZOOMRECT
             End If
 
         ElseIf (e.Alt And e.Middle) Or (e.Alt And e.Shift And e.Left) Then 'Pan 2D Video
             If EVart_dll_Declarations.TwoDDisplay_PanStart(e.X, e.Y) = OK Then
-                m_i2dAction = 3
+                m_i2dAction = ACTION_2D_PAN
             End If
 
         ElseIf ((Not e.Alt) And e.Middle) Then 'Select grayscale region
             If EVart_dll_Declarations.TwoDDisplay_StartNewRectangle(e.X, e.Y) = OK Then
-                m_i2dAction = 1
+                m_i2dAction = ACTION_2D_MASK
             End If
         End If
     End Sub
@@ -301,10 +301,10 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_i2dAction
-            Case 1, 2
+            Case ACTION_2D_MASK, ACTION_2D_ZOOMRECT
                 EVart_dll_Declarations.TwoDDisplay_StretchNewRectangle(e.X, e.Y)
                 RedrawGraphics(TYPE_2D, 0)
-            Case 3
+            Case ACTION_2D_PAN
                 EVart_dll_Declarations.TwoDDisplay_Pan(e.X, e.Y)
                 RedrawGraphics(TYPE_2D, 0)
         End Select
@@ -318,19 +318,19 @@ Partial Friend Class MainForm
         End If
 
         Select Case m_i2dAction
-            Case 1, 2
+            Case ACTION_2D_MASK, ACTION_2D_ZOOMRECT
                 GraphicsControl.GetPaneByDataType(TYPE_2D).Cursor = Cursors.Arrow
                 ' The action code tells the DLL whether the finished rectangle is a greyscale
                 ' region (1) or a zoom (2).
                 EVart_dll_Declarations.TwoDDisplay_FinishNewRectangle(e.X, e.Y, m_i2dAction)
                 RedrawGraphics(TYPE_2D, 0)
 
-            Case 3
+            Case ACTION_2D_PAN
                 EVart_dll_Declarations.TwoDDisplay_PanEnd(e.X, e.Y)
                 RedrawGraphics(TYPE_2D, 0)
         End Select
 
-        m_i2dAction = 0
+        m_i2dAction = ACTION_2D_NONE
 
     End Sub
     Friend Sub TwoDDisplay_MouseDoubleClick(e As KeyModifierInfo)
@@ -748,7 +748,7 @@ Partial Friend Class MainForm
         Dim res As DialogResult = m_OpenFileDialog.ShowDialog()
         If res = DialogResult.OK Then
             Dim CalibrationFilename As String = m_OpenFileDialog.FileName
-            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
             Dim GID As Integer = EVart_dll_Declarations.MarkerSet_GetAssignedGloveID(MainMSIndex)
             ' -1 means the main marker set has no glove assigned. Nothing is loaded in that case.
             If GID = -1 Then
@@ -771,7 +771,7 @@ Partial Friend Class MainForm
         If m_ExportGloveConfig.bExport Then
             Dim filename As StringBuilder = New StringBuilder()
             filename.Insert(0, m_ExportGloveConfig.szFilename)
-            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(-1, 0)
+            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
             Dim GID As Integer = EVart_dll_Declarations.MarkerSet_GetAssignedGloveID(MainMSIndex)
             ' -1 means no glove is assigned, and nothing is saved.
             If GID = -1 Then

@@ -63,8 +63,8 @@ Partial Friend Class MainForm
 #End Region
 
     Public Sub mnuSaveCapture_Action()
-        Dim StrCaptureFileName As New StringBuilder(WM_KEYDOWN)
-        Orion_GetCaptureFilename(-4, StrCaptureFileName)
+        Dim StrCaptureFileName As New StringBuilder(256)
+        Orion_GetCaptureFilename(CAP_POST, StrCaptureFileName)
 
         Dim prevCursor As Cursor = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
@@ -83,7 +83,7 @@ Partial Friend Class MainForm
             ' the capture is not saved.
             If SaveSetup() <> 0 Then Return
 
-            If Not SaveMarkerSetsWithoutFiles(-4) Then Return
+            If Not SaveMarkerSetsWithoutFiles(CAP_POST) Then Return
 
             Dim rc As Integer = Orion_Post_SaveCapture()
             If rc <> 0 Then
@@ -123,7 +123,7 @@ Partial Friend Class MainForm
                     strFileName = BuildImportedBaseFileName(g_ImportedLegacyTrxFileName) & "cap"
                 Else
                     Dim tmpFileName As New StringBuilder(260)
-                    Orion_GetCaptureFilename(-4, tmpFileName)
+                    Orion_GetCaptureFilename(CAP_POST, tmpFileName)
                     Filename_GetName(tmpFileName.ToString(), tmpFileName)
                     strFileName = tmpFileName.ToString()
                 End If
@@ -145,7 +145,7 @@ Partial Friend Class MainForm
 
     Private Sub mnuPackageCapture_Action(Optional ByVal bForceOptionsDialogToShow As Boolean = False)
         Dim tmpFileName As New StringBuilder(260)
-        Orion_GetCaptureFilename(-4, tmpFileName)
+        Orion_GetCaptureFilename(CAP_POST, tmpFileName)
         Dim sCaptureFile As String = tmpFileName.ToString()
         Filename_GetName(tmpFileName.ToString(), tmpFileName)
 
@@ -233,7 +233,7 @@ Partial Friend Class MainForm
             Exit Sub
         End If
 
-        Dim strFilename As New StringBuilder(WM_KEYDOWN)
+        Dim strFilename As New StringBuilder(256)
 
         Dim lc As New LoadCaptureEx(True, False)
         Dim d As String = CurDir()
@@ -331,7 +331,7 @@ Partial Friend Class MainForm
 
             If SaveSetup() <> 0 Then Return
 
-            If Not SaveMarkerSetsWithoutFiles(-4, info.DirectoryName) Then Return
+            If Not SaveMarkerSetsWithoutFiles(CAP_POST, info.DirectoryName) Then Return
 
             Cursor.Current = Cursors.WaitCursor
             Dim rc As Integer = Orion_Post_SaveCaptureAs(info.FullName)
@@ -369,7 +369,7 @@ Partial Friend Class MainForm
         If bLoadCal = True Then
             ' A source value of 3 causes the setup file to be skipped; choosing Cancel returns -1
             ' before any cursor, graphics or directory change.
-            If RawData_GetSource() = 3 Then
+            If RawData_GetSource() = SOURCE_E1 Then
                 Dim res As MsgBoxResult = MsgBox("You are connected to live cameras. Load Capture will skip loading the setup file.", MsgBoxStyle.OkCancel, "Load Capture")
                 If res = MsgBoxResult.Cancel Then Return -1
                 bLoadCal = False
@@ -472,7 +472,7 @@ Partial Friend Class MainForm
             Dim numSets As Integer = Orion_GetNumberOfMarkerSets(iCapContext)
             ' With zero marker sets the loop does nothing and the function returns True.
             For i As Integer = 0 To numSets - 1
-                Dim msName As New StringBuilder(WM_KEYDOWN)
+                Dim msName As New StringBuilder(256)
                 Dim msFilename As New StringBuilder(260)
                 Orion_GetMarkerSetName(iCapContext, i, msName)
                 Orion_GetMarkerSetFileName(iCapContext, i, msFilename)
@@ -515,9 +515,9 @@ Partial Friend Class MainForm
         If bLoadCal = True Then
             ' When loading a setup, the current collection source is released first: value 3
             ' disconnects and value 1 clears the raw-file setting.
-            If g_iCollectionSource = 3 Then
+            If g_iCollectionSource = SOURCE_E1 Then
                 ctlLiveModeDashBoard.Disconnect()
-            ElseIf g_iCollectionSource = 1 Then
+            ElseIf g_iCollectionSource = SOURCE_RAWFILES Then
                 ctlLiveModeDashBoard.SetUsingRawFiles("")
             End If
             RefreshStatusBar()
@@ -557,7 +557,7 @@ Partial Friend Class MainForm
         ' which may be empty.
         If manifest.ManifestFileName <> ("") Then
             If (manifest.VCFileName = "") Then
-                coRTex.Events.RaiseOnCollectionSourceChanged(0)
+                coRTex.Events.RaiseOnCollectionSourceChanged(SOURCE_NONE)
             End If
             ctlLiveModeDashBoard.SetUsingRawFiles(manifest.ManifestFileName)
         Else
@@ -580,11 +580,11 @@ Partial Friend Class MainForm
         Cursor.Current = prevCursor
 
         ' A live load always leaves the program in mode 1.
-        If g_ProgramMode <> 1 Then
-            SetProgramMode(1)
+        If g_ProgramMode <> LIVEMODE Then
+            SetProgramMode(LIVEMODE)
         End If
 
-        If manifest.VCFileName = "" Then coRTex.Events.RaiseOnCollectionSourceChanged(0)
+        If manifest.VCFileName = "" Then coRTex.Events.RaiseOnCollectionSourceChanged(SOURCE_NONE)
 
         RefreshStatusBar()
         RefreshCaption()
@@ -641,8 +641,8 @@ Partial Friend Class MainForm
 #End Region
 
 #Region " 2D & 3D Mouse Drag actions "
-    Private m_i2dAction As Integer = 0
-    Private m_iAVIAction As Integer = 0
+    Private m_i2dAction As Integer = ACTION_2D_NONE
+    Private m_iAVIAction As Integer = ACTION_AVI_NONE
     Private m_bDoing3dMouseMoveAction As Boolean = False
 #End Region
 

@@ -253,7 +253,7 @@ Partial Friend Class MainForm
         Try
             ' Every raw data source except 1 disconnects the live dashboard before new definitions
             ' load. That includes 0, which mnuNewSession labels "connections".
-            If RawData_GetSource() <> 1 Then
+            If RawData_GetSource() <> SOURCE_RAWFILES Then
                 ctlLiveModeDashBoard.Disconnect()
             End If
 
@@ -282,10 +282,10 @@ Partial Friend Class MainForm
             MsgBox("No capture loaded", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If
-        ' &H100 gives a 256-character buffer for the capture name filled in below.
-        Dim sb As StringBuilder = New StringBuilder(WM_KEYDOWN)
+        ' A 256-character buffer for the capture name filled in below.
+        Dim sb As StringBuilder = New StringBuilder(256)
 
-        Orion_GetCaptureFilename(-4, sb)
+        Orion_GetCaptureFilename(CAP_POST, sb)
         Filename_RemoveSuffix(sb)
         ' The default file name is the capture name, minus what Filename_RemoveSuffix strips, with
         ' .add.csv appended.
@@ -379,13 +379,13 @@ Partial Friend Class MainForm
         End If
 
         ' Marker sets are removed for every program mode, not only when a live capture was open.
-        Call Orion_RemoveAllMarkerSets(-3)
+        Call Orion_RemoveAllMarkerSets(CAP_LIVE)
 
         Dim cm As New CaptureManifest
         cm.Clear()
 
         ' The source is reset before mnuCloseCapture_Action runs.
-        Call RawData_SetSource(0)  '   set rawdata source to "connections"
+        Call RawData_SetSource(SOURCE_NONE)  '   set rawdata source to "connections"
         mnuCloseCapture_Action()
 
     End Sub

@@ -334,7 +334,7 @@ Partial Friend Class MainForm
             ' If the startup mode left g_ProgramMode at 0, mode 1 is forced, so startup does not
             ' finish in mode 0.
             If g_ProgramMode = 0 Then
-                Call SetProgramMode(1)
+                Call SetProgramMode(LIVEMODE)
             End If
 
             ToolStripProgressBar.Visible = False
@@ -401,7 +401,7 @@ Partial Friend Class MainForm
         If SplashScreen.m_StartupOption = "BasicStartup" Then
             'Do nothing
         ElseIf SplashScreen.m_StartupOption = "ResumeLiveSession" Then
-            SetProgramMode(1)
+            SetProgramMode(LIVEMODE)
             ' The working directory is changed first, and DirectoryChanged gets CurDir so the two
             ' agree.
             ChDir(SplashScreen.m_LiveModeDirectory)
@@ -421,8 +421,8 @@ Partial Friend Class MainForm
 
                 ' The first marker set is made main, and capture listeners notified, only when at
                 ' least one exists.
-                If Orion_GetNumberOfMarkerSets(-3) > 0 Then
-                    Orion_SetMainMarkerSet(-3, 0)
+                If Orion_GetNumberOfMarkerSets(CAP_LIVE) > 0 Then
+                    Orion_SetMainMarkerSet(CAP_LIVE, 0)
                     Call coRTex.Events.RaiseOnCaptureChanged()
                 End If
 
@@ -517,7 +517,7 @@ Partial Friend Class MainForm
 
         ' Loading is refused while g_iRunningState is nonzero, before anything is disconnected or
         ' changed.
-        If g_iRunningState <> 0 Then
+        If g_iRunningState <> STATE_STOPPED Then
             SetStatusBarText("Unable to load setup file while in the run state", True)
             Exit Function
         End If
@@ -527,7 +527,7 @@ Partial Friend Class MainForm
         ' before loading.
         nSetupFileStructVersion = ProjectFile_IsCompatible(fileName)
 
-        If RawData_GetSource() = 3 Then
+        If RawData_GetSource() = SOURCE_E1 Then
             Call ctlLiveModeDashBoard.Disconnect()
         End If
 
@@ -697,12 +697,12 @@ Partial Friend Class MainForm
         End If
 
         ' The running-state check comes after the name lookup but before any disconnect or load.
-        If g_iRunningState <> 0 Then
+        If g_iRunningState <> STATE_STOPPED Then
             SetStatusBarText("Unable to load setup file while in the run state", True)
             Exit Sub
         End If
 
-        If RawData_GetSource() = 3 Then
+        If RawData_GetSource() = SOURCE_E1 Then
 
             Call ctlLiveModeDashBoard.Disconnect()
 
@@ -769,8 +769,8 @@ Partial Friend Class MainForm
 #Region "Capture Load/Save and Marker Set Load/Save"
 
     Private Sub mnuLoadCapture_Action()
-        Dim sFullOldFileName As New System.Text.StringBuilder(WM_KEYDOWN)
-        Dim sSuffix As New System.Text.StringBuilder(WM_KEYDOWN)
+        Dim sFullOldFileName As New System.Text.StringBuilder(256)
+        Dim sSuffix As New System.Text.StringBuilder(256)
 
         Dim MyFileDlg As New LoadCaptureEx(True, True)
         Dim sCurFolder As String = CurDir()
@@ -819,8 +819,8 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub mnuLoadCaptureLive_Action()
-        Dim sFullOldFileName As New System.Text.StringBuilder(WM_KEYDOWN)
-        Dim sSuffix As New System.Text.StringBuilder(WM_KEYDOWN)
+        Dim sFullOldFileName As New System.Text.StringBuilder(256)
+        Dim sSuffix As New System.Text.StringBuilder(256)
 
         Dim MyFileDlg As New LoadCaptureEx(False, True)
         Dim sCurFolder As String = CurDir()

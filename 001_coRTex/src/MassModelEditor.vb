@@ -49,7 +49,7 @@ Friend Class MassModelEditor
         Kinetics_Calculate(1)
         ' The flag is set before the redraw, so the graphics pick up the new kinetics results.
         bDisplayedDataInvalid = True
-        MainForm.RedrawGraphics(9, 0)
+        MainForm.RedrawGraphics(TYPE_KINETICS_GRAPHS, 0)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
     End Sub
@@ -98,8 +98,8 @@ Friend Class MassModelEditor
         Me.MetricToolStripMenuItem.Checked = MetricViewPrefs.GetViewingUnitsMetric()
         Me.NonToolStripMenuItem.Checked = Not MetricViewPrefs.GetViewingUnitsMetric()
 
-        MyTextEditWeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonWeight, 1, 2)
-        MyTextEditHeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonHeight, 2, 2)
+        MyTextEditWeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonWeight, MetricViewPrefs.CONVERT_WEIGHT, 2)
+        MyTextEditHeight.Text = MetricViewPrefs.ConvertDoubleToDisplayText(MarkerSet_GetPersonHeight, MetricViewPrefs.CONVERT_HEIGHT, 2)
 
         MarkerSet_GetPersonName(buffer)
         MyTextEdit1.Text = buffer.ToString()
@@ -258,7 +258,7 @@ Friend Class MassModelEditor
             If Not IsNumeric(MyTextEditWeight.Text) Then
                 MsgBox("Please enter a numeric value.")
             Else
-                Call MarkerSet_SetPersonWeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditWeight.Text, 1, 2))
+                Call MarkerSet_SetPersonWeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditWeight.Text, MetricViewPrefs.CONVERT_WEIGHT, 2))
             End If
         Catch ex As Exception
             MessageBox.Show("MyTextEditWeight_Change exception = " & ex.ToString)
@@ -278,7 +278,7 @@ Friend Class MassModelEditor
             If Not IsNumeric(MyTextEditHeight.Text) Then
                 MsgBox("Please enter a numeric value.")
             Else
-                Call MarkerSet_SetPersonHeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditHeight.Text, 2, 2))
+                Call MarkerSet_SetPersonHeight(MetricViewPrefs.ConvertDisplayTextToDouble(MyTextEditHeight.Text, MetricViewPrefs.CONVERT_HEIGHT, 2))
             End If
         Catch ex As Exception
             MessageBox.Show("MyTextEditHeight_Change exception = " + ex.ToString)
@@ -444,7 +444,7 @@ Friend Class MassModelEditor
         If Me.Visible Then
             ' A result other than -1 means a main marker set exists. Only then is creating a
             ' missing model offered.
-            If Orion_GetMainMarkerSet(-1, 0) <> -1 Then
+            If Orion_GetMainMarkerSet(CAP_CURRENT, 0) <> -1 Then
                 If Kinetics_HaveModel() = 0 Then ' (but we have a markerset)
                     If MsgBox("Your MarkerSet doesn't have a mass model." & Chr(13) & "Create one now?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                         Call Kinetics_CreateModelDefinition()
