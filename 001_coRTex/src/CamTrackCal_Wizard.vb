@@ -747,7 +747,7 @@ Class CamTrackCal_Wizard
     ''' CheckedChanged fires for the button losing its check as well as the one gaining it. The
     ''' handler reads the current state, so the repeated call sets the same option.
     ''' </summary>
-    Private Sub rbDistortionOpiton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbCorrectVideo.CheckedChanged, rbDistortGraphics.CheckedChanged, rbNoDistortion.CheckedChanged
+    Private Sub rbDistortionOption_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbCorrectVideo.CheckedChanged, rbDistortGraphics.CheckedChanged, rbNoDistortion.CheckedChanged
         If rbNoDistortion.Checked Then
             MainDisplay_SetDistortionOption(0)
         ElseIf rbDistortGraphics.Checked Then

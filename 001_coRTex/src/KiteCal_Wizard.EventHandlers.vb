@@ -357,7 +357,7 @@ Partial Class KiteCal_Wizard
         RefreshCalNumbers()
     End Sub
 
-    Private Sub rbDistortionOpiton_CheckedChanged(sender As Object, e As EventArgs) Handles _
+    Private Sub rbDistortionOption_CheckedChanged(sender As Object, e As EventArgs) Handles _
             rbNoDistortion.CheckedChanged, rbDistortGraphics.CheckedChanged, rbCorrectVideo.CheckedChanged
         ' Distortion option values: 0 none, 1 distort graphics, 2 correct video.
         If rbNoDistortion.Checked Then
