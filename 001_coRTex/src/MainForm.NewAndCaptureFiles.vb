@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 Imports DevComponents.DotNetBar.Rendering
 Imports DevComponents.DotNetBar
 Imports System.Text
-Imports FileDlgExtenders
+Imports FileDialogExtenders
 Imports EViconDLL.EVaRT_dll_Declarations
 
 Partial Friend Class MainForm
