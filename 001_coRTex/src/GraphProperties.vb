@@ -845,7 +845,7 @@ Class GraphProperties
     End Sub
 
     Private Sub CB_DrawCycles_Click(sender As Object, e As EventArgs) Handles CB_DrawCycles.Click
-        m_LayoutManager.SetFlagValue(8, "DrawCycles", CB_DrawCycles.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_PRESENTATION_GRAPHS, "DrawCycles", CB_DrawCycles.Checked, "UI")
     End Sub
 
     Private Sub mnuSaveGraphData_Click(sender As Object, e As EventArgs) Handles mnuSaveGraphData.Click

@@ -100,9 +100,9 @@ Friend Class JumpTrakControl
 
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0) 'TopBottom
 
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
 
-        MainForm.GraphicsControl.BindPane(3, 8, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
 
         UserGraphs_Load(GetApplicationFolder() & "JumpTrak.graphs")
 

@@ -63,8 +63,8 @@ Partial Friend Class KiteControl
     Private Sub RestoreLayout()
         CamTrackCal_SetShowCameraView(0)
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0)
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-        MainForm.GraphicsControl.BindPane(3, 2, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, TYPE_2D, Nothing, "")
     End Sub
 
     Protected Overrides Function PrepareUI() As Boolean
@@ -84,14 +84,14 @@ Partial Friend Class KiteControl
         Next
 
         ' Setup default view options
-        m_LayoutManager.SetFlagValue(2, "ShowRawCentroids", False, "Kite")
-        m_LayoutManager.SetFlagValue(2, "ShowCentroids", True, "Kite")
-        m_LayoutManager.SetFlagValue(2, "ShowBackCalcCentroids", True, "Kite")
-        m_LayoutManager.SetFlagValue(2, "ShowNames", False, "Kite")
-        m_LayoutManager.SetFlagValue(2, "ShowNumbers", False, "Kite")
-        m_LayoutManager.SetFlagValue(2, "ShowVolumeFloor", False, "Kite")
-        m_LayoutManager.SetFlagValue(2, "ShowPixelInfo", True, "Kite")
-        m_LayoutManager.SetFlagValue(2, "ShowGreyscaleImage", False, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowRawCentroids", False, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowCentroids", True, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowBackCalcCentroids", True, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowNames", False, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowNumbers", False, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowVolumeFloor", False, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowPixelInfo", True, "Kite")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowGreyscaleImage", False, "Kite")
 
         ' The saved object name is looked up again. If it is missing, the first marker set is
         ' used. If there are none, -1 is set and the saved name is cleared.

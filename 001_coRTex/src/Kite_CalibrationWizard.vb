@@ -348,7 +348,7 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
             End If
 
             MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.SinglePane, Nothing, 0)
-            MainForm.GraphicsControl.BindPane(1, 37, m_StudioCameraToUse, "")
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D_REFCAMERA, m_StudioCameraToUse, "")
             MainForm.GraphicsControl.SetSelectedPaneIndex(1)   ' change back to main pane
 
             MainDisplay_SetPane(MainForm.GraphicsControl.GetPaneContextByIndex(0))
@@ -400,7 +400,7 @@ Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.Even
         Case PAGE_SETUP_OFFSETS ' Add Marked Lens Offset
 
             MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.SinglePane, Nothing, 0)
-            MainForm.GraphicsControl.BindPane(1, 37, m_StudioCameraToUse, "")
+            MainForm.GraphicsControl.BindPane(1, TYPE_3D_REFCAMERA, m_StudioCameraToUse, "")
             MainForm.GraphicsControl.SetSelectedPaneIndex(1)
             MainDisplay_SetPane(MainForm.GraphicsControl.GetPaneContextByIndex(0))
 

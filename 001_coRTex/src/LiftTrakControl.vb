@@ -92,8 +92,8 @@ Friend Class LiftTrakControl
         End If
 
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.TopBottom, Nothing, 0)
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
-        MainForm.GraphicsControl.BindPane(3, 8, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
+        MainForm.GraphicsControl.BindPane(3, TYPE_PRESENTATION_GRAPHS, Nothing, "")
 
         EVaRT_dll_Declarations.UserGraphs_Load(GetApplicationFolder() + "LiftTrak.graphs")
         g_GraphProperties.m_DescFilename = GetApplicationFolder() + "LiftTrak.graphs"

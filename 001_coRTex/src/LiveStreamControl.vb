@@ -500,7 +500,7 @@ Partial Class LiveStreamControl
         ShowControl(MainForm.btnReturnToCortex)
 
         MainForm.GraphicsControl.ChangePaneConfiguration(GraphicsDisplay.PaneConfiguration.SinglePane, Nothing, 0)
-        MainForm.GraphicsControl.BindPane(1, 3, Nothing, "")
+        MainForm.GraphicsControl.BindPane(1, TYPE_3D, Nothing, "")
 
         UserGraphs_Clear()
         DrawRuler_SetDrawEvents(0)

@@ -291,7 +291,7 @@ Partial Friend Class MainForm
         ' Toggle state of the menu item
         mnuUserGraphs_DrawCycles.Checked = Not mnuUserGraphs_DrawCycles.Checked
         ' Set the value in the flag
-        m_LayoutManager.SetFlagValue(8, "DrawCycles", mnuUserGraphs_DrawCycles.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_PRESENTATION_GRAPHS, "DrawCycles", mnuUserGraphs_DrawCycles.Checked, "UI")
     End Sub
 
     Private Sub ImportLegacyDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportLegacyDataToolStripMenuItem.Click
@@ -493,7 +493,7 @@ Partial Friend Class MainForm
 
 
     Private Sub ShowGridToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowGridToolStripMenuItem.Click
-        m_LayoutManager.SetFlagValue(2, "ShowGrid", ShowGridToolStripMenuItem.Checked, "UI")
+        m_LayoutManager.SetFlagValue(TYPE_2D, "ShowGrid", ShowGridToolStripMenuItem.Checked, "UI")
     End Sub
 
     Private Sub GridSizeToolStripTextBox_KeyUp(sender As Object, e As KeyEventArgs) Handles GridSizeToolStripTextBox.KeyUp
@@ -507,7 +507,7 @@ Partial Friend Class MainForm
             If nGridSize < 1 OrElse nGridSize > 100 Then
                 MsgBox("Invalid Value. Enter an integer in the range [1,100].")
             Else
-                m_LayoutManager.SetFlagValue(2, "GridSize", nGridSize, "UI")
+                m_LayoutManager.SetFlagValue(TYPE_2D, "GridSize", nGridSize, "UI")
             End If
         End If
     End Sub

@@ -1599,13 +1599,13 @@ Partial Public Class swCortex
     Public Function swMainDisplay_SetDrawingFieldOfViewDepth(ByVal X As Integer) As Integer
         ' Stored through the layout manager in the "UI" section rather than through a popup check
         ' box.
-        Call m_LayoutManager.SetFlagValue(3, "CameraDepthOfField", X, "UI")
+        Call m_LayoutManager.SetFlagValue(TYPE_3D, "CameraDepthOfField", X, "UI")
     End Function
 
     'DEPRECATED 
     Public Function swMainDisplay_SetStudioCamDrawingFieldOfViewDepth(ByVal X As Integer) As Integer
         ' Stored in the "UI" section like the camera field-of-view depth.
-        Call m_LayoutManager.SetFlagValue(3, "StudioCameraDepthOfField", X, "UI")
+        Call m_LayoutManager.SetFlagValue(TYPE_3D, "StudioCameraDepthOfField", X, "UI")
     End Function
 
     'DEPRECATED
@@ -1635,7 +1635,7 @@ Partial Public Class swCortex
     Public Function swMainDisplay_ShowCameraCoverageMinCameras(ByVal X As Integer) As Integer
         ' The minimum camera count for coverage is stored in the "UI" section like the other
         ' layout flags.
-        Call m_LayoutManager.SetFlagValue(3, "CamCoverageNumReq", X, "UI")
+        Call m_LayoutManager.SetFlagValue(TYPE_3D, "CamCoverageNumReq", X, "UI")
     End Function
 
     Public Function swMainDisplay_ShowForces(ByVal bValue As Boolean) As Integer
