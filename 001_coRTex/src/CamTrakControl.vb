@@ -11,7 +11,7 @@ Partial Friend Class CamTrakControl
 
     End Sub
     Protected Overrides Sub DoWndProc(ByVal Message As System.Windows.Forms.Message)
-        If Message.Msg = 1034 Then
+        If Message.Msg = WM_DO_REDRAW Then
             UpdateDiagnostics()
         End If
     End Sub
