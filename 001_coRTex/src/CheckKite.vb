@@ -165,13 +165,13 @@ Friend Class CheckKite
         Dim Status As Integer
         Status = Kite_GetStatus(m_KiteBeingTested)
         ' A nonzero And result converts to True, so each bit is tested on its own.
-        If Status And 1 Then
+        If Status And KiteControl.KITE_STATUS_SEARCHING_FOR_LANDMARK Then
             m_TrackingTestNumSearching += 1
         End If
 
         ' Frames with bit 4 set are counted as IMU frames and their residual is not checked. Every
         ' frame, whatever its status, still counts toward the total.
-        If Status And 4 Then
+        If Status And KiteControl.KITE_STATUS_TRACKING_IMU Then
             m_TrackingTestNumIMU += 1
         Else
             Dim Residual As Double
@@ -248,7 +248,7 @@ Friend Class CheckKite
 
         ' A frame with bit 1 set means the same as a searching frame in CheckKiteTrackingFrame.
         ' The timed test is skipped and the user is asked to re-run.
-        If EVaRT_dll_Declarations.Kite_GetStatus(m_KiteBeingTested) And 1 Then
+        If EVaRT_dll_Declarations.Kite_GetStatus(m_KiteBeingTested) And KiteControl.KITE_STATUS_SEARCHING_FOR_LANDMARK Then
 
             Me.Invoke(New MethodInvoker(Sub() SetInstructions("The Kite is not tracking. Move it around the volume until the status light turns green and re-run this check.")))
 
