@@ -71,12 +71,12 @@ Class CalWiz_EstablishOrigin
                 ' Source 0 leaves the previous comment text. Any other unlisted source leaves Next
                 ' unchanged.
                 Select Case RawData_GetSource()
-                    Case 0
+                    Case SOURCE_NONE
                         bOK = False : SetNext(bOK)
-                    Case 1
+                    Case SOURCE_RAWFILES
                         bOK = True : SetNext(bOK)
                         CommentLabel.Text = My.Resources.strPressNextToCalculateTheSeedCalibration
-                    Case 3
+                    Case SOURCE_E1
                         bOK = True : SetNext(bOK)
                         CommentLabel.Text = My.Resources.strPressNextToCollectAndCalculateTheSeed
                 End Select

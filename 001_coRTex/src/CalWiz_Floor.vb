@@ -57,12 +57,12 @@ Class CalWiz_Floor
             ' Source 0 disables Next but leaves the comment unchanged. Any other value leaves both
             ' Next and the comment as they were.
             Select Case EVaRT_dll_Declarations.RawData_GetSource()
-                Case 0
+                Case SOURCE_NONE
                     SetNext(False)
-                Case 1
+                Case SOURCE_RAWFILES
                     SetNext(True)
                     CommentLabel.Text = My.Resources.strPressNextToCalculateFloor
-                Case 3
+                Case SOURCE_E1
                     SetNext(True)
                     CommentLabel.Text = My.Resources.strPressNextToCollectAndCalculateFloor
             End Select
