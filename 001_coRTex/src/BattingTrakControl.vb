@@ -30,7 +30,7 @@ Friend Class BattingTrakControl
 
 
     Public Overloads Overrides Function GetApplicationProgramMode() As Integer
-        Return 2
+        Return POSTPROCESSMODE
     End Function
 
     Protected Overrides Function GetApplicationName() As String
