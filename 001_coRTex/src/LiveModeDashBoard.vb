@@ -184,7 +184,7 @@ Friend Class LiveModeDashBoard
         ResetIdsButton.Focus()                ' set focus to a control
         ctlCameraButtons.RefreshMe()
         g_iRunningState = STATE_RUNNING
-        RaiseOnRunStateChanged(2)
+        RaiseOnRunStateChanged(STATE_RUNNING)
         RunButton.Image = My.Resources.Pause_Image
         SplashScreen.SessionInfo_StoreLiveInfo()
 
@@ -207,7 +207,7 @@ Friend Class LiveModeDashBoard
             ' State 1 means a stop is pending. Play_Stopped sets 0. RunButton_Click and
             ' Play_Hotkey ignore state 1.
             g_iRunningState = STATE_STOPPING
-            RaiseOnRunStateChanged(1)
+            RaiseOnRunStateChanged(STATE_STOPPING)
             Threads_StopCollecting()
             ' This flag stops Play_Stopped from restarting playback when looping is enabled.
             m_bStoppedByUser = True
@@ -219,7 +219,7 @@ Friend Class LiveModeDashBoard
         RunButton.Image = My.Resources.Run_Image
         g_iRunningState = STATE_STOPPED
         Thaw()
-        RaiseOnRunStateChanged(0)
+        RaiseOnRunStateChanged(STATE_STOPPED)
 
         If Not CalWiz.Visible Then
             If PlaybackSettings.DebugLoopingEnabled Then                                ' if set to repeat forever

@@ -751,7 +751,7 @@ Partial Class LiveStreamControl
     End Sub
     Private Sub HandleRunStateChanged(iState As Integer)
         ' State 2 is the only value treated as running.
-        If iState = 2 Then
+        If iState = STATE_RUNNING Then
             'Control is now running
             RunButton.Image = My.Resources.Pause_Image
         Else
