@@ -398,7 +398,7 @@ Partial Class KiteCal_Wizard
     End Sub
 
     Private Sub SaveFiles()
-        Dim sbSetupFileName As New StringBuilder(260)
+        Dim sbSetupFileName As New StringBuilder(MAX_PATH)
         ' The project setup is saved only when a setup file is loaded. The system setup is always
         ' saved.
         Dim IsLoaded As Integer = Orion_GetLoadedSetupFileName(sbSetupFileName)

@@ -433,7 +433,7 @@ Friend Class LiveModeDashBoard
 
     Public Sub SetUsingRawFiles(ByRef strFilename As String)
         ' 260 matches the Windows MAX_PATH length.
-        Dim sFileName As New StringBuilder(260)
+        Dim sFileName As New StringBuilder(MAX_PATH)
         Dim strFullPath As String = ""
         Dim strCaptureName As String = ""
 

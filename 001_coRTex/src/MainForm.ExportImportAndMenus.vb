@@ -52,7 +52,7 @@ Partial Friend Class MainForm
                 ' A legacy name that does not already end in "trb" has its suffix replaced. The
                 ' buffer starts at 260 characters, the Windows MAX_PATH length.
                 If Not strFile.EndsWith("trb") Then
-                    Dim sb As New StringBuilder(260)
+                    Dim sb As New StringBuilder(MAX_PATH)
                     sb.Append(strFile)
                     Filename_ReplaceSuffix(sb, "trb")
                     strFile = sb.ToString()
@@ -126,7 +126,7 @@ Partial Friend Class MainForm
                 End If
             Else
                 If Not strFile.EndsWith("trc") Then
-                    Dim sb As New StringBuilder(260)
+                    Dim sb As New StringBuilder(MAX_PATH)
                     sb.Append(strFile)
                     Filename_ReplaceSuffix(sb, "trc")
                     strFile = sb.ToString()
@@ -210,7 +210,7 @@ Partial Friend Class MainForm
 
             ' The chosen folder becomes ExportsDir even though the result of Export_Forces_File is
             ' not checked, so a failed export still moves the default folder.
-            Dim sbExportsDir As New StringBuilder(260)
+            Dim sbExportsDir As New StringBuilder(MAX_PATH)
             Filename_GetDirectory(DialogSave.FileName, sbExportsDir)
             ExportsDir = sbExportsDir.ToString()
 
@@ -568,7 +568,7 @@ Get_Trim_FileName:
     ''' </summary>
     Public Function CheckTrimName(fileName As String) As Boolean
         Dim absNewFileName As String = MakeAbsolute(fileName)
-        Dim strFilename As New StringBuilder(260)
+        Dim strFilename As New StringBuilder(MAX_PATH)
         Orion_GetCaptureFilename(CAP_LIVE, strFilename)
         Dim absLiveFilename As String = MakeAbsolute(strFilename.ToString())
         Orion_GetCaptureFilename(CAP_POST, strFilename)

@@ -122,7 +122,7 @@ Partial Friend Class MainForm
                 If Not g_ImportedLegacyTrxFileName.Length = 0 Then
                     strFileName = BuildImportedBaseFileName(g_ImportedLegacyTrxFileName) & "cap"
                 Else
-                    Dim tmpFileName As New StringBuilder(260)
+                    Dim tmpFileName As New StringBuilder(MAX_PATH)
                     Orion_GetCaptureFilename(CAP_POST, tmpFileName)
                     Filename_GetName(tmpFileName.ToString(), tmpFileName)
                     strFileName = tmpFileName.ToString()
@@ -144,7 +144,7 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub mnuPackageCapture_Action(Optional ByVal bForceOptionsDialogToShow As Boolean = False)
-        Dim tmpFileName As New StringBuilder(260)
+        Dim tmpFileName As New StringBuilder(MAX_PATH)
         Orion_GetCaptureFilename(CAP_POST, tmpFileName)
         Dim sCaptureFile As String = tmpFileName.ToString()
         Filename_GetName(tmpFileName.ToString(), tmpFileName)
@@ -473,7 +473,7 @@ Partial Friend Class MainForm
             ' With zero marker sets the loop does nothing and the function returns True.
             For i As Integer = 0 To numSets - 1
                 Dim msName As New StringBuilder(256)
-                Dim msFilename As New StringBuilder(260)
+                Dim msFilename As New StringBuilder(MAX_PATH)
                 Orion_GetMarkerSetName(iCapContext, i, msName)
                 Orion_GetMarkerSetFileName(iCapContext, i, msFilename)
 
@@ -527,7 +527,7 @@ Partial Friend Class MainForm
         Cursor.Current = Cursors.WaitCursor
         DisableGraphics()
 
-        Dim PathName As New StringBuilder(260)
+        Dim PathName As New StringBuilder(MAX_PATH)
         Filename_GetDirectory(strCaptureFile, PathName)
 
         Dim strPath As String = PathName.ToString()

@@ -797,7 +797,7 @@ Partial Friend Class MainForm
                     MainDisplay_RequestRedrawType(8)
 
                 Case WM_RUN_SCRIPT_NOW ' Function: run the script requested by the sky interaction
-                    Dim sbScript As New StringBuilder(260)
+                    Dim sbScript As New StringBuilder(MAX_PATH)
                     ' The script runs only when the call returns a positive value.
                     If (SkyInterop_GetScriptToExecute(sbScript) > 0) Then
                         ScriptInterop.RunScript(sbScript.ToString())

@@ -375,7 +375,7 @@ Partial Friend Class MainForm
 	Public Sub NewTracksLoaded()
 		'Ok
         Try
-            Dim s As New StringBuilder(260)
+            Dim s As New StringBuilder(MAX_PATH)
             Orion_GetCaptureFilename(CAP_POST, s)
             Call m_PluginManager.SendMessageToPlugins("CAPTURE_LOADED", s.ToString, Nothing)
 

@@ -571,7 +571,7 @@ Partial Friend Class MainForm
         RefreshCaption()
 
         ctlCaptureOutline.RefreshMe()
-        Dim sb As New System.Text.StringBuilder(260)
+        Dim sb As New System.Text.StringBuilder(MAX_PATH)
         Call Filename_GetDirectory(fileName, sb)
         ' The working directory follows the folder of the loaded setup file.
         DirectoryChanged(sb.ToString)
@@ -580,7 +580,7 @@ Partial Friend Class MainForm
     End Function
 
     Function SaveSetup() As Integer
-        Dim sb As New System.Text.StringBuilder(260)
+        Dim sb As New System.Text.StringBuilder(MAX_PATH)
 
         Dim retVal As Integer
         retVal = Orion_GetLoadedSetupFileName(sb)
@@ -653,7 +653,7 @@ Partial Friend Class MainForm
         DialogSave.CheckPathExists = True
         DialogSave.RestoreDirectory = True
         DialogSave.InitialDirectory = CurDir()
-        Dim sb As New System.Text.StringBuilder(260)
+        Dim sb As New System.Text.StringBuilder(MAX_PATH)
 
 
         Dim retVal As Integer
@@ -684,7 +684,7 @@ Partial Friend Class MainForm
 
     Sub LoadSystemSetup()
 
-        Dim sb As New System.Text.StringBuilder(260)
+        Dim sb As New System.Text.StringBuilder(MAX_PATH)
 
         ' Flag 1 asks for one system file name and flag 0 for the default. The default is used
         ' only when the first does not exist.
@@ -750,7 +750,7 @@ Partial Friend Class MainForm
         ' Save Setup file, but don't include rigid models
         Dim vRetVal As Integer
 
-        Dim sb As New System.Text.StringBuilder(260)
+        Dim sb As New System.Text.StringBuilder(MAX_PATH)
         ' Saving always uses the flag-1 name, with no fallback to the default as in loading.
         Call Orion_GetSystemSetupFileName(sb, 1)
         vRetVal = Orion_SaveSetup(sb.ToString, 1)

@@ -444,7 +444,7 @@ Partial Class MainForm
 
             ' A 260-character buffer (the Windows MAX_PATH length) receives the directory from the
             ' native call.
-            Dim str As New System.Text.StringBuilder(260)
+            Dim str As New System.Text.StringBuilder(MAX_PATH)
             Call EVaRT_dll_Declarations.Filename_GetDirectory(DialogOpen.FileName, str)
             DirectoryChanged(str.ToString)
         Catch exc As Exception
@@ -528,7 +528,7 @@ Partial Class MainForm
             DialogSave.RestoreDirectory = True
             DialogSave.InitialDirectory = CurDir()
 
-            Dim current_mod_filename As New StringBuilder(260)
+            Dim current_mod_filename As New StringBuilder(MAX_PATH)
 
             ' The default name comes from the marker set's own filename with the mod suffix, made
             ' relative.
@@ -568,7 +568,7 @@ Partial Class MainForm
         End If
 
         Try
-            Dim strSkinFile As New System.Text.StringBuilder(260)
+            Dim strSkinFile As New System.Text.StringBuilder(MAX_PATH)
 
             Dim turn_retarget_back_on_to_show_it As Boolean = False
             ' Retarget display is switched on only when a retarget exists and the main marker set
@@ -586,7 +586,7 @@ Partial Class MainForm
             ' An empty skin filename leaves the open dialog starting in the current directory.
             ' Otherwise it starts in the skin file's folder.
             If strSkinFile.ToString.Length > 0 Then
-                Dim dir As New StringBuilder(260)
+                Dim dir As New StringBuilder(MAX_PATH)
                 Call EVaRT_dll_Declarations.Filename_GetDirectory(strSkinFile.ToString, dir)
                 default_dir = dir.ToString()
             End If
@@ -609,8 +609,8 @@ Partial Class MainForm
             If Not (result = Windows.Forms.DialogResult.OK) Then Exit Sub
 
             Dim modelname As New StringBuilder(260)
-            Dim capturename As New StringBuilder(260)
-            Dim filename As New StringBuilder(260)
+            Dim capturename As New StringBuilder(MAX_PATH)
+            Dim filename As New StringBuilder(MAX_PATH)
 
             EVaRT_dll_Declarations.Model_GetName(modelname)
             EVaRT_dll_Declarations.Orion_GetCaptureFilename(CAP_POST, capturename)

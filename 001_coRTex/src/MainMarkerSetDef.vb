@@ -279,7 +279,7 @@ Friend Class MainMarkerSetDef
 
             ' 260 is the standard Windows path length. The native calls below write into this
             ' buffer.
-            Dim buff As StringBuilder = New StringBuilder(260)
+            Dim buff As StringBuilder = New StringBuilder(MAX_PATH)
 
             ' The full path is copied out before the same buffer receives the path-symbol form.
             EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(CAP_CURRENT, id, buff)
@@ -644,7 +644,7 @@ Friend Class MainMarkerSetDef
 
             ' The same buffer receives the full skin path and then just its name, so it is read
             ' into a string in between.
-            Dim sbFile As New StringBuilder(260)
+            Dim sbFile As New StringBuilder(MAX_PATH)
 
             EVaRT_dll_Declarations.Model_GetSkinFilename(sbFile)
             EVaRT_dll_Declarations.Filename_GetName(sbFile.ToString, sbFile)

@@ -111,7 +111,7 @@ Module MarkerSetTools
     Dim iNumMarkerSets As Int32 = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
     For i As Int32 = 0 To iNumMarkerSets - 1
       ' 260 is the Windows MAX_PATH length.
-      Dim s As New Text.StringBuilder(260)
+      Dim s As New Text.StringBuilder(MAX_PATH)
       Orion_GetMarkerSetFileName(CONTEXT_THIS, i, s)
       ' Paths are made absolute so relative and full forms match. Option Compare Text makes this
       ' comparison case-insensitive. The first match wins, and -1 means not loaded.
@@ -209,7 +209,7 @@ Module MarkerSetTools
     Orion_GetMarkerSetName(iContext, iMarkerSet, markerSetSb)
     Filename_GetName(markerSetSb.ToString(), markerSetSb)
 
-    Dim fileSb As New Text.StringBuilder(260)
+    Dim fileSb As New Text.StringBuilder(MAX_PATH)
     Orion_GetMarkerSetFileName(iContext, iMarkerSet, fileSb)
     Filename_GetName(fileSb.ToString(), fileSb)
 
@@ -323,7 +323,7 @@ Module MarkerSetTools
         ' With bSkipPostMSs, any MarkerSet whose file is also found in context -4 is skipped and
         ' not queried.
         If bSkipPostMSs Then
-          Dim sFilePath As New Text.StringBuilder(260)
+          Dim sFilePath As New Text.StringBuilder(MAX_PATH)
           Orion_GetMarkerSetFileName(CONTEXT_NEXT, i, sFilePath)
           Dim iThisIndex As Int32 = Orion_FindMarkerSetIndexByFileName(CAP_POST, sFilePath.ToString())
           If iThisIndex <> -1 Then Continue For

@@ -71,7 +71,7 @@ Friend Class NewSubject_Corvid_Popup
         End If
 
         If MsgBox(My.Resources.strIfThisLooksGoodPressOK, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
-            Dim szFilename = New System.Text.StringBuilder(260)
+            Dim szFilename = New System.Text.StringBuilder(MAX_PATH)
             EVaRT_dll_Declarations.Corvid_BuildMarsFilename(szFilename, _
                                                                  Name_Text.Text)
 

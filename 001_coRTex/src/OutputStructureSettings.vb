@@ -71,7 +71,7 @@ Friend Class OutputStructureSettings
 
     Public Shared Property RelativeFolder(ByVal iFolder As FolderPaths) As String
         Get
-            Dim folder As New Text.StringBuilder(260)
+            Dim folder As New Text.StringBuilder(MAX_PATH)
             Orion_GetRelativeFolder(iFolder, folder)
             Return folder.ToString()
         End Get
@@ -414,7 +414,7 @@ Friend Class OutputStructureSettings
         SingleMarkerSetLegacyNaming = reader.ReadValue("OrthoTrakCompatible", True)
         AddHTR = reader.ReadValue("AddHtrFiles", False)
         reader.EnterGroup("RelativeFolders")
-        Dim folder = New Text.StringBuilder(260)
+        Dim folder = New Text.StringBuilder(MAX_PATH)
         For Each type As FolderPaths In ([Enum].GetValues(GetType(FolderPaths)))
             Orion_GetRelativeFolder(type, folder)
             ' Each key is the enum member name, so renaming a FolderPaths member changes the key
@@ -433,7 +433,7 @@ Friend Class OutputStructureSettings
         writer.WriteValue("OrthoTrakCompatible", SingleMarkerSetLegacyNaming)
         writer.WriteValue("AddHtrFiles", AddHTR)
         writer.BeginGroup("RelativeFolders")
-        Dim folder = New Text.StringBuilder(260)
+        Dim folder = New Text.StringBuilder(MAX_PATH)
         For Each type As FolderPaths In ([Enum].GetValues(GetType(FolderPaths)))
             Orion_GetRelativeFolder(type, folder)
             ' An empty folder is written as "." so that it is stored as a value rather than left

@@ -103,7 +103,7 @@ Class PackageManifest
             If Ret = 0 Then
                 NRFile = NRFilename
                 ' 260 is the Windows MAX_PATH length.
-                Dim Buffer As New Text.StringBuilder(260)
+                Dim Buffer As New Text.StringBuilder(MAX_PATH)
                 Filename_RemovePathSymbols(NRFile, Buffer)
                 NRFile = Buffer.ToString
                 m_GraphFiles.Add(NRFile)

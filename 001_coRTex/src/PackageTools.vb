@@ -37,7 +37,7 @@ Module PackageTools
 
             pZipFolder.Create()
 
-            Dim sMainCapFile As New System.Text.StringBuilder(260)
+            Dim sMainCapFile As New System.Text.StringBuilder(MAX_PATH)
             sMainCapFile.Append(pZipFolder.FullName & System.IO.Path.DirectorySeparatorChar & pfileInfo.Name)
             ' The capture inside the temporary folder keeps the package's name but gets the "cap"
             ' suffix.
@@ -178,7 +178,7 @@ Module PackageTools
                     If calcIndex <> -1 Then
                         Dim calchandle As IntPtr = UserCalculation_GetHandle(calcIndex)
                         If calchandle <> IntPtr.Zero Then
-                            Dim cal As New System.Text.StringBuilder(260)
+                            Dim cal As New System.Text.StringBuilder(MAX_PATH)
                             UserCalculation_GetFileName(calchandle, cal)
                             Dim CalcName As String = MakeAbsolute(RemovePathSymbols(cal.ToString))
                             UniqueAdd(CalcName, Result, False)
@@ -221,7 +221,7 @@ Module PackageTools
             ' Make sure the data for raw, kinematic, and force is exported.
             Kinetics_Calculate(0)
 
-            Dim sPath As New System.Text.StringBuilder(260)
+            Dim sPath As New System.Text.StringBuilder(MAX_PATH)
             sPath.Append(GraphFilePath)
             ' The export is written to disk next to the source graphs file, using the same name
             ' with the "data" suffix.

@@ -67,7 +67,7 @@ Partial Friend Class ThreeDPopup
         ' populate the combobox and select the current scene file.
         RepopulateScenesList()
 
-        sFileNameBuilder = New StringBuilder(260)
+        sFileNameBuilder = New StringBuilder(MAX_PATH)
         iResult = SceneControl_GetFile(sFileNameBuilder)
         sSceneFileName = sFileNameBuilder.ToString()
 

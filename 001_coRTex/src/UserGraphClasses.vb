@@ -631,7 +631,7 @@ Friend Class NormalRangeFileEditor
             MainForm.DialogOpen.InitialDirectory = g_UserFilesDir & "\Graphs"
         Else
             'Something there, so use it
-            Dim sb As New Text.StringBuilder(260)
+            Dim sb As New Text.StringBuilder(MAX_PATH)
             ' Only the copy passed to FileInfo goes through Filename_RemovePathSymbols. The
             ' raw stored name is what gets returned on cancel.
             Filename_RemovePathSymbols(CType(value, String), sb)
