@@ -39,7 +39,7 @@ Class PackageManifest
     Protected Overridable Sub UpdateCaptureFiles()
         m_CaptureFiles.Clear()
 
-        Dim Buffer As New Text.StringBuilder(260)
+        Dim Buffer As New Text.StringBuilder(MAX_PATH)
         Orion_GetCaptureFilename(-4, Buffer)
 
         Dim MyCapture As New CaptureManifest

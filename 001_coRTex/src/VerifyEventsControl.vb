@@ -257,7 +257,7 @@ Friend Class VerifyEventsControl
 
     Private Function FinishProcessingTrial() As Boolean
         Try
-            Dim CaptureName As New Text.StringBuilder(260)
+            Dim CaptureName As New Text.StringBuilder(MAX_PATH)
             Orion_GetCaptureFilename(-4, CaptureName)
 
             Dim ExportScriptName As String = Nothing
