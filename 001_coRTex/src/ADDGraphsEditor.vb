@@ -57,7 +57,7 @@ Friend Class ADDGraphsEditor
                     End If
                 End If
             End If
-            EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(15)
+            EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(TYPE_ADD_GRAPHS)
         Catch exData As DataException
             MessageBox.Show("Data exception in MouseDown event for Analog Popup = " + exData.ToString)
         Catch exFormat As FormatException
@@ -71,7 +71,7 @@ Friend Class ADDGraphsEditor
         EVaRT_dll_Declarations.ADDGraphs_RemoveAllADDChannelsFromCurrentPage()
         ' The grid is rebuilt after a bulk change so every tick mark matches the page again.
         RefreshMe()
-        EVaRT_dll_Declarations.MainDisplay_RequestRedraw2(15, 0)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedraw2(TYPE_ADD_GRAPHS, 0)
     End Sub
 
     Sub ShowAllChannels()
@@ -86,7 +86,7 @@ Friend Class ADDGraphsEditor
             EVaRT_dll_Declarations.ADDGraphs_AddADDChannelToCurrentPage(mType, strDName, strCName)
         Next
         RefreshMe()
-        EVaRT_dll_Declarations.MainDisplay_RequestRedraw2(15, 0)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedraw2(TYPE_ADD_GRAPHS, 0)
     End Sub
 
     Sub RefreshMe()

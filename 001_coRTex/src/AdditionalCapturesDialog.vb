@@ -138,7 +138,7 @@ Friend Class AdditionalCapturesDialog
             Orion_AdditionalCapture_SetOffset3d(p, iCapture * OffsetX, iCapture * OffsetY, iCapture * OffsetZ)
         Next
         RefreshMe()
-        MainDisplay_RequestRedraw2(3, 0)
+        MainDisplay_RequestRedraw2(TYPE_3D, 0)
     End Sub
 
     Private Sub btnAutoShade_Click(sender As Object, e As EventArgs) Handles btnAutoShade.Click
@@ -170,7 +170,7 @@ Friend Class AdditionalCapturesDialog
             Orion_AdditionalCapture_SetShadeColor(p, r, g, b)
         Next
         RefreshMe()
-        MainDisplay_RequestRedraw2(3, 0)
+        MainDisplay_RequestRedraw2(TYPE_3D, 0)
 
     End Sub
 

@@ -658,7 +658,7 @@ Friend Class CalWiz
         CalibSettings.RefreshMe()
 
         ' Refresh the main graphics window, to display the correct markers.
-        MainDisplay_RequestRedrawType(2)
+        MainDisplay_RequestRedrawType(TYPE_2D)
 
     End Sub
 

@@ -518,7 +518,7 @@ Friend Class CalibSettings
         fCaptureVolume(5) = CSng(txtVolumeZMax.Text)
 
         EVaRT_dll_Declarations.Calibration_SetSpaceBounds(fCaptureVolume)
-        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(3)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedrawType(TYPE_3D)
     End Sub
 
     Private Sub DataGridViewCamera_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridViewCamera.EditingControlShowing

@@ -279,7 +279,7 @@ Friend Class CamerasControl
 
         Midas_SetThreshold(CInt(m_ThreshUpDown.Value))
         ' Redraws the main display so the 2D view reflects the new value.
-        MainDisplay_RequestRedrawType(2)
+        MainDisplay_RequestRedrawType(TYPE_2D)
 
     End Sub
 
@@ -290,7 +290,7 @@ Friend Class CamerasControl
         End If
 
         Eagle_SetBrightness(CInt(m_BrightUpDown.Value))
-        MainDisplay_RequestRedrawType(2)
+        MainDisplay_RequestRedrawType(TYPE_2D)
 
     End Sub
 
@@ -301,7 +301,7 @@ Friend Class CamerasControl
         End If
 
         Cameras_SetCentMinLines(CInt(m_MinLinesUpDown.Value), 2)
-        MainDisplay_RequestRedrawType(2)
+        MainDisplay_RequestRedrawType(TYPE_2D)
     End Sub
 
     Private Sub MaxLinesChanged(sender As Object, e As EventArgs) Handles m_MaxLinesUpDown.ValueChanged
@@ -312,7 +312,7 @@ Friend Class CamerasControl
         End If
 
         Cameras_SetCentMaxLines(CInt(m_MaxLinesUpDown.Value), 2)
-        MainDisplay_RequestRedrawType(2)
+        MainDisplay_RequestRedrawType(TYPE_2D)
     End Sub
 
     Private Sub ShowOn2DDisplay_CB_MouseClick(sender As Object, e As MouseEventArgs) Handles ShowOn2DDisplay_CB.MouseClick

@@ -162,7 +162,7 @@ Friend Class CreateTemplatePopup
 
     Private Sub ShowAllLinks(ByVal bShow As Boolean)
         EVaRT_dll_Declarations.Model_SelectAllLinks(CheckBoxShowLinks.Checked)
-        EVaRT_dll_Declarations.MainDisplay_RequestRedraw2(3, 7)
+        EVaRT_dll_Declarations.MainDisplay_RequestRedraw2(TYPE_3D, 7)
     End Sub
 
 

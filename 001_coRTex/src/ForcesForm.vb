@@ -165,8 +165,8 @@ Friend Class ForcesForm
 
         ForcePlates_SetAutozero(ZeroForcesCombo.SelectedIndex)
         RefreshMe()
-        MainDisplay_RequestRedrawType(3)
-        MainDisplay_RequestRedrawType(8) 'need to redraw fixed (in 3D view)
+        MainDisplay_RequestRedrawType(TYPE_3D)
+        MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS) 'need to redraw fixed (in 3D view)
 
     End Sub
 
@@ -177,8 +177,8 @@ Friend Class ForcesForm
         If (ForcePlates_GetAutozero() = 2) Then 'Only applicable if GetAutoZero is MANUAL
             ForcePlates_StoreForcePlateOffsets(e.RowIndex)
             RefreshMe()
-            MainDisplay_RequestRedrawType(3)
-            MainDisplay_RequestRedrawType(8) 'need to redraw fixed (in 3D view)
+            MainDisplay_RequestRedrawType(TYPE_3D)
+            MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS) 'need to redraw fixed (in 3D view)
         End If
     End Sub
 
@@ -191,8 +191,8 @@ Friend Class ForcesForm
             ForcePlates_AutozeroMultipleFrames(CSng(txtZeroTime.Value))
         End If
         RefreshMe()
-        MainDisplay_RequestRedrawType(3)
-        MainDisplay_RequestRedrawType(8) 'need to redraw fixed (in 3D view)
+        MainDisplay_RequestRedrawType(TYPE_3D)
+        MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS) 'need to redraw fixed (in 3D view)
     End Sub
 
     Protected Overrides Sub WriteExtras(ByVal writer As ConfigFileWriter)

@@ -83,7 +83,7 @@ Class GraphProperties
                 CompileScript(sScriptFile)
 
                 If iPage = UserGraphs_GetPageIndex() Then
-                    MainDisplay_RequestRedrawType(8)
+                    MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS)
                 End If
             End If
         Next
@@ -226,7 +226,7 @@ Class GraphProperties
             TreeView1.SelectedNode = TreeView1.Nodes(m_iSelectedPage)
         End If
 
-        MainDisplay_RequestRedrawType(8) ' screens.Graphics
+        MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS) ' screens.Graphics
     End Sub
 
     ''' <summary>
@@ -316,7 +316,7 @@ Class GraphProperties
             m_ActiveGraphNode.Expand()
         End If
 
-        MainDisplay_RequestRedrawType(8)
+        MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS)
     End Sub
 
     ''' <summary>
@@ -616,7 +616,7 @@ Class GraphProperties
             e.Cancel = True
         End If
 
-        MainDisplay_RequestRedrawType(8)
+        MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS)
     End Sub
 
     Private Sub CalcNormalRange_Button_Click(sender As Object, e As EventArgs)

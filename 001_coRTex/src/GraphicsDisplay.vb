@@ -506,25 +506,25 @@ Friend Class GraphicsDisplay
                     TwoDDisplay_DrawFrame(iMarkerSet, 1)
 
                 Case TYPE_3D
-                    MainDisplay_RequestRedrawType(3)
+                    MainDisplay_RequestRedrawType(TYPE_3D)
 
                 Case TYPE_XYZ_GRAPHS
-                    MainDisplay_RequestRedrawType(4)
+                    MainDisplay_RequestRedrawType(TYPE_XYZ_GRAPHS)
 
                 Case TYPE_ANALYSIS_GRAPHS
-                    MainDisplay_RequestRedrawType(10)
+                    MainDisplay_RequestRedrawType(TYPE_ANALYSIS_GRAPHS)
 
                 Case TYPE_ANALOG
-                    MainDisplay_RequestRedrawType(5)
+                    MainDisplay_RequestRedrawType(TYPE_ANALOG)
 
                 Case TYPE_ADD_GRAPHS
-                    MainDisplay_RequestRedrawType(15)
+                    MainDisplay_RequestRedrawType(TYPE_ADD_GRAPHS)
 
                 Case TYPE_KINETICS_GRAPHS
-                    MainDisplay_RequestRedrawType(9)
+                    MainDisplay_RequestRedrawType(TYPE_KINETICS_GRAPHS)
 
                 Case TYPE_PRESENTATION_GRAPHS
-                    MainDisplay_RequestRedraw2(8, 6)
+                    MainDisplay_RequestRedraw2(TYPE_PRESENTATION_GRAPHS, 6)
 
             End Select
 

@@ -847,7 +847,7 @@ Friend Class JointEditorForm
 
             StiffnessDisclaimer(iAxis)
 			
-			MainDisplay_RequestRedrawType(3)
+			MainDisplay_RequestRedrawType(TYPE_3D)
         Catch e As Exception
             MessageBox.Show("HighlightCurrentAxisPanel exception = " & e.ToString)
 		End Try

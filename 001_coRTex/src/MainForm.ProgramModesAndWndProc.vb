@@ -794,7 +794,7 @@ Partial Friend Class MainForm
                 Case WM_USERGRAPHS_CHANGED      ' Function: graph properties changed
                     If (g_GraphProperties.Visible) Then g_GraphProperties.GraphPageChanged()
                     If (AnalogPopup.Visible) Then AnalogPopup.RefreshMe()
-                    MainDisplay_RequestRedrawType(8)
+                    MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS)
 
                 Case WM_RUN_SCRIPT_NOW ' Function: run the script requested by the sky interaction
                     Dim sbScript As New StringBuilder(MAX_PATH)
