@@ -97,17 +97,17 @@ Partial Friend Class KiteControl
         ' used. If there are none, -1 is set and the saved name is cleared.
         Dim iLastMarkerSet As Integer = -1
         If (m_LastMMS IsNot Nothing) Then
-            iLastMarkerSet = Orion_FindMarkerSetIndexByName(CAP_CURRENT, m_LastMMS)
+            iLastMarkerSet = Orion_FindMarkerSetIndexByName(CONTEXT_THIS, m_LastMMS)
         End If
-        If (iLastMarkerSet = -1 AndAlso Orion_GetNumberOfMarkerSets(CAP_CURRENT) > 0) Then
+        If (iLastMarkerSet = -1 AndAlso Orion_GetNumberOfMarkerSets(CONTEXT_THIS) > 0) Then
             iLastMarkerSet = 0
         End If
-        Orion_SetMainMarkerSet(CAP_CURRENT, iLastMarkerSet)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iLastMarkerSet)
         If (iLastMarkerSet <> -1) Then
             ' The name is read back from the chosen set, so m_LastMMS always names a set that
             ' exists, or is Nothing.
             Dim str As New StringBuilder(256)
-            Orion_GetMarkerSetName(CAP_CURRENT, iLastMarkerSet, str)
+            Orion_GetMarkerSetName(CONTEXT_THIS, iLastMarkerSet, str)
             m_LastMMS = str.ToString
         Else
             m_LastMMS = Nothing
@@ -348,10 +348,10 @@ Partial Friend Class KiteControl
             End If
         Next
 
-        For iIndex As Integer = 0 To (Orion_GetNumberOfMarkerSets(CAP_CURRENT) - 1) Step 1
-            Dim iMainMarkerSetIndex As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        For iIndex As Integer = 0 To (Orion_GetNumberOfMarkerSets(CONTEXT_THIS) - 1) Step 1
+            Dim iMainMarkerSetIndex As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
             Dim str As New StringBuilder(256)
-            Orion_GetMarkerSetName(CAP_CURRENT, iIndex, str)
+            Orion_GetMarkerSetName(CONTEXT_THIS, iIndex, str)
             ' Diagnostics are matched by marker-set name. A set with no matching diagnostic is
             ' skipped. Every set except the main one shows FAIL.
             Dim aDiag As LiveStreamDiagnostic = FindObjectDiagnostic(str.ToString())
@@ -415,10 +415,10 @@ Partial Friend Class KiteControl
 
     Private Sub MarkerSetDiagnostic_SelectStudio(ByVal Sender As LiveStreamDiagnostic, ByVal Args As LiveStreamDiagnostic.EventArgs)
         Dim iIndex As Integer = CInt(Args.CallbackData)
-        Orion_SetMainMarkerSet(CAP_CURRENT, iIndex)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iIndex)
         If (iIndex <> -1) Then
             Dim str As New StringBuilder(256)
-            Orion_GetMarkerSetName(CAP_CURRENT, iIndex, str)
+            Orion_GetMarkerSetName(CONTEXT_THIS, iIndex, str)
             m_LastMMS = str.ToString
         Else
             m_LastMMS = Nothing
@@ -448,7 +448,7 @@ Partial Friend Class KiteControl
 
     Private Sub KiteDiagnostic_CalibrationStart(ByVal Sender As LiveStreamDiagnostic, ByVal Args As LiveStreamDiagnostic.EventArgs)
         Dim iKite As Integer = CInt(Sender.CallbackData)
-        Dim iMarkerset As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim iMarkerset As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         KiteCal_Wizard.LoadOrPop(iKite, iMarkerset, Sender, Nothing)
     End Sub
 

@@ -256,13 +256,13 @@ Partial Friend Class KiteTrak
             EVaRT_dll_Declarations.Project_GetUnits(s)
             SystemUnits_Label.Text = s.ToString
             ' -----------------------------------------------       Get which markerset is for Camera
-            Dim idmarkerset As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT)
+            Dim idmarkerset As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS)
             ' -1 means no main marker set is chosen.
             If (idmarkerset = -1) Then
                 m_lblCameraNumber.Text = "<NONE SELECTED>"
             Else
                 Dim sbMarkerSetName = New StringBuilder(256)
-                EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, idmarkerset, sbMarkerSetName)
+                EVaRT_dll_Declarations.Orion_GetMarkerSetName(CONTEXT_THIS, idmarkerset, sbMarkerSetName)
                 m_lblCameraNumber.Text = sbMarkerSetName.ToString
 
             End If

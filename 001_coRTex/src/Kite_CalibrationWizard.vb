@@ -66,7 +66,7 @@ End Sub
 Public Overrides Sub LoadOrPop(Optional ParentWindow As System.Windows.Forms.Form = Nothing)
     m_KiteCamera = GetSelectedCamera()
     m_Diagnostic = Nothing
-    m_CeilingMS = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+    m_CeilingMS = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
     Kite_SetCurrentKiteCameraCal(m_KiteCamera)
     KiteCal_GetDefaultOffset(m_CachedDefaultOffset)
     KiteCal_GetBaseOffset(m_CachedBaseOffset)

@@ -205,7 +205,7 @@ Partial Class LiveStreamControl
                 m_ObjectsPanel.Controls.Remove(ctl)
             Next
 
-            Orion_RemoveAllMarkerSets(CAP_CURRENT)
+            Orion_RemoveAllMarkerSets(CONTEXT_THIS)
             ' now add all the marker sets
             For Each file As String In MarsFiles
                 If Orion_AddMarkerSet(CAP_LIVE, file) <> 0 Then

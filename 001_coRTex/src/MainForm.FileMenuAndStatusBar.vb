@@ -230,7 +230,7 @@ Partial Friend Class MainForm
     Private Sub ToolStripMenuItem_File_DropDownOpening(sender As Object, e As EventArgs) Handles FileToolStripMenuItem.DropDownOpening
         ' A negative ID means there is no main marker set. All four marker set items are then
         ' disabled and their labels get no name.
-        Dim mainIDToSave As Integer = Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim mainIDToSave As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         Dim bMainMarkerSetExists As Boolean = (mainIDToSave >= 0)
         Dim bIsLiveOrPlaying As Boolean = IsRealTime() Or ctlPostProcessDashBoard.IsPlaying()
         mnuSaveMarkerSet.Enabled = bMainMarkerSetExists
@@ -244,7 +244,7 @@ Partial Friend Class MainForm
         If bMainMarkerSetExists Then
             ' This reserves 256 characters for the marker set name.
             Dim sb As New StringBuilder(256)
-            Call Orion_GetMarkerSetName(CAP_CURRENT, mainIDToSave, sb)
+            Call Orion_GetMarkerSetName(CONTEXT_THIS, mainIDToSave, sb)
             ' Wraps the name in quotes so the menu reads, for example, Save Marker Set "Body".
             sMarkerSetName = """" & sb.ToString + """"
         End If

@@ -177,10 +177,10 @@ Partial Friend Class MainForm
             Dim pt As Point = GraphicsControl.GetPaneByIndex(0).PointToClient(Cursor.Position)
             Dim iOverheadMarkerSet As Integer = EVart_dll_Declarations.Orion_PickNearestMarkerSet(-1, pt.X, pt.Y)
             If iOverheadMarkerSet >= 0 Then
-                Dim iOldMainMS As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+                Dim iOldMainMS As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
                 ' The event is raised only when the main marker set actually changes.
                 If iOldMainMS <> iOverheadMarkerSet Then
-                    EVart_dll_Declarations.Orion_SetMainMarkerSet(CAP_CURRENT, iOverheadMarkerSet)
+                    EVart_dll_Declarations.Orion_SetMainMarkerSet(CONTEXT_THIS, iOverheadMarkerSet)
                     coRTex.Events.RaiseOnMainMarkerSetChanged()
                 End If
             End If
@@ -748,7 +748,7 @@ Partial Friend Class MainForm
         Dim res As DialogResult = m_OpenFileDialog.ShowDialog()
         If res = DialogResult.OK Then
             Dim CalibrationFilename As String = m_OpenFileDialog.FileName
-            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
             Dim GID As Integer = EVart_dll_Declarations.MarkerSet_GetAssignedGloveID(MainMSIndex)
             ' -1 means the main marker set has no glove assigned. Nothing is loaded in that case.
             If GID = -1 Then
@@ -771,7 +771,7 @@ Partial Friend Class MainForm
         If m_ExportGloveConfig.bExport Then
             Dim filename As StringBuilder = New StringBuilder()
             filename.Insert(0, m_ExportGloveConfig.szFilename)
-            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+            Dim MainMSIndex As Integer = EVart_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
             Dim GID As Integer = EVart_dll_Declarations.MarkerSet_GetAssignedGloveID(MainMSIndex)
             ' -1 means no glove is assigned, and nothing is saved.
             If GID = -1 Then

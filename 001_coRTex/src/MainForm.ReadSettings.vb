@@ -43,7 +43,7 @@ Partial Friend Class MainForm
 
     Public Sub UpdateMarkerSetPropertiesLabel()
         Dim iSelectedSet As Integer
-        iSelectedSet = Orion_GetMainMarkerSet(CAP_CURRENT, 0)  'ask engine
+        iSelectedSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)  'ask engine
         ' -1 from the engine means no main marker set, so the unnamed label is shown.
         If (iSelectedSet = -1) Then
             lblTitle_SelectedMarkerSet.Text = My.Resources.strUnnamedMarkers

@@ -462,7 +462,7 @@ Partial Class MainForm
             End If
 
             Dim iMS As Integer
-            iMS = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+            iMS = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
             ' Both a non-negative main marker set index and a set main marker set are required.
             If (iMS < 0) Or Not EVaRT_dll_Declarations.MMS_IsSet() Then
@@ -499,7 +499,7 @@ Partial Class MainForm
     End Sub
     Private Sub ToolStripMenuItem_File_ExportSkeletonmodFile_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_File_ExportSkeletonmodFile.Click
         Dim iIndex As Integer
-        iIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        iIndex = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         ' -1 from Orion_GetMainMarkerSet means no main marker set.
         If iIndex = -1 Then

@@ -272,7 +272,7 @@ Friend Class MainMarkerSetDef
         Get
 
             'Define where the file will be saved
-            Dim id As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+            Dim id As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
             ' -1 means there is no main marker set, so the grid shows an empty file.
             If (id = -1) Then Return ""
@@ -282,7 +282,7 @@ Friend Class MainMarkerSetDef
             Dim buff As StringBuilder = New StringBuilder(260)
 
             ' The full path is copied out before the same buffer receives the path-symbol form.
-            EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(CAP_CURRENT, id, buff)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(CONTEXT_THIS, id, buff)
             Dim mscFullFilename = buff.ToString
 
             'TURN IT INTO A RELATIVE FILENAME

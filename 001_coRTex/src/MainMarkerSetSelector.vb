@@ -36,14 +36,14 @@ Partial Friend Class MainMarkerSetSelector
         ' the number of loaded sets (3 sets exit at 3). If no call returns 0, it ends at 72.
         For iMarkerSet = 0 To 71
             If m_bShowNames Then
-                iResult = Orion_GetMarkerSetName(CAP_CURRENT, iMarkerSet, MarkerSetName)
+                iResult = Orion_GetMarkerSetName(CONTEXT_THIS, iMarkerSet, MarkerSetName)
             Else
-                iResult = Orion_GetMarkerSetFileName(CAP_CURRENT, iMarkerSet, MarkerSetName)
+                iResult = Orion_GetMarkerSetFileName(CONTEXT_THIS, iMarkerSet, MarkerSetName)
             End If
             If iResult = 0 Then
                 Exit For
             End If
-            If Orion_MarkerSetIsEdited(CAP_CURRENT, iMarkerSet) <> 0 Then
+            If Orion_MarkerSetIsEdited(CONTEXT_THIS, iMarkerSet) <> 0 Then
                 MarkerSetName.Append("*")
             End If
             If MarkerSet_GetVisible(iMarkerSet) = 0 Then
@@ -53,7 +53,7 @@ Partial Friend Class MainMarkerSetSelector
         Next
         ' Set while m_bRefreshing is True, so MarkerSetTabs_Click does not write the same index
         ' back to Orion.
-        MarkerSetTabs.SelectedIndex = Orion_GetMainMarkerSet(CAP_CURRENT, 1)
+        MarkerSetTabs.SelectedIndex = Orion_GetMainMarkerSet(CONTEXT_THIS, 1)
         If MarkerSetTabs.TabCount > 0 Then
             MarkerSetTabs.Visible = True
         End If
@@ -92,11 +92,11 @@ Partial Friend Class MainMarkerSetSelector
             iResult = 0
 
             If m_bShowNames Then
-                iResult = Orion_GetMarkerSetName(CAP_CURRENT, iMarkerSet, MarkerSetName)
+                iResult = Orion_GetMarkerSetName(CONTEXT_THIS, iMarkerSet, MarkerSetName)
             Else
-                iResult = Orion_GetMarkerSetFileName(CAP_CURRENT, iMarkerSet, MarkerSetName)
+                iResult = Orion_GetMarkerSetFileName(CONTEXT_THIS, iMarkerSet, MarkerSetName)
             End If
-            If Orion_MarkerSetIsEdited(CAP_CURRENT, iMarkerSet) <> 0 Then
+            If Orion_MarkerSetIsEdited(CONTEXT_THIS, iMarkerSet) <> 0 Then
                 MarkerSetName.Append("*")
             End If
             If MarkerSet_GetVisible(iMarkerSet) = 0 Then
@@ -124,7 +124,7 @@ Partial Friend Class MainMarkerSetSelector
     Public Sub RefreshSelection()
         Dim iMainMarkerSet As Integer
         m_bRefreshing = True
-        iMainMarkerSet = Orion_GetMainMarkerSet(CAP_CURRENT, 1)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 1)
         ' Only assigns when the index differs. The m_bRefreshing guard stops the handler from
         ' raising MainMarkerSetChanged again, which would call back into this method.
         If (iMainMarkerSet <> MarkerSetTabs.SelectedIndex) Then
@@ -146,7 +146,7 @@ Partial Friend Class MainMarkerSetSelector
         If m_bRefreshing Then
             Return
         End If
-        Orion_SetMainMarkerSet(CAP_CURRENT, MarkerSetTabs.SelectedIndex)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, MarkerSetTabs.SelectedIndex)
         coRTex.Events.RaiseOnMainMarkerSetChanged()
 
     End Sub
@@ -196,7 +196,7 @@ Partial Friend Class MainMarkerSetSelector
         If iMarkerSet <= 0 Then
             Return
         End If
-        Orion_MoveMarkerSet(CAP_CURRENT, iMarkerSet, -1)
+        Orion_MoveMarkerSet(CONTEXT_THIS, iMarkerSet, -1)
         ' Raising CaptureChanged runs RefreshMe, which rebuilds the tabs in the new order.
         coRTex.Events.RaiseOnCaptureChanged()
     End Sub
@@ -213,7 +213,7 @@ Partial Friend Class MainMarkerSetSelector
         If iMarkerSet < 0 OrElse iMarkerSet >= MarkerSetTabs.TabCount - 1 Then
             Return
         End If
-        Orion_MoveMarkerSet(CAP_CURRENT, iMarkerSet, 1)
+        Orion_MoveMarkerSet(CONTEXT_THIS, iMarkerSet, 1)
         coRTex.Events.RaiseOnCaptureChanged()
     End Sub
 #End Region
@@ -232,15 +232,15 @@ Partial Friend Class MainMarkerSetSelector
         Dim iCurrentMarkerSet As Integer
         Dim iNumberOfMarkerSets As Integer
         Dim iMarkerSet As Integer
-        iCurrentMarkerSet = Orion_GetMainMarkerSet(CAP_CURRENT, 1)
-        iNumberOfMarkerSets = Orion_GetNumberOfMarkerSets(CAP_CURRENT)
+        iCurrentMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 1)
+        iNumberOfMarkerSets = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
         ' The count comes from Orion, not from the tabs. Each set is made main in turn, and the
         ' original main set is restored afterwards without raising MainMarkerSetChanged.
         For iMarkerSet = 0 To iNumberOfMarkerSets - 1
-            Orion_SetMainMarkerSet(CAP_CURRENT, iMarkerSet)
+            Orion_SetMainMarkerSet(CONTEXT_THIS, iMarkerSet)
             MarkerSet_SetVisible(iMarkerSet, CInt(bVisible))
         Next
-        Orion_SetMainMarkerSet(CAP_CURRENT, iCurrentMarkerSet)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iCurrentMarkerSet)
     End Sub
 
 

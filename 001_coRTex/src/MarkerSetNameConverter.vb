@@ -18,10 +18,10 @@ Friend Class MarkerSetNameConverter
         m_List.Add("<" & My.Resources.strNONECAPS & ">")
 
         ' Add the marker set names to the list
-        Dim n As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_CURRENT)
+        Dim n As Integer = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
         For i As Integer = 0 To n - 1
             Dim currentName As New System.Text.StringBuilder(256)
-            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, i, currentName)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CONTEXT_THIS, i, currentName)
             m_List.Add(currentName.ToString)
         Next
         m_defaultItem = m_List.Item(0)

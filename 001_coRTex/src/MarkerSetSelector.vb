@@ -20,12 +20,12 @@ Friend Class MarkerSetSelector
         MyBase.ResetUIToDefaults()
 
         ' A result of -1 is treated as no main set, and the list is then filled without a name.
-        Dim mainSet As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CAP_CURRENT, 0)
+        Dim mainSet As Integer = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         If mainSet <> -1 Then
 
             Dim MainMarkerSetName As New Text.StringBuilder(256)
-            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CAP_CURRENT, mainSet, MainMarkerSetName)
+            EVaRT_dll_Declarations.Orion_GetMarkerSetName(CONTEXT_THIS, mainSet, MainMarkerSetName)
             RepopulateMarkerSetList(cboMarkerSet, MainMarkerSetName.ToString())
 
         Else

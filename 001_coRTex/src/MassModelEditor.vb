@@ -444,7 +444,7 @@ Friend Class MassModelEditor
         If Me.Visible Then
             ' A result other than -1 means a main marker set exists. Only then is creating a
             ' missing model offered.
-            If Orion_GetMainMarkerSet(CAP_CURRENT, 0) <> -1 Then
+            If Orion_GetMainMarkerSet(CONTEXT_THIS, 0) <> -1 Then
                 If Kinetics_HaveModel() = 0 Then ' (but we have a markerset)
                     If MsgBox("Your MarkerSet doesn't have a mass model." & Chr(13) & "Create one now?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                         Call Kinetics_CreateModelDefinition()
