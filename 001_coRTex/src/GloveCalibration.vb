@@ -224,7 +224,7 @@ Friend Class GloveCalibration
                 Dim mkset As Integer = MocapDevices_GetMarkersetAssignedToDevice(CurrentGlove.GetID(), False)
 
                 'Save the actual markersets - NO RE_ORDERING will occur
-                If Not (mkset < 0) Then MarkerSetTools.SaveMarkerSet(-1, mkset)
+                If Not (mkset < 0) Then MarkerSetTools.SaveMarkerSet(CONTEXT_THIS, mkset)
             End If
         End If
         ' Reset here so that hiding and reopening the form does not prompt again for the same

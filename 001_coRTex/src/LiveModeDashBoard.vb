@@ -631,7 +631,7 @@ Friend Class LiveModeDashBoard
         ' sets saved here instead of refused.
         For mSet = 0 To Orion_GetNumberOfMarkerSets(CAP_LIVE) - 1
             If Orion_MarkerSetIsEdited(CAP_LIVE, mSet) <> 0 Then
-                SaveMarkerSet(-1, mSet)
+                SaveMarkerSet(CONTEXT_THIS, mSet)
             End If
         Next
         Return True

@@ -34,12 +34,12 @@ Friend Class NewMarkerSetDialog
             Return
         End If
 
-        Dim numSets As Integer = Orion_GetNumberOfMarkerSets(-1)
+        Dim numSets As Integer = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
         ' Option Compare Text makes this comparison case-insensitive, so "Foo" and "foo" count as
         ' duplicates.
         For i As Integer = 0 To numSets - 1
             Dim sb As New StringBuilder(256) ' to pass as [out] arg
-            Orion_GetMarkerSetName(-1, i, sb)
+            Orion_GetMarkerSetName(CONTEXT_THIS, i, sb)
             If sb.ToString = Me.m_txtName.Text Then
                 MsgBox(My.Resources.strAMarkerSetwiththisnameisalreadyloaded)
                 Return

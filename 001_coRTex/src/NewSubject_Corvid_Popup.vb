@@ -18,13 +18,13 @@ Friend Class NewSubject_Corvid_Popup
 
         ' A result of -1 means there is no main marker set, and the name box then keeps its old
         ' text.
-        m_iMarkerSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(-1, 1)
+        m_iMarkerSet = EVaRT_dll_Declarations.Orion_GetMainMarkerSet(CONTEXT_THIS, 1)
         If m_iMarkerSet = -1 Then
             Return
         End If
 
         Dim szName = New System.Text.StringBuilder(256)
-        EVaRT_dll_Declarations.Orion_GetMarkerSetName(-1, m_iMarkerSet, szName)
+        EVaRT_dll_Declarations.Orion_GetMarkerSetName(CONTEXT_THIS, m_iMarkerSet, szName)
         Name_Text.SetText(szName.ToString())
     End Sub
 
@@ -81,7 +81,7 @@ Friend Class NewSubject_Corvid_Popup
                     Exit Sub
                 End If
             End If
-            EVaRT_dll_Declarations.Orion_SaveMarkerSet(-1, m_iMarkerSet, szFilename.ToString())
+            EVaRT_dll_Declarations.Orion_SaveMarkerSet(CONTEXT_THIS, m_iMarkerSet, szFilename.ToString())
 
             Visible = False
         End If

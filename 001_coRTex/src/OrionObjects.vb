@@ -277,13 +277,13 @@ Friend Class OrionObjects
         Dim ret As Integer
 
         n = MarkerSet_Max()
-        iMainFileName = Orion_GetMainMarkerSet(-1, 0)
+        iMainFileName = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         'Do not respond to check changes made while refreshing
         RemoveHandler CheckedList_LocalObjects.ItemCheck, AddressOf CheckedList_LocalObjects_ItemCheck
 
         For i = 0 To n - 1
-            ret = Orion_GetMarkerSetFileName(-1, i, mf_path)
+            ret = Orion_GetMarkerSetFileName(CONTEXT_THIS, i, mf_path)
             ' A return of 0 ends the scan, so no later index is checked.
             If (ret = 0) Then Exit For
 
@@ -399,7 +399,7 @@ Friend Class OrionObjects
             If iFile <> -1 Then
                 Const sMsgbox As String = "This MarkerSet has been edited. Would you like to save the changes before copying the file?" & vbCrLf & "If not, your changes will not be reflected in the copied version."
 
-                Dim siResponse As DialogResult = MarkerSetTools.QuerySaveMarkerSet(-1, iFile, sMsgbox)
+                Dim siResponse As DialogResult = MarkerSetTools.QuerySaveMarkerSet(CONTEXT_THIS, iFile, sMsgbox)
 
                 If siResponse = Windows.Forms.DialogResult.Cancel Then Continue For
 
@@ -702,7 +702,7 @@ Friend Class OrionObjects
             UpdateForItemChecked = CheckState.Checked
 
             'Add it to the tree
-            Dim ret As Integer = Orion_AddMarkerSet(-1, sMarkerSetPath)
+            Dim ret As Integer = Orion_AddMarkerSet(CONTEXT_THIS, sMarkerSetPath)
             ' A failed load leaves the item unchecked.
             If ret < 0 Then
                 MsgBox("MarkerSet could not be loaded.")
@@ -715,7 +715,7 @@ Friend Class OrionObjects
             If g_ProgramMode = POSTPROCESSMODE Then
                 Dim sMsg As String
                 Dim mbResult As MsgBoxResult = MsgBoxResult.Ok
-                iMarkerSet = Orion_FindMarkerSetIndexByFileName(-4, sMarkerSetPath)
+                iMarkerSet = Orion_FindMarkerSetIndexByFileName(CAP_POST, sMarkerSetPath)
 
                 ' Confirmation is asked only in post-processing mode, and only when identified
                 ' data exists for the set.
@@ -849,7 +849,7 @@ Friend Class OrionObjects
             sObject = GetLocalObjectFile(strName)
 
             'Add it to the tree
-            Dim ret As Integer = Orion_AddMarkerSet(-1, sObject)
+            Dim ret As Integer = Orion_AddMarkerSet(CONTEXT_THIS, sObject)
             If (ret < 0) Then
                 MsgBox("MarkerSet could not be loaded.")
             End If
@@ -880,7 +880,7 @@ Friend Class OrionObjects
             sObject = GetLocalObjectFile(strName)
 
             'Save it
-            Dim ret As Integer = Orion_SaveMarkerSet(-1, MarkerSetTools.GetMarkerSetIndex(sObject), sObject)
+            Dim ret As Integer = Orion_SaveMarkerSet(CONTEXT_THIS, MarkerSetTools.GetMarkerSetIndex(sObject), sObject)
             If (ret < 0) Then
                 MsgBox("MarkerSet could not be saved.")
             End If

@@ -40,7 +40,7 @@ Class PackageManifest
         m_CaptureFiles.Clear()
 
         Dim Buffer As New Text.StringBuilder(260)
-        Orion_GetCaptureFilename(-4, Buffer)
+        Orion_GetCaptureFilename(CAP_POST, Buffer)
 
         Dim MyCapture As New CaptureManifest
         MyCapture.ReadFromDLLPost()

@@ -289,11 +289,11 @@ Module PostProcessTools
 			If PostUndo_GetNumberAvailable() = 0 Then Exit Sub
 			' The main marker set handle is captured before undoing, so the change event is raised
 			' only when the undo actually swapped the main set.
-			Dim iOldMainMarkerSetHandle As Integer = Orion_GetMainMarkerSet(-4, 0)
+			Dim iOldMainMarkerSetHandle As Integer = Orion_GetMainMarkerSet(CAP_POST, 0)
 			Post_Undo()
 			PPT_UpdateDisplays()
 			MainForm.ctlPostProcessDashBoard.RefreshMe(False)
-			If Orion_GetMainMarkerSet(-4, 0) <> iOldMainMarkerSetHandle Then Events.RaiseOnMainMarkerSetChanged()
+			If Orion_GetMainMarkerSet(CAP_POST, 0) <> iOldMainMarkerSetHandle Then Events.RaiseOnMainMarkerSetChanged()
 			MainForm.SelectionChanged()
 
 		Catch ex As Exception

@@ -149,7 +149,7 @@ Friend Class PropSegmentEditor
     ''' </summary>
     Private Sub StartGizmo(iTranslateOrRotate As Integer)
         Call HideGizmos()
-        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         If iMarkerSet < 0 Then
             Exit Sub

@@ -60,7 +60,7 @@ Friend Class RayTrakControl
         'Add a new diagnostic
         Dim sMarkerSetName As New StringBuilder(256)
         ' The name is written into this 256-capacity buffer.
-        Orion_GetMarkerSetName(-3, iMarkerSet, sMarkerSetName)
+        Orion_GetMarkerSetName(CAP_LIVE, iMarkerSet, sMarkerSetName)
         Dim NewDiagnostic As LiveStreamDiagnostic = New LiveStreamDiagnostic
         NewDiagnostic.DiagnosticName = sMarkerSetName.ToString()
         NewDiagnostic.ShowButton1 = False
@@ -124,7 +124,7 @@ Friend Class RayTrakControl
         MainForm.GraphicsControl.BindPane(3, -TYPE_3D, Nothing, "")
 
         ' Set new markerset as main markerset
-        Orion_SetMainMarkerSet(-1, CInt(Args.CallbackData))
+        Orion_SetMainMarkerSet(CONTEXT_THIS, CInt(Args.CallbackData))
 
         ' Open the segment editor
         AddHandler NewSubject.FormClosing, AddressOf NewSubjectDone

@@ -21,7 +21,7 @@ Friend Class RetargetPopup
     Private Sub Retarget_CreateFromMODFile_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Retarget_CreateFromMODFile_Btn.Click
         Try
             'Make sure the markerset is set
-            Dim iRet As Integer = Orion_GetMainMarkerSet(-1, 0)
+            Dim iRet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
             ' Both checks always run; a negative return or an unset main marker set stops here,
             ' before any prompt.
             If iRet < 0 Or MMS_IsSet() = False Then

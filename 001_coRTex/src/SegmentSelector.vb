@@ -28,8 +28,8 @@ Friend Class SegmentSelector
     ''' </summary>
     Protected Sub RepopulateSegmentList(ByVal Combo As ComboBox, ByVal iMarkerSet As Integer, ByVal UseFullBody As Boolean, ByVal UseGlobal As Boolean, ByVal UseParent As Boolean, Optional ByVal selectedSegment As String = Nothing)
 
-        Dim iSaveMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
-        Orion_SetMainMarkerSet(-1, iMarkerSet)
+        Dim iSaveMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iMarkerSet)
 
         Dim numSegments As Integer = Skeleton_GetNumberOfSegments()
 
@@ -84,7 +84,7 @@ Friend Class SegmentSelector
             Combo.SelectedIndex = iSelectedIndex
         End If
 
-        Call Orion_SetMainMarkerSet(-1, iSaveMarkerSet)
+        Call Orion_SetMainMarkerSet(CONTEXT_THIS, iSaveMarkerSet)
     End Sub
 
     Private Sub cboSegment_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboSegment.DropDown

@@ -126,7 +126,7 @@ Friend Class ShapehandCalibration
                 ' A negative ID means no marker set is assigned to the device, so there is nothing
                 ' to save.
                 If (devID >= 0) Then
-                    SaveMarkerSet(-1, devID)
+                    SaveMarkerSet(CONTEXT_THIS, devID)
                 End If
             End If
         End If

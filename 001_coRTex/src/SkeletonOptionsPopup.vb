@@ -102,7 +102,7 @@ Friend Class SkeletonOptionsPopup
 
         Try
             ' A negative ID means there is no main marker set.
-            Dim iMarkerSetID As Integer = Orion_GetMainMarkerSet(-4, 0)
+            Dim iMarkerSetID As Integer = Orion_GetMainMarkerSet(CAP_POST, 0)
             If iMarkerSetID < 0 Then
                 MsgBox("Mo MarkerSet to export HTR for", MsgBoxStyle.OkOnly, Nothing)
                 Exit Sub

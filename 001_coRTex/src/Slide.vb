@@ -274,13 +274,13 @@ Friend Class Slide
             'Now export calcium .mod files
             Log.LogMessage("Exporting mod files")
             Log.ChangeIndent(1)
-            Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(-4)
+            Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(CAP_POST)
             For set_num As Integer = 0 To nMarkerSets - 1
                 ' Only calcium marker sets get a mod file, and SKELETON_CORTEXMEASUREMENTS sets
                 ' are excluded even when calcium.
                 If (MarkerSet_IsCalcium(set_num) <> 0 AndAlso MarkerSet_GetSkeletonType(set_num) <> ModelSkeleton.SKELETON_CORTEXMEASUREMENTS) Then
                     Dim mstrFileName As New Text.StringBuilder(MAX_PATH)
-                    Call Orion_GetMarkerSetFileName(-4, set_num, mstrFileName)
+                    Call Orion_GetMarkerSetFileName(CAP_POST, set_num, mstrFileName)
                     ' Saved before the buffer is reused below, so the solver receives the name as
                     ' Orion_GetMarkerSetFileName returned it.
                     Dim markerSetFileName As String = mstrFileName.ToString()

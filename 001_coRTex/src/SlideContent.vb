@@ -72,7 +72,7 @@ Friend Class SlideContent
     ''' </summary>
     Private Sub StoreFiles(maintainUserAdded As Boolean)
         Dim buffer As StringBuilder = New StringBuilder(MAX_PATH)
-        Orion_GetCaptureFilename(-4, buffer)
+        Orion_GetCaptureFilename(CAP_POST, buffer)
         m_CaptureFile = buffer.ToString()
         ' check the file exists and if not then delete them
         If Not File.Exists(m_CaptureFile) Then m_CaptureFile = Nothing
@@ -89,7 +89,7 @@ Friend Class SlideContent
     End Sub
 
     Private Sub StoreSelection()
-        m_selectedMarkerSet = Orion_GetMainMarkerSet(-4, 0)
+        m_selectedMarkerSet = Orion_GetMainMarkerSet(CAP_POST, 0)
 
         ' Selected items are stored as indices, in ascending order.
         m_selectedMarkers.Clear()
@@ -774,7 +774,7 @@ Friend Class SlideContent
     Private Sub LoadSelection()
         ' selection info
         Model_SelectNone()
-        Orion_SetMainMarkerSet(-4, m_selectedMarkerSet)
+        Orion_SetMainMarkerSet(CAP_POST, m_selectedMarkerSet)
 
         For Each iMarker As Integer In m_selectedMarkers
             Marker_SetSelected(iMarker, True)

@@ -410,7 +410,7 @@ Friend NotInheritable Class SplashScreen
 
         Try
             m_bLiveApp = False
-            m_nLiveSessionMarkerSets = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(-3)
+            m_nLiveSessionMarkerSets = EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CAP_LIVE)
 
             ' A count of zero gives an empty array.
             ReDim m_LiveSessionMarkerSets(m_nLiveSessionMarkerSets - 1)
@@ -418,7 +418,7 @@ Friend NotInheritable Class SplashScreen
             Dim I As Integer
             Dim out As New System.Text.StringBuilder(MAX_PATH)
             For I = 0 To m_nLiveSessionMarkerSets - 1
-                EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(-3, I, out)
+                EVaRT_dll_Declarations.Orion_GetMarkerSetFileName(CAP_LIVE, I, out)
                 m_LiveSessionMarkerSets(I) = out.ToString
             Next
             m_LiveModeDirectory = CurDir()
@@ -452,7 +452,7 @@ Friend NotInheritable Class SplashScreen
             m_bPostApp = False
 
             Dim out As New System.Text.StringBuilder(MAX_PATH)
-            EVaRT_dll_Declarations.Orion_GetCaptureFilename(-4, out)
+            EVaRT_dll_Declarations.Orion_GetCaptureFilename(CAP_POST, out)
             m_LastLoadedCapture = out.ToString
 
 

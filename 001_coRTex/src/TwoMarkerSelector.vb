@@ -34,11 +34,11 @@ Friend Class TwoMarkerSelector
 
         ' A result of -1 means there is no main marker set, and the lists are then filled without
         ' a name.
-        Dim nMainMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim nMainMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If nMainMarkerSet <> -1 Then 'No main marker set? (ROM loaded)
             Dim sb As New System.Text.StringBuilder(256)
             ' The set name is written into this 256-character buffer.
-            Orion_GetMarkerSetName(-1, nMainMarkerSet, sb)
+            Orion_GetMarkerSetName(CONTEXT_THIS, nMainMarkerSet, sb)
             Me.RepopulateMarkerSetList(cboMarkerSet1, sb.ToString)
             Me.RepopulateMarkerSetList(cboMarkerSet2, sb.ToString)
         Else

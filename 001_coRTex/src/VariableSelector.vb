@@ -163,11 +163,11 @@ Friend Class VariableSelector
     Protected Sub RepopulateMarkerList(Combo As ComboBox, iMarkerSet As Integer, bIncludeVMs As Boolean, Optional selectedMarker As String = Nothing)
         ' The marker list comes from the global main marker set, so that set is switched for the
         ' duration and restored at the end. Callers must not rely on it changing.
-        Dim originalMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim originalMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
 
         'first repopulate the marker list in the UI according to the selected marker set
         'we must set the global main marker set so that the correct list is returned
-        Orion_SetMainMarkerSet(-1, iMarkerSet)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iMarkerSet)
         Dim nMarkers As Integer = Model_GetNumberOfMarkers()
         Combo.Items.Clear()
 
@@ -215,18 +215,18 @@ Friend Class VariableSelector
         End If
 
         'restore original value
-        Orion_SetMainMarkerSet(-1, originalMarkerSet)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, originalMarkerSet)
     End Sub
 
     Protected Sub RepopulateMarkerSetList(Combo As ComboBox, Optional selectedMarkerSet As String = Nothing)
         Dim selIndex As Integer = -1
         'first repopulate the marker set list in the UI
         Combo.Items.Clear()
-        Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(-1)
+        Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
 
         For iMarkerSet As Integer = 0 To nMarkerSets - 1
             Dim sMarkerSetName As New System.Text.StringBuilder(128)
-            Orion_GetMarkerSetName(-1, iMarkerSet, sMarkerSetName)
+            Orion_GetMarkerSetName(CONTEXT_THIS, iMarkerSet, sMarkerSetName)
             Dim item As New DevComponents.Editors.ComboItem(sMarkerSetName.ToString())
 
             Combo.Items.Add(item)

@@ -121,7 +121,7 @@ Friend Class VerifyEventsControl
 
     Private Function writeMassModelData() As Integer
         Dim CurrentApp As ApplicationControl.Applications = ApplicationControl.GetCurrentApplication()
-        Dim MainMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim MainMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         ' Without a main marker set there is nowhere to write the subject data.
         If (MainMarkerSet = -1) Then
             Return -1
@@ -189,18 +189,18 @@ Friend Class VerifyEventsControl
             Return
         End If
 
-        Dim MainMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim MainMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         ' With no main set, each set is made main in turn, updated, then released; a set that
         ' cannot be made main is left as it is.
         If (MainMarkerSet <> -1) Then
             writeMassModelData()
         Else
-            Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(-1)
+            Dim nMarkerSets As Integer = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
             If (nMarkerSets = -1) Then
                 GlobalScope.SetStatusBarText("No marker set available. Unable to set Mass Model subject info", True)
             Else
                 For iSet As Integer = 0 To nMarkerSets - 1
-                    If (Orion_SetMainMarkerSet(-1, iSet) = 0) Then
+                    If (Orion_SetMainMarkerSet(CONTEXT_THIS, iSet) = 0) Then
                         writeMassModelData()
                         Orion_RemoveMainMarkerSet(iSet)
                     End If
@@ -258,7 +258,7 @@ Friend Class VerifyEventsControl
     Private Function FinishProcessingTrial() As Boolean
         Try
             Dim CaptureName As New Text.StringBuilder(260)
-            Orion_GetCaptureFilename(-4, CaptureName)
+            Orion_GetCaptureFilename(CAP_POST, CaptureName)
 
             Dim ExportScriptName As String = Nothing
             Dim ExportMetaDataFile As String = Nothing

@@ -13,9 +13,9 @@ Friend Class VirtualMarkerSelector
 
         ' Virtual markers are read from the engine's main marker set, so the selected set is made
         ' main here and the saved one is restored at the end.
-        Dim iSaveMarkerSet As Integer = Orion_GetMainMarkerSet(-1, 0)
+        Dim iSaveMarkerSet As Integer = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         Dim iMarkerSet As Integer = GetSelectedMarkerSet()
-        Orion_SetMainMarkerSet(-1, iMarkerSet)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iMarkerSet)
 
         Dim NumVMarkers As Integer = Model_GetNumberOfVMarkers()
         cboMarker.Items.Clear()
@@ -38,7 +38,7 @@ Friend Class VirtualMarkerSelector
             cboMarker.SelectedIndex = iSelectedIndex
         End If
 
-        Orion_SetMainMarkerSet(-1, iSaveMarkerSet)
+        Orion_SetMainMarkerSet(CONTEXT_THIS, iSaveMarkerSet)
 
     End Sub
     Private Sub cboMarker_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMarker.DropDown
