@@ -797,7 +797,7 @@ Partial Public Class swCortex
         Dim FileNameBuff As New System.Text.StringBuilder(MAX_PATH)
 
         ' Trimmed to the length the call reports, as with the other string getters.
-        Length = Orion_GetCaptureFilename(-1, FileNameBuff)
+        Length = Orion_GetCaptureFilename(CAP_CURRENT, FileNameBuff)
         Return Left(FileNameBuff.ToString, Length)
     End Function
 
@@ -926,12 +926,12 @@ Partial Public Class swCortex
 #Region "Markerset inquiry/Modification Functions"
     'DEPRECATED
     Function swCapture_GetNumberOfMarkersets() As Integer
-        Return Orion_GetNumberOfMarkerSets(-1)
+        Return Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
     End Function
 
     'DEPRECATED
     Function swCapture_GetMainMarkersetIndex() As Integer
-        Return Orion_GetMainMarkerSet(-1, 0)
+        Return Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
     End Function
 
     'DEPRECATED
@@ -942,12 +942,12 @@ Partial Public Class swCortex
             Dim iNumMarkerSets As Integer
             Dim m As Integer
 
-            iNumMarkerSets = Orion_GetNumberOfMarkerSets(-1)
+            iNumMarkerSets = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
 
             ' Linear search in markerset order; the first name match wins. Option Compare Text
             ' makes the match case-insensitive.
             For m = 0 To iNumMarkerSets - 1
-                Call Orion_GetMarkerSetName(-1, m, strBuff)
+                Call Orion_GetMarkerSetName(CONTEXT_THIS, m, strBuff)
                 If (strBuff.ToString = strMarkerSetName) Then
                     Return m
                 End If
@@ -960,10 +960,10 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCapture_GetMarkersetName(ByVal iIndex As Integer) As String
         If (InvalidUserInput(iIndex, _
-                             Orion_GetNumberOfMarkerSets(-1), _
+                             Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swCapture_SetMainMarkerset") = False) Then
             Dim strBuff As New System.Text.StringBuilder(260)
-            Call Orion_GetMarkerSetName(-1, iIndex, strBuff)
+            Call Orion_GetMarkerSetName(CONTEXT_THIS, iIndex, strBuff)
             Return strBuff.ToString
         End If
         ' A bad index returns the text "-1", not a markerset name.
@@ -973,7 +973,7 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCapture_SetMarkersetName(ByVal iIndex As Integer, ByVal strName As String) As Integer
         If (InvalidUserInput(iIndex, _
-                             Orion_GetNumberOfMarkerSets(-1), _
+                             Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swCapture_SetMainMarkerset") = False) Then
             Return Orion_SetMarkerSetName(-1, iIndex, strName)
         End If
@@ -984,9 +984,9 @@ Partial Public Class swCortex
     Public Sub swCapture_SetMainMarkerset(ByVal iIndex As Integer, _
                                           ByVal bUpdateUI As Boolean)
         If (InvalidUserInput(iIndex, _
-                             Orion_GetNumberOfMarkerSets(-1), _
+                             Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swCapture_SetMainMarkerset") = False) Then
-            Call Orion_SetMainMarkerSet(-1, iIndex)
+            Call Orion_SetMainMarkerSet(CONTEXT_THIS, iIndex)
             ' UI change is optional.
             ' This reduces the frequency of UI update events. 
             ' Especially when changing
@@ -999,7 +999,7 @@ Partial Public Class swCortex
     Public Function swCapture_AddMarkerSet(ByVal strFilename As String) As Integer
         If isString(strFilename, _
                     "swCapture_AddMarkerSet") Then
-            swCapture_AddMarkerSet = Orion_AddMarkerSet(-1, strFilename)
+            swCapture_AddMarkerSet = Orion_AddMarkerSet(CONTEXT_THIS, strFilename)
             ' OnCaptureChanged is raised after the add whatever its result, so listeners refresh
             ' either way.
             Events.RaiseOnCaptureChanged()
@@ -1012,9 +1012,9 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCapture_RemoveMarkerSet(ByVal iMarkerSet As Integer) As Integer
         If (InvalidUserInput(iMarkerSet, _
-                             Orion_GetNumberOfMarkerSets(-1), _
+                             Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swCapture_RemoveMarkerSet") = False) Then
-            swCapture_RemoveMarkerSet = Orion_RemoveMarkerSet(-1, iMarkerSet)
+            swCapture_RemoveMarkerSet = Orion_RemoveMarkerSet(CONTEXT_THIS, iMarkerSet)
             ' OnCaptureChanged is raised after the removal regardless of its result.
             Events.RaiseOnCaptureChanged()
             Return swCapture_RemoveMarkerSet
@@ -1028,9 +1028,9 @@ Partial Public Class swCortex
                                                ByVal fileToReplaceWith As String, _
                                                ByVal bForce As Boolean) As Integer
         If InvalidUserInput(iMarkerSet, _
-                            Orion_GetNumberOfMarkerSets(-1), _
+                            Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                             "swCapture_ReplaceMarkerSet") = False Then
-            swCapture_ReplaceMarkerSet = Orion_ReplaceMarkerSet(-1, _
+            swCapture_ReplaceMarkerSet = Orion_ReplaceMarkerSet(CONTEXT_THIS, _
                                                                 iMarkerSet, _
                                                                 fileToReplaceWith, _
                                                                 bForce)
@@ -1045,9 +1045,9 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCapture_SaveMarkerSet(ByVal iMarkerSet As Integer, ByVal strFileName As String) As Integer
         If (InvalidUserInput(iMarkerSet, _
-                             Orion_GetNumberOfMarkerSets(-1), _
+                             Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swCapture_SaveMarkerSet") = False) Then
-            swCapture_SaveMarkerSet = Orion_SaveMarkerSet(-1, iMarkerSet, strFileName)
+            swCapture_SaveMarkerSet = Orion_SaveMarkerSet(CONTEXT_THIS, iMarkerSet, strFileName)
             Events.RaiseOnMainMarkerSetChanged()
         Else
             Return (-1)
@@ -1057,10 +1057,10 @@ Partial Public Class swCortex
     'DEPRECATED
     Public Function swCapture_GetMarkersetFileName(ByVal iIndex As Integer) As String
         If (InvalidUserInput(iIndex, _
-                             Orion_GetNumberOfMarkerSets(-1), _
+                             Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swCapture_GetMarkersetFileName") = False) Then
             Dim strBuff As New System.Text.StringBuilder(MAX_PATH)
-            Call Orion_GetMarkerSetFileName(-1, iIndex, strBuff)
+            Call Orion_GetMarkerSetFileName(CONTEXT_THIS, iIndex, strBuff)
             Return strBuff.ToString
         End If
         ' A bad index returns the text "-1".
@@ -2833,7 +2833,7 @@ Partial Public Class swCortex
         Dim iMainMarkerSet As Integer
         ' Prop settings act on the main markerset. -1 means there is none, and the call returns -1
         ' without reaching the engine; the other prop functions below follow the same rule.
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2843,7 +2843,7 @@ Partial Public Class swCortex
     Public Function swModel_SetPropTranslation(ByVal Translation() As Double) As Integer
         ' SET THE PROP TRANSLATION IN LAB COORDINATES, ON TOP OF THE COMPLETE PREVIOUS TRANSLATION
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2853,7 +2853,7 @@ Partial Public Class swCortex
     Public Function swModel_GetPropRotationOrder(ByRef AngleOrder As RotationOrder) As Integer
         ' FILL IN ANGLEORDER WITH THE NUMBER OF THE ROTATION ORDER
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2869,7 +2869,7 @@ Partial Public Class swCortex
     Public Function swModel_SetPropRotationOrder(ByVal AngleOrder As RotationOrder) As Integer
         ' SET ROTATION ORDER TO ANGLEORDER (integer from 1 to 12)
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2879,7 +2879,7 @@ Partial Public Class swCortex
     Public Function swModel_GetPropRotation(ByVal Rotation() As Double) As Integer
         ' FILL IN LABEL-ROTATION ARRAY WITH PROP ROTATION
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2889,7 +2889,7 @@ Partial Public Class swCortex
     Public Function swModel_SetPropRotation(ByVal Rotation() As Double) As Integer
         ' SET PROP ROTATION TO MODEL FRAME TRANSLATION
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2899,7 +2899,7 @@ Partial Public Class swCortex
     Public Function swModel_GetPropExtraStretch(ByRef ExtraStretch As Double) As Integer
         ' FILL EXTRASTRETCH WITH PROP EXTRA STRETCH 
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2909,7 +2909,7 @@ Partial Public Class swCortex
     Public Function swModel_SetPropExtraStretch(ByVal ExtraStretch As Double) As Integer
         ' SET PROP EXTRA STRETCH TO EXTRASTRETCH
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2922,7 +2922,7 @@ Partial Public Class swCortex
         ' The marker index is checked before the markerset lookup, so a bad index fails even when
         ' a markerset exists.
         If (InvalidUserInput(iMarker, GetMaxNumberOfMarkers(), "swModel_GetPropMarkerErrorRange")) Then Return (-1)
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2938,7 +2938,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iMarker, _
                              GetMaxNumberOfMarkers(), _
                              "swModel_SetPropMarkerErrorRange")) Then Return (-1)
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2952,7 +2952,7 @@ Partial Public Class swCortex
         Dim iMainMarkerSet As Integer
         ' Offset needs at least three elements, indexes 0–2.
         If (InvalidUserInput(iMarker, GetMaxNumberOfMarkers(), "swModel_GetPropMarkerMeasuredOffset")) Then Return (-1)
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2971,7 +2971,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iMarker, _
                              GetMaxNumberOfMarkers(), _
                              "swModel_SetPropMarkerMeasuredOffset")) Then Return (-1)
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2985,7 +2985,7 @@ Partial Public Class swCortex
     Public Function swModel_GetPropIsPrecise(ByRef IsPrecise As Boolean) As Integer
         ' FILL IN ISPRECISE WITH "BONE IS PRECISE FLAG"
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -2995,7 +2995,7 @@ Partial Public Class swCortex
     Public Function swModel_SetPropIsPrecise(ByVal IsPrecise As Boolean) As Integer
         ' SET "BONE IS PRECISE FLAG" TO ISPRECISE
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             Return (-1)
         End If
@@ -3006,7 +3006,7 @@ Partial Public Class swCortex
         ' RETURNS: -1 IF CURRENT MARKERSET IS THE PROP
         '           0 IF CURRENT MARKERSET IS A CHARACTER OR NO MARKERSET IS PRESENT
         Dim iMainMarkerSet As Integer
-        iMainMarkerSet = Orion_GetMainMarkerSet(-1, 0)
+        iMainMarkerSet = Orion_GetMainMarkerSet(CONTEXT_THIS, 0)
         If (iMainMarkerSet = -1) Then
             ' With no markerset the result is 0, the same as for a character markerset.
             Return (0)
@@ -4616,7 +4616,7 @@ Partial Public Class swCortex
     Public Function swGetData_SetMarkerSet(ByVal iMarkerSet As Integer) As Integer
         ' The markerset index is checked against the capture's markerset count.
         If (InvalidUserInput(iMarkerSet, _
-                             Orion_GetNumberOfMarkerSets(-1), _
+                             Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swGetData_SetMarkerSet")) Then Return (-1)
         swGetData_SetMarkerSet = GetData_SetMarkerSet(iMarkerSet)
     End Function
