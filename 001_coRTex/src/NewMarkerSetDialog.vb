@@ -60,7 +60,7 @@ Friend Class NewMarkerSetDialog
             End If
             res = Orion_QuickProp(-1, opt, Me.m_txtName.Text)
         Else
-            res = Orion_NewMarkerSet(-1, Me.m_txtName.Text, opt)
+            res = Orion_NewMarkerSet(CONTEXT_THIS, Me.m_txtName.Text, opt)
             If opt = 2 Then
                 Call Skeleton_InsertSegment(0)
             End If

@@ -32,7 +32,7 @@ Friend Class NewSubject_Corvid_Popup
 
         Try
 
-            EVaRT_dll_Declarations.Orion_SetMarkerSetName(-1, _
+            EVaRT_dll_Declarations.Orion_SetMarkerSetName(CONTEXT_THIS, _
                                                           m_iMarkerSet, Name_Text.Text)
 
         Catch ex As Exception

@@ -192,19 +192,19 @@ Friend Class OrionObjects
             MarkerFiles = DirInfo.GetFiles("*.mars")
             For Each MarkerFile In MarkerFiles
                 ' Loaded state is looked up by file name only, not by full path.
-                bChecked = (Orion_MarkerSetIsLoaded(-1, MarkerFile.Name) <> 0)
+                bChecked = (Orion_MarkerSetIsLoaded(CONTEXT_THIS, MarkerFile.Name) <> 0)
                 CheckedList_LocalObjects.Items.Add(MarkerFile.Name, bChecked)
             Next
 
             MarkerFiles = DirInfo.GetFiles("*.prop")
             For Each MarkerFile In MarkerFiles
-                bChecked = (Orion_MarkerSetIsLoaded(-1, MarkerFile.Name) <> 0)
+                bChecked = (Orion_MarkerSetIsLoaded(CONTEXT_THIS, MarkerFile.Name) <> 0)
                 CheckedList_LocalObjects.Items.Add(MarkerFile.Name, bChecked)
             Next
 
             MarkerFiles = DirInfo.GetFiles("*.prj")
             For Each MarkerFile In MarkerFiles
-                bChecked = (Orion_MarkerSetIsLoaded(-1, MarkerFile.Name) <> 0)
+                bChecked = (Orion_MarkerSetIsLoaded(CONTEXT_THIS, MarkerFile.Name) <> 0)
                 CheckedList_LocalObjects.Items.Add(MarkerFile.Name, bChecked)
             Next
         Catch e As Exception
@@ -237,19 +237,19 @@ Friend Class OrionObjects
             ' The system list has no check boxes. Only the file names are added here.
             MarkerFiles = DirInfo.GetFiles("*.mars")
             For Each MarkerFile In MarkerFiles
-                bChecked = (Orion_MarkerSetIsLoaded(-1, MarkerFile.Name) <> 0)
+                bChecked = (Orion_MarkerSetIsLoaded(CONTEXT_THIS, MarkerFile.Name) <> 0)
                 List_SystemObjects.Items.Add(MarkerFile.Name)
             Next
 
             MarkerFiles = DirInfo.GetFiles("*.prop")
             For Each MarkerFile In MarkerFiles
-                bChecked = (Orion_MarkerSetIsLoaded(-1, MarkerFile.Name) <> 0)
+                bChecked = (Orion_MarkerSetIsLoaded(CONTEXT_THIS, MarkerFile.Name) <> 0)
                 List_SystemObjects.Items.Add(MarkerFile.Name)
             Next
 
             MarkerFiles = DirInfo.GetFiles("*.prj")
             For Each MarkerFile In MarkerFiles
-                bChecked = (Orion_MarkerSetIsLoaded(-1, MarkerFile.Name) <> 0)
+                bChecked = (Orion_MarkerSetIsLoaded(CONTEXT_THIS, MarkerFile.Name) <> 0)
                 List_SystemObjects.Items.Add(MarkerFile.Name)
             Next
         Catch e As Exception
@@ -736,7 +736,7 @@ Friend Class OrionObjects
             End If
 
             If bResult Then
-                Orion_RemoveMarkerSetByFileName(-1, sMarkerSetPath)
+                Orion_RemoveMarkerSetByFileName(CONTEXT_THIS, sMarkerSetPath)
             Else
                 ' A cancelled removal keeps the tick, so the list still matches the loaded state.
                 UpdateForItemChecked = CheckState.Checked

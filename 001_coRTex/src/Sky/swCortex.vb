@@ -975,7 +975,7 @@ Partial Public Class swCortex
         If (InvalidUserInput(iIndex, _
                              Orion_GetNumberOfMarkerSets(CONTEXT_THIS), _
                              "swCapture_SetMainMarkerset") = False) Then
-            Return Orion_SetMarkerSetName(-1, iIndex, strName)
+            Return Orion_SetMarkerSetName(CONTEXT_THIS, iIndex, strName)
         End If
         Return (-1)
     End Function
