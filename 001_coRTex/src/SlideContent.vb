@@ -218,7 +218,7 @@ Friend Class SlideContent
     ''' </summary>
     Private Sub StoreAdditionalCaptures()
         Dim capture As AdditionalCaptureDescription
-        Dim iFile As Integer = -4
+        Dim iFile As Integer = CAP_POST
 
         m_AdditionalCaptures.Clear()
         Dim numCaptures As Integer = Orion_AdditionalCapture_Count(iFile)
@@ -900,7 +900,7 @@ Friend Class SlideContent
             capture = m_AdditionalCaptures(iCapture)
             ' A capture whose load returns a zero handle is skipped, and its stored settings are
             ' not applied.
-            handle = Orion_AdditionalCapture_Load(-4, capture.CaptureFileName)
+            handle = Orion_AdditionalCapture_Load(CAP_POST, capture.CaptureFileName)
 
             ' add the capture to the main capture
             If handle <> IntPtr.Zero Then
