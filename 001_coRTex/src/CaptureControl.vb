@@ -1269,7 +1269,7 @@ Friend Class CaptureControl
         Dim sbMarkerSetName As New StringBuilder(256)
         Orion_GetMarkerSetName(CONTEXT_THIS, iMarkerSet, sbMarkerSetName)
         ' A non-zero result is treated as failure.
-        If Orion_QuickProp(-1, 5, sbMarkerSetName.ToString()) Then
+        If Orion_QuickProp(CONTEXT_THIS, 5, sbMarkerSetName.ToString()) Then
             MsgBox("Error redoing CamTrak prop. See status log for more information.", MsgBoxStyle.Critical, "Redo CamTrak Prop Error")
         End If
         ' Raised even after an error, so the panel rebuilds from whatever state the model is left

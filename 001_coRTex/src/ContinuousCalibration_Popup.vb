@@ -119,7 +119,7 @@ Class ContinuousCalibration_Popup
     End Sub
 
     Private Sub CreateAnchor_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateAnchor_Button.Click
-        Orion_QuickProp(-1, 4, "Anchor")
+        Orion_QuickProp(CONTEXT_THIS, 4, "Anchor")
         ' RefreshMe is subscribed to this event, so raising it also refreshes this dialog.
         coRTex.Events.RaiseOnCaptureChanged()
         coRTex.Events.RaiseOnMainMarkerSetChanged()
@@ -128,7 +128,7 @@ Class ContinuousCalibration_Popup
 
     Private Sub CreateAndRegisterAnchor_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateAndRegisterAnchor_Button.Click
         ' The anchor is created first so that it exists when registration runs.
-        Orion_QuickProp(-1, 4, "Anchor")
+        Orion_QuickProp(CONTEXT_THIS, 4, "Anchor")
         Dim iRegistration As Integer = ContinuousCal_RegisterMarkerSet(SelectedCameras.Checked)
         If iRegistration Then
             MsgBox("Registration Failed")

@@ -58,7 +58,7 @@ Friend Class NewMarkerSetDialog
                     Return
                 End If
             End If
-            res = Orion_QuickProp(-1, opt, Me.m_txtName.Text)
+            res = Orion_QuickProp(CONTEXT_THIS, opt, Me.m_txtName.Text)
         Else
             res = Orion_NewMarkerSet(CONTEXT_THIS, Me.m_txtName.Text, opt)
             If opt = 2 Then
