@@ -34,12 +34,12 @@ Friend Class NewMarkerSetDialog
             Return
         End If
 
-        Dim numSets As Integer = Orion_GetNumberOfMarkerSets(-1)
+        Dim numSets As Integer = Orion_GetNumberOfMarkerSets(CONTEXT_THIS)
         ' Option Compare Text makes this comparison case-insensitive, so "Foo" and "foo" count as
         ' duplicates.
         For i As Integer = 0 To numSets - 1
             Dim sb As New StringBuilder(256) ' to pass as [out] arg
-            Orion_GetMarkerSetName(-1, i, sb)
+            Orion_GetMarkerSetName(CONTEXT_THIS, i, sb)
             If sb.ToString = Me.m_txtName.Text Then
                 MsgBox(My.Resources.strAMarkerSetwiththisnameisalreadyloaded)
                 Return
@@ -58,9 +58,9 @@ Friend Class NewMarkerSetDialog
                     Return
                 End If
             End If
-            res = Orion_QuickProp(-1, opt, Me.m_txtName.Text)
+            res = Orion_QuickProp(CONTEXT_THIS, opt, Me.m_txtName.Text)
         Else
-            res = Orion_NewMarkerSet(-1, Me.m_txtName.Text, opt)
+            res = Orion_NewMarkerSet(CONTEXT_THIS, Me.m_txtName.Text, opt)
             If opt = 2 Then
                 Call Skeleton_InsertSegment(0)
             End If

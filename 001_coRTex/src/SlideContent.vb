@@ -72,7 +72,7 @@ Friend Class SlideContent
     ''' </summary>
     Private Sub StoreFiles(maintainUserAdded As Boolean)
         Dim buffer As StringBuilder = New StringBuilder(MAX_PATH)
-        Orion_GetCaptureFilename(-4, buffer)
+        Orion_GetCaptureFilename(CAP_POST, buffer)
         m_CaptureFile = buffer.ToString()
         ' check the file exists and if not then delete them
         If Not File.Exists(m_CaptureFile) Then m_CaptureFile = Nothing
@@ -89,7 +89,7 @@ Friend Class SlideContent
     End Sub
 
     Private Sub StoreSelection()
-        m_selectedMarkerSet = Orion_GetMainMarkerSet(-4, 0)
+        m_selectedMarkerSet = Orion_GetMainMarkerSet(CAP_POST, 0)
 
         ' Selected items are stored as indices, in ascending order.
         m_selectedMarkers.Clear()
@@ -218,7 +218,7 @@ Friend Class SlideContent
     ''' </summary>
     Private Sub StoreAdditionalCaptures()
         Dim capture As AdditionalCaptureDescription
-        Dim iFile As Integer = -4
+        Dim iFile As Integer = CAP_POST
 
         m_AdditionalCaptures.Clear()
         Dim numCaptures As Integer = Orion_AdditionalCapture_Count(iFile)
@@ -774,7 +774,7 @@ Friend Class SlideContent
     Private Sub LoadSelection()
         ' selection info
         Model_SelectNone()
-        Orion_SetMainMarkerSet(-4, m_selectedMarkerSet)
+        Orion_SetMainMarkerSet(CAP_POST, m_selectedMarkerSet)
 
         For Each iMarker As Integer In m_selectedMarkers
             Marker_SetSelected(iMarker, True)
@@ -900,7 +900,7 @@ Friend Class SlideContent
             capture = m_AdditionalCaptures(iCapture)
             ' A capture whose load returns a zero handle is skipped, and its stored settings are
             ' not applied.
-            handle = Orion_AdditionalCapture_Load(-4, capture.CaptureFileName)
+            handle = Orion_AdditionalCapture_Load(CAP_POST, capture.CaptureFileName)
 
             ' add the capture to the main capture
             If handle <> IntPtr.Zero Then
