@@ -215,7 +215,7 @@ Friend Class AnalysisForm
       Next
 
       MainForm.Activate()
-      MainForm.RedrawGraphics(AnalysisForm.MAX_ITEMS, 0)
+      MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
 
    End Sub
 
@@ -246,7 +246,7 @@ Friend Class AnalysisForm
       Next
 
       MainForm.Activate()
-      MainForm.RedrawGraphics(AnalysisForm.MAX_ITEMS, 0)
+      MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
 
    End Sub
 
@@ -568,7 +568,7 @@ PIG:
       iDiff = Me.Combo_Difference.Text
       Call EVaRT_dll_Declarations.OrVelAndAcc_SetDifference(iDiff)
       MainForm.Activate()
-      MainForm.RedrawGraphics(AnalysisForm.MAX_ITEMS, 0)
+      MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
 
    End Sub
 
@@ -599,7 +599,7 @@ PIG:
       RefreshMe()
 
       MainForm.Activate()
-      MainForm.RedrawGraphics(AnalysisForm.MAX_ITEMS, 0)
+      MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
 
       ' Called directly to re-derive the graph type from the selected tab and store it in the
       ' layout flags.
@@ -773,7 +773,7 @@ PIG:
          m_LayoutManager.SetFlagValue(MAX_ITEMS, "DataTypeToGraph", POSN_DATA, "UI")
          m_iOptionGraphType = POSN_DATA
          MainForm.Activate()
-         MainForm.RedrawGraphics(AnalysisForm.MAX_ITEMS, 0)
+         MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
       End If
    End Sub
 
@@ -785,7 +785,7 @@ PIG:
          m_LayoutManager.SetFlagValue(MAX_ITEMS, "DataTypeToGraph", VELO_DATA, "UI")
          m_iOptionGraphType = VELO_DATA
          MainForm.Activate()
-         MainForm.RedrawGraphics(AnalysisForm.MAX_ITEMS, 0)
+         MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
       End If
    End Sub
 
@@ -797,7 +797,7 @@ PIG:
          m_LayoutManager.SetFlagValue(MAX_ITEMS, "DataTypeToGraph", ACCL_DATA, "UI")
          m_iOptionGraphType = ACCL_DATA
          MainForm.Activate()
-         MainForm.RedrawGraphics(AnalysisForm.MAX_ITEMS, 0)
+         MainForm.RedrawGraphics(TYPE_ANALYSIS_GRAPHS, 0)
       End If
    End Sub
 
