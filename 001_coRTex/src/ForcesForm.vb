@@ -166,7 +166,7 @@ Friend Class ForcesForm
         ForcePlates_SetAutozero(ZeroForcesCombo.SelectedIndex)
         RefreshMe()
         MainDisplay_RequestRedrawType(TYPE_3D)
-        MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS) 'need to redraw fixed (in 3D view)
+        MainDisplay_RequestRedrawType(8) 'need to redraw fixed (in 3D view)
 
     End Sub
 
@@ -178,7 +178,7 @@ Friend Class ForcesForm
             ForcePlates_StoreForcePlateOffsets(e.RowIndex)
             RefreshMe()
             MainDisplay_RequestRedrawType(TYPE_3D)
-            MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS) 'need to redraw fixed (in 3D view)
+            MainDisplay_RequestRedrawType(8) 'need to redraw fixed (in 3D view)
         End If
     End Sub
 
@@ -192,7 +192,7 @@ Friend Class ForcesForm
         End If
         RefreshMe()
         MainDisplay_RequestRedrawType(TYPE_3D)
-        MainDisplay_RequestRedrawType(TYPE_PRESENTATION_GRAPHS) 'need to redraw fixed (in 3D view)
+        MainDisplay_RequestRedrawType(8) 'need to redraw fixed (in 3D view)
     End Sub
 
     Protected Overrides Sub WriteExtras(ByVal writer As ConfigFileWriter)
