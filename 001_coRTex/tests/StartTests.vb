@@ -27,8 +27,13 @@ Public Class StartDriverPanel
 
     Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
         ' The timer also ticks inside the message loops of the start: the steps begin only once the
-        ' main window has been shown.
-        If Not m_Shown Then Return
+        ' main window has been shown. A message box that stops the start is written down, so that a
+        ' start that does not close says what it showed.
+        If Not m_Shown Then
+            Dim box As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+            If box IsNot Nothing Then File.WriteAllLines(Environment.GetEnvironmentVariable("COR_START_RESULT"), m_Lines.Concat({"StartMessage=" & DriverSteps.MessageText(box)}))
+            Return
+        End If
         Dim main As coRTex.MainForm = coRTex.My.MyProject.Forms.MainForm
         m_Timer.Stop()
         Try
