@@ -82,28 +82,15 @@ Public Class StartTests
         Dim result As String = Path.GetTempFileName()
         File.Delete(result)
         Try
-            Dim info As New ProcessStartInfo("mono", """" & Path.Combine(ExeDir, "coRTex.exe") & """ " & arguments) With {.UseShellExecute = False, .WorkingDirectory = ExeDir, .RedirectStandardError = True, .RedirectStandardOutput = True}
+            Dim info As New ProcessStartInfo("mono", """" & Path.Combine(ExeDir, "coRTex.exe") & """ " & arguments) With {.UseShellExecute = False, .WorkingDirectory = ExeDir, .RedirectStandardError = True}
             info.EnvironmentVariables("MONO_IOMAP") = "all"
             info.EnvironmentVariables("COR_START_RESULT") = result
             info.EnvironmentVariables("COR_START_STEPS") = steps
             Using p As Process = Process.Start(info)
                 Dim errors = p.StandardError.ReadToEndAsync()
-                Dim output = p.StandardOutput.ReadToEndAsync()
                 If Not p.WaitForExit(120000) Then
-                    ' On SIGQUIT Mono writes each thread's stack to standard output: the top frames
-                    ' of each busy thread, one a line, show where the program hangs.
-                    Process.Start("sh", "-c ""kill -QUIT " & p.Id & """").WaitForExit()
-                    Threading.Thread.Sleep(3000)
                     p.Kill()
-                    Dim threads As New List(Of String)
-                    For Each line As String In If(output.Wait(5000), output.Result, "").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
-                        If line.StartsWith("""") Then
-                            threads.Add(line)
-                        ElseIf threads.Count > 0 AndAlso line.TrimStart().StartsWith("at ") AndAlso threads.Last().Split({" <- "}, StringSplitOptions.None).Length <= 8 Then
-                            threads(threads.Count - 1) &= " <- " & line.Trim().Split({" ["}, StringSplitOptions.None)(0)
-                        End If
-                    Next
-                    Throw New TimeoutException("coRTex.exe did not close; seen: " & If(File.Exists(result), String.Join(" ", File.ReadAllLines(result)), "nothing") & vbLf & String.Join(vbLf, threads.Where(Function(t) t.Contains(" <- ")).Distinct()))
+                    Throw New TimeoutException("coRTex.exe did not close; seen: " & If(File.Exists(result), String.Join(" ", File.ReadAllLines(result)), "nothing"))
                 End If
                 Assert.True(p.ExitCode = 0, errors.Result)
             End Using
