@@ -142,21 +142,23 @@ Partial Friend Class DriverSteps
     ' then the name the file keeps for the task.
     Public Shared Sub WorkflowSave(main As coRTex.MainForm, seen As List(Of String))
         Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
-        ' The step before removed the folder it worked in.
-        Directory.SetCurrentDirectory(Path.GetTempPath())
+        ' The step before removed the folder it worked in. The dialog opens on a new empty one: Mono's
+        ' file dialog can hang when it closes while it makes thumbnails of images in its folder.
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Directory.SetCurrentDirectory(folder)
         CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = coRTex.WorkflowTask.SetCaptureName.Category.Text
         CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.WorkflowTask.SetCaptureName
         Press(Find(flow, "m_btnAdd"))
         Dim name As TextBox = (From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of TextBox)() Select box).Single()
         name.Text = "001"
-        Dim saved As String = Path.Combine(Path.GetTempPath(), "jobs_workflow.xml")
-        File.Delete(saved)
+        Dim saved As String = Path.Combine(folder, "jobs_workflow.xml")
         WhenFileDialogShown(saved)
         Item(flow, "SaveAsButton").PerformClick()
         Dim doc As New System.Xml.XmlDocument()
         doc.Load(saved)
         seen.Add("WorkflowSaved=" & doc.SelectSingleNode("//Task[@InputType='String']/@InputValue").Value)
-        File.Delete(saved)
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        Directory.Delete(folder, True)
     End Sub
 
 End Class
