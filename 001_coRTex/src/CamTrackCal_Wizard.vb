@@ -314,13 +314,15 @@ Class CamTrackCal_Wizard
 
                 CamTrackCal_CalculateTableEntry()
 
-                ' From here the Cancel button acts as Finish; Cancel_Btn_Click reads this caption.
+                ' On the finish page the Cancel button acts as Finish; Cancel_Btn_Click reads this
+                ' caption.
                 Me.Cancel_Btn.Text = "Finish"
 
                 m_iPage = PAGE_FINISH
                 StopAutoRecord()
             Case PAGE_FINISH
                 CamTrackCal_CommitTableEntry()
+                Me.Cancel_Btn.Text = "Cancel"
 
                 SaveFiles()
                 m_PluginManager.SendMessageToPlugins("RefreshMe", "", Nothing)
