@@ -39,8 +39,11 @@ Partial Friend Class CamTrakControl
                 m_diagCameraNetwork.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, "camera " & CameraIndex + 1 & " is behind")
             ElseIf HardwareStatus <> EVaRT_dll_Declarations.HardwareStatus.Ok Then
                 ' Any hardware status other than Ok, Disabled or Timewarp is treated as a failure.
+                ' The first failed camera decides the status, and a working camera after the first
+                ' does not replace a warning for an earlier one.
                 m_diagCameraNetwork.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, "camera " & CameraIndex + 1 & " has failed")
-            Else
+                Return
+            ElseIf CameraIndex = 0 OrElse m_diagCameraNetwork.Status <> LiveStreamDiagnostic.DiagnosticStatus.WARNING Then
                 m_diagCameraNetwork.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK, Nothing)
             End If
         Next
@@ -108,17 +111,17 @@ Partial Friend Class CamTrakControl
                 ' For example, residuals (0.3, 0.4) give 0.5. With the default 2D thresholds of
                 ' 0.5 and 1.0 this is OK, because the tests use strict "greater than".
                 Dim Distance As Double = Math.Sqrt(Residuals(0) * Residuals(0) + Residuals(1) * Residuals(1))
+                ' The first camera over the fail threshold decides the status; a camera within the
+                ' warning threshold does not replace a warning for an earlier camera.
                 If Distance > RedThresh Then
                     m_diagCalibration.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, _
                                                    "FAIL: camera " & CameraIndex + 1 & " 2d residuals are over " & FN(RedThresh) & " (" & FN(Distance) & ")")
+                    Return False
                 ElseIf Distance > YellowThresh Then
                     m_diagCalibration.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.WARNING, _
                                                    "WARN: camera " & CameraIndex + 1 & " 2d residuals are over " & FN(YellowThresh) & " (" & FN(Distance) & ")")
-                Else
+                ElseIf m_diagCalibration.Status <> LiveStreamDiagnostic.DiagnosticStatus.WARNING Then
                     m_diagCalibration.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.OK, Nothing)
-                    ' Returns as soon as one camera is within the warning threshold. Cameras after
-                    ' it are not checked on this pass.
-                    Return True
                 End If
                 CameraCount += 1
             End If
@@ -127,7 +130,7 @@ Partial Friend Class CamTrakControl
         If CameraCount = 0 Then
             m_diagCalibration.UpdateStatus(LiveStreamDiagnostic.DiagnosticStatus.FAIL, "no cameras have centroids")
         End If
-        Return False
+        Return m_diagCalibration.Status = LiveStreamDiagnostic.DiagnosticStatus.OK
     End Function
 
     Private Sub TestObjects()
