@@ -38,6 +38,10 @@ Partial Class CaptureStatusConfig
                     ' Image.FromFile keeps its file locked until disposed, so the old image is
                     ' released before File.Copy overwrites a file of the same name.
                     If oldImage IsNot Nothing Then oldImage.Dispose()
+                    ' An old image of another type goes, or its file would load as a second row of
+                    ' the same name.
+                    Dim sOldFile As String = CType(m_Grid.Rows(e.RowIndex).Cells(1).Tag, String)
+                    If StrLen(sOldFile) > 0 AndAlso Not String.Equals(sOldFile, sNewFile) Then File.Delete(sOldFile)
                     ' The first image makes the folder; CreateDirectory does nothing once it exists.
                     Directory.CreateDirectory(GetChoicesImageFolder())
                     File.Copy(m_ImageBrowser.FileName, sNewFile, True)
@@ -184,9 +188,12 @@ Partial Class CaptureStatusConfig
                     Exit For
                 End If
             Next
-            If bHasDuplicate Then
-                MsgBox("A status with this name already exists")
-                ' A duplicate typed into the new row removes that row; an existing row gets its
+            ' The name is its image's file name too, so it takes no character a file name cannot
+            ' (nor the backslash the folder's path is written with).
+            Dim bBadName As Boolean = StrLen(sNewName) > 0 AndAlso (sNewName.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0 OrElse sNewName.Contains("\"))
+            If bHasDuplicate OrElse bBadName Then
+                MsgBox(If(bBadName, "A status name cannot contain characters not allowed in file names", "A status with this name already exists"))
+                ' A refused name typed into the new row removes that row; an existing row gets its
                 ' previous name back.
                 If m_EditIsNewEntry Then
                     m_Grid.Rows.RemoveAt(e.RowIndex)

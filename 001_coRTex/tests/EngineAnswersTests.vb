@@ -77,6 +77,13 @@ Public Class EngineAnswersTests
     End Sub
 
     <Fact>
+    Public Sub CaptureStatusConfigReplacesAnImageOfAnotherTypeAndRefusesANameNoFileCanTake()
+        Assert.False(m_Seen.Files.ContainsKey("StatusImageError"), If(m_Seen.Files.ContainsKey("StatusImageError"), m_Seen.Files("StatusImageError"), ""))
+        Assert.Equal("Seen.jpg|Seen,20", m_Seen.Files("StatusImage"))
+        Assert.Equal("A status name cannot contain characters not allowed in file names", m_Seen.Files("StatusImageBox"))
+    End Sub
+
+    <Fact>
     Public Sub QuickFilesListsAFileWhoseExtensionIsUpperCase()
         AssertJob(m_Seen.Files, "QuickFilesUpperCase", "RUN.CAL,walk.cal")
     End Sub
@@ -359,6 +366,55 @@ Partial Friend Class DriverSteps
                                           ' The status image goes, so the next start has no Reviewed status.
                                           If made IsNot Nothing Then File.Delete(made)
                                       End Sub)
+
+        ' Capture Status Config: a status "Seen" typed into the new row takes a .png, then a .jpg
+        ' (the status image files named Seen), then is renamed "Se/en" (its name and its image's
+        ' width after). Its image goes again.
+        Job(seen, "StatusImage", Sub()
+                                     Dim pictures As String = FolderWith(root, "pictures")
+                                     For Each format As Imaging.ImageFormat In {Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg}
+                                         Using b As New Bitmap(20, 20)
+                                             b.Save(Path.Combine(pictures, "seen." & If(format Is Imaging.ImageFormat.Png, "png", "jpg")), format)
+                                         End Using
+                                     Next
+                                     Dim config As coRTex.CaptureStatusConfig = coRTex.My.MyProject.Forms.CaptureStatusConfig
+                                     Dim grid As DataGridView = CType(Find(config, "m_Grid"), DataGridView)
+                                     Dim failed As Exception = Nothing
+                                     Dim made As String = Nothing
+                                     WhenShown(Function(f) f Is config,
+                                               Sub(f)
+                                                   Try
+                                                       grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(0)
+                                                       grid.BeginEdit(True)
+                                                       grid.EditingControl.Text = "Seen"
+                                                       grid.EndEdit()
+                                                       Application.DoEvents()
+                                                       Dim row As Integer = grid.NewRowIndex - 1
+                                                       For Each picked As String In {"seen.png", "seen.jpg"}
+                                                           WhenFileDialogShown(Path.Combine(pictures, picked))
+                                                           GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(1, row)})
+                                                       Next
+                                                       made = CStr(grid.Rows(row).Cells(1).Tag)
+                                                       Dim named As String = String.Join(",", Directory.GetFiles(Path.GetDirectoryName(made), "Seen.*").Select(Function(n) Path.GetFileName(n)).OrderBy(Function(n) n))
+                                                       grid.CurrentCell = grid.Rows(row).Cells(0)
+                                                       grid.BeginEdit(True)
+                                                       grid.EditingControl.Text = "Se/en"
+                                                       grid.EndEdit()
+                                                       seen.Add("StatusImage=" & named & "|" & CStr(grid.Rows(row).Cells(0).Value) & "," & CType(grid.Rows(row).Cells(1).Value, Image).Width)
+                                                   Catch ex As Exception
+                                                       failed = ex
+                                                   Finally
+                                                       f.Close()
+                                                   End Try
+                                               End Sub)
+                                     config.ShowDialog()
+                                     If made IsNot Nothing Then
+                                         For Each left As String In Directory.GetFiles(Path.GetDirectoryName(made), "Seen.*")
+                                             File.Delete(left)
+                                         Next
+                                     End If
+                                     If failed IsNot Nothing Then Throw failed
+                                 End Sub)
         s_Job = "After"
     End Sub
 
