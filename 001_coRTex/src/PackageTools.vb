@@ -81,9 +81,13 @@ Module PackageTools
             ' All files are copied flat into one folder with overwrite. Two files with the same
             ' name from different folders collapse to the one copied last.
             PackageFiles(pfileMainOut.DirectoryName, lstFilesToAdd, log)
-            ' Runs after copying, so only the copies are rewritten. It converts every matching
-            ' file in the folder, including the capture itself.
-            ConvertFilesToLocal(pfileMainOut.DirectoryName, log)
+            ' Runs after copying, and converts the capture and the copies only: other files in the
+            ' folder, and support files that lie there already, keep their paths.
+            Dim lstWritten As New List(Of String) From {pfileMainOut.Name}
+            For Each f As String In lstFilesToAdd
+                If Not IsUrl(f) AndAlso Path.GetDirectoryName(f) <> pfileMainOut.DirectoryName Then lstWritten.Add(Path.GetFileName(f))
+            Next
+            ConvertFilesToLocal(pfileMainOut.DirectoryName, log, lstWritten)
 
             log.ChangeIndent(-1)
             log.LogMessage(My.Resources.strPackaged)
@@ -318,7 +322,7 @@ Module PackageTools
         Return ErrorCount
     End Function
 
-    Public Sub ConvertFilesToLocal(ByVal FileFolder As String, ByVal log As Logger)
+    Public Sub ConvertFilesToLocal(ByVal FileFolder As String, ByVal log As Logger, Optional ByVal FileNames As List(Of String) = Nothing)
         ' The dictionary uses the default case-sensitive comparer, and Option Compare Text does
         ' not affect it. A file ending in ".PRJ" is therefore not converted.
         Dim ConversionFunctionMap As New Dictionary(Of String, FileConversionDelegate)
@@ -331,6 +335,8 @@ Module PackageTools
         ' Loop over files in folder.
         Dim files() As String = Directory.GetFiles(FileFolder)
         For Each strFilename As String In files
+            ' Given FileNames, the other files in the folder are left as they are.
+            If FileNames IsNot Nothing AndAlso Not FileNames.Contains(Path.GetFileName(strFilename)) Then Continue For
             ' Look for appropriate extensions.
             Dim extension As String = Path.GetExtension(strFilename)
             If ConversionFunctionMap.ContainsKey(extension) Then

@@ -9,7 +9,7 @@ Public Class CaptureJobsStart
     Public Sub New()
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "a.cap"), "")
-        Seen = JobStarts.StartKeepingSettings("Watchdog,Post,PackageCapture,TrimCapture,ExportsFolderKept,SaveCapture,MergeCaptures,ReplaceTracks")
+        Seen = JobStarts.StartKeepingSettings("Watchdog,Post,PackageCapture,TrimCapture,ExportsFolderKept,SaveCapture,MergeCaptures,ReplaceTracks,PackageIntoItsFolder")
     End Sub
 End Class
 
@@ -47,6 +47,11 @@ Public Class CaptureJobsTests
     Public Sub ACaptureIsAddedToTheMergeListOnce()
         Assert.Equal("a.cap", m_Seen("MergeCaptures"))
         Assert.Equal("This capture is already in the merge list", m_Seen("MergeTwice"))
+    End Sub
+
+    <Fact>
+    Public Sub PackagingIntoAFolderLeavesAGraphsFileAlreadyThereAsItWas()
+        Assert.Equal("Norms = " & Path.Combine(CaptureJobsStart.Folder, "knee.norm"), m_Seen("PackageIntoItsFolder"))
     End Sub
 
     <Fact>
@@ -114,6 +119,30 @@ Partial Friend Class DriverSteps
                       WhenShown(Function(f) f.Modal AndAlso f.Controls.OfType(Of ComboBox)().Any(), Sub(f) f.Close())
                   End Sub)
         Click(main, "mnuReplaceTracks")
+    End Sub
+
+    ' A capture loaded from a folder that holds a graphs file of the user's, then Package Capture
+    ' as a folder with the Graphs support files, into the folder the folder dialog offers (the
+    ' capture's): the graphs file's line after. The dialog takes the Graphs tick at its next
+    ' opening, so the choice it would read then is set.
+    Public Shared Sub PackageIntoItsFolder(main As coRTex.MainForm, seen As List(Of String))
+        Dim folder As String = Path.Combine(CaptureJobsStart.Folder, "pack")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "walk.cap"), "test" & vbLf)
+        Dim graphs As String = Path.Combine(folder, "own.graphs")
+        File.WriteAllText(graphs, "Norms = " & Path.Combine(CaptureJobsStart.Folder, "knee.norm") & vbLf)
+        WhenCaptureChosen(Path.Combine(folder, "walk.cap"))
+        Click(main, "mnuLoadCapture")
+        WhenShown(Function(f) TypeOf f Is coRTex.PackageCaptureDialog,
+                  Sub(dialog)
+                      CType(Find(dialog, "rbFolder"), RadioButton).Checked = True
+                      Press(Find(dialog, "GraphsOption"))
+                      CType(dialog, coRTex.PackageCaptureDialog).bSupportFilesSelected = True
+                      Press(Find(dialog, "btnOk"))
+                      WhenShown(Function(f) f.Modal AndAlso f.Controls.OfType(Of TreeView)().Any(), Sub(f) FindButton(f, "OK").PerformClick())
+                  End Sub)
+        Click(main, "mnuPackageCapture")
+        seen.Add("PackageIntoItsFolder=" & File.ReadAllText(graphs).Trim())
     End Sub
 
     ' Answers the next capture dialog (a file dialog in a window with the capture's options) with
