@@ -280,10 +280,10 @@ Partial Class HotKey : Inherits MyUserControl
         End If
     End Function
     ''' <summary>
-    ''' True only when the key code matches and the slot for mods is empty.
+    ''' True only when the key code matches and the slot for mods holds a task.
     ''' </summary>
     Public Function Uses(ByVal key As Keys, ByVal mods As Keys) As Boolean
-        Return m_HotKeyCode = key AndAlso GetTask(mods) Is HotKeyTask.None
+        Return m_HotKeyCode = key AndAlso Not (GetTask(mods) Is HotKeyTask.None)
     End Function
 
     Private Function Used() As Boolean

@@ -99,6 +99,17 @@ Public Class OwnClassesTests
     End Sub
 
     <Fact>
+    Public Sub AHotKeyIsUsedWithTheModifiersThatHoldATask()
+        Using key As New HotKey()
+            key.KeyCode = Keys.F5
+            key.SetTask(Keys.Control, HotKeyTask.PanelHelp)
+            Assert.True(key.Uses(Keys.F5, Keys.Control))
+            Assert.False(key.Uses(Keys.F5, Keys.Shift))
+            Assert.False(key.Uses(Keys.F6, Keys.Control))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CaptureNamesWithTheSameNumberSortByTheLettersAfterIt()
         ' The capture file list is sorted with this comparer.
         Assert.True(FileSortComparer.FileSortCompare("walk1a.cap", "walk1b.cap") < 0)
