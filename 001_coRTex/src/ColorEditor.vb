@@ -6,7 +6,7 @@ Friend Class ColorEditor
     Private m_editorService As System.Windows.Forms.Design.IWindowsFormsEditorService
 
     ''' <summary>
-    ''' One control per editor instance, so it keeps the last picked index between edits.
+    ''' One control per editor instance. Each edit starts it on the edited value's index.
     ''' </summary>
     Private WithEvents m_ColorControl As New ColorControl
     Public Overloads Overrides Function GetEditStyle( _
@@ -26,6 +26,7 @@ Friend Class ColorEditor
 
         MainForm.TakeFocus()
 
+        m_ColorControl.CurrentColorIndex = value
 
         If (context IsNot Nothing) And (context.Instance IsNot Nothing) And Not (provider Is Nothing) Then
             m_editorService = CType(provider.GetService( _
@@ -42,7 +43,8 @@ Friend Class ColorEditor
 
         End If
 
-        ' Returns the control's current index whether or not the drop-down opened.
+        ' Returns the control's current index whether or not the drop-down opened: the edited
+        ' value's own index when no swatch was clicked.
         Return m_ColorControl.CurrentColorIndex
 
     End Function

@@ -3,7 +3,7 @@
 ''' view's grid, and the marker sets (new, overview).
 ''' </summary>
 Public Class ViewJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,Presentation,TwoDGridSize,NewMarkerSet,MarkerSetOverview")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,Presentation,TwoDGridSize,NewMarkerSet,MarkerSetOverview,MarkerColour")
 End Class
 
 Public Class ViewJobsTests
@@ -37,6 +37,11 @@ Public Class ViewJobsTests
         Assert.Equal("2 MarkerSets Loaded. Live (2) Post (2)|walk", m_Seen("MarkerSetOverview"))
         ' A row click moves the tab strip, and a tab click still moves the overview.
         Assert.Equal("ball,walk,ball", m_Seen("OverviewClicks"))
+    End Sub
+
+    <Fact>
+    Public Sub AMarkersColourDropDownClosedWithNoSwatchClickedKeepsItsColour()
+        Assert.Equal("3,5", m_Seen("MarkerColour"))
     End Sub
 
 End Class
@@ -97,5 +102,38 @@ Partial Friend Class DriverSteps
         seen.Add("OverviewClicks=" & clicks & "," & tabs.SelectedTab.Text)
         popup.Hide()
     End Sub
+
+    ' A marker's Color row opened as the property grid opens it: swatch 3 clicked on one marker,
+    ' then the drop-down closed with no swatch clicked on a marker of colour 5 (what each edit gives).
+    Public Shared Sub MarkerColour(main As coRTex.MainForm, seen As List(Of String))
+        Dim edited As New List(Of Object)
+        For Each pick As Integer In {3, -1}
+            Dim grid As New PropertyGrid With {.SelectedObject = New coRTex.MarkerDef(-1) With {.ColorIndex = 5}}
+            Dim row As GridItem = grid.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)().First(Function(p) p.PropertyDescriptor.Name = "ColorIndex")
+            edited.Add(CType(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).EditValue(CType(row, ITypeDescriptorContext), New SwatchDropDown With {.Pick = pick}, row.Value))
+        Next
+        seen.Add("MarkerColour=" & String.Join(",", edited))
+    End Sub
+
+    ' The swatch drop-down, closed after a click on swatch Pick (none when -1).
+    Private Class SwatchDropDown
+        Implements IServiceProvider, Windows.Forms.Design.IWindowsFormsEditorService
+        Public Pick As Integer
+
+        Public Function GetService(serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return If(serviceType Is GetType(Windows.Forms.Design.IWindowsFormsEditorService), Me, Nothing)
+        End Function
+
+        Public Sub DropDownControl(control As Control) Implements Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
+            If Pick >= 0 Then Press(control.Controls.Cast(Of Control)().First(Function(c) CInt(c.Tag) = Pick))
+        End Sub
+
+        Public Sub CloseDropDown() Implements Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
+        End Sub
+
+        Public Function ShowDialog(dialog As Form) As DialogResult Implements Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
+            Return dialog.ShowDialog()
+        End Function
+    End Class
 
 End Class
