@@ -255,6 +255,8 @@ Partial Friend Class ApplicationControl
                 g_AppControl = New FootTrakControl()
             Case Applications.SwiftTrak
                 g_AppControl = New RayTrakControl()
+            Case Applications.Kite
+                g_AppControl = New KiteControl()
         End Select
 
         ' The popup shows for the full interface and for any module whose ShowInitializing returns
