@@ -308,18 +308,19 @@ Friend Class NewSubject
         End Try
     End Sub
     ''' <summary>
-    ''' Text that CDbl cannot parse throws, so the field returns to the stored weight.
+    ''' Text that CDbl cannot parse throws, so the field returns to the stored weight. A number
+    ''' is converted back from the viewing units, as the stored value is metric.
     ''' </summary>
     Private Sub Weight_Text_Change(sender As System.Object, e As System.EventArgs) Handles Weight_Text.Change
         Try
-            MarkerSet_SetPersonWeight(CDbl(Weight_Text.Text))
+            MarkerSet_SetPersonWeight(MetricViewPrefs.ConvertDisplayTextToDouble(CStr(CDbl(Weight_Text.Text)), MetricViewPrefs.CONVERT_WEIGHT, 2))
         Catch ex As System.Exception
             RefreshMe()
         End Try
     End Sub
     Private Sub Height_Text_Change(sender As System.Object, e As System.EventArgs) Handles Height_Text.Change
         Try
-            MarkerSet_SetPersonHeight(CDbl(Height_Text.Text))
+            MarkerSet_SetPersonHeight(MetricViewPrefs.ConvertDisplayTextToDouble(CStr(CDbl(Height_Text.Text)), MetricViewPrefs.CONVERT_HEIGHT, 2))
         Catch ex As System.Exception
             RefreshMe()
         End Try
