@@ -229,7 +229,7 @@ Partial Public Class FP
                         ' While idle, the range is polled after 100 ms and the status after 200
                         ' ms, then the timer restarts. gettingRange limits the range poll to one
                         ' success per cycle; a failed poll is retried each pass until 200 ms.
-                        If (pollTimer.ElapsedMilliseconds > 100) AndAlso (gettingRange = False) Then
+                        If (pollTimer.ElapsedMilliseconds > 100) AndAlso (pollTimer.ElapsedMilliseconds <= 200) AndAlso (gettingRange = False) Then
                             ' A poll is skipped when a command is already in progress.
                             If isCommandSending = False Then
                                 If GetRange() Then
