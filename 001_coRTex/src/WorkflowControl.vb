@@ -335,12 +335,14 @@ Public Class WorkflowControl
     Public Sub StartExecution()
         ' A paused run is still busy on the worker, blocked on the pause event, so Go must release
         ' it rather than start a second run.
-        If Me.m_isPauseRequested And Me.m_Resume Then
-            ' If paused and resume is true
+        If Me.m_isPauseRequested And Me.BackgroundWorker1.IsBusy Then
+            ' If paused and the run is still busy
             Call ResumeExecution()
         Else
-            Volatile.Write(Me.m_Resume, False)
+            ' A pause left from no run, or from a run that ended, must not block the new run.
+            Call ResumeExecution()
             Volatile.Write(Me.m_isStopRequested, False)
+            Me.m_stopWorkflowThread.Reset()
             If Not (Me.BackgroundWorker1.IsBusy) Then
                 Me.BackgroundWorker1.RunWorkerAsync()
             End If
@@ -378,7 +380,7 @@ Public Class WorkflowControl
         Volatile.Write(Me.m_isStopRequested, True)
         Volatile.Write(Me.m_Resume, False)
         Volatile.Write(Me.m_isPauseRequested, False)
-        Me.m_stopWorkflowThread.Reset()
+        Me.m_stopWorkflowThread.[Set]()
         Me.m_pauseWorkflowThread.[Set]() 'to unlock thread if paused
         ' CancelAsync only raises a flag. BgWrkrDoWork checks it at the start of each task.
         BackgroundWorker1.CancelAsync()
@@ -415,6 +417,7 @@ Public Class WorkflowControl
     End Sub
 
     Private Sub BgWrkrDoWork(ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Volatile.Write(Me.m_CurrentTaskIndex, 0)
         For i As Integer = 0 To Me.m_Workflow.Controls.Count - 1
             If Me.BackgroundWorker1.CancellationPending Then
                 e.Cancel = True
@@ -422,7 +425,7 @@ Public Class WorkflowControl
             Else
                 ' While a pause is pending, i jumps to m_CurrentTaskIndex, and the wait below
                 ' blocks until ResumeExecution or StopExecution sets the event. m_CurrentTaskIndex
-                ' starts at 1 and is only ever increased, once after each task.
+                ' starts at 0 in each pass and is increased once after each task, so it is i.
                 If Me.m_Resume AndAlso Me.m_CurrentTaskIndex < Me.m_Workflow.Controls.Count Then
                     Volatile.Write(i, Me.m_CurrentTaskIndex)
                     Volatile.Write(Me.m_Resume, False)
@@ -432,6 +435,7 @@ Public Class WorkflowControl
 
                 If (Me.m_stopWorkflowThread.WaitOne(0)) Then
                     StopExecution()
+                    e.Cancel = True
                     Exit For
                 End If
                 If TypeOf (Me.m_Workflow.Controls(i)) Is WorkflowItem Then

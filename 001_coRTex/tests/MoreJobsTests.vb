@@ -1,9 +1,9 @@
 ''' <summary>
 ''' More jobs in one start: the data views (with the analysis form), virtual-marker definitions,
-''' HTR and project export with nothing loaded, and a workflow run.
+''' HTR and project export with nothing loaded, and workflow runs (paused, resumed and stopped).
 ''' </summary>
 Public Class MoreJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,VirtualMarkers,ExportHtrPrj,Workflow,WorkflowSave")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,VirtualMarkers,ExportHtrPrj,WorkflowPause,Workflow,WorkflowSave")
 End Class
 
 Public Class MoreJobsTests
@@ -38,6 +38,12 @@ Public Class MoreJobsTests
         Assert.Equal("Tasks completed", m_Seen("WorkflowDone"))
         Assert.Equal(CStr(coRTex.GlobalScope.TYPE_3D_PERSPECTIVE), m_Seen("Workflow"))
         Assert.Equal("jobs_task.sky,ran", m_Seen("WorkflowSky"))
+    End Sub
+
+    <Fact>
+    Public Sub APausedWorkflowGoesOnWithGoAndStopsWithStop()
+        Assert.Equal("a|abc,Tasks completed", m_Seen("WorkflowResumed"))
+        Assert.Equal("a|a,Tasks Stopped", m_Seen("WorkflowStopped"))
     End Sub
 
     <Fact>
@@ -136,6 +142,57 @@ Partial Friend Class DriverSteps
         Dim label As Control = Find(flow, "m_lblName")
         seen.Add("WorkflowSky=" & label.Text & "," & If(File.Exists(script & ".out"), File.ReadAllText(script & ".out"), ""))
         Directory.Delete(folder, True)
+    End Sub
+
+    ' Workflow tab: three Local Sky Scripts tasks that write a, b and c; after a pause with no run,
+    ' Go, Pause once a is written, then Go again: what the scripts wrote by the pause and in all, and
+    ' the run's message. Then the same run with Stop in place of the second Go; New clears the tasks.
+    Public Shared Sub WorkflowPause(main As coRTex.MainForm, seen As List(Of String))
+        Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim written As String = Path.Combine(folder, "written.txt")
+        For Each letter As String In {"a", "b", "c"}
+            File.WriteAllText(Path.Combine(folder, letter & ".sky"), "Sub SkyMain()" & vbLf & "    System.IO.File.AppendAllText(""" & written & """, """ & letter & """)" & vbLf & "End Sub" & vbLf)
+        Next
+        main.SetWorkingDirectory(folder)
+        flow.PopulateCategoryPicker()
+        CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = "Local Sky Scripts"
+        Dim tasks As ComboBox = CType(Find(flow, "m_cboTask"), ComboBox)
+        For Each letter As String In {"a", "b", "c"}
+            tasks.SelectedItem = tasks.Items.Cast(Of Object)().FirstOrDefault(Function(t) t.ToString() = letter & ".sky")
+            Press(Find(flow, "m_btnAdd"))
+        Next
+        ' The Pause Workflow hotkey with no run going leaves a pause behind.
+        coRTex.Actions.Action_PauseWorkflow()
+        For Each again As String In {"GoButton", "StopButton"}
+            File.Delete(written)
+            Dim key As String = If(again = "GoButton", "WorkflowResumed", "WorkflowStopped")
+            Dim box As Func(Of String) = Function() seen.FirstOrDefault(Function(l) l.StartsWith(key & "Box="))
+            WhenMessageShown(seen, key & "Box")
+            Item(flow, "GoButton").PerformClick()
+            PumpUntil(Function() File.Exists(written), 10)
+            Dim before As String = If(File.Exists(written), File.ReadAllText(written), "")
+            Item(flow, "PauseButton").PerformClick()
+            PumpUntil(Function() False, 2)
+            Item(flow, again).PerformClick()
+            PumpUntil(Function() box() IsNot Nothing, 10)
+            seen.Add(key & "=" & before & "|" & If(File.Exists(written), File.ReadAllText(written), "") & "," & If(box(), "=(none)").Split("="c)(1))
+            ' A run left paused is stopped, so that the steps after this one find it ended.
+            If box() Is Nothing Then Item(flow, "StopButton").PerformClick()
+            PumpUntil(Function() box() IsNot Nothing, 10)
+        Next
+        Item(flow, "NewButton").PerformClick()
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        Directory.Delete(folder, True)
+    End Sub
+
+    ' Lets the program run until done gives True or the seconds have passed.
+    Private Shared Sub PumpUntil(done As Func(Of Boolean), seconds As Integer)
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        Do Until done() OrElse Date.Now > deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
     End Sub
 
     ' Workflow tab: adds Set Name of Capture, types 001 as the name and saves the workflow as a file;
