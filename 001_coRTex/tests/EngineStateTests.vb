@@ -139,7 +139,7 @@ Partial Friend Class DriverSteps
                                                                            End Function
                                        Dim row As GridItem = variable()
                                        WhenShown(Function(f) TypeOf f Is coRTex.DataVariableEditor, Sub(dialog) Press(Find(Find(dialog, "m_VirtualMarkerPositionSelector"), "btnSelect")))
-                                       CType(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).EditValue(CType(row, ITypeDescriptorContext), New EditButtonDropDown(), row.Value)
+                                       CType(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).EditValue(CType(row, ITypeDescriptorContext), New DropDown With {.Opened = Sub(control) Press(Find(control, "btnEdit"))}, row.Value)
                                        Dim chosen As String = CStr(variable().Value)
                                        definer.Close()
                                        definer = Opens(Item(main, "mnuEventDefiner"), Nothing, Nothing)
@@ -149,17 +149,18 @@ Partial Friend Class DriverSteps
         s_Job = "After"
     End Sub
 
-    ' The drop-down a property grid opens on a row with an editor control, as the user opens it
-    ' and clicks the control's Edit button.
-    Private Class EditButtonDropDown
+    ' The drop-down a property grid opens on a row with an editor control: Opened does what the
+    ' user does in it (such as clicking the control's Edit button).
+    Private Class DropDown
         Implements IServiceProvider, Windows.Forms.Design.IWindowsFormsEditorService
+        Public Opened As Action(Of Control)
 
         Public Function GetService(serviceType As Type) As Object Implements IServiceProvider.GetService
             Return If(serviceType Is GetType(Windows.Forms.Design.IWindowsFormsEditorService), Me, Nothing)
         End Function
 
         Public Sub DropDownControl(control As Control) Implements Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
-            Press(Find(control, "btnEdit"))
+            Opened(control)
         End Sub
 
         Public Sub CloseDropDown() Implements Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown

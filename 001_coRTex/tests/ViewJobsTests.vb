@@ -110,30 +110,9 @@ Partial Friend Class DriverSteps
         For Each pick As Integer In {3, -1}
             Dim grid As New PropertyGrid With {.SelectedObject = New coRTex.MarkerDef(-1) With {.ColorIndex = 5}}
             Dim row As GridItem = grid.SelectedGridItem.Parent.GridItems.Cast(Of GridItem)().First(Function(p) p.PropertyDescriptor.Name = "ColorIndex")
-            edited.Add(CType(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).EditValue(CType(row, ITypeDescriptorContext), New SwatchDropDown With {.Pick = pick}, row.Value))
+            edited.Add(CType(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor).EditValue(CType(row, ITypeDescriptorContext), New DropDown With {.Opened = Sub(control) If pick >= 0 Then Press(control.Controls.Cast(Of Control)().First(Function(c) CInt(c.Tag) = pick))}, row.Value))
         Next
         seen.Add("MarkerColour=" & String.Join(",", edited))
     End Sub
-
-    ' The swatch drop-down, closed after a click on swatch Pick (none when -1).
-    Private Class SwatchDropDown
-        Implements IServiceProvider, Windows.Forms.Design.IWindowsFormsEditorService
-        Public Pick As Integer
-
-        Public Function GetService(serviceType As Type) As Object Implements IServiceProvider.GetService
-            Return If(serviceType Is GetType(Windows.Forms.Design.IWindowsFormsEditorService), Me, Nothing)
-        End Function
-
-        Public Sub DropDownControl(control As Control) Implements Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
-            If Pick >= 0 Then Press(control.Controls.Cast(Of Control)().First(Function(c) CInt(c.Tag) = Pick))
-        End Sub
-
-        Public Sub CloseDropDown() Implements Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
-        End Sub
-
-        Public Function ShowDialog(dialog As Form) As DialogResult Implements Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
-            Return dialog.ShowDialog()
-        End Function
-    End Class
 
 End Class
