@@ -133,11 +133,7 @@ Partial Friend Class DriverSteps
         Press(Find(flow, "m_btnAdd"))
         WhenMessageShown(seen, "WorkflowDone")
         Item(flow, "GoButton").PerformClick()
-        Dim deadline As Date = Date.Now.AddSeconds(20)
-        Do Until seen.Any(Function(l) l.StartsWith("WorkflowDone=")) OrElse Date.Now > deadline
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
+        PumpUntil(Function() seen.Any(Function(l) l.StartsWith("WorkflowDone=")), 20)
         seen.Add("Workflow=" & main.GraphicsControl.GetPaneDataType(main.GraphicsControl.GetSelectedPaneIndex()))
         Dim label As Control = Find(flow, "m_lblName")
         seen.Add("WorkflowSky=" & label.Text & "," & If(File.Exists(script & ".out"), File.ReadAllText(script & ".out"), ""))
