@@ -165,13 +165,13 @@ Public Class WorkflowControl
             txtbxWorkflow.Text = txtbxWorkflow.Text & ".xml"
         End If
 
-        ' If the name already exists in the current folder, the Save As dialog opens first.
-        ' SaveWorkflow below still runs afterwards, with whatever name the text box then holds.
+        ' If the name already exists in the current folder, the Save As dialog saves in its place,
+        ' and a cancelled dialog saves nothing.
         If (IO.File.Exists(m_strCurrentFolder & "\" & txtbxWorkflow.Text)) Then
             SaveWorkflowAs()
+        Else
+            SaveWorkflow(txtbxWorkflow.Text)
         End If
-
-        SaveWorkflow(txtbxWorkflow.Text)
 
 
     End Sub
@@ -241,7 +241,7 @@ Public Class WorkflowControl
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, My.Resources.Resources.strLoadWorkflowFile)
         Finally
             dlgLoadWorkflow.Dispose()
         End Try
@@ -279,15 +279,18 @@ Public Class WorkflowControl
                                 Dim inputValue2 As String = loader.GetAttribute("InputValue2")
                                 Dim inputType2 As String = loader.GetAttribute("InputType2")
 
+                                ' Each task starts from the values a task added by hand gets, so an
+                                ' attribute it lacks takes no value from an earlier task.
+                                stringInput = ""
+                                intInput = 0
+                                int2Input = 0
+                                boolInput = False
                                 If (String.IsNullOrEmpty(inputValue) = False) Then
                                     AssignUserInputToControlFromLoad(inputValue, inputType)
                                 End If
                                 If (String.IsNullOrEmpty(inputValue2) = False) Then
                                     AssignUserInputToControlFromLoad(inputValue2, inputType2)
                                 End If
-                                ' stringInput, intInput, int2Input and boolInput are fields that
-                                ' are never cleared here, so a task that lacks an attribute takes
-                                ' the value left by an earlier task.
                                 newItem = New WorkflowItem(taskFromList, True, stringInput, intInput, int2Input, boolInput, Nothing)
 
                                 Me.Add(newItem)

@@ -51,6 +51,18 @@ Public Class MoreJobsTests
         Assert.Equal("001", m_Seen("WorkflowSaved"))
     End Sub
 
+    <Fact>
+    Public Sub SavingOverAWorkflowsFileWritesNothingWhenSaveAsIsCancelled()
+        Assert.True(m_Seen.ContainsKey("WorkflowSaveAs"))
+        Assert.Equal("001", m_Seen("WorkflowSavedAgain"))
+    End Sub
+
+    <Fact>
+    Public Sub AnOpenedWorkflowGivesATaskOnlyItsOwnInputAndReportsAFileCutShort()
+        Assert.Equal("001|0", m_Seen("WorkflowOpened"))
+        Assert.Equal("True", m_Seen("WorkflowOpenCutShown"))
+    End Sub
+
 End Class
 
 Partial Friend Class DriverSteps
@@ -192,7 +204,7 @@ Partial Friend Class DriverSteps
     End Sub
 
     ' Workflow tab: adds Set Name of Capture, types 001 as the name and saves the workflow as a file;
-    ' then the name the file keeps for the task.
+    ' then the name the file keeps for the task, and what the save and the opens below leave.
     Public Shared Sub WorkflowSave(main As coRTex.MainForm, seen As List(Of String))
         Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
         ' The step before removed the folder it worked in. The dialog opens on a new empty one: Mono's
@@ -210,6 +222,27 @@ Partial Friend Class DriverSteps
         Dim doc As New System.Xml.XmlDocument()
         doc.Load(saved)
         seen.Add("WorkflowSaved=" & doc.SelectSingleNode("//Task[@InputType='String']/@InputValue").Value)
+        ' Save under the name of that file, with another capture name: Save As opens, and is cancelled.
+        Find(flow, "txtbxWorkflow").Text = "jobs_workflow.xml"
+        name.Text = "002"
+        WhenFileDialogShown(seen, "WorkflowSaveAs")
+        Item(flow, "SaveButton").PerformClick()
+        doc.Load(saved)
+        seen.Add("WorkflowSavedAgain=" & doc.SelectSingleNode("//Task[@InputType='String']/@InputValue").Value)
+        ' Opens a file of two such tasks, the second with no input, then a file that is cut short.
+        Dim second As System.Xml.XmlElement = CType(doc.SelectSingleNode("//Task[@InputType='String']").CloneNode(False), System.Xml.XmlElement)
+        second.RemoveAttribute("InputValue")
+        doc.DocumentElement.AppendChild(second)
+        doc.Save(saved)
+        WhenFileDialogShown(saved)
+        Item(flow, "OpenButton").PerformClick()
+        seen.Add("WorkflowOpened=" & String.Join("|", From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of TextBox)() Select box.Text))
+        File.WriteAllText(saved, "<Workflow><Task")
+        WhenMessageShown(seen, "WorkflowOpenCut")
+        WhenFileDialogShown(saved)
+        Item(flow, "OpenButton").PerformClick()
+        seen.Add("WorkflowOpenCutShown=" & seen.Any(Function(l) l.StartsWith("WorkflowOpenCut=")))
+        Item(flow, "NewButton").PerformClick()
         Directory.SetCurrentDirectory(Path.GetTempPath())
         Directory.Delete(folder, True)
     End Sub
