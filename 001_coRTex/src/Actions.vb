@@ -2246,7 +2246,7 @@ Module Actions
         If iMarkerSet < EVaRT_dll_Declarations.Orion_GetNumberOfMarkerSets(CONTEXT_THIS) Then
             ' get 0 based index for DLL
             Dim iMSIndex As Integer
-            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CONTEXT_THIS, LocalMarkerSetList(iMarkerSet))
+            iMSIndex = EVaRT_dll_Declarations.Orion_FindMarkerSetIndexByName(CONTEXT_THIS, CurrentMarkerSetList(iMarkerSet))
 
             ' -1 from the name lookup cancels without a message.
             If iMSIndex = -1 Then
@@ -2422,8 +2422,8 @@ Module Actions
             Dim iNumMarkerSets As Integer = 0
             Dim iIndex As Integer = 0
 
-            ' GetFiles returns files in no guaranteed order. Action_LoadLocalMarkerset,
-            ' Action_ReplaceMainMarkerset and Action_RemoveMarkerSet read positions in this list.
+            ' GetFiles returns files in no guaranteed order. Action_LoadLocalMarkerset and
+            ' Action_ReplaceMainMarkerset read positions in this list.
             ' A rebuild between choosing an entry and running the action can therefore make the
             ' same index name a different file.
             aryFi = d.GetFiles()

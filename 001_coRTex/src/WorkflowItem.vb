@@ -62,7 +62,7 @@ Partial Friend Class WorkflowItem
                 WorkflowTask.LoadLocalMarkerSet.ItemCollection = Actions.LocalMarkerSetList
                 WorkflowTask.CopyMSFromSysObjects.ItemCollection = Actions.SystemMarkerSetList
                 WorkflowTask.ReplaceMainMarkerSet.ItemCollection = Actions.LocalMarkerSetList
-                WorkflowTask.RemoveMarkerSet.ItemCollection = Actions.LocalMarkerSetList
+                WorkflowTask.RemoveMarkerSet.ItemCollection = Actions.CurrentMarkerSetList
             End If
             If m_wfTask.Category.Text = My.Resources.strSkBTools Then
                 Actions.UpdateSegmentList()

@@ -335,13 +335,13 @@ Friend Class WorkflowTask : Inherits HotKeyTask
     Public Shared SelectMarkersetByIndex As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkersetByIndex), My.Resources.Resources.strSelectMarkersetbyIndex, CAT_MARKER_SET, MODE_ANY)
     Public Shared SelectMarkersetByName As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_SelectMarkersetByName), My.Resources.Resources.strSelectMarkerSetbyName, CAT_MARKER_SET, MODE_ANY, Actions.CurrentMarkerSetList)
     ''' <summary>
-    ''' LoadLocalMarkerSet, ReplaceMainMarkerSet and RemoveMarkerSet all take their choice list from
-    ''' Actions.LocalMarkerSetList.
+    ''' LoadLocalMarkerSet and ReplaceMainMarkerSet take their choice list from
+    ''' Actions.LocalMarkerSetList, RemoveMarkerSet from the capture's Actions.CurrentMarkerSetList.
     ''' </summary>
     Public Shared LoadLocalMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_LoadLocalMarkerset), My.Resources.Resources.strLoadMarkersetbyName, CAT_MARKER_SET, MODE_ANY, Actions.LocalMarkerSetList)
     Public Shared ReplaceMainMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_ReplaceMainMarkerset), My.Resources.Resources.strReplaceSelectedMarkerSet, CAT_MARKER_SET, MODE_ANY, Actions.LocalMarkerSetList)
     Public Shared RemoveSelectedMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionNone(AddressOf Action_RemoveSelectedMarkerSet), My.Resources.Resources.strRemoveSelectedMarkerSet, CAT_MARKER_SET, MODE_ANY)
-    Public Shared RemoveMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_RemoveMarkerSet), My.Resources.Resources.strRemoveMarkerSet, CAT_MARKER_SET, MODE_ANY, Actions.LocalMarkerSetList)
+    Public Shared RemoveMarkerSet As WorkflowTask = New WorkflowTask(New ParameterizedActionInteger(AddressOf Action_RemoveMarkerSet), My.Resources.Resources.strRemoveMarkerSet, CAT_MARKER_SET, MODE_ANY, Actions.CurrentMarkerSetList)
 
     ''' <summary>
     ''' The segment offset entries are two-integer tasks with the segment choice list. Both integers

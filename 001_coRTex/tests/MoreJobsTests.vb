@@ -3,7 +3,7 @@
 ''' HTR and project export with nothing loaded, and workflow runs (paused, resumed and stopped).
 ''' </summary>
 Public Class MoreJobsStart
-    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,VirtualMarkers,ExportHtrPrj,WorkflowPause,Workflow,WorkflowSave")
+    Public ReadOnly Seen As Dictionary(Of String, String) = JobStarts.StartKeepingSettings("Watchdog,Post,DataViews,VirtualMarkers,ExportHtrPrj,WorkflowPause,Workflow,WorkflowSave,WorkflowRemoveMarkerSet")
 End Class
 
 Public Class MoreJobsTests
@@ -61,6 +61,11 @@ Public Class MoreJobsTests
     Public Sub AnOpenedWorkflowGivesATaskOnlyItsOwnInputAndReportsAFileCutShort()
         Assert.Equal("001|0", m_Seen("WorkflowOpened"))
         Assert.Equal("True", m_Seen("WorkflowOpenCutShown"))
+    End Sub
+
+    <Fact>
+    Public Sub AWorkflowRemovesTheMarkerSetPickedFromTheCapturesSets()
+        Assert.Equal("walk,ball|walk", m_Seen("WorkflowRemoveMarkerSet"))
     End Sub
 
 End Class
@@ -242,6 +247,32 @@ Partial Friend Class DriverSteps
         WhenFileDialogShown(saved)
         Item(flow, "OpenButton").PerformClick()
         seen.Add("WorkflowOpenCutShown=" & seen.Any(Function(l) l.StartsWith("WorkflowOpenCut=")))
+        Item(flow, "NewButton").PerformClick()
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        Directory.Delete(folder, True)
+    End Sub
+
+    ' In a working folder with two marker-set files, File, Add MarkerSet for each, then a workflow of
+    ' Remove Marker Set with ball picked, Go: the marker-set tabs before and after the run.
+    Public Shared Sub WorkflowRemoveMarkerSet(main As coRTex.MainForm, seen As List(Of String))
+        Dim flow As coRTex.WorkflowControl = main.ctlWorkflowPanel
+        Dim folder As String = FolderWith(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()), "sets", "walk.mars", "ball.mars")
+        main.SetWorkingDirectory(folder)
+        For Each name As String In {"walk.mars", "ball.mars"}
+            WhenFileDialogShown(Path.Combine(folder, name))
+            Click(main, "mnuAddMarkerSet")
+        Next
+        Dim tabs As Func(Of String) = Function() String.Join(",", main.ctlMainMarkerSetSelector.MarkerSetTabs.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text))
+        Dim before As String = tabs()
+        CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = coRTex.WorkflowTask.RemoveMarkerSet.Category.Text
+        CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.WorkflowTask.RemoveMarkerSet
+        Press(Find(flow, "m_btnAdd"))
+        Dim sets As ComboBox = (From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of ComboBox)() Select box).Single()
+        sets.SelectedIndex = sets.FindString("ball")
+        WhenMessageShown(seen, "WorkflowRemoveMarkerSetDone")
+        Item(flow, "GoButton").PerformClick()
+        PumpUntil(Function() seen.Any(Function(l) l.StartsWith("WorkflowRemoveMarkerSetDone=")), 20)
+        seen.Add("WorkflowRemoveMarkerSet=" & before & "|" & tabs())
         Item(flow, "NewButton").PerformClick()
         Directory.SetCurrentDirectory(Path.GetTempPath())
         Directory.Delete(folder, True)
