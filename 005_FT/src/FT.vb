@@ -484,6 +484,10 @@ Public Class FT
         Dim replyChunk As String                        ' Пришедший байт
         Dim termIndex As Integer                        ' обрабатываемое число
 
+        ' DoEvents in the wait below can run a handler on this thread while the reply is awaited.
+        ' An exchange it starts fails, rather than purge the buffer and take this reply.
+        If Monitor.IsEntered(commandLock) Then Return False
+
         SyncLock commandLock
 
             ' Очищаем буфер
@@ -551,6 +555,8 @@ Public Class FT
         Dim replyChunk As String                        ' Пришедший байт
         Dim termIndex As Integer                        ' обрабатываемое число
 
+        If Monitor.IsEntered(commandLock) Then Return False
+
         SyncLock commandLock
 
             ' Очищаем буфер
@@ -614,6 +620,8 @@ Public Class FT
         Dim rxByteCnt As UInteger
         Dim sw As Stopwatch
 
+        If Monitor.IsEntered(commandLock) Then Return False
+
         SyncLock commandLock
 
             ' Очищаем буфер
@@ -674,6 +682,8 @@ Public Class FT
     Public Function WaitData(ByVal command As String, ByRef buffer As Byte(), ByVal dataLength As Integer, ByVal timeout As Integer) As Boolean
         Dim rxByteCnt As UInteger
         Dim sw As Stopwatch
+
+        If Monitor.IsEntered(commandLock) Then Return False
 
         SyncLock commandLock
 
