@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 
 namespace VolumeBuilder
 {
@@ -104,7 +105,7 @@ namespace VolumeBuilder
 
                 CortexDLL.Camera_GetPosition(Index, six);
 
-                return "(" + Program.RoundToDecimalPlaces(six[0], 1) + ", " + Program.RoundToDecimalPlaces(six[1], 1) + ", " + Program.RoundToDecimalPlaces(six[2], 1) + ")";
+                return "(" + Program.RoundToDecimalPlaces(six[0], 1).ToString(CultureInfo.InvariantCulture) + ", " + Program.RoundToDecimalPlaces(six[1], 1).ToString(CultureInfo.InvariantCulture) + ", " + Program.RoundToDecimalPlaces(six[2], 1).ToString(CultureInfo.InvariantCulture) + ")";
             }
             set
             {
@@ -127,7 +128,7 @@ namespace VolumeBuilder
                     if (p[0] == '(') p = p.Substring(1).Trim();
                     if (p.Length > 0 && p[p.Length - 1] == ')') p = p.Substring(0, p.Length - 1).Trim();
 
-                    six[i] = double.Parse(p);
+                    six[i] = double.Parse(p, CultureInfo.InvariantCulture);
                 }
 
                 CortexDLL.Camera_SetPosition(Index, six);
@@ -145,7 +146,7 @@ namespace VolumeBuilder
 
                 CortexDLL.Camera_GetPosition(Index, six);
 
-                return "(" + Program.RoundToDecimalPlaces(six[3], 1) + ", " + Program.RoundToDecimalPlaces(six[4], 1) + ", " + Program.RoundToDecimalPlaces(six[5], 1) + ")";
+                return "(" + Program.RoundToDecimalPlaces(six[3], 1).ToString(CultureInfo.InvariantCulture) + ", " + Program.RoundToDecimalPlaces(six[4], 1).ToString(CultureInfo.InvariantCulture) + ", " + Program.RoundToDecimalPlaces(six[5], 1).ToString(CultureInfo.InvariantCulture) + ")";
             }
             set
             {
@@ -165,7 +166,7 @@ namespace VolumeBuilder
                     if (p.Length > 0 && p[p.Length - 1] == ')') p = p.Substring(0, p.Length - 1).Trim();
 
                     // Rotation occupies elements 3 to 5 of the six-value pose.
-                    six[i + 3] = double.Parse(p);
+                    six[i + 3] = double.Parse(p, CultureInfo.InvariantCulture);
                 }
 
                 CortexDLL.Camera_SetPosition(Index, six);

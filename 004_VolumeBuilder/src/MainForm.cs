@@ -2,6 +2,7 @@ namespace VolumeBuilder {
     using System;
     using System.Collections.Generic;
     using System.ComponentModel;
+    using System.Globalization;
     using System.Linq;
     using System.Windows.Forms;
     using System.Xml.Serialization;
@@ -276,7 +277,7 @@ namespace VolumeBuilder {
                 };
                 for (int ib = 0; ib < 6; ++ib) {
                     // A field that fails to parse becomes 0.
-                    Double.TryParse(bounds[ib], out double result);
+                    Double.TryParse(bounds[ib], NumberStyles.Float, CultureInfo.InvariantCulture, out double result);
                     // Setting each input raises m_MinMax_ValueChanged, which pushes that component
                     // into the DLL bounds.
                     inputs[ib].Value = result;
@@ -305,12 +306,12 @@ namespace VolumeBuilder {
                 appConfig.SetCameraSetting(icam, "Position", m_Cameras[icam].Position);
                 appConfig.SetCameraSetting(icam, "Rotation", m_Cameras[icam].Rotation);
             }
-            // Written with ", " separators and in the current culture's number format.
-            // OpenConfiguration splits only on ',', so the written order must match its index
-            // order.
-            String boundStr = m_MinX.Value.ToString() + ", " + m_MaxX.Value.ToString() + ", "
-                            + m_MinY.Value.ToString() + ", " + m_MaxY.Value.ToString() + ", "
-                            + m_MinZ.Value.ToString() + ", " + m_MaxZ.Value.ToString();
+            // Written with ", " separators and in the invariant culture's number format, so no
+            // decimal comma splits a value. OpenConfiguration splits only on ',', so the written
+            // order must match its index order.
+            String boundStr = m_MinX.Value.ToString(CultureInfo.InvariantCulture) + ", " + m_MaxX.Value.ToString(CultureInfo.InvariantCulture) + ", "
+                            + m_MinY.Value.ToString(CultureInfo.InvariantCulture) + ", " + m_MaxY.Value.ToString(CultureInfo.InvariantCulture) + ", "
+                            + m_MinZ.Value.ToString(CultureInfo.InvariantCulture) + ", " + m_MaxZ.Value.ToString(CultureInfo.InvariantCulture);
             appConfig.SetSetting("VolumeBounds", boundStr);
             appConfig.Write(FileName);
             m_LoadedFileName = FileName;

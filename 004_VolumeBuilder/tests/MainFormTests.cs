@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
+using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -277,6 +278,34 @@ public class MainFormTests : IDisposable
         Assert.Equal(new[] { 100, -200.5, 300, 0, 90, 180 }, pose);
         Assert.Equal(-4321, Get<DevComponents.Editors.DoubleInput>("m_MinX").Value);
         Assert.Equal(-4321f, EngineBounds()[0]);
+    }
+
+    [Fact]
+    public void ConfigurationSavedUnderADecimalCommaCultureOpensWithItsBoundsAndPose()
+    {
+        string file = Path.Combine(m_Dir, "layout.mvb");
+        AddCameras(1);
+        SelectRow(0);
+        Edit("Position", "(100, -200.5, 300)");
+        Get<DevComponents.Editors.DoubleInput>("m_MinX").Value = -4321.5;
+        var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+        System.Threading.Thread.CurrentThread.CurrentCulture = new CultureInfo("de-DE");
+        try
+        {
+            m_Form.SaveConfiguration(file);
+            Click("mnuNewConfig");
+            Get<DevComponents.Editors.DoubleInput>("m_MinX").Value = 0;
+            m_Form.OpenConfiguration(file);
+        }
+        finally
+        {
+            System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+        }
+
+        var pose = new double[6];
+        CortexDLL.Camera_GetPosition(0, pose);
+        Assert.Equal(new double[] { 100, -200.5, 300, 0, 0, 0 }, pose);
+        Assert.Equal(-4321.5f, EngineBounds()[0]);
     }
 
     [Fact]
