@@ -21,7 +21,6 @@ namespace VolumeBuilder {
             m_DataSource.DataSource = m_Cameras;
             m_CamerasGrid.AutoGenerateColumns = false;
             m_CamerasGrid.DataSource = m_DataSource;
-            RefreshSettingsFromDLL();
         }
 
         private void Initialize() {
