@@ -335,10 +335,10 @@ namespace VolumeBuilder {
                 // Cameras are cleared before loading, so the loaded setup replaces the layout
                 // rather than adding to it.
                 DeleteAllCameras();
-                RefreshSettingsFromDLL();
                 // The camera list is rebuilt only after the load, because the DLL decides how many
                 // cameras the file creates.
                 CortexDLL.Calibration_Load(dialog.FileName, 0);
+                RefreshSettingsFromDLL();
                 m_bIsDirty = true;
                 ResetCamerasList();
             }
