@@ -91,7 +91,7 @@ Partial Friend Class DriverSteps
             Next
         Next
         Dim names() As String = {"m_cboCategory", "m_cboTask", "m_btnAdd", "m_lblName", "CheckBoxSkip", "m_btnUp", "m_btnDown", "m_btnDelete"}
-        Dim inputs = From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From input As Control In row.Controls Select input
+        Dim inputs = TaskInputs(flow)
         For Each found As Control In names.SelectMany(Function(n) flow.Controls.Find(n, True)).Concat(inputs)
             ' As a user drags each scroll bar, innermost first, to bring its top left corner into view.
             Dim outer As Control = found.Parent

@@ -199,6 +199,11 @@ Partial Friend Class DriverSteps
         Directory.Delete(folder, True)
     End Sub
 
+    ' The input controls of the workflow's tasks, in the order the tasks run.
+    Private Shared Function TaskInputs(flow As coRTex.WorkflowControl) As IEnumerable(Of Control)
+        Return From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From input As Control In row.Controls Select input
+    End Function
+
     ' Lets the program run until done gives True or the seconds have passed.
     Private Shared Sub PumpUntil(done As Func(Of Boolean), seconds As Integer)
         Dim deadline As Date = Date.Now.AddSeconds(seconds)
@@ -219,7 +224,7 @@ Partial Friend Class DriverSteps
         CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = coRTex.WorkflowTask.SetCaptureName.Category.Text
         CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.WorkflowTask.SetCaptureName
         Press(Find(flow, "m_btnAdd"))
-        Dim name As TextBox = (From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of TextBox)() Select box).Single()
+        Dim name As TextBox = TaskInputs(flow).OfType(Of TextBox)().Single()
         name.Text = "001"
         Dim saved As String = Path.Combine(folder, "jobs_workflow.xml")
         WhenFileDialogShown(saved)
@@ -241,7 +246,7 @@ Partial Friend Class DriverSteps
         doc.Save(saved)
         WhenFileDialogShown(saved)
         Item(flow, "OpenButton").PerformClick()
-        seen.Add("WorkflowOpened=" & String.Join("|", From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of TextBox)() Select box.Text))
+        seen.Add("WorkflowOpened=" & String.Join("|", TaskInputs(flow).OfType(Of TextBox)().Select(Function(box) box.Text)))
         File.WriteAllText(saved, "<Workflow><Task")
         WhenMessageShown(seen, "WorkflowOpenCut")
         WhenFileDialogShown(saved)
@@ -267,7 +272,7 @@ Partial Friend Class DriverSteps
         CType(Find(flow, "m_cboCategory"), ComboBox).SelectedItem = coRTex.WorkflowTask.RemoveMarkerSet.Category.Text
         CType(Find(flow, "m_cboTask"), ComboBox).SelectedItem = coRTex.WorkflowTask.RemoveMarkerSet
         Press(Find(flow, "m_btnAdd"))
-        Dim sets As ComboBox = (From item In Find(flow, "m_Workflow").Controls.OfType(Of coRTex.WorkflowItem)() From row In item.Controls(0).Controls.OfType(Of TableLayoutPanel)() From box In row.Controls.OfType(Of ComboBox)() Select box).Single()
+        Dim sets As ComboBox = TaskInputs(flow).OfType(Of ComboBox)().Single()
         sets.SelectedIndex = sets.FindString("ball")
         WhenMessageShown(seen, "WorkflowRemoveMarkerSetDone")
         Item(flow, "GoButton").PerformClick()
